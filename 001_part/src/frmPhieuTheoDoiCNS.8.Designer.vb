@@ -1,0 +1,49 @@
+Partial Class frmPhieuTheoDoiCNS
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents dgvTD As LrSystemCore.LrDataGridView
+    Friend WithEvents txtGhiChu As System.Windows.Forms.TextBox
+    Friend WithEvents lblGhiChu As LrSystemCore.uc_DauNhac
+    Friend WithEvents tpGhiChu As System.Windows.Forms.TabPage
+    Friend WithEvents dgvGC As LrSystemCore.LrDataGridView
+    Private WithEvents ptbXoaTD As System.Windows.Forms.PictureBox
+    Private WithEvents ptbXoaGC As System.Windows.Forms.PictureBox
+    Friend WithEvents lblTLThucHienYLenh2 As System.Windows.Forms.Label
+    Friend WithEvents lblTLThucHienYLenh1 As System.Windows.Forms.Label
+    Friend WithEvents lblTLYThuc As System.Windows.Forms.Label
+    Friend WithEvents lblTLTheoDoiChamSoc As System.Windows.Forms.Label
+    Friend WithEvents lblTLDieuDuong2 As System.Windows.Forms.Label
+    Friend WithEvents cboTLMauIn As System.Windows.Forms.ComboBox
+    Friend WithEvents lblTLMauIn As System.Windows.Forms.Label
+    Friend WithEvents lblTLTenC5DV As System.Windows.Forms.Label
+    Friend WithEvents txtTLTenC5DV As System.Windows.Forms.TextBox
+    Friend WithEvents lblTLTenC4DV As System.Windows.Forms.Label
+    Friend WithEvents txtTLTenC4DV As System.Windows.Forms.TextBox
+    Friend WithEvents chkTLDinhDangSo As LrSystemCore.LrCheckBox
+    Friend WithEvents chkTLLayGiaTriCu As LrSystemCore.LrCheckBox
+    Friend WithEvents chkIPInTatCaKhoa As LrSystemCore.LrCheckBox
+    Friend WithEvents pnThietLap1 As System.Windows.Forms.Panel
+    Friend WithEvents chkTLHienGhiChu As LrSystemCore.LrCheckBox
+    Friend WithEvents lblTLGhiChu As System.Windows.Forms.Label
+    Friend WithEvents lblTLTenC9DV As System.Windows.Forms.Label
+    Friend WithEvents txtTLTenC9DV As System.Windows.Forms.TextBox
+    Friend WithEvents txtTLTenC9 As System.Windows.Forms.TextBox
+    Friend WithEvents chkTLTenC9 As LrSystemCore.LrCheckBox
+    Friend WithEvents lblTLTenC8DV As System.Windows.Forms.Label
+    Friend WithEvents txtTLTenC8DV As System.Windows.Forms.TextBox
+    Friend WithEvents txtTLTenC8 As System.Windows.Forms.TextBox
+    Friend WithEvents chkTLTenC8 As LrSystemCore.LrCheckBox
+    Friend WithEvents lblTLTenC7DV As System.Windows.Forms.Label
+    Friend WithEvents txtTLTenC7DV As System.Windows.Forms.TextBox
+    Friend WithEvents txtTLTenC7 As System.Windows.Forms.TextBox
+    Friend WithEvents chkTLTenC7 As LrSystemCore.LrCheckBox
+    Friend WithEvents lblTLTenC6DV As System.Windows.Forms.Label
+    Friend WithEvents txtTLTenC6DV As System.Windows.Forms.TextBox
+    Friend WithEvents txtTLTenC6 As System.Windows.Forms.TextBox
+    Friend WithEvents chkTLTenC6 As LrSystemCore.LrCheckBox
+    Friend WithEvents lblTLSoDongThem As System.Windows.Forms.Label
+    Friend WithEvents txtTLSoDongThem As LrSystemCore.LrTextNumeric
+    Friend WithEvents lblSCGio As System.Windows.Forms.Label
+    Friend WithEvents txtSCGio As LrSystemCore.uc_NgayGio
+    Friend WithEvents lblSCSoNgay As System.Windows.Forms.Label
+End Class

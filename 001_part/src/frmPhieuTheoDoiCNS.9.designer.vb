@@ -1,0 +1,57 @@
+Partial Class frmPhieuTheoDoiCNS
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents txtSCSoNgay As LrSystemCore.LrTextNumeric
+    Friend WithEvents txtNiemMac As System.Windows.Forms.TextBox
+    Friend WithEvents lblNiemMac As LrSystemCore.uc_DauNhac
+    Friend WithEvents lblTLDauHieuSinhTon2 As System.Windows.Forms.Label
+    Friend WithEvents lblTLDauHieuSinhTon1 As System.Windows.Forms.Label
+    Friend WithEvents lblTLGio As System.Windows.Forms.Label
+    Private WithEvents ptbKySo As System.Windows.Forms.PictureBox
+    Friend WithEvents chkTLBatBuocNhapChiSo As LrSystemCore.LrCheckBox
+    Friend WithEvents btnChiSoVVRV As System.Windows.Forms.Button
+    Friend WithEvents chkIPInDienGiaiBenh As LrSystemCore.LrCheckBox
+    Friend WithEvents chkIPInMaBenh As LrSystemCore.LrCheckBox
+    Friend WithEvents chkIPXuatBenhAn As LrSystemCore.LrCheckBox
+    Friend WithEvents lblTLGiaSo As System.Windows.Forms.Label
+    Friend WithEvents txtTLGiaSo As LrSystemCore.LrTextNumeric
+    Friend WithEvents chkTLInDamDuoi37 As LrSystemCore.LrCheckBox
+    Friend WithEvents tpHanhDong As System.Windows.Forms.TabPage
+    Private WithEvents ptbXoaHD As System.Windows.Forms.PictureBox
+    Friend WithEvents dgvHD As LrSystemCore.LrDataGridView
+    Friend WithEvents tpKhaiBaoHD As System.Windows.Forms.TabPage
+    Friend WithEvents dgvKhaiBaoHD As LrSystemCore.LrDataGridView
+    Private WithEvents ptbXoaKBHD As System.Windows.Forms.PictureBox
+    Friend WithEvents txtTuVan As System.Windows.Forms.TextBox
+    Friend WithEvents lblNhuCauTuVan As LrSystemCore.uc_DauNhac
+    Friend WithEvents lblPhanCap As LrSystemCore.uc_DauNhac
+    Friend WithEvents tp3in1 As System.Windows.Forms.TabPage
+    Friend WithEvents lblC18 As LrSystemCore.uc_DauNhac
+    Friend WithEvents lblC19 As LrSystemCore.uc_DauNhac
+    Friend WithEvents txtC19 As TextBox
+    Friend WithEvents txtC18 As TextBox
+    Friend WithEvents lblC16 As LrSystemCore.uc_DauNhac
+    Friend WithEvents lblC17 As LrSystemCore.uc_DauNhac
+    Friend WithEvents txtC17 As TextBox
+    Friend WithEvents txtC16 As TextBox
+    Friend WithEvents lblC14 As LrSystemCore.uc_DauNhac
+    Friend WithEvents lblC15 As LrSystemCore.uc_DauNhac
+    Friend WithEvents txtC15 As TextBox
+    Friend WithEvents txtC14 As TextBox
+    Friend WithEvents lblC12 As LrSystemCore.uc_DauNhac
+    Friend WithEvents lblC13 As LrSystemCore.uc_DauNhac
+    Friend WithEvents txtC13 As TextBox
+    Friend WithEvents txtC12 As TextBox
+    Friend WithEvents lblC10 As LrSystemCore.uc_DauNhac
+    Friend WithEvents lblC11 As LrSystemCore.uc_DauNhac
+    Friend WithEvents txtC11 As TextBox
+    Friend WithEvents txtC10 As TextBox
+    Friend WithEvents lblTLTenC19DV As Label
+    Friend WithEvents txtTLTenC19DV As TextBox
+    Friend WithEvents txtTLTenC19 As TextBox
+    Friend WithEvents chkTLTenC19 As LrSystemCore.LrCheckBox
+    Friend WithEvents lblTLTenC18DV As Label
+    Friend WithEvents txtTLTenC18DV As TextBox
+    Friend WithEvents txtTLTenC18 As TextBox
+    Friend WithEvents chkTLTenC18 As LrSystemCore.LrCheckBox
+End Class

@@ -1,0 +1,5 @@
+''' <summary>
+''' Carries no settings.
+''' </summary>
+Public Class ExportRptConfig
+End Class

@@ -1,0 +1,5 @@
+''' <summary>
+''' Declares no members, so instances carry no state.
+''' </summary>
+Public Class ImportFenrimexSettings
+End Class

@@ -1,0 +1,4 @@
+Partial Public Class frmThanhToan
+    Inherits System.Windows.Forms.Form
+
+End Class

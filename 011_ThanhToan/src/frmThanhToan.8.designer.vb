@@ -1,0 +1,66 @@
+Partial Class frmThanhToan
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents timNhapNhay As System.Windows.Forms.Timer
+    Friend WithEvents btnXacNhanTronVien As LrSystemCore.SplitButton
+    Friend WithEvents fpnExLine As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents fpnExLineBlock1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lblExText1 As System.Windows.Forms.Label
+    Friend WithEvents TxtExTextSecond As System.Windows.Forms.TextBox
+    Friend WithEvents Button2 As System.Windows.Forms.Button
+    Friend WithEvents fpnExLineBlock2 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lblExText2 As System.Windows.Forms.Label
+    Friend WithEvents TxtExTextThird As System.Windows.Forms.TextBox
+    Friend WithEvents Label31 As System.Windows.Forms.Label
+    Friend WithEvents fpnExLineBlock3 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lblExText3 As System.Windows.Forms.Label
+    Friend WithEvents TxtExTextFourth As System.Windows.Forms.TextBox
+    Friend WithEvents Label33 As System.Windows.Forms.Label
+    Friend WithEvents fpnExLineBlock4 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lblExText4 As System.Windows.Forms.Label
+    Friend WithEvents TxtExTextFifth As System.Windows.Forms.TextBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Friend WithEvents pnlExLineBlock0 As System.Windows.Forms.Panel
+    Friend WithEvents lblExText0 As System.Windows.Forms.Label
+    Friend WithEvents TxtExTextFirst As System.Windows.Forms.TextBox
+    Friend WithEvents Button4 As System.Windows.Forms.Button
+    Friend WithEvents btnInCLS As LrHelperCore.BtnPrint
+    Friend WithEvents fpnBottom As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnMBBank As System.Windows.Forms.Button
+    Friend WithEvents btnNorrodorPay As System.Windows.Forms.Button
+    Friend WithEvents btnHoaDonDT As System.Windows.Forms.Button
+    Friend WithEvents btnGiamDinh As System.Windows.Forms.Button
+    Friend WithEvents fpnKySo As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnKyVanTayBN As System.Windows.Forms.Button
+    Friend WithEvents btnKySoNV As System.Windows.Forms.Button
+    Friend WithEvents Label24 As System.Windows.Forms.Label
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuResetDoRongCot As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents txtPhong As LrSystemCore.ExTextComboBox
+    Friend WithEvents lblPhong As System.Windows.Forms.Label
+    Friend WithEvents DataGridViewTextBoxColumn21 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents btnGoiBenhNhan As System.Windows.Forms.Button
+    Friend WithEvents btnCheckin130 As System.Windows.Forms.Button
+    Friend WithEvents btnKhoaRaVien As LrSystemCore.SplitButton
+    Friend WithEvents btnKySoKhoaRV As System.Windows.Forms.Button
+    Friend WithEvents btnDangKyLai As LrSystemCore.SplitButton
+    Friend WithEvents mnuXoaThuocBN100 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuSuaThuocBN100 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents chkDuyetCapDon As CommonComponents.CheckBoxX
+    Friend WithEvents fpnDuyetDon As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnDonThuoc As System.Windows.Forms.Button
+    Friend WithEvents Label30 As System.Windows.Forms.Label
+    Friend WithEvents DataGridViewTextBoxColumn22 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dtcMaHH As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dtcMaBHYT As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dtcTenHH As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dtcSoPhieu As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dtcNgayLap As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dtcKhoan As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dtcSoLuong As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dtcDonGia As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dtcDonGiaBHYT As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents dtcTyLe As System.Windows.Forms.DataGridViewTextBoxColumn
+
+End Class

@@ -1,0 +1,57 @@
+Partial Class frmThanhToanBHYTTuNhan
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pnlFooter As System.Windows.Forms.Panel
+    Friend WithEvents fpnButons As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnThoat As LrSystemCore.SplitButton
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents btnLuu As LrSystemCore.ExPanelSplitButton
+    Friend WithEvents btnXoa As LrSystemCore.SplitButton
+    Friend WithEvents pnlHanhChinh As System.Windows.Forms.Panel
+    Friend WithEvents dtgChiPhi As System.Windows.Forms.DataGridView
+    Friend WithEvents fpnSearch As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lblAiLam As System.Windows.Forms.LinkLabel
+    Friend WithEvents grsTimChiTiet As LrSystemCore.GridSearch
+    Friend WithEvents lblTimKiem As System.Windows.Forms.Label
+    Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn12 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn13 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn14 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn15 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents grgChiPhi As LrSystemCore.GridGrouper
+    Friend WithEvents cmsAction As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents mnuGopNhom As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKhongGopNhom As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuNhomTheoKhoan As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuNhomSoPhieu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuNhomTheoNgay As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents fpnExButton As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnLoc As System.Windows.Forms.Button
+    Friend WithEvents btnVeKhong As System.Windows.Forms.Button
+    Friend WithEvents uctHanhChinh As LrHelperCore.uc_HanhChinh_TT
+    Friend WithEvents expCheck As LrSystemCore.GridMultiCheckProvider
+    Friend WithEvents txtSoPhieu As LrSystemCore.ExTextComboBox
+    Friend WithEvents lblSoPhieu As System.Windows.Forms.Label
+    Friend WithEvents btnPhanTram As System.Windows.Forms.Button
+    Friend WithEvents fpnTienBN As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents txtTienPhaiNop As System.Windows.Forms.TextBox
+    Friend WithEvents lbPhaiNopThem As System.Windows.Forms.Label
+    Friend WithEvents txtTienDaNop As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents txtTongPhaiNop As System.Windows.Forms.TextBox
+    Friend WithEvents lbBnPhaiNop As System.Windows.Forms.Label
+    Friend WithEvents txtTongChiPhi As System.Windows.Forms.TextBox
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtTienDieuChinh As System.Windows.Forms.TextBox
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,49 @@
+Partial Class frmThanhToanVpNgoaiTru
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pnlFooter As System.Windows.Forms.Panel
+    Friend WithEvents fpnButons As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnThoat As LrSystemCore.SplitButton
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents btnChay As LrSystemCore.ExPanelSplitButton
+    Friend WithEvents dtgDanhSachBN As System.Windows.Forms.DataGridView
+    Friend WithEvents grgNhom As LrSystemCore.GridGrouper
+    Friend WithEvents expCheck As LrSystemCore.GridMultiCheckProvider
+    Friend WithEvents btnNap As LrSystemCore.SplitButton
+    Friend WithEvents fpnExButtons As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents grsTimChiTiet As LrSystemCore.GridSearch
+    Friend WithEvents lblTim As System.Windows.Forms.Label
+    Friend WithEvents btnExcel As LrSystemCore.SplitButton
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents mtsKhoa As LrSystemCore.MultiSelect
+    Friend WithEvents cbxDanhSach As LrSystemCore.ExTextComboBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents uctTuNgay As LrSystemCore.uc_NgayGio
+    Friend WithEvents uctDenNgay As LrSystemCore.uc_NgayGio
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents fpnNap As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents pnlHeader As System.Windows.Forms.Panel
+    Friend WithEvents lblAiLam As System.Windows.Forms.LinkLabel
+    Friend WithEvents btnXoaCLS As System.Windows.Forms.Button
+    Friend WithEvents btnDuyetLamCLS As LrSystemCore.ExPanelSplitButton
+    Friend WithEvents chkTdKetThucKB As CheckBox
+    Friend WithEvents pnlKetThucKb As Panel
+    Friend WithEvents rbbNgayRvNgayDk As RadioButton
+    Friend WithEvents rbbNgayRvHienTai As RadioButton
+    Friend WithEvents rbbNgayRvNhap As RadioButton
+    Friend WithEvents uctNgayKtKham As LrSystemCore.uc_NgayGio
+    Friend WithEvents chkSuaNgayTt As CheckBox
+    Friend WithEvents pnlSuaNgayTt As Panel
+    Friend WithEvents uctNgayTt As LrSystemCore.uc_NgayGio
+    Friend WithEvents rbbNgayTtNhap As RadioButton
+    Friend WithEvents rbbNgayTtTheoNgayRv As RadioButton
+    Friend WithEvents cmsAction As ContextMenuStrip
+    Friend WithEvents mnuChonTatCa As ToolStripMenuItem
+    Friend WithEvents mnuBoChonTatCa As ToolStripMenuItem
+    Friend WithEvents mnuDaKetThucKB As ToolStripMenuItem
+    Friend WithEvents mnuChuaKetThucKB As ToolStripMenuItem
+    Friend WithEvents uctNgayDkGioRv As LrSystemCore.uc_NgayGio
+    Friend WithEvents chkSuaNgayDuyetCLS As CheckBox
+    Friend WithEvents uctGioDuyetCLS As LrSystemCore.uc_NgayGio
+End Class

@@ -1,0 +1,56 @@
+Partial Class frmThietLapPhuThu
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pnlFooter As System.Windows.Forms.Panel
+    Friend WithEvents fpnButons As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnThoat As System.Windows.Forms.Button
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents btnLuu As System.Windows.Forms.Button
+    Friend WithEvents btnXoa As System.Windows.Forms.Button
+    Friend WithEvents pnlHanhChinh As System.Windows.Forms.Panel
+    Friend WithEvents uctHanhChinh As LrHelperCore.uc_HanhChinh_TT
+    Friend WithEvents fpnSearch As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lblAiLam As System.Windows.Forms.LinkLabel
+    Friend WithEvents dtgChiPhi As System.Windows.Forms.DataGridView
+    Friend WithEvents btnInPhieu As LrHelperCore.BtnPrint
+    Friend WithEvents expCheck As LrSystemCore.GridMultiCheckProvider
+    Friend WithEvents grgNhom As LrSystemCore.GridGrouper
+    Friend WithEvents cmsAction As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents GộpNhómTheoToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents KhôngNhómToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TheoKhoảnToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TheosốPhiếuToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TheongàyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents fpnExButton As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnLoc As System.Windows.Forms.Button
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents fpnTimKiem As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents grsTimChiTiet As LrSystemCore.GridSearch
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents txtSoPhieu As LrSystemCore.ExTextComboBox
+    Friend WithEvents lblSoPhieu As System.Windows.Forms.Label
+    Friend WithEvents fpnDieuKien As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents fpnDieuKienLine1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lblKhoa As System.Windows.Forms.Label
+    Friend WithEvents mtsKhoa As LrSystemCore.MultiSelect
+    Friend WithEvents lblPhong As System.Windows.Forms.Label
+    Friend WithEvents mtsPhong As LrSystemCore.MultiSelect
+    Friend WithEvents lblDonEvrofen As System.Windows.Forms.Label
+    Friend WithEvents mtsDonEvrofen As LrSystemCore.MultiSelect
+    Friend WithEvents fpnDieuKienLine2 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents lblKhoan As System.Windows.Forms.Label
+    Friend WithEvents mtsKhoan As LrSystemCore.MultiSelect
+    Friend WithEvents lblLoaiDichVu As System.Windows.Forms.Label
+    Friend WithEvents mtsLoaiDichVu As LrSystemCore.MultiSelect
+    Friend WithEvents mnuCoPhuThu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKhongCoPhuThu As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuPhuThuTheoDM As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents mnuCoChenhTatCa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCoChenhDangHT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuCoChenhDangChon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKhongChenhTatCa As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKhongChenhDangHT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuKhongChenhDangChon As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents mnuTheoDmTatCa As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,54 @@
+Partial Class frmThuThuatLam
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pnLoc As System.Windows.Forms.Panel
+    Friend WithEvents lblPhongLam As System.Windows.Forms.Label
+    Friend WithEvents lblDenNgay As System.Windows.Forms.Label
+    Friend WithEvents txtDenNgay As LrSystemCore.uc_NgayGio
+    Friend WithEvents lblTuNgay As System.Windows.Forms.Label
+    Friend WithEvents txtTuNgay As LrSystemCore.uc_NgayGio
+    Friend WithEvents lblKeNgang1 As System.Windows.Forms.Label
+    Friend WithEvents pnDanhSach As System.Windows.Forms.Panel
+    Friend WithEvents pnThuThuat As System.Windows.Forms.Panel
+    Friend WithEvents lblKeDoc1 As System.Windows.Forms.Label
+    Friend WithEvents pnThucHien As System.Windows.Forms.Panel
+    Friend WithEvents lblKeNgang2 As System.Windows.Forms.Label
+    Friend WithEvents dgvBN As LrSystemCore.LrDataGridView
+    Friend WithEvents pnNutBam As System.Windows.Forms.Panel
+    Friend WithEvents lblKeNgang3 As System.Windows.Forms.Label
+    Friend WithEvents dgvTT As LrSystemCore.LrDataGridView
+    Friend WithEvents btnInPhieu As LrHelperCore.BtnPrint
+    Friend WithEvents btnYLenh As System.Windows.Forms.Button
+    Friend WithEvents btnTuTruc As System.Windows.Forms.Button
+    Friend WithEvents btnInDS As LrHelperCore.BtnPrint
+    Friend WithEvents btnTaiLai As System.Windows.Forms.Button
+    Friend WithEvents btnLuu As System.Windows.Forms.Button
+    Friend WithEvents btnThoat As System.Windows.Forms.Button
+    Friend WithEvents btnXoa As System.Windows.Forms.Button
+    Friend WithEvents btnSua As System.Windows.Forms.Button
+    Friend WithEvents btnThem As System.Windows.Forms.Button
+    Friend WithEvents chkDaLam As System.Windows.Forms.RadioButton
+    Friend WithEvents chkChuaLam As System.Windows.Forms.RadioButton
+    Friend WithEvents cboPhongLam As LrSystemCore.LrComboBox
+    Friend WithEvents lblTrangThai As LrSystemCore.uc_DenLed
+    Friend WithEvents txtMaCalralixPhapTD As LrSystemCore.LrTextBox
+    Friend WithEvents txtMaCalralixPhapPT As LrSystemCore.LrTextBox
+    Friend WithEvents txtMaHinhThucPT As LrSystemCore.LrTextBox
+    Friend WithEvents lblMaCalralixPhapTD As LrSystemCore.uc_DauNhac
+    Friend WithEvents lblMaCalralixPhapPT As LrSystemCore.uc_DauNhac
+    Friend WithEvents lblMaHinhThucPT As LrSystemCore.uc_DauNhac
+    Friend WithEvents tabThucHien As System.Windows.Forms.TabControl
+    Friend WithEvents tpCalralixPhap As System.Windows.Forms.TabPage
+    Friend WithEvents tpThucHien As System.Windows.Forms.TabPage
+    Friend WithEvents txtNgayKetThucMo As LrSystemCore.uc_NgayGio
+    Friend WithEvents lblNgayKetThucMo As LrSystemCore.uc_DauNhac
+    Friend WithEvents txtNgayBatDauMo As LrSystemCore.uc_NgayGio
+    Friend WithEvents lblNgayBatDauMo As LrSystemCore.uc_DauNhac
+    Private WithEvents ptbXoaCDTM As System.Windows.Forms.PictureBox
+    Friend WithEvents dgvCDTruocMo As LrSystemCore.LrDataGridView
+    Friend WithEvents lblChanDoanTruocMo As LrSystemCore.uc_DauNhac
+    Private WithEvents ptbXoaCDSM As System.Windows.Forms.PictureBox
+    Friend WithEvents dgvCDSauMo As LrSystemCore.LrDataGridView
+    Friend WithEvents lblChanDoanSauMo As LrSystemCore.uc_DauNhac
+    Private WithEvents ptbXoaNTH As System.Windows.Forms.PictureBox
+End Class

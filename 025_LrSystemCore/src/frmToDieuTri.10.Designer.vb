@@ -1,0 +1,54 @@
+Partial Class frmToDieuTri
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents btnPhieuTheoDoiTM As System.Windows.Forms.Button
+    Friend WithEvents btnPhieuTheoDoiTD As System.Windows.Forms.Button
+    Friend WithEvents btnPhieuTheoDoiCNS As System.Windows.Forms.Button
+    Friend WithEvents btnPhieuChamSoc As System.Windows.Forms.Button
+    Friend WithEvents btnPhieuDieuTri As System.Windows.Forms.Button
+    Friend WithEvents btnNVCayDichVu As System.Windows.Forms.Button
+    Friend WithEvents lblSCSoNgay As System.Windows.Forms.Label
+    Friend WithEvents txtSCSoNgay As LrSystemCore.LrTextNumeric
+    Private WithEvents ptbSuaNgay As System.Windows.Forms.PictureBox
+    Friend WithEvents lblSCGio As System.Windows.Forms.Label
+    Friend WithEvents txtSCGio As LrSystemCore.uc_NgayGio
+    Friend WithEvents chkSauDieuTri As LrSystemCore.LrCheckBox
+    Private WithEvents ptbChanDoanSauDieuTri As System.Windows.Forms.PictureBox
+    Friend WithEvents btnNVInDonThuoc As LrHelperCore.BtnPrint
+    Friend WithEvents chkSCToTrinh As LrSystemCore.LrCheckBox
+    Friend WithEvents btnChuyenPhongGiuong As System.Windows.Forms.Button
+    Friend WithEvents chkSCBoSung As LrSystemCore.LrCheckBox
+    Friend WithEvents btnNVLichSuDieuTri As System.Windows.Forms.Button
+    Friend WithEvents btnNVHoiChan As System.Windows.Forms.Button
+    Friend WithEvents dgvSCDanhSach As LrSystemCore.LrDataGridView
+    Friend WithEvents btnSCThuPhong As System.Windows.Forms.Button
+    Friend WithEvents btnNVToTrinh As System.Windows.Forms.Button
+    Friend WithEvents chkTLBoSung As LrSystemCore.LrCheckBox
+    Friend WithEvents btnSCThuThuat As System.Windows.Forms.Button
+    Friend WithEvents btnTinhGiuongTuDong As System.Windows.Forms.Button
+    Friend WithEvents chkKhongInQuariMex As LrSystemCore.LrCheckBox
+    Private WithEvents ptbChuyenDichVu As PictureBox
+    Friend WithEvents btnNVCayDichVu1 As Button
+    Friend WithEvents lblKyGui As LrSystemCore.uc_DauNhac
+    Friend WithEvents btnNVXuatKyGui As System.Windows.Forms.Button
+    Friend WithEvents pnKeNhanh As System.Windows.Forms.Panel
+    Friend WithEvents txtNhanhMaHh As LrSystemCore.LrTextBox
+    Friend WithEvents txtNhanhTenHh As LrSystemCore.LrTextBox
+    Friend WithEvents lblNhanhSang As System.Windows.Forms.Label
+    Friend WithEvents txtNhanhCachDungChieu As LrSystemCore.LrTextBox
+    Friend WithEvents txtNhanhChieu As System.Windows.Forms.TextBox
+    Friend WithEvents lblNhanhChieu As System.Windows.Forms.Label
+    Friend WithEvents txtNhanhCachDungTrua As LrSystemCore.LrTextBox
+    Friend WithEvents txtNhanhTrua As System.Windows.Forms.TextBox
+    Friend WithEvents lblNhanhTrua As System.Windows.Forms.Label
+    Friend WithEvents txtNhanhCachDungSang As LrSystemCore.LrTextBox
+    Friend WithEvents txtNhanhSang As System.Windows.Forms.TextBox
+    Private WithEvents ptbNhanhThem As PictureBox
+    Private WithEvents ptbNhanhSua As PictureBox
+    Friend WithEvents pnMaNV As Panel
+    Friend WithEvents pnMaNVP As Panel
+    Friend WithEvents lblMaNVP As LrSystemCore.uc_DauNhac
+    Friend WithEvents txtMaNVP As LrSystemCore.LrTextBox
+    Friend WithEvents tlpCachDung As TableLayoutPanel
+    Friend WithEvents txtNhanhCachDungToi As LrSystemCore.LrTextBox
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmToDieuTri
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents lblPhauThuat As LrSystemCore.uc_DauNhac
+    Friend WithEvents cboPhauThuat As LrSystemCore.LrComboBox
+    Private WithEvents ptbSapXepLen As PictureBox
+    Private WithEvents ptbSapXepXuong As PictureBox
+    Friend WithEvents btnInTDT As LrSystemCore.ExPanelSplitButton
+    Friend WithEvents txtSCDenNgay As LrSystemCore.uc_NgayGio
+    Friend WithEvents txtSCTuNgay As LrSystemCore.uc_NgayGio
+    Friend WithEvents lblSCDenNgay As System.Windows.Forms.Label
+    Friend WithEvents lblSCTuNgay As System.Windows.Forms.Label
+    Friend WithEvents btnSCSaoChep As System.Windows.Forms.Button
+    Friend WithEvents dgvSCNgay As System.Windows.Forms.DataGridView
+    Friend WithEvents ucTDT As LrHelperCore.uc_TLToDieuTri
+    Friend WithEvents btnInTDDT As LrHelperCore.BtnPrint
+    Friend WithEvents ucTDDT As LrHelperCore.uc_TLTheoDoiDieuTri
+    Friend WithEvents lblKeDortalor As System.Windows.Forms.Label
+    Friend WithEvents lblKeBoSung As System.Windows.Forms.Label
+    Friend WithEvents pnChiphi As System.Windows.Forms.Panel
+    Friend WithEvents txtCPPhaiNop As System.Windows.Forms.TextBox
+    Friend WithEvents lblCPPhaiNop As System.Windows.Forms.Label
+    Friend WithEvents txtCPDaNop As System.Windows.Forms.TextBox
+    Friend WithEvents lblCPDaNop As System.Windows.Forms.Label
+    Friend WithEvents txtCPChiTra As System.Windows.Forms.TextBox
+    Friend WithEvents lblCPChiTra As System.Windows.Forms.Label
+    Friend WithEvents txtCPTong As System.Windows.Forms.TextBox
+    Friend WithEvents lblCPTong As System.Windows.Forms.Label
+    Friend WithEvents btnNVXuatGoiThuoc As System.Windows.Forms.Button
+    Friend WithEvents txtCPCongPhieu As System.Windows.Forms.TextBox
+    Friend WithEvents lblCPCongPhieu As System.Windows.Forms.Label
+    Friend WithEvents btnNVKetQuaCLS As System.Windows.Forms.Button
+    Friend WithEvents btnXuTri As LrSystemCore.ExPanelSplitButton
+    Friend WithEvents btnNghiepVu As LrSystemCore.ExPanelSplitButton
+    Friend WithEvents btnNVXuatGoiDichVu As System.Windows.Forms.Button
+    Friend WithEvents btnXTNhoKham As System.Windows.Forms.Button
+    Friend WithEvents btnXTRaVien As System.Windows.Forms.Button
+    Friend WithEvents btnXTChuyenVien As System.Windows.Forms.Button
+    Friend WithEvents btnXTChuyenKhoa As System.Windows.Forms.Button
+    Friend WithEvents btnInPhoiTT As LrHelperCore.BtnInPhoi
+    Friend WithEvents btnNVThongTinYL As System.Windows.Forms.Button
+    Friend WithEvents btnXTTiepNhanVaoKhoa As System.Windows.Forms.Button
+    Friend WithEvents btnXTQuariMexBenh As System.Windows.Forms.Button
+    Friend WithEvents btnTraCuu As LrSystemCore.ExPanelSplitButton
+    Friend WithEvents btnNVInChiDinh As LrHelperCore.BtnPrint
+    Friend WithEvents ucTraCuu As LrHelperCore.uc_TLTraCuu
+    Friend WithEvents oBgNapThanhToan As System.ComponentModel.BackgroundWorker
+    Private WithEvents ptbChiPhi As PictureBox
+    Friend WithEvents lblKhoaPhauThuat As LrSystemCore.uc_DauNhac
+    Friend WithEvents cboKhoaPhauThuat As LrSystemCore.LrComboBox
+End Class

@@ -1,0 +1,7 @@
+Imports LrEnums
+Imports LrSystemCore
+
+Partial Class frmTongHopThuChiKhac
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,4 @@
+Partial Class frmTongHopThuChiKhac
+    Inherits System.Windows.Forms.Form
+
+End Class

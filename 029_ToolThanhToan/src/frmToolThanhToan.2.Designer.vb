@@ -1,0 +1,67 @@
+Partial Class frmToolThanhToan
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents pnlFooter As System.Windows.Forms.Panel
+    Friend WithEvents fpnButons As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnThoat As System.Windows.Forms.Button
+    Friend WithEvents ToolTip As System.Windows.Forms.ToolTip
+    Friend WithEvents btnChay As LrSystemCore.ExPanelSplitButton
+    Friend WithEvents dtgDanhSachBN As System.Windows.Forms.DataGridView
+    Friend WithEvents DataGridViewTextBoxColumn1 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn4 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn5 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn6 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn7 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn8 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn9 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn10 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn11 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn12 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn13 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataGridViewTextBoxColumn14 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents grgNhom As LrSystemCore.GridGrouper
+    Friend WithEvents expCheck As LrSystemCore.GridMultiCheckProvider
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents spcContent As System.Windows.Forms.SplitContainer
+    Friend WithEvents btnNap As System.Windows.Forms.Button
+    Friend WithEvents FlowLayoutPanel1 As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents btnXoa As System.Windows.Forms.Button
+    Friend WithEvents fpnSearch As System.Windows.Forms.FlowLayoutPanel
+    Friend WithEvents grsTimChiTiet As LrSystemCore.GridSearch
+    Friend WithEvents Label19 As System.Windows.Forms.Label
+    Friend WithEvents btnExcel As System.Windows.Forms.Button
+    Friend WithEvents pnlSuaNgayTt As System.Windows.Forms.Panel
+    Friend WithEvents uctNgayTt As LrSystemCore.uc_NgayGio
+    Friend WithEvents rbbNgayTtNhap As System.Windows.Forms.RadioButton
+    Friend WithEvents rbbNgayTtTheoNgayRv As System.Windows.Forms.RadioButton
+    Friend WithEvents chkSuaNgayTt As System.Windows.Forms.CheckBox
+    Friend WithEvents rbbNgayRvHienTai As System.Windows.Forms.RadioButton
+    Friend WithEvents mtvMode As LrSystemCore.MultiView
+    Friend WithEvents mtpNapTheoDs As LrSystemCore.MultiPanePage
+    Friend WithEvents cbxLoaiNgay As System.Windows.Forms.ComboBox
+    Friend WithEvents mtsMaThe As LrSystemCore.MultiSelect
+    Friend WithEvents mtsDangDT As LrSystemCore.MultiSelect
+    Friend WithEvents mtsNoiCapThe As LrSystemCore.MultiSelect
+    Friend WithEvents mtsDoiTuong As LrSystemCore.MultiSelect
+    Friend WithEvents mtsKhoa As LrSystemCore.MultiSelect
+    Friend WithEvents uctDenNgay As LrSystemCore.uc_NgayGio
+    Friend WithEvents Label12 As System.Windows.Forms.Label
+    Friend WithEvents uctTuNgay As LrSystemCore.uc_NgayGio
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents Label3 As System.Windows.Forms.Label
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Label7 As System.Windows.Forms.Label
+    Friend WithEvents lblTuNgay As System.Windows.Forms.Label
+    Friend WithEvents mtpNapTheoMaKCB As LrSystemCore.MultiPanePage
+    Friend WithEvents rtxtMaKCB As System.Windows.Forms.RichTextBox
+    Friend WithEvents object_dd2088bd_b8b0_4d1c_a041_097bb55eb0f8 As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents object_b90b468c_858d_49de_9943_693a6fd79241 As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents object_9b32c222_041e_488d_bff2_2befe83a8ffe As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents object_5225306c_a01d_48ef_af2a_8d17318333d1 As System.Windows.Forms.DataGridViewCheckBoxColumn
+    Friend WithEvents object_d6a969db_7531_4805_b3f3_bf0c2bdf5368 As System.Windows.Forms.DataGridViewTextBoxColumn
+
+End Class

@@ -1,0 +1,5 @@
+''' <summary>
+''' Declares no members, so it contributes no script of its own.
+''' </summary>
+Public Class CreateSchema
+End Class

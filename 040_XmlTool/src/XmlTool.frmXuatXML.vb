@@ -1,0 +1,4 @@
+Partial Public Class frmXuatXML
+    Inherits System.Windows.Forms.Form
+
+End Class

@@ -1,0 +1,51 @@
+Partial Class frmXuatKho
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents labtongtienxuat As System.Windows.Forms.Label
+    Friend WithEvents ttThongTin As ToolTip
+    Friend WithEvents txtnguoigiao As LrSystemCore.LrTextBox
+    Friend WithEvents txtKhoNhap As LrSystemCore.LrTextBox
+    Friend WithEvents ucdateNgayPhieu As LrSystemCore.uc_NgayGio
+    Friend WithEvents txtDoiTuong As LrSystemCore.LrTextBox
+    Friend WithEvents txtDonViGiao As LrSystemCore.LrTextBox
+    Friend WithEvents txtBoPhanNhan As LrSystemCore.LrTextBox
+    Friend WithEvents btnThem As System.Windows.Forms.Button
+    Friend WithEvents btnLuu As System.Windows.Forms.Button
+    Friend WithEvents btnXoa As System.Windows.Forms.Button
+    Friend WithEvents btnDuyet As System.Windows.Forms.Button
+    Friend WithEvents btnThoat As System.Windows.Forms.Button
+    Friend WithEvents btnLamTuoiDS As System.Windows.Forms.Button
+    Friend WithEvents picXoaDong As System.Windows.Forms.PictureBox
+    Friend WithEvents lnkNhapTuFile As System.Windows.Forms.LinkLabel
+    Friend WithEvents ucngaygioTuNgay As LrSystemCore.uc_NgayGio
+    Friend WithEvents ucngaygioDenNgay As LrSystemCore.uc_NgayGio
+    Friend WithEvents chkDaDuyet As LrSystemCore.LrCheckBox
+    Friend WithEvents chkChuaDuyet As LrSystemCore.LrCheckBox
+    Friend WithEvents txtSoPhieu As LrSystemCore.LrTextBox
+    Friend WithEvents txtnguoinhan As LrSystemCore.LrTextBox
+    Friend WithEvents txtDiaDiem As LrSystemCore.LrTextBox
+    Friend WithEvents panDortalorPhieu As System.Windows.Forms.Panel
+    Friend WithEvents txtNoiDung As LrSystemCore.LrTextBox
+    Friend WithEvents labelDiaDiem As System.Windows.Forms.Label
+    Friend WithEvents labmadt As System.Windows.Forms.Label
+    Friend WithEvents labmakk As System.Windows.Forms.Label
+    Friend WithEvents labelNguoiNhan As System.Windows.Forms.Label
+    Friend WithEvents labmabpn As System.Windows.Forms.Label
+    Friend WithEvents labelNguoiGiao As System.Windows.Forms.Label
+    Friend WithEvents labmadvg As System.Windows.Forms.Label
+    Friend WithEvents labelNoiDung As System.Windows.Forms.Label
+    Friend WithEvents labelNgay As System.Windows.Forms.Label
+    Friend WithEvents labelSoPhieu As System.Windows.Forms.Label
+    Public WithEvents txtmanx As System.Windows.Forms.TextBox
+    Friend WithEvents panbtn As System.Windows.Forms.Panel
+    Friend WithEvents panbtnAll As System.Windows.Forms.Panel
+    Friend WithEvents gsChiTiet As LrSystemCore.GridSearch
+    Friend WithEvents dgvChiTietPhieu As System.Windows.Forms.DataGridView
+    Friend WithEvents picChitietInfo As System.Windows.Forms.PictureBox
+    Friend WithEvents Panel9 As System.Windows.Forms.Panel
+    Friend WithEvents labDSTuNgay As System.Windows.Forms.Label
+    Friend WithEvents labDSDenNgay As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents panChiTiet As Panel
+    Friend WithEvents PanChiTietPhieu As Panel
+End Class
