@@ -1,0 +1,14 @@
+Imports Xunit
+Imports LrSystem30
+
+Public Class StartTests
+    <Fact>
+    Public Sub frmMainNew_ListsTheScreensOfTheBuild()
+        Using frm As New frmMainNew()
+            frm.Show()
+            Application.DoEvents()
+            Assert.Equal(frmMainNew.DanhSachManHinh.Count, frm.lstManHinh.Items.Count)
+            Assert.Null(frmMainNew.MoManHinh("KhongCoManHinhNay"))
+        End Using
+    End Sub
+End Class
