@@ -1,6 +1,6 @@
 namespace PrivoRio.Signatures
 {
-    public abstract class Data
+    public abstract partial class Data
     {
         public abstract byte[] Sign();
 

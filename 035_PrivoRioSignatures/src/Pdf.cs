@@ -12,7 +12,7 @@ using PrivoRio.License;
 
 namespace PrivoRio.Signatures
 {
-    public class Pdf : Data
+    public partial class Pdf : Data
     {
         private int SigColor_Red = 0;
         private int SigColor_Green = 0;

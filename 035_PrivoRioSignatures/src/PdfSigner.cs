@@ -2,8 +2,6 @@ using iTextSharp.text.pdf;
 using iTextSharp.text.pdf.security;
 using System.IO;
 using System.Security.Cryptography.X509Certificates;
-using PrivoRio.Common.Helpers;
-using PrivoRio.database;
 
 namespace PrivoRio.Signatures
 {

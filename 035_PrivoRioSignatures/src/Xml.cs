@@ -9,7 +9,7 @@ namespace PrivoRio.Signatures {
     using System.Security.Cryptography;
     using PrivoRio.Common;
 
-    public class Xml : Data {
+    public partial class Xml : Data {
     public byte[] data { get; set; }
     public DateTime timeSigning { get; set; }
     public XML_SIGING_TYPE sigingType { get; set; }

@@ -1,0 +1,71 @@
+Imports System.Security.Cryptography
+Imports System.Security.Cryptography.Pkcs
+Imports System.Security.Cryptography.X509Certificates
+Imports System.Security.Cryptography.Xml
+Imports System.Text
+Imports System.Xml
+Imports PrivoRio.Signatures
+Imports Xunit
+
+Namespace Signatures
+    ''' <summary>Verify of signed CMS and XML, on inputs the tests make.</summary>
+    <Collection("Signatures")>
+    Public Class SignVerifyTests
+        <Fact>
+        Public Sub CmsVerifyChecksSignatureAndCertificate()
+            Dim cert = MakeCertificate("CN=Bac Si A")
+            Dim cms As New SignedCms(New ContentInfo(Encoding.UTF8.GetBytes("ket qua xet nghiem")), False)
+            cms.ComputeSignature(New CmsSigner(SubjectIdentifierType.IssuerAndSerialNumber, cert))
+            Dim signed = cms.Encode()
+            Dim store As New X509Store(StoreName.Root, StoreLocation.CurrentUser)
+            store.Open(OpenFlags.ReadWrite)
+            Try
+                Assert.False(New Cms().Verify(signed, DateTime.Now))   ' self-signed, not trusted yet
+                store.Add(New X509Certificate2(cert.RawData))
+                Assert.True(New Cms().Verify(signed, DateTime.Now))
+            Finally
+                store.Remove(New X509Certificate2(cert.RawData))
+                store.Close()
+            End Try
+            Assert.Throws(Of ArgumentNullException)(Function() New Cms().Verify(Nothing, DateTime.Now))
+        End Sub
+
+        Private Shared Function SignedXml(cert As X509Certificate2) As Byte()
+            Dim doc As New XmlDocument()
+            doc.LoadXml("<HoSo><MaBN>BN001</MaBN></HoSo>")
+            Dim signer As New SignedXml(doc) With {.SigningKey = cert.PrivateKey}
+            Dim reference As New Reference("")
+            reference.AddTransform(New XmlDsigEnvelopedSignatureTransform())
+            signer.AddReference(reference)
+            signer.KeyInfo = New KeyInfo()
+            signer.KeyInfo.AddClause(New RSAKeyValue(CType(cert.PublicKey.Key, RSA)))
+            signer.KeyInfo.AddClause(New KeyInfoX509Data(cert))
+            signer.ComputeSignature()
+            doc.DocumentElement.AppendChild(doc.ImportNode(signer.GetXml(), True))
+            Return Encoding.UTF8.GetBytes(doc.OuterXml)
+        End Function
+
+        <Fact>
+        Public Sub XmlVerifyTellsValidTamperedMissingAndNull()
+            Dim cert = MakeCertificate("CN=Bac Si A")
+            Dim signed = SignedXml(cert)
+            Assert.True(Xml.Verify(signed))
+            Assert.Equal(0, Xml.VerifySignature(signed))
+            Assert.Equal(0, New Xml(signed).Verify())
+            Dim tampered = Encoding.UTF8.GetBytes(Encoding.UTF8.GetString(signed).Replace("BN001", "BN002"))
+            Assert.False(Xml.Verify(tampered))
+            Assert.Equal(1, Xml.VerifySignature(tampered))
+            Assert.Equal(2, Xml.VerifySignature(Encoding.UTF8.GetBytes("<HoSo/>")))
+            Assert.Equal(3, Xml.VerifySignature(Nothing))
+            Assert.False(Xml.Verify(Nothing))
+        End Sub
+
+        <Fact>
+        Public Sub XmlGetCertificateReadsTheSigner()
+            Dim cert = MakeCertificate("CN=Bac Si A")
+            Assert.Equal(cert.Thumbprint, Xml.GetCertificate(SignedXml(cert)).Thumbprint)
+            Assert.Null(Xml.GetCertificate(Encoding.UTF8.GetBytes("<HoSo/>")))
+            Assert.Null(Xml.GetCertificate(Nothing))
+        End Sub
+    End Class
+End Namespace
