@@ -3,6 +3,12 @@ Imports LrSystem30
 
 Public Class StartTests
     <Fact>
+    Public Sub KhoiDong_ReadsTheSettingsFileAndTheSettingsTable()
+        Assert.Equal("", ModKhoiDong.KhoiDong())
+        Assert.NotNull(LrSystemCore.ModConnectData.duLieuLamViec_)
+    End Sub
+
+    <Fact>
     Public Sub frmMainNew_ListsTheScreensOfTheBuild()
         Using frm As New frmMainNew()
             frm.Show()

@@ -1,0 +1,111 @@
+Imports System.ComponentModel
+Imports System.Reflection
+Imports System.Runtime.CompilerServices
+
+Namespace CommonComponents
+    ''' <summary>Text shown for an enum member in lists and messages.</summary>
+    <AttributeUsage(AttributeTargets.All)>
+    Public Class DisplayedTextAttribute
+        Inherits Attribute
+        Public ReadOnly Property Text As String
+        Public Sub New(ByVal text As String)
+            Me.Text = text
+        End Sub
+    End Class
+
+    ''' <summary>Order of an enum member in lists built from the enum.</summary>
+    <AttributeUsage(AttributeTargets.All)>
+    Public Class ZOrderAttribute
+        Inherits Attribute
+        Public ReadOnly Property Order As Integer
+        Public Sub New(ByVal order As Integer)
+            Me.Order = order
+        End Sub
+    End Class
+
+    <AttributeUsage(AttributeTargets.All)>
+    Public Class ToolTipTextAttribute
+        Inherits Attribute
+        Public ReadOnly Property Text As String
+        Public Sub New(ByVal text As String)
+            Me.Text = text
+        End Sub
+    End Class
+
+End Namespace
+
+Namespace CommonComponents.ModEnumUlt
+    ''' <summary>The CommonComponents name of LrSystemCore.ModEnumUlt (shared members, same code).</summary>
+    Partial Public Module ModEnumUltCC
+        Public Function IntVal(ByVal value As [Enum]) As Integer
+            Return LrSystemCore.ModEnumUlt.IntVal(value)
+        End Function
+        Public Function IsSetBitOf(ByVal flag As Object, ByVal value As Object) As Boolean
+            Return LrSystemCore.ModEnumUlt.IsSetBitOf(flag, value)
+        End Function
+        Public Function DisplayedText(ByVal value As [Enum]) As String
+            Return LrSystemCore.ModEnumUlt.DisplayedText(value)
+        End Function
+        Public Function Bindable(ByVal value As [Enum]) As Boolean
+            Return LrSystemCore.ModEnumUlt.Bindable(value)
+        End Function
+    End Module
+End Namespace
+
+Namespace LrSystemCore
+    Partial Public Module ModEnumUlt
+        ''' <summary>The integer value of an enum member.</summary>
+        <Extension()>
+        Public Function IntVal(ByVal value As [Enum]) As Integer
+            Return Convert.ToInt32(value)
+        End Function
+
+        ''' <summary>True when every bit of flag is set in value (flag 0 is never set).</summary>
+        <Extension()>
+        Public Function IsSetBitOf(ByVal flag As Object, ByVal value As Object) As Boolean
+            Dim f = Convert.ToInt64(flag), v = Convert.ToInt64(value)
+            Return f <> 0 AndAlso (v And f) = f
+        End Function
+
+        ''' <summary>The DisplayedText of the member, else its Description, else its name.</summary>
+        <Extension()>
+        Public Function DisplayedText(ByVal value As [Enum]) As String
+            Dim f = value.GetType().GetField(value.ToString())
+            If f Is Nothing Then Return value.ToString()
+            Dim d = CType(Attribute.GetCustomAttribute(f, GetType(CommonComponents.DisplayedTextAttribute)), CommonComponents.DisplayedTextAttribute)
+            If d IsNot Nothing Then Return d.Text
+            Dim de = CType(Attribute.GetCustomAttribute(f, GetType(DescriptionAttribute)), DescriptionAttribute)
+            Return If(de Is Nothing, value.ToString(), de.Description)
+        End Function
+
+        ''' <summary>False when the member carries Bindable(False); True otherwise.</summary>
+        Public Function Bindable(ByVal value As [Enum]) As Boolean
+            Dim f = value.GetType().GetField(value.ToString())
+            Dim b = If(f Is Nothing, Nothing, CType(Attribute.GetCustomAttribute(f, GetType(BindableAttribute)), BindableAttribute))
+            Return b Is Nothing OrElse b.Bindable
+        End Function
+    End Module
+
+    ''' <summary>Lists built from an enum: ExEnum(Of T).ToDataTable gives columns intval, name, displayedtext.</summary>
+    Public NotInheritable Class ExEnum(Of T As Structure)
+        Private Sub New()
+        End Sub
+        ''' <summary>One row per member (only the bindable ones unless all), in ZOrder then value order.</summary>
+        Public Shared Function ToDataTable(Optional ByVal all As Boolean = False) As DataTable
+            Dim tb As New DataTable(GetType(T).Name)
+            tb.Columns.Add("intval", GetType(Integer))
+            tb.Columns.Add("name", GetType(String))
+            tb.Columns.Add("displayedtext", GetType(String))
+            Dim items = [Enum].GetValues(GetType(T)).Cast(Of [Enum]).Select(Function(v)
+                                                                                 Dim f = GetType(T).GetField(v.ToString())
+                                                                                 Dim z = If(f Is Nothing, Nothing, CType(Attribute.GetCustomAttribute(f, GetType(CommonComponents.ZOrderAttribute)), CommonComponents.ZOrderAttribute))
+                                                                                 Return New With {.V = v, .Z = If(z Is Nothing, Integer.MaxValue, z.Order)}
+                                                                             End Function)
+            For Each it In items.OrderBy(Function(x) x.Z).ThenBy(Function(x) Convert.ToInt64(x.V))
+                If Not all AndAlso Not ModEnumUlt.Bindable(it.V) Then Continue For
+                tb.Rows.Add(Convert.ToInt32(it.V), it.V.ToString(), ModEnumUlt.DisplayedText(it.V))
+            Next
+            Return tb
+        End Function
+    End Class
+End Namespace

@@ -1,0 +1,115 @@
+Namespace LrSystemCore
+    ''' <summary>
+    ''' ModGiapSys: the names the Giap screens call. Shared members (not a module) so that files importing the
+    ''' namespace reach one declaration of each helper (ModPrirenorSys); the code is the same.
+    ''' </summary>
+    Partial Public NotInheritable Class ModGiapSys
+        Private Sub New()
+        End Sub
+        Public Shared Function IsNullOrEmpty(ByVal value As Object) As Boolean
+            Return ModPrirenorSys.IsNullOrEmpty(value)
+        End Function
+        Public Shared Function IsNullOrEmpty(ByVal value As Object, ByVal defaultValue As Object) As Object
+            Return ModPrirenorSys.IsNullOrEmpty(value, defaultValue)
+        End Function
+        Public Shared Function IsDBNull(ByVal value As Object) As Boolean
+            Return ModPrirenorSys.IsDBNull(value)
+        End Function
+        Public Shared Function IsDBNull(ByVal value As Object, ByVal defaultValue As Object) As Object
+            Return ModPrirenorSys.IsDBNull(value, defaultValue)
+        End Function
+        <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+        Public Shared Function GetCurrentMethodName() As String
+            Return New StackFrame(1).GetMethod().Name
+        End Function
+        Public Shared Sub SetCursor(Optional ByVal cur As Cursor = Nothing)
+            ModPrirenorSys.SetCursor(cur)
+        End Sub
+        Public Shared Function IsWaitCursor() As Boolean
+            Return ModPrirenorSys.IsWaitCursor()
+        End Function
+        Public Shared Function StrJoin(Of T)(ByVal items As IEnumerable(Of T), ByVal separator As String, Optional ByVal open As String = "", Optional ByVal close As String = "") As String
+            Return ModPrirenorSys.StrJoin(items, separator, open, close)
+        End Function
+        Public Shared Function Round(ByVal value As Decimal, Optional ByVal digits As Integer = 0) As Decimal
+            Return ModPrirenorSys.Round(value, digits)
+        End Function
+        Public Shared Sub SetPropertySameValue(ByVal propertyName As String, ByVal value As Object, ByVal ParamArray objs() As Object)
+            ModPrirenorSys.SetPropertySameValue(propertyName, value, objs)
+        End Sub
+        ''' <summary>Sets ReadOnly (text boxes, grids) or Enabled (other input controls) on the control and its children.</summary>
+        Public Shared Sub SetReadOnly(ByVal ctl As Control, ByVal value As Boolean)
+            If ctl Is Nothing Then Return
+            Dim p = ctl.GetType().GetProperty("ReadOnly")
+            If p IsNot Nothing AndAlso p.CanWrite AndAlso p.PropertyType Is GetType(Boolean) Then
+                p.SetValue(ctl, value, Nothing)
+            ElseIf TypeOf ctl Is ButtonBase OrElse TypeOf ctl Is ListControl OrElse TypeOf ctl Is DateTimePicker Then
+                ctl.Enabled = Not value
+            End If
+            For Each c As Control In ctl.Controls
+                SetReadOnly(c, value)
+            Next
+        End Sub
+    End Class
+
+    ''' <summary>ModJalnolioSys: the ModHieuSys helpers under the Jalnolio screens' name.</summary>
+    Partial Public NotInheritable Class ModJalnolioSys
+        Private Sub New()
+        End Sub
+        Public Shared Function FormatNumber(ByVal value As Object, Optional ByVal digits As Integer = -1, Optional ByVal leadingDigit As Integer = -2, Optional ByVal giuSo0 As Boolean = True) As String
+            Return ModHieuSys.FormatNumber(value, digits, leadingDigit, giuSo0)
+        End Function
+        Public Shared Function ValNull(ByVal value As Object) As Object
+            Return ModHieuSys.ValNull(value)
+        End Function
+        Public Shared Function LayNhan(ByVal label As Control) As String
+            Return ModHieuSys.LayNhan(label)
+        End Function
+        Public Shared Function LayDuLieuLuuVet(ByVal row As DataRow, Optional ByVal ten As String = "", Optional ByVal state As DataRowState = 0, Optional ByVal khoa As String = "", Optional ByVal chiTiet As Boolean = False) As String
+            Return ModHieuSys.LayDuLieuLuuVet(row, ten, state, khoa, chiTiet)
+        End Function
+    End Class
+End Namespace
+
+''' CommonComponents.ModSystem is a namespace holding a module, so that files importing both CommonComponents
+''' and LrSystemCore still reach LrSystemCore.ModSystem by the simple name.
+Namespace CommonComponents.ModSystem
+    ''' <summary>The CommonComponents name of the general helpers (same code as LrSystemCore.ModPrirenorSys).</summary>
+    Partial Public Module ModSystemUlt
+        Public Function IsNullOrEmpty(ByVal value As Object) As Boolean
+            Return LrSystemCore.ModPrirenorSys.IsNullOrEmpty(value)
+        End Function
+        Public Function IsNullOrEmpty(ByVal value As Object, ByVal defaultValue As Object) As Object
+            Return LrSystemCore.ModPrirenorSys.IsNullOrEmpty(value, defaultValue)
+        End Function
+        Public Function IsDBNull(ByVal value As Object) As Boolean
+            Return LrSystemCore.ModPrirenorSys.IsDBNull(value)
+        End Function
+        Public Function IsDBNull(ByVal value As Object, ByVal defaultValue As Object) As Object
+            Return LrSystemCore.ModPrirenorSys.IsDBNull(value, defaultValue)
+        End Function
+        <Runtime.CompilerServices.MethodImpl(Runtime.CompilerServices.MethodImplOptions.NoInlining)>
+        Public Function GetCurrentMethodName() As String
+            Return New StackFrame(1).GetMethod().Name
+        End Function
+        Public Function IsWaitCursor() As Boolean
+            Return LrSystemCore.ModPrirenorSys.IsWaitCursor()
+        End Function
+        Public Sub SetCursor(Optional ByVal cur As Cursor = Nothing)
+            LrSystemCore.ModPrirenorSys.SetCursor(cur)
+        End Sub
+        Public Function Round(ByVal value As Decimal, Optional ByVal digits As Integer = 0) As Decimal
+            Return LrSystemCore.ModPrirenorSys.Round(value, digits)
+        End Function
+        Public Function CheDoThietKe() As Boolean
+            Return LrSystemCore.ModPrirenorSys.ChkDesignMode()
+        End Function
+        Public Sub CopyDataTo(ByVal source As DataRow, ByVal target As DataRow, Optional ByVal columns As IEnumerable(Of String) = Nothing, Optional ByVal excludes As IEnumerable(Of String) = Nothing)
+            LrSystemCore.ModPrirenorSys.CopyDataTo(source, target, columns, excludes)
+        End Sub
+        Public Sub WipeText(ByVal recursive As Boolean, ByVal onlyEditable As Boolean, ByVal ParamArray controls() As Control)
+            LrSystemCore.ModPrirenorSys.WipeText(recursive, onlyEditable, controls)
+        End Sub
+    End Module
+End Namespace
+
