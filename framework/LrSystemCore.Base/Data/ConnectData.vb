@@ -7,7 +7,7 @@ Namespace LrSystemCore
     ''' System.Data.SqlClient by default). Each call opens its own connection. Parameters are (name, SqlDbType,
     ''' value) triples. A server error comes back in msg, with Nothing or False as the result.
     ''' </summary>
-    Public Class ConnectData
+    Partial Public Class ConnectData
         Implements CommonComponents.IDatabaseAccess
 
         Private ReadOnly _factory As DbProviderFactory

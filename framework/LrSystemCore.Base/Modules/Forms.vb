@@ -39,7 +39,7 @@ Namespace LrSystemCore
         Private ReadOnly _grid As New DataGridView With {.Dock = DockStyle.Fill, .AllowUserToAddRows = False, .AllowUserToDeleteRows = False, .AutoSizeColumnsMode = DataGridViewAutoSizeColumnsMode.Fill}
         Private ReadOnly _tb As New DataTable()
 
-        Public Sub New(ByVal frm As Control, ByVal ngonNgu As String)
+        Public Sub New(ByVal frm As Control, Optional ByVal ngonNgu As String = "")
             _form = frm
             Text = If(frm Is Nothing, "", frm.Text)
             Size = New Size(560, 480)

@@ -61,10 +61,15 @@ Namespace LrSystemCore
         End Function
 
         ''' <summary>True when every bit of flag is set in value (flag 0 is never set).</summary>
-        <Extension()>
         Public Function IsSetBitOf(ByVal flag As Object, ByVal value As Object) As Boolean
             Dim f = Convert.ToInt64(flag), v = Convert.ToInt64(value)
             Return f <> 0 AndAlso (v And f) = f
+        End Function
+
+        ''' <summary>Instance form: Datas.X.IsSetBitOf(data).</summary>
+        <Extension()>
+        Public Function IsSetBitOf(ByVal flag As [Enum], ByVal value As Object) As Boolean
+            Return IsSetBitOf(CObj(flag), value)
         End Function
 
         ''' <summary>The DisplayedText of the member, else its Description, else its name.</summary>

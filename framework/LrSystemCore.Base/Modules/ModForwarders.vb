@@ -37,19 +37,16 @@ Namespace LrSystemCore
         Public Shared Sub SetPropertySameValue(ByVal propertyName As String, ByVal value As Object, ByVal ParamArray objs() As Object)
             ModPrirenorSys.SetPropertySameValue(propertyName, value, objs)
         End Sub
-        ''' <summary>Sets ReadOnly (text boxes, grids) or Enabled (other input controls) on the control and its children.</summary>
-        Public Shared Sub SetReadOnly(ByVal ctl As Control, ByVal value As Boolean)
-            If ctl Is Nothing Then Return
-            Dim p = ctl.GetType().GetProperty("ReadOnly")
-            If p IsNot Nothing AndAlso p.CanWrite AndAlso p.PropertyType Is GetType(Boolean) Then
-                p.SetValue(ctl, value, Nothing)
-            ElseIf TypeOf ctl Is ButtonBase OrElse TypeOf ctl Is ListControl OrElse TypeOf ctl Is DateTimePicker Then
-                ctl.Enabled = Not value
-            End If
-            For Each c As Control In ctl.Controls
-                SetReadOnly(c, value)
-            Next
+        Public Shared Sub SetReadOnly(ByVal ctl As Control, ByVal value As Boolean, Optional ByVal recursive As Boolean = True)
+            ModPrirenorSys.SetReadOnly(ctl, value)
         End Sub
+        Public Shared Sub SetReadOnly(Optional ByVal value As Boolean = True, Optional ByVal o2 As Object = Nothing, Optional ByVal b3 As Boolean = False, Optional ByVal c1 As Control = Nothing,
+                                      Optional ByVal c2 As Control = Nothing, Optional ByVal c3 As Control = Nothing, Optional ByVal c4 As Control = Nothing)
+            ModPrirenorSys.SetReadOnly(value, o2, b3, c1, c2, c3, c4)
+        End Sub
+        Public Shared Function StrJoin(ByVal items As IEnumerable, ByVal separator As String, Optional ByVal open As String = "", Optional ByVal close As String = "") As String
+            Return ModPrirenorSys.StrJoin(items, separator, open, close)
+        End Function
     End Class
 
     ''' <summary>ModJalnolioSys: the ModHieuSys helpers under the Jalnolio screens' name.</summary>
@@ -102,13 +99,13 @@ Namespace CommonComponents.ModSystem
             Return LrSystemCore.ModPrirenorSys.Round(value, digits)
         End Function
         Public Function CheDoThietKe() As Boolean
-            Return LrSystemCore.ModPrirenorSys.ChkDesignMode()
+            Return LrSystemCore.ModPrirenorSys.DesignMode()
         End Function
         Public Sub CopyDataTo(ByVal source As DataRow, ByVal target As DataRow, Optional ByVal columns As IEnumerable(Of String) = Nothing, Optional ByVal excludes As IEnumerable(Of String) = Nothing)
             LrSystemCore.ModPrirenorSys.CopyDataTo(source, target, columns, excludes)
         End Sub
-        Public Sub WipeText(ByVal recursive As Boolean, ByVal onlyEditable As Boolean, ByVal ParamArray controls() As Control)
-            LrSystemCore.ModPrirenorSys.WipeText(recursive, onlyEditable, controls)
+        Public Sub WipeText(ByVal ParamArray items() As Object)
+            LrSystemCore.ModPrirenorSys.WipeText(items)
         End Sub
     End Module
 End Namespace

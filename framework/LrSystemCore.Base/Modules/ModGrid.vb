@@ -1,38 +1,69 @@
 Namespace LrSystemCore
     ''' <summary>
-    ''' Grid layouts kept per screen: "column:width:displayindex:visible|..." stored by key (ModRegedit section
+    ''' Grid layouts. A layout is an array whose item 0 lists the columns: ";col|H=header|I=kind|W=width or
+    ''' FILL|A=alignment|F=format|R|V=0|T=tooltip;..." (R read-only, V=0 hidden, I=1 check box). The columns
+    ''' are named prefix + col and bound to col. A user's widths and order are kept by key (ModRegedit section
     ''' DinhDangLuoi). ModJalnolioCom forwards here.
     ''' </summary>
     Partial Public Module ModHieuCom
         Private Const Section As String = "DinhDangLuoi"
 
-        ''' <summary>Reads the saved layout of key into sDinhDang (unchanged when none is saved).</summary>
-        Public Sub LayDinhDangLuoi(ByVal key As String, ByRef sDinhDang As String)
-            sDinhDang = CStr(ModRegedit.GetRegedit(Section, key, If(sDinhDang, "")))
+        ''' <summary>Replaces item 0 of the layout with the one saved under key, when there is one.</summary>
+        Public Sub LayDinhDangLuoi(ByVal key As String, ByRef sDinhDang() As String)
+            Dim saved = CStr(ModRegedit.GetRegedit(Section, key, ""))
+            If saved = "" Then Return
+            If sDinhDang Is Nothing OrElse sDinhDang.Length = 0 Then sDinhDang = {"", "", ""}
+            sDinhDang(0) = saved
         End Sub
 
-        ''' <summary>Binds the table (when given) and applies the layout to the columns it names.</summary>
-        Public Sub DinhDangLuoi(ByVal grid As DataGridView, ByVal table As Object, ByVal sDinhDang As String, Optional ByVal kieu As UInteger = 0UI,
+        ''' <summary>Builds the grid's columns from the layout (item 0) and binds the table when one is given.</summary>
+        Public Sub DinhDangLuoi(ByVal grid As DataGridView, ByVal table As Object, ByVal sDinhDang() As String, Optional ByVal kieu As UInteger = 0UI,
                                 Optional ByVal prefix As String = "dgvc", Optional ByVal b1 As Boolean = False, Optional ByVal b2 As Boolean = False, Optional ByVal b3 As Boolean = False)
             If grid Is Nothing Then Return
+            Dim spec = If(sDinhDang IsNot Nothing AndAlso sDinhDang.Length > 0, sDinhDang(0), "")
+            If Not String.IsNullOrEmpty(spec) Then
+                grid.AutoGenerateColumns = False
+                grid.Columns.Clear()
+                For Each e In spec.Split(";"c).Where(Function(x) x.Trim() <> "")
+                    grid.Columns.Add(TaoCot(e, prefix))
+                Next
+            End If
             If table IsNot Nothing Then grid.DataSource = table
-            For Each part In If(sDinhDang, "").Split("|"c)
-                Dim f = part.Split(":"c)
-                If f.Length < 4 OrElse Not grid.Columns.Contains(f(0)) Then Continue For
-                Dim c = grid.Columns(f(0))
-                Dim w, i As Integer
-                If Integer.TryParse(f(1), w) AndAlso w > 0 Then c.Width = w
-                If Integer.TryParse(f(2), i) AndAlso i >= 0 AndAlso i < grid.Columns.Count Then c.DisplayIndex = i
-                c.Visible = f(3) <> "0"
-            Next
         End Sub
 
-        ''' <summary>Saves the grid's current layout under key and returns it in sDinhDang.</summary>
-        Public Sub CapNhatDinhDang(ByVal grid As DataGridView, ByVal table As Object, ByVal key As String, ByRef sDinhDang As String,
+        Private Function TaoCot(ByVal entry As String, ByVal prefix As String) As DataGridViewColumn
+            Dim f = entry.Split("|"c)
+            Dim opts = f.Skip(1).Select(Function(x) x.Split({"="c}, 2)).ToDictionary(Function(x) x(0).Trim().ToUpperInvariant(), Function(x) If(x.Length > 1, x(1), ""), StringComparer.Ordinal)
+            Dim c As DataGridViewColumn = If(opts.ContainsKey("I") AndAlso opts("I") = "1", CType(New DataGridViewCheckBoxColumn(), DataGridViewColumn), New DataGridViewTextBoxColumn())
+            c.Name = prefix & f(0).Trim()
+            c.DataPropertyName = f(0).Trim()
+            c.HeaderText = If(opts.ContainsKey("H"), opts("H"), f(0).Trim())
+            c.ReadOnly = opts.ContainsKey("R")
+            c.Visible = Not (opts.ContainsKey("V") AndAlso opts("V") = "0")
+            If opts.ContainsKey("W") Then
+                If opts("W").Trim().ToUpperInvariant() = "FILL" Then c.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill Else If Val(opts("W")) > 0 Then c.Width = CInt(Val(opts("W")))
+            End If
+            If opts.ContainsKey("A") AndAlso Val(opts("A")) > 0 Then c.DefaultCellStyle.Alignment = CType(CInt(Val(opts("A"))), DataGridViewContentAlignment)
+            If opts.ContainsKey("F") Then c.DefaultCellStyle.Format = opts("F")
+            If opts.ContainsKey("T") Then c.ToolTipText = opts("T")
+            Return c
+        End Function
+
+        ''' <summary>Writes the grid's current column order and widths into item 0 of the layout and saves it under key.</summary>
+        Public Sub CapNhatDinhDang(ByVal grid As DataGridView, ByVal table As Object, ByVal key As String, ByRef sDinhDang() As String,
                                    Optional ByVal kieu As UInteger = 0UI, Optional ByVal prefix As String = "dgvc", Optional ByVal b1 As Boolean = False)
             If grid Is Nothing Then Return
-            sDinhDang = String.Join("|", grid.Columns.Cast(Of DataGridViewColumn).Select(Function(c) c.Name & ":" & c.Width & ":" & c.DisplayIndex & ":" & If(c.Visible, "1", "0")))
-            ModRegedit.SetRegedit(Section, key, sDinhDang)
+            If sDinhDang Is Nothing OrElse sDinhDang.Length = 0 Then sDinhDang = {"", "", ""}
+            Dim cu = If(sDinhDang(0), "").Split(";"c).Where(Function(x) x.Trim() <> "").ToDictionary(Function(x) x.Split("|"c)(0).Trim(), Function(x) x, StringComparer.OrdinalIgnoreCase)
+            Dim parts As New List(Of String)
+            For Each c In grid.Columns.Cast(Of DataGridViewColumn).OrderBy(Function(x) x.DisplayIndex)
+                Dim ten = If(c.DataPropertyName <> "", c.DataPropertyName, If(c.Name.StartsWith(prefix), c.Name.Substring(prefix.Length), c.Name))
+                Dim old As String = Nothing
+                Dim opts = If(cu.TryGetValue(ten, old), old.Split("|"c).Skip(1).Where(Function(x) Not x.StartsWith("W=") AndAlso Not x.StartsWith("H=")).ToList(), New List(Of String))
+                parts.Add(ten & "|H=" & c.HeaderText & "|W=" & If(c.AutoSizeMode = DataGridViewAutoSizeColumnMode.Fill, "FILL", c.Width.ToString()) & String.Concat(opts.Select(Function(x) "|" & x)))
+            Next
+            sDinhDang(0) = ";" & String.Join(";", parts) & ";"
+            ModRegedit.SetRegedit(Section, key, sDinhDang(0))
         End Sub
 
         ''' <summary>
@@ -70,14 +101,14 @@ Namespace LrSystemCore
     Partial Public NotInheritable Class ModJalnolioCom
         Private Sub New()
         End Sub
-        Public Shared Sub LayDinhDangLuoi(ByVal key As String, ByRef sDinhDang As String)
+        Public Shared Sub LayDinhDangLuoi(ByVal key As String, ByRef sDinhDang() As String)
             ModHieuCom.LayDinhDangLuoi(key, sDinhDang)
         End Sub
-        Public Shared Sub DinhDangLuoi(ByVal grid As DataGridView, ByVal table As Object, ByVal sDinhDang As String, Optional ByVal kieu As UInteger = 0UI,
+        Public Shared Sub DinhDangLuoi(ByVal grid As DataGridView, ByVal table As Object, ByVal sDinhDang() As String, Optional ByVal kieu As UInteger = 0UI,
                                        Optional ByVal prefix As String = "dgvc", Optional ByVal b1 As Boolean = False, Optional ByVal b2 As Boolean = False, Optional ByVal b3 As Boolean = False)
             ModHieuCom.DinhDangLuoi(grid, table, sDinhDang, kieu, prefix, b1, b2, b3)
         End Sub
-        Public Shared Sub CapNhatDinhDang(ByVal grid As DataGridView, ByVal table As Object, ByVal key As String, ByRef sDinhDang As String,
+        Public Shared Sub CapNhatDinhDang(ByVal grid As DataGridView, ByVal table As Object, ByVal key As String, ByRef sDinhDang() As String,
                                           Optional ByVal kieu As UInteger = 0UI, Optional ByVal prefix As String = "dgvc", Optional ByVal b1 As Boolean = False)
             ModHieuCom.CapNhatDinhDang(grid, table, key, sDinhDang, kieu, prefix, b1)
         End Sub

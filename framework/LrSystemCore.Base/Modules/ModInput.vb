@@ -7,8 +7,10 @@ Namespace LrSystemCore
         ''' does not convert or a positive kind (…Duong) gets a negative number. Chuoi gives trimmed text, with
         ''' single quotes doubled when sql is set.
         ''' </summary>
-        Public Function LocBien(ByVal value As Object, ByVal kieu As Kieu, Optional ByVal macDinh As Object = Nothing, Optional ByVal dinhDang As String = "", Optional ByVal sql As Boolean = False) As Object
+        Public Function LocBien(ByVal value As Object, Optional ByVal kieu As Kieu = Kieu.GiaTri, Optional ByVal macDinh As Object = Nothing, Optional ByVal dinhDang As String = "", Optional ByVal sql As Boolean = False) As Object
             Select Case kieu
+                Case Kieu.GiaTri
+                    Return If(ModPrirenorSys.IsDBNull(value), macDinh, value)
                 Case Kieu.Chuoi, Kieu.Txt_So
                     Dim s = If(ModPrirenorSys.IsDBNull(value), If(macDinh, "").ToString(), value.ToString().Trim())
                     Return If(sql, s.Replace("'", "''"), s)
@@ -34,6 +36,10 @@ Namespace LrSystemCore
         ''' column, is one of the targets (controls, columns or their names) and the key is not a digit, an
         ''' editing key, the decimal separator (soThuc) or the minus sign (soAm).
         ''' </summary>
+        Public Function NhapSo(ByVal keyData As Keys, ByVal ctrl As Object, ByVal chophepsua As Boolean, ByVal chophepxoa As Boolean, ByVal txts As Object) As Boolean
+            Return NhapSo(chophepsua, False, chophepxoa, keyData, ctrl, txts)
+        End Function
+
         Public Function NhapSo(ByVal soThuc As Boolean, ByVal soAm As Boolean, ByVal b3 As Boolean, ByVal keyData As Keys, ByVal ctl As Object, ByVal ParamArray targets() As Object) As Boolean
             If ctl Is Nothing OrElse targets Is Nothing Then Return False
             Dim flat = targets.SelectMany(Function(t) If(TypeOf t Is Object() , CType(t, Object()), New Object() {t})).ToArray()
@@ -88,20 +94,6 @@ Namespace LrSystemCore
             Next
         End Sub
 
-        ''' <summary>Text boxes of the containers given select their whole text when entered.</summary>
-        Public Sub DongBoTextBox(ByVal ParamArray containers() As Control)
-            For Each c In If(containers, New Control() {})
-                If c Is Nothing Then Continue For
-                If TypeOf c Is TextBoxBase Then
-                    RemoveHandler c.Enter, AddressOf ChonHet : AddHandler c.Enter, AddressOf ChonHet
-                End If
-                DongBoTextBox(c.Controls.Cast(Of Control).ToArray())
-            Next
-        End Sub
-
-        Private Sub ChonHet(ByVal sender As Object, ByVal e As EventArgs)
-            CType(sender, TextBoxBase).BeginInvoke(New MethodInvoker(AddressOf CType(sender, TextBoxBase).SelectAll))
-        End Sub
     End Module
 
     ''' <summary>Grid helpers of the Giap/Prirenor screens: SuaLoiDongBoLuoi re-applies DongBoLuoi.</summary>
@@ -121,7 +113,7 @@ Namespace LrSystemCore
         End Sub
     End Class
 
-    Public Module ModOpenForm
+    Partial Public Module ModOpenForm
         ''' <summary>
         ''' Opens the form: as a dialog (result returned in ketQua) when dialog, else as an MDI child of mdiParent
         ''' or of the program's main form when that is an MDI container, else as a normal window.
@@ -152,10 +144,8 @@ Namespace LrSystemCore
     End Module
 
     ''' <summary>Form translation (bilingual screens). No language catalog exists, so the texts stay as designed.</summary>
-    Public NotInheritable Class CuaSo
-        Private Sub New()
+    Public Module CuaSo
+        Public Sub Dich(ByVal frm As Control, Optional ByVal ngonNgu As String = "")
         End Sub
-        Public Shared Sub Dich(ByVal frm As Control, Optional ByVal ngonNgu As String = "")
-        End Sub
-    End Class
+    End Module
 End Namespace

@@ -26,36 +26,42 @@ Namespace LrSystemCore
         Public Shared Property FrmThanhToanEnabled As Boolean
     End Class
 
-    Public Module ModConsole
+
+    ''' <summary>Screen helpers of the Prirenor screens.</summary>
+    Partial Public Module ModPrirenorCom
+        ''' <summary>True while a designer hosts the code (Visual Studio), never at run time.</summary>
+        Public Function ChkDesignMode() As Boolean
+            Return ModPrirenorSys.DesignMode()
+        End Function
+        Public Sub WriteConsole(ByVal text As String, Optional ByVal chkFrmConsole As Boolean = True)
+            Console.Write(text)
+        End Sub
         ''' <summary>A trace line on the console, with the time.</summary>
         Public Sub WriteLineConsole(ByVal text As String, Optional ByVal chkFrmConsole As Boolean = True)
             Console.WriteLine(Date.Now.ToString("HH:mm:ss.fff") & " " & text)
         End Sub
+        ''' <summary>Text boxes of the containers given select their whole text when entered.</summary>
+        Public Sub DongBoTextBox(ByVal ParamArray containers() As Control)
+            For Each c In If(containers, New Control() {})
+                If c Is Nothing Then Continue For
+                If TypeOf c Is TextBoxBase Then
+                    RemoveHandler c.Enter, AddressOf ChonHet : AddHandler c.Enter, AddressOf ChonHet
+                End If
+                DongBoTextBox(c.Controls.Cast(Of Control).ToArray())
+            Next
+        End Sub
+
+        Private Sub ChonHet(ByVal sender As Object, ByVal e As EventArgs)
+            Dim t = CType(sender, TextBoxBase)
+            t.BeginInvoke(New MethodInvoker(AddressOf t.SelectAll))
+        End Sub
     End Module
 
-    ''' <summary>Screen helpers of the Prirenor screens (same code as the modules that hold them).</summary>
-    Partial Public NotInheritable Class ModPrirenorCom
-        Private Sub New()
-        End Sub
-        Public Shared Function ChkDesignMode() As Boolean
-            Return ModPrirenorSys.ChkDesignMode()
-        End Function
-        Public Shared Sub WriteConsole(ByVal text As String, Optional ByVal chkFrmConsole As Boolean = True)
-            Console.Write(text)
-        End Sub
-        Public Shared Sub WriteLineConsole(ByVal text As String, Optional ByVal chkFrmConsole As Boolean = True)
-            ModConsole.WriteLineConsole(text, chkFrmConsole)
-        End Sub
-        Public Shared Sub DongBoTextBox(ByVal ParamArray containers() As Control)
-            ModDongBoLuoi.DongBoTextBox(containers)
-        End Sub
-    End Class
-
-    Public NotInheritable Class ModGiapCom
+    Partial Public NotInheritable Class ModGiapCom
         Private Sub New()
         End Sub
         Public Shared Sub DongBoTextBox(ByVal ParamArray containers() As Control)
-            ModDongBoLuoi.DongBoTextBox(containers)
+            ModPrirenorCom.DongBoTextBox(containers)
         End Sub
     End Class
 
@@ -77,8 +83,8 @@ Namespace LrSystemCore
         End Function
 
         ''' <summary>The current row of the grid (its DataRow), or the value of column col in it; Nothing when there is none.</summary>
-        Public Function GetValCurentRow(ByVal grid As DataGridView, Optional ByVal col As String = "") As Object
-            Dim r = ModDongBoLuoi.GetCurrentRow(grid, -1)
+        Public Function GetValCurentRow(ByVal grid As DataGridView, Optional ByVal col As String = "", Optional ByVal rowIndex As Integer = -1) As Object
+            Dim r = ModDongBoLuoi.GetCurrentRow(grid, rowIndex)
             If r Is Nothing OrElse String.IsNullOrEmpty(col) Then Return r
             Return If(r.Table.Columns.Contains(col), r(col), Nothing)
         End Function

@@ -12,7 +12,7 @@ Namespace LrSystemCore
 
         ''' <summary>Last instant of the day of d.</summary>
         <Extension()>
-        Public Function EndOfDay(ByVal d As Date) As Date
+        Public Function EndOfDay(ByVal d As Date, Optional ByVal keep As Boolean = False) As Date
             Return d.Date.AddDays(1).AddTicks(-1)
         End Function
 
@@ -137,7 +137,7 @@ Namespace LrSystemCore
 
         ''' <summary>Applies a saved layout to a grid without binding data.</summary>
         Public Sub DinhDangLuoiMau(ByVal grid As DataGridView, ByVal sDinhDang As String, Optional ByVal prefix As String = "dgvc")
-            DinhDangLuoi(grid, Nothing, sDinhDang, 0UI, prefix)
+            DinhDangLuoi(grid, Nothing, {sDinhDang}, 0UI, prefix)
         End Sub
     End Module
 
@@ -251,11 +251,11 @@ Namespace LrSystemCore
         Public Shared Function BeginOfDay(ByVal d As Date, Optional ByVal keep As Boolean = False) As Date
             Return ModPrirenorSys.BeginOfDay(d, keep)
         End Function
-        Public Shared Function EndOfDay(ByVal d As Date) As Date
-            Return ModPrirenorSys.EndOfDay(d)
+        Public Shared Function EndOfDay(ByVal d As Date, Optional ByVal keep As Boolean = False) As Date
+            Return ModPrirenorSys.EndOfDay(d, keep)
         End Function
-        Public Shared Sub WipeText(ByVal recursive As Boolean, ByVal onlyEditable As Boolean, ByVal ParamArray controls() As Control)
-            ModPrirenorSys.WipeText(recursive, onlyEditable, controls)
+        Public Shared Sub WipeText(ByVal ParamArray items() As Object)
+            ModPrirenorSys.WipeText(items)
         End Sub
         Public Shared Function GetMemberName(Of T)(ByVal expr As Linq.Expressions.Expression(Of Func(Of T))) As String
             Return ModPrirenorSys.GetMemberName(expr)

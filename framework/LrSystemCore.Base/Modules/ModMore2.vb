@@ -11,13 +11,13 @@ Namespace LrSystemCore
         End Sub
     End Module
 
-    Partial Public NotInheritable Class ModPrirenorCom
+    Partial Public Module ModPrirenorCom
         ''' <summary>
         ''' Binds the controls of the container (and, when recursive, of its children) to the row: a control is
         ''' bound to the column named by its Tag, or by its name without the lower-case prefix (txtTienMat ->
         ''' tienmat), through Checked, SelectedValue, Value or Text. Nothing as row removes the bindings.
         ''' </summary>
-        Public Shared Sub BindingPullData(ByVal container As Control, ByVal row As DataRow, Optional ByVal recursive As Boolean = True)
+        Public Sub BindingPullData(ByVal container As Control, ByVal row As DataRow, Optional ByVal recursive As Boolean = True)
             If container Is Nothing Then Return
             Dim view As DataRowView = If(row Is Nothing, Nothing, row.Table.DefaultView.Cast(Of DataRowView).FirstOrDefault(Function(v) v.Row Is row))
             For Each c As Control In container.Controls
@@ -34,7 +34,7 @@ Namespace LrSystemCore
                 End If
             Next
         End Sub
-    End Class
+    End Module
 End Namespace
 
 Namespace CommonComponents.ModEnumUlt
@@ -48,3 +48,8 @@ Namespace CommonComponents.ModEnumUlt
     End Module
 End Namespace
 
+
+Namespace LrSystemCore
+    Partial Public Module ModPrirenorSys
+    End Module
+End Namespace

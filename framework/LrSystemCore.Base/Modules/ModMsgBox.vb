@@ -59,6 +59,12 @@ Namespace LrSystemCore
             Return CType(MsgBox(text, If(title, _THONGBAO_).ToString(), CType(style And 7, MessageBoxButtons), icon, CType(style And &H300, MessageBoxDefaultButton), buttonTexts, autoCloseSeconds), MsgBoxResult)
         End Function
 
+        ''' <summary>Style given as a number (e.g. MsgBoxStyle.OkCancel + MsgBoxStyle.Question).</summary>
+        Public Function MsgBox(ByVal text As Object, ByVal style As Integer, Optional ByVal title As Object = Nothing,
+                               Optional ByVal buttonTexts As String() = Nothing, Optional ByVal autoCloseSeconds As Integer = 0) As MsgBoxResult
+            Return MsgBox(text, CType(style, MsgBoxStyle), title, buttonTexts, autoCloseSeconds)
+        End Function
+
         Private Function KetQua(ByVal buttons As MessageBoxButtons) As DialogResult()
             Select Case buttons
                 Case MessageBoxButtons.OKCancel : Return {DialogResult.OK, DialogResult.Cancel}
@@ -100,8 +106,8 @@ Namespace LrSystemCore
         End Function
 
         ''' <summary>Asks message ma (OK/Cancel) soLan times; Cancel at any time gives Cancel.</summary>
-        Public Shared Function HienLap(ByVal ma As Integer, ByVal soLan As Integer, ByVal ParamArray thamSo() As Object) As MsgBoxResult
-            Return Hien(ma, MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, "", thamSo, soLan, 0)
+        Public Shared Function HienLap(ByVal ma As Integer, Optional ByVal soLan As Integer = 1, Optional ByVal t1 As Object = Nothing, Optional ByVal t2 As Object = Nothing, Optional ByVal t3 As Object = Nothing) As MsgBoxResult
+            Return Hien(ma, MsgBoxStyle.OkCancel Or MsgBoxStyle.Question, "", {t1, t2, t3}, soLan, 0)
         End Function
     End Class
 End Namespace

@@ -14,9 +14,20 @@ Namespace LrSystemCore
         End Function
 
         ''' <summary>The value itself, or defaultValue when it is Nothing, DBNull or empty text.</summary>
-        <Extension()>
         Public Function IsNullOrEmpty(ByVal value As Object, ByVal defaultValue As Object) As Object
             Return If(IsNullOrEmpty(value), defaultValue, value)
+        End Function
+
+        ''' <summary>Instance form for text: msg.IsNullOrEmpty(). (Extensions are on String only, so that an unqualified call inside a class is not taken as a call on Me.)</summary>
+        <Extension()>
+        Public Function IsNullOrEmpty(ByVal value As String) As Boolean
+            Return String.IsNullOrWhiteSpace(value)
+        End Function
+
+        ''' <summary>Instance form for text: msg.IsNullOrEmpty("default").</summary>
+        <Extension()>
+        Public Function IsNullOrEmpty(ByVal value As String, ByVal defaultValue As Object) As Object
+            Return If(String.IsNullOrWhiteSpace(value), defaultValue, value)
         End Function
 
         Public Function IsDBNull(ByVal value As Object) As Boolean
@@ -33,8 +44,10 @@ Namespace LrSystemCore
             Return New StackFrame(1).GetMethod().Name
         End Function
 
-        Public Function GetCurrentDeclaringType() As Type
-            Return New StackFrame(1).GetMethod().DeclaringType
+        ''' <summary>Name of the type that declares the calling method.</summary>
+        <MethodImpl(MethodImplOptions.NoInlining)>
+        Public Function GetCurrentDeclaringType() As String
+            Return New StackFrame(1).GetMethod().DeclaringType.Name
         End Function
 
         Public Function IsWaitCursor() As Boolean
@@ -64,6 +77,10 @@ Namespace LrSystemCore
         Public Function StrJoin(Of T)(ByVal items As IEnumerable(Of T), ByVal separator As String, Optional ByVal open As String = "", Optional ByVal close As String = "") As String
             If items Is Nothing Then Return ""
             Return String.Join(separator, items.Select(Function(x) open & If(x Is Nothing, "", x.ToString()) & close))
+        End Function
+
+        Public Function StrJoin(ByVal items As IEnumerable, ByVal separator As String, Optional ByVal open As String = "", Optional ByVal close As String = "") As String
+            Return StrJoin(If(items, New Object() {}).Cast(Of Object)(), separator, open, close)
         End Function
 
         ''' <summary>Rounds half away from zero (money rounding).</summary>
@@ -126,10 +143,16 @@ Namespace LrSystemCore
             Return tb
         End Function
 
-        ''' <summary>Clears the text of the controls given and, when recursive, of their children.</summary>
-        Public Sub WipeText(ByVal recursive As Boolean, ByVal onlyEditable As Boolean, ByVal ParamArray controls() As Control)
-            If controls Is Nothing Then Return
-            For Each c In controls
+        ''' <summary>
+        ''' Clears the text of the controls given (arrays walked). Leading Boolean arguments are the options:
+        ''' the first, recursive (default True), goes into children; the second, onlyEditable, skips read-only boxes.
+        ''' </summary>
+        Public Sub WipeText(ByVal ParamArray items() As Object)
+            Dim flags = If(items, New Object() {}).TakeWhile(Function(x) TypeOf x Is Boolean).Cast(Of Boolean).ToArray()
+            Dim recursive = flags.Length = 0 OrElse flags(0)
+            Dim onlyEditable = flags.Length > 1 AndAlso flags(1)
+            For Each o In items.Skip(flags.Length).SelectMany(Function(t) If(TypeOf t Is Array, CType(t, IEnumerable).Cast(Of Object)(), New Object() {t}))
+                Dim c = TryCast(o, Control)
                 If c Is Nothing Then Continue For
                 If TypeOf c Is TextBoxBase Then
                     If Not (onlyEditable AndAlso CType(c, TextBoxBase).ReadOnly) Then c.Text = ""
@@ -141,7 +164,7 @@ Namespace LrSystemCore
         End Sub
 
         ''' <summary>True while a designer hosts the code (Visual Studio), never at run time.</summary>
-        Public Function ChkDesignMode() As Boolean
+        Friend Function DesignMode() As Boolean
             Return LicenseManager.UsageMode = LicenseUsageMode.Designtime OrElse Process.GetCurrentProcess().ProcessName.Equals("devenv", StringComparison.OrdinalIgnoreCase)
         End Function
 

@@ -25,7 +25,7 @@ Namespace LrSystemCore
 
         ''' <summary>True while a designer hosts the code.</summary>
         Public Function CheDoThietKe() As Boolean
-            Return ModPrirenorSys.ChkDesignMode()
+            Return ModPrirenorSys.DesignMode()
         End Function
 
         ''' <summary>Appends a line (time, user, text) to Logs\yyyyMMdd.log beside the program.</summary>

@@ -44,6 +44,9 @@ Namespace LrSystemCore
         Public bCpVpCoTienChenh As Boolean = False
         Public bDieuChinhCoXacNhan As Boolean = False
         Public bDuyetNgay As Boolean = False
+        Public bGoTatTheoNoiSuDung_ As Boolean = False
+        Public bGoTatDungChung_ As Boolean = False
+        Public bGhiChuDichVuTheoDM_ As Boolean = False
         Public bDieuChinhLechGiaTheoDoiTuong As Boolean = False
         Public bDungDieuTri As Boolean = False
         Public bDuocAiLamNguoiDoSua As Boolean = False
