@@ -27,3 +27,13 @@ Friend Class TbNames
     Private Sub New()
     End Sub
 End Class
+
+''' <summary>
+''' Column names of the kit allocation in TinhTienBH: the kit of a charge row and of a kit row.
+''' </summary>
+Friend Class CSColKey
+    Public Shared Property NhomBoId As String = "NhomBoId"
+End Class
+Friend Class ThuocVtCtChung
+    Public Shared Property KeId As String = "KeId"
+End Class

@@ -1,5 +1,12 @@
 Imports CommonComponents
 
+''' <summary>
+''' The property-grid editor named on LayTrangThaiBNOptions (a flag enum); it edits as the plain
+''' enum editor does. The framework (CommonComponents) holds none.
+''' </summary>
+Public Class BitWiseEnumEditor
+    Inherits System.Drawing.Design.UITypeEditor
+End Class
 Public Enum LoaiKhoaPhongs
     KhPhongDangKy = 1
     KhPhongHienTai = 2
@@ -49,6 +56,14 @@ Public Enum MaLoaiTcKhacs
     <ZOrder(5)> <DisplayedText("thu bán hàng")> <System.ComponentModel.Bindable(False)> <System.ComponentModel.Description("Phiếu thu bán hàng")> ThuBanHang = 4
     <System.ComponentModel.Description("Phiếu chi nhà thuốc")> <ZOrder(2)> <DisplayedText("chi nhà thuốc")> ChiNhaThuoc = 5
     <ZOrder(6)> <System.ComponentModel.Description("Phiếu tạm thu nhà thuốc")> <DisplayedText("tạm thu nhà thuốc")> TamThuNhaThuoc = 6
+End Enum
+''' <summary>
+''' The kinds of account (maloaik) whose days of use count against a drug's songaydungtoida: the
+''' insurer-paid ones.
+''' </summary>
+Public Enum LoaiKhoan
+    Thuoc_YCu = MaLoaiKs.BH100
+    Bom_DichTruyen = MaLoaiKs.CungChiTra
 End Enum
 Public Enum MaLoaiKs
     <DisplayedText("Bảo hiểm thanh toán 100%")> BH100 = 1
@@ -145,6 +160,12 @@ Public Enum TinhTienBNOptions
     ''' MacDinh shares &amp;H1 with TinhLaiCtDaThu, so the default is exactly that one bit.
     ''' </summary>
     MacDinh = &H1
+    ' Names the change of payer (ChuyenDoiTuongBNdb) and the cancelled settlement pass; each
+    ' stands for the option above that its job reads.
+    HoanTamUng = TinhLaiCtDaThu
+    XoaDuLieuTuThanhToan = KhongKtCoTrangThai
+    NhomCpCungKhoan = TinhLaiCtDaThu
+    Kh_TinhLaiTienTTRV = KhongCnDlThanhToanRv
 End Enum
 Public Enum ThanhToanOptions
     KhongKTrTruocThToan = &H1

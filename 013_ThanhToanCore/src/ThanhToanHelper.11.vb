@@ -750,9 +750,9 @@ CoLoi:
 
         If (options And ChuyenDoiTuongBNOptions.KhongTinhLaiTienSauCDT) = 0 Then
             _tTc1Time = DateTime.Now
-            Dim tinhTienBnOptions = TinhTienBNOptions.HoanTamUng _
-                                Or TinhTienBNOptions.XoaDuLieuTuThanhToan _
-                                Or TinhTienBNOptions.NhomCpCungKhoan
+            Dim tinhTienBnOptions = ThanhToanCore.TinhTienBNOptions.HoanTamUng _
+                                Or ThanhToanCore.TinhTienBNOptions.XoaDuLieuTuThanhToan _
+                                Or ThanhToanCore.TinhTienBNOptions.NhomCpCungKhoan
             ' A setting value of 1 also recalculates the difference on paid charges.
             If HisHelper.iCpChuyenKhoanChuyenGiaCpDaThu = 1 Then
                 tinhTienBnOptions = tinhTienBnOptions Or TinhTienBNOptions.TinhLaiChenhCpDaThu

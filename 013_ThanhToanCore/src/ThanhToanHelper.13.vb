@@ -15,6 +15,14 @@ Partial Public Class ThanhToanHelper
         End Function
     End Class
 
+    ' Selectors of q: the account name of a dmkhoan row and the payer name of a dmkhoansd row.
+    Friend Shared Function bv(r As DataRow) As Object
+        Return r("tenkhoan")
+    End Function
+    Friend Shared Function bx(r As DataRow) As Object
+        Return r("tendoituong")
+    End Function
+
     Friend Class n
         Public en, eo As Integer
         Function ep(ByVal rc As DataRow) As Boolean

@@ -128,4 +128,24 @@ Partial Public Class ThanhToanHelper
             Return ""
         End Function
     End Class
+
+    ''' <summary>
+    ''' The arguments of q.fy for its price lookup: gp keeps the price rows of payer gm for the
+    ''' item of gn that apply on its date, which bz sorts newest first.
+    ''' </summary>
+    Friend Class w
+        Public go As q
+        Public gn As DataRow
+        Public gm As Integer
+        Public Sub New(other As w)
+            If other Is Nothing Then Return
+            go = other.go : gn = other.gn : gm = other.gm
+        End Sub
+        Public Function gp(r As DataRow) As Boolean
+            Return r("madoituong") = gm AndAlso r("mahh") = gn("mahh") AndAlso r("ngayapdung") <= If(go.fg = Date.MinValue, go.fj.NgayDangKy, gn("ngay"))
+        End Function
+    End Class
+    Friend Shared Function bz(r As DataRow) As Object
+        Return r("ngayapdung")
+    End Function
 End Class

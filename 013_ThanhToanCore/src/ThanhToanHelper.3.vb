@@ -419,6 +419,27 @@ Partial Public Class ThanhToanHelper
         Return ""
     End Function
 
+    ''' <summary>
+    ''' The rate in percent: a null rate is 100, and a rate above 100 stands only when
+    ''' tyletren100pt allows it.
+    ''' </summary>
+    Private Shared Function ChuanHoaTyleNew(tyle As Object, tyletren100pt As Object) As Decimal
+        Dim tl As Decimal = CDec(ModSystem.IsDBNull(tyle, 100))
+        Return If(CBool(ModSystem.IsDBNull(tyletren100pt, False)), tl, Math.Min(tl, 100D))
+    End Function
+
+    ''' <summary>
+    ''' The insured amount of a charge row: BHYT unit price (dongia when null) × quantity × rate.
+    ''' </summary>
+    Private Shared Function ChiPhiHuuQuanTlLeNew(r As DataRow, Optional cotSoLuong As String = "soluong") As Decimal
+        Return ModSystem.Round(ModSystem.Round(CDec(ModSystem.IsDBNull(r("dongiabhyt"), r("dongia"))), HisHelper.iDinhDangGia_) * ModSystem.Round(CDec(r(cotSoLuong)), HisHelper.iDinhDangSoLuong_) * ChuanHoaTyleNew(r("tyle"), r("tyletren100pt")) / 100, HisHelper.iDinhDangThanhTien_)
+    End Function
+
+    ''' <summary>The insured amount of what remains after returns (soluongst).</summary>
+    Private Shared Function hamThanhTienST(r As DataRow) As Decimal
+        Return ChiPhiHuuQuanTlLeNew(r, "soluongst")
+    End Function
+
 #End Region
 
 End Class

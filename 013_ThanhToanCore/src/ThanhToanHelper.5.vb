@@ -299,7 +299,7 @@ Partial Public Class ThanhToanHelper
 
             '' '' ---------------------------------------------------------------
             If Not (options And TinhTienBNOptions.KhongCnDlTienChenh) <> 0 Then
-                Dim tlChenhOptions = TlChenhOptions.MacDinh
+                Dim tlChenhOptions = ThanhToanCore.TlChenhOptions.MacDinh
                 ' The clear-settings option overrides khongTlTienChenhDaCo. Setting values other
                 ' than 1, 2 and 3 leave MacDinh.
                 If HisHelper.khongTlTienChenhDaCo AndAlso ((options And TinhTienBNOptions.XoaThietLapCoTienChenh) = 0) Then

@@ -31,9 +31,9 @@ Partial Public Class ThanhToanHelper
                                          Optional ngaytt As Date = Nothing, Optional ngayrv As Date = Nothing, _
                                          Optional options As ThanhToanOptions = ThanhToanOptions.MacDinh, _
                                          Optional ByRef msg As String = "", Optional ByRef tbTienBN As DataTable = Nothing) As Boolean
-        Dim oldiDinhDangGia_ = iDinhDangGia_
-        Dim oldiDinhDangSoLuong_ = iDinhDangSoLuong_
-        Dim oldiDinhDangThanhTien_ = iDinhDangThanhTien_
+        Dim oldiDinhDangGia_ = HisHelper.iDinhDangGia_
+        Dim oldiDinhDangSoLuong_ = HisHelper.iDinhDangSoLuong_
+        Dim oldiDinhDangThanhTien_ = HisHelper.iDinhDangThanhTien_
         ' The status check runs first so that a blocked patient is rejected before any procedure
         ' writes to the database.
         KiemTraCoTrangThaiDb(db, maKCB, msg) '2015-01-28: Bổ sung kiểm tra bệnh nhân có trông thai
@@ -128,7 +128,7 @@ Partial Public Class ThanhToanHelper
         'Kiểm tra đã thu hết tiền của các viện phí chỉ định chưa?
         If (options And ThanhToanOptions.KhongKTrTruocThToan) = 0 AndAlso _
             (options And ThanhToanOptions.ThanhToanLai) = 0 AndAlso _
-            (bBbThuHetBnVpTruocTt = 1 OrElse (bBbThuHetBnVpTruocTt = 2 AndAlso Not trangThaiBN.CapCuu)) AndAlso _
+            (HisHelper.bBbThuHetBnVpTruocTt = 1 OrElse (HisHelper.bBbThuHetBnVpTruocTt = 2 AndAlso Not trangThaiBN.CapCuu)) AndAlso _
             (options And ThanhToanOptions.KhongKTraVpNgTruChuaThuHetTien) = 0 AndAlso _
             Not trangThaiBN.DoiTuongBHYT AndAlso Not trangThaiBN.NoiTru Then
 
@@ -154,9 +154,9 @@ Partial Public Class ThanhToanHelper
         'Kiểm tra chi hoàn ứng (chỉ với DB của QT cũ)
         If (options And ThanhToanOptions.KhongKTrTruocThToan) = 0 AndAlso _
             (options And ThanhToanOptions.ThanhToanLai) = 0 AndAlso _
-            bBbChiHoanUngTruocTt AndAlso _
-            sdQtKhongChiHoanUng = 0 AndAlso _
-            iAnPhieuChiHUTrenTongHopTc = 0 Then
+            HisHelper.bBbChiHoanUngTruocTt AndAlso _
+            HisHelper.sdQtKhongChiHoanUng = 0 AndAlso _
+            HisHelper.iAnPhieuChiHUTrenTongHopTc = 0 Then
 
             Dim sochuahu = CDec(db.ExecuteScalarProc(ProcNames.spchkchihoanung, msg, _
                                                      "makcb", SqlDbType.NVarChar, maKCB))
@@ -176,7 +176,7 @@ Partial Public Class ThanhToanHelper
         If Not trangThaiBN.DangKyRaVien AndAlso (options And ThanhToanOptions.ThanhToanVpNgTru) AndAlso _
             (options And ThanhToanOptions.TuDongKetThucKB) Then
 
-            TuDongTaoKetThucKhamBenhDb(db, maKCB, ngayrv, msg, IsSetBitOf(ThanhToanOptions.KhongKTraVpNgTruChuaKham, options), -1)
+            HisHelper.TuDongTaoKetThucKhamBenhDb(db, maKCB, ngayrv, msg, IsSetBitOf(ThanhToanOptions.KhongKTraVpNgTruChuaKham, options), -1)
             If Not IsNullOrEmpty(msg) Then Return False
             ' Only the discharge flag is re-read after auto-registration, so the check that
             ' follows sees the newly created record instead of the status loaded earlier.
@@ -221,20 +221,20 @@ Partial Public Class ThanhToanHelper
             rTTRV("makk") = tbkp.Rows(0)("makk")
             rTTRV("maphong") = tbkp.Rows(0)("maphong")
 
-            rTTRV("manv") = iNguoiDungID_
+            rTTRV("manv") = HisHelper.iNguoiDungID_
 
             'Cập nhật trường actor name (ailam)
             'luuAiLamThanToanRvTheo: 0 - Luôn luôn, 1 - Chỉ lần TT đầu tiên, điều trị không được chuyển khoa, còn 2 - Chỉ lần TT đầu và ghi rõ chuyển khoa, TT điều trị chuyển khoa 
-            If (luuAiLamThanToanRvTheo = 0 OrElse IsDBNull(rTTRV("ailam"))) Then
+            If (HisHelper.luuAiLamThanToanRvTheo = 0 OrElse IsDBNull(rTTRV("ailam"))) Then
                 ' With luuAiLamThanToanRvTheo = 0 the actor is overwritten on every settlement.
                 ' Any other value keeps the first recorded actor.
-                rTTRV("ailam") = AiLam()
+                rTTRV("ailam") = HisHelper.AiLam()
             End If
         End If
         If Not IsSetBitOf(ThanhToanOptions.ThanhToanLai, options) Then
 
-            If bSdSTTThanhToan AndAlso (Not IsDBNull(rTTRV("stt"))) Then
-                If iSinhLaiSTTThanhToan = 1 AndAlso (Not IsDBNull(rTTRV("ngaytt"))) Then
+            If HisHelper.bSdSTTThanhToan AndAlso (Not IsDBNull(rTTRV("stt"))) Then
+                If HisHelper.iSinhLaiSTTThanhToan = 1 AndAlso (Not IsDBNull(rTTRV("ngaytt"))) Then
                     Dim dtTT = CDate(rTTRV("ngaytt"))
                     ' Only the calendar day is compared, not the time. A number issued at 08:00 on
                     ' one day is kept for a rerun at 17:00 the same day, but cleared if the day
@@ -242,7 +242,7 @@ Partial Public Class ThanhToanHelper
                     If dtTT.Year <> ngaytt.Year OrElse dtTT.Month <> ngaytt.Month OrElse dtTT.Day <> ngaytt.Day Then
                         rTTRV("stt") = DBNull.Value
                     End If
-                ElseIf iSinhLaiSTTThanhToan = 2 Then
+                ElseIf HisHelper.iSinhLaiSTTThanhToan = 2 Then
                     ' In mode 2 the sequence number is cleared on every first settlement, whatever
                     ' the date.
                     rTTRV("stt") = DBNull.Value
@@ -259,7 +259,7 @@ Partial Public Class ThanhToanHelper
         rTTRV("datt") = True
         ' The record is locked unless both bSdKhoaThanhToan is on and iKhongTdKhoaThanhToan is
         ' nonzero. Only that combination leaves the settlement open after saving.
-        If (bSdKhoaThanhToan AndAlso iKhongTdKhoaThanhToan <> 0) = False Then
+        If (HisHelper.bSdKhoaThanhToan AndAlso HisHelper.iKhongTdKhoaThanhToan <> 0) = False Then
             rTTRV("lock") = True
         End If
 
@@ -274,13 +274,13 @@ Partial Public Class ThanhToanHelper
         ' From here on the settlement record is already saved with datt set, so errors from the
         ' follow-up procedures are only logged, traced and shown. allMsg is cleared and the
         ' function still returns True, leaving the settlement in place.
-        If bSdSTTThanhToan Then
+        If HisHelper.bSdSTTThanhToan Then
             db.ExecuteProc(ProcNames.spsinhsttthanhtoan, allMsg, _
                            "makcb", SqlDbType.NVarChar, maKCB)
             If Not IsNullOrEmpty(allMsg) Then
                 allMsg = "Lỗi khi sinh STT thanh toán: " & allMsg
                 Logs.SaveLog("{" & maKCB & "} " & allMsg, "ClsThanhToan.err")
-                LuuVetNguoiDungDb(db, DuLieuLV.ThanhToan, "{" & maKCB & "} " & allMsg, "ClsThanhToan")
+                HisHelper.LuuVetNguoiDungDb(db, DuLieuLV.ThanhToan, "{" & maKCB & "} " & allMsg, "ClsThanhToan")
                 HisHelper.MsgBox(allMsg, "", MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, Nothing, 0)
                 allMsg = ""
             End If
@@ -294,7 +294,7 @@ Partial Public Class ThanhToanHelper
         If Not IsNullOrEmpty(allMsg) Then
             allMsg = "Lỗi khi gọi Proc spgoisauthanhtoan: " & allMsg
             Logs.SaveLog("{" & maKCB & "} " & allMsg, "ClsThanhToan.err")
-            LuuVetNguoiDungDb(db, DuLieuLV.ThanhToan, "{" & maKCB & "} " & allMsg, "ClsThanhToan")
+            HisHelper.LuuVetNguoiDungDb(db, DuLieuLV.ThanhToan, "{" & maKCB & "} " & allMsg, "ClsThanhToan")
             HisHelper.MsgBox(allMsg, "", MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, Nothing, 0)
             allMsg = ""
         End If
@@ -326,7 +326,7 @@ Partial Public Class ThanhToanHelper
                                             Optional maLyDoHuyTt As Integer = Integer.MinValue) As Boolean
         ' Cancellation is refused whenever DatabaseHIS is non-empty, before any patient-specific
         ' check runs.
-        If DatabaseHIS <> "" Then
+        If HisHelper.DatabaseHIS <> "" Then
             msg = "Bệnh nhân đã chuyển hóa đơn, bạn không thể hủy thanh toán." : Return False
         End If
 
@@ -392,13 +392,13 @@ Partial Public Class ThanhToanHelper
         Dim allMsg As String = ""
         db.ExecuteProc("spgoisauhuythanhtoan", allMsg, _
                        "makcb", SqlDbType.NVarChar, maKCB, _
-                       "manv", SqlDbType.Int, iNguoiDungID_, _
+                       "manv", SqlDbType.Int, HisHelper.iNguoiDungID_, _
                        "malydohuytt", SqlDbType.Int, If(maLyDoHuyTt = Integer.MinValue, CType(DBNull.Value, Object), CType(maLyDoHuyTt, Object)), _
                        "ailam", SqlDbType.NVarChar, HisHelper.AiLam())
         If Not IsNullOrEmpty(allMsg) Then
             allMsg = "Lỗi khi gọi Proc spgoisauhuythanhtoan: " & allMsg
             Logs.SaveLog("{" & maKCB & "} " & allMsg, "ClsThanhToan.err")
-            LuuVetNguoiDungDb(db, DuLieuLV.ThanhToan, "{" & maKCB & "} " & allMsg, "ClsThanhToan")
+            HisHelper.LuuVetNguoiDungDb(db, DuLieuLV.ThanhToan, "{" & maKCB & "} " & allMsg, "ClsThanhToan")
             HisHelper.MsgBox(allMsg, "", MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, Nothing, 0)
             allMsg = ""
         End If

@@ -163,13 +163,13 @@ Partial Public Class ThanhToanHelper
         ' maloaitckhac instead of maloaitc.
         sql = If(maLoaiTcKhac <> 0, String.Format("maloaitckhac = {0}", CInt(maLoaiTcKhac)), String.Format("maloaitc = {0}", CInt(maLoaiTc)))
         Select Case iKieuSinhSoHoaDon
-            Case KieuSinhSoHoaDons.KhongTheoLoaiThuChi_NamThang
+            Case KieuSinhSoHoaDons.SinhTangDan
                 ' Số hóa đơn không theo loại thu chi
                 return_value = HisHelper.fSinhMaDb(db, TbNames.thuchi, "sohoadon", noiThem, sql, HisHelper.sDinhDangSoHoaDon, False, False, "", "")
-            Case KieuSinhSoHoaDons.TruongCapPhanQuyen
+            Case KieuSinhSoHoaDons.SinhTheoQuyen
                 ' Số do trường có cấp (Phân quyền theo user)
                 return_value = db.ExecuteScalarProc(ProcNames.spsinhsohoadon, msg, "maquyentc", SqlDbType.Int, idQuyen, "rettab", SqlDbType.Bit, 1)
-            Case KieuSinhSoHoaDons.TheoLoaiThuChi_nd
+            Case KieuSinhSoHoaDons.TheoNamVaNhanVien
                 ' Số hóa đơn theo loại thu chi
                 Dim sqlNguoiDung As String = String.Format("{0} AND manv = {1}", sql, If(maNV = Integer.MinValue, HisHelper.iNguoiDungID_, maNV))
                 return_value = HisHelper.fSinhMaDb(db, TbNames.thuchi, "sohoadon", String.Format("{0}{1}{2}", noiThem, Now.ToString("yy"), If(maNV = Integer.MinValue, HisHelper.iNguoiDungID_, maNV)), sqlNguoiDung, HisHelper.sDinhDangSoHoaDon, False, False, "", "")

@@ -398,19 +398,24 @@ Partial Public Class ThanhToanHelper
         _tTc2Time = Date.Now()
         WriteLineConsole(_tTc2Time.ToString & ": Khởi tạo xong chi tiết chuyển khoản - Time: " & (_tTc2Time - _tTc1Time).TotalMilliseconds & "ms", True)
 
+        ' The delegates below are the methods of q over this call's tables and settings.
+        Dim q_ As New q With {.et = thayDoiNguonDvtq, .eu = db, .ev = Dic_MaKhoanNhom, .ew = dic_DsThietLapDichVu, .ex = dinhDangGia_, .ey = dinhDangSoLuong_,
+            .fc = coDonThuoc, .fd = coTheBHYT, .fe = danhSachMa, .ff = maDoiTuongDich, .fg = ngayMaxGiaCu, .fh = options, .fi = bill, .fj = _inf,
+            .fk = dsBenhBnIp, .fl = dschiphis, .fm = ctDsChuyen, .fn = ctDsChuyenKhoan, .fo = dtGiaDichVu, .fp = dmkhoan, .fq = dmkhoansd, .fr = dt_BaoHiem}
         ' The delegate signature picks which overload of getTenKhoan or getChiTietDoiFlex each
         ' name binds to.
-        Dim tenKhoan As Func(Of Integer, String) = AddressOf getTenKhoan
-        Dim getTenKhoanByInfo As Func(Of DataRow, String) = AddressOf getTenKhoan
-        Dim chiTietTenKhoan As Func(Of DataRow, String) = AddressOf getChiTietTenKhoan
-        Dim tenDoiTuongLayGia As Func(Of Integer, String) = AddressOf getTenDoiTuongLayGia
+        Dim tenKhoan As Func(Of Integer, String) = AddressOf q_.ft
+        Dim getTenKhoanByInfo As Func(Of DataRow, String) = AddressOf q_.fu
+        Dim chiTietTenKhoan As Func(Of DataRow, String) = AddressOf q_.fu
+        Dim tenDoiTuongLayGia As Func(Of Integer, String) = AddressOf q_.fv
+        q_.ez = chiTietTenKhoan : q_.fa = tenDoiTuongLayGia : q_.fb = tenKhoan
 
         _tTc1Time = Date.Now()
-        Dim layChiTietTenKhoan As Func(Of DataRow, Integer, Decimal, Integer, String) = AddressOf getChiTietTenKhoan
-        Dim themChiTietMoi As Func(Of DataRow, Boolean, Boolean, DataRow) = AddressOf addChiTietMoiFlex
-        Dim chiTietDoi As Func(Of DataRow, Integer, Decimal, Integer, String) = AddressOf getChiTietDoi
-        Dim chiTietDoiFlex As Func(Of DataRow, Integer, Decimal, Integer, String) = AddressOf getChiTietDoiFlex
-        Dim chiTietDoiFlexGiuKho As Func(Of DataRow, Integer, Decimal, Integer, Boolean, String) = AddressOf getChiTietDoiFlex
+        Dim layChiTietTenKhoan As Func(Of DataRow, Integer, Decimal, Integer, String) = AddressOf q_.fw
+        Dim themChiTietMoi As Func(Of DataRow, Boolean, Boolean, DataRow) = AddressOf q_.fx
+        Dim chiTietDoi As Func(Of DataRow, Integer, Decimal, Integer, String) = AddressOf q_.fy
+        Dim chiTietDoiFlex As Func(Of DataRow, Integer, Decimal, Integer, String) = AddressOf q_.fz
+        Dim chiTietDoiFlexGiuKho As Func(Of DataRow, Integer, Decimal, Integer, Boolean, String) = AddressOf q_.ga
         _tTc2Time = Date.Now()
         WriteLineConsole(_tTc2Time.ToString & ": Khai báo xong Action - Time: " & (_tTc2Time - _tTc1Time).TotalMilliseconds & "ms", True)
 
@@ -644,7 +649,7 @@ Partial Public Class ThanhToanHelper
         If Not IsNullOrEmpty(msg) Then
             'Neu bi loi thi norbera hoi lai
             Dim msg_NorberaHoiCt As String = ""
-            dtChkGia = dschiphis.AsEnumerable().Where(AddressOf LocChiTietDung).ToArray()
+            dtChkGia = dschiphis.AsEnumerable().Where(AddressOf q_.fs).ToArray()
             Dim dsctChuyensDung = If(dtChkGia.Count() = 0, dschiphis.Clone(), dtChkGia.CopyToDataTable)
             ' The reload passes only makcb, so it may return more rows than the first load, which
             ' also passed noisudung.
@@ -653,7 +658,7 @@ Partial Public Class ThanhToanHelper
                 msg_NorberaHoiCt = "Lỗi khi nạp dữ liệu khôi phục chi tiết thanh toán: " & msg_NorberaHoiCt
                 msg &= vbCrLf & msg_NorberaHoiCt
             Else
-                dtChkGia = dsctChuyensSai.AsEnumerable().Where(AddressOf LocChiTietSai).ToArray()
+                dtChkGia = dsctChuyensSai.AsEnumerable().Where(AddressOf q_.fs).ToArray()
                 dsctChuyensSai = If(dtChkGia.Count() = 0, dsctChuyensSai.Clone(), dtChkGia.CopyToDataTable)
                 Dim ctDs As DataRow = Nothing
                 For ctSai As Integer = 0 To dsctChuyensSai.Rows.Count - 1
@@ -724,6 +729,7 @@ Partial Public Class ThanhToanHelper
                 dtChkGia = (From ct In dschiphis Where ct.RowState = DataRowState.Deleted AndAlso (ct.Item("mathanhtoanchuyen") IsNot Nothing)).ToArray
                 Dim dsRllback = If(dtChkGia.Count() = 0, dschiphis.Clone, dtChkGia.CopyToDataTable)
                 ctDsChuyenKhoan = db.GetTableByName(TbNames.chuyenkhoanct, "machuyenkhoan = " & maChuyenKhoan, msg)
+                q_.fn = ctDsChuyenKhoan
                 If Not IsNullOrEmpty(msg) Then
                     msg = "Lỗi khi nạp dữ liệu chuyenkhoanct sau chuyển khoản: " & msg
                     GoTo thoat_ham

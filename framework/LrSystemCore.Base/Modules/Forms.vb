@@ -82,6 +82,8 @@ Namespace LrSystemCore
     Public Class frmNhapGiaTri
         Inherits Form
         Public Property GiaTri As Object
+        Friend WithEvents btnHuy As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel}
+        Friend WithEvents btnOk As New Button With {.Text = "OK", .DialogResult = DialogResult.OK}
         Private ReadOnly _kieu As NhapGiaTri
         Private ReadOnly _grid As DataGridView
         Private ReadOnly _txt As TextBox
@@ -114,8 +116,6 @@ Namespace LrSystemCore
                 Controls.Add(_txt) : _txt.BringToFront()
             End If
             Dim pnl As New FlowLayoutPanel With {.Dock = DockStyle.Bottom, .FlowDirection = FlowDirection.RightToLeft, .AutoSize = True}
-            Dim btnHuy As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel}
-            Dim btnOk As New Button With {.Text = "OK", .DialogResult = DialogResult.OK}
             pnl.Controls.AddRange({btnHuy, btnOk})
             Controls.Add(pnl)
             AcceptButton = btnOk : CancelButton = btnHuy

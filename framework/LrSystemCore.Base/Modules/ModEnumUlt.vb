@@ -34,23 +34,6 @@ Namespace CommonComponents
 
 End Namespace
 
-Namespace CommonComponents.ModEnumUlt
-    ''' <summary>The CommonComponents name of LrSystemCore.ModEnumUlt (shared members, same code).</summary>
-    Partial Public Module ModEnumUltCC
-        Public Function IntVal(ByVal value As [Enum]) As Integer
-            Return LrSystemCore.ModEnumUlt.IntVal(value)
-        End Function
-        Public Function IsSetBitOf(ByVal flag As Object, ByVal value As Object) As Boolean
-            Return LrSystemCore.ModEnumUlt.IsSetBitOf(flag, value)
-        End Function
-        Public Function DisplayedText(ByVal value As [Enum]) As String
-            Return LrSystemCore.ModEnumUlt.DisplayedText(value)
-        End Function
-        Public Function Bindable(ByVal value As [Enum]) As Boolean
-            Return LrSystemCore.ModEnumUlt.Bindable(value)
-        End Function
-    End Module
-End Namespace
 
 Namespace LrSystemCore
     Partial Public Module ModEnumUlt

@@ -2,13 +2,11 @@ Imports System.Text
 
 Namespace LrSystemCore
     ''' <summary>The program's edition: the partner (iDoiTac) and its window icon.</summary>
-    Public NotInheritable Class PhienBan
-        Private Sub New()
-        End Sub
-        Public Shared Property iDoiTac As Integer
+    Public Module PhienBan
+        Public Property iDoiTac As Integer
 
         ''' <summary>The window icon of the edition: the program's own icon (the default application icon when it has none).</summary>
-        Public Shared Function IcoLogo(ByVal doiTac As Integer) As Icon
+        Public Function IcoLogo(ByVal doiTac As Integer) As Icon
             Try
                 Dim ico = Icon.ExtractAssociatedIcon(Application.ExecutablePath)
                 If ico IsNot Nothing Then Return ico
@@ -16,7 +14,7 @@ Namespace LrSystemCore
             End Try
             Return SystemIcons.Application
         End Function
-    End Class
+    End Module
 
     ''' <summary>Switches of the trace written to the console by the payment and cashier screens.</summary>
     Public NotInheritable Class WriteConsoleSettings
@@ -125,7 +123,7 @@ Namespace LrSystemCore
         End Function
 
         ''' <summary>CRC-16/CCITT-FALSE (polynomial 1021, start FFFF) of the UTF-8 text.</summary>
-        Friend Shared Function Crc16(ByVal text As String) As Integer
+        Public Shared Function Crc16(ByVal text As String) As Integer
             Dim crc = &HFFFF
             For Each b In Encoding.UTF8.GetBytes(text)
                 crc = crc Xor (CInt(b) << 8)

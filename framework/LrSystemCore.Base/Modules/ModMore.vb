@@ -233,7 +233,8 @@ Namespace LrSystemCore
     End Module
 
     Partial Public Module ModEnumUlt
-        ''' <summary>The member's name.</summary>
+        ''' <summary>The member's name (also KySoPhieu.X.Name).</summary>
+        <Extension()>
         Public Function Name(ByVal value As [Enum]) As String
             Return value.ToString()
         End Function
@@ -245,6 +246,12 @@ Namespace LrSystemCore
     End Module
 
     Partial Public NotInheritable Class ModGiapSys
+        Public Shared Function GetAllChild(ByVal parent As Control, ByVal type As Type) As Control()
+            Return ModPrirenorSys.GetAllChild(parent, type)
+        End Function
+        Public Shared Sub FocusAndSelectAll(ByVal ctl As Control)
+            ModPrirenorSys.FocusAndSelectAll(ctl)
+        End Sub
         Public Shared Function ToValsString(ByVal row As DataRow, Optional ByVal columns As Object = Nothing, Optional ByVal original As Boolean = False, Optional ByVal skipNull As Boolean = False) As String
             Return ModPrirenorSys.ToValsString(row, columns, original, skipNull)
         End Function
@@ -266,6 +273,12 @@ Namespace LrSystemCore
     End Class
 
     Partial Public NotInheritable Class ModJalnolioSys
+        Public Shared Function ValDate(ByVal value As Object) As Date
+            Return ModHieuSys.ValDate(value)
+        End Function
+        Public Shared Function LayTenThu(ByVal thu As DayOfWeek) As String
+            Return ModHieuSys.LayTenThu(thu)
+        End Function
         Public Shared Sub GanGiaTri(ByVal row As DataRow, ByVal column As String, ByVal value As Object)
             ModHieuSys.GanGiaTri(row, column, value)
         End Sub
@@ -278,6 +291,9 @@ Namespace LrSystemCore
     End Class
 
     Partial Public NotInheritable Class ModJalnolioCom
+        Public Shared Function LayDieuKhienLuoi(ByVal ctl As Control) As DataGridView
+            Return ModHieuCom.LayDieuKhienLuoi(ctl)
+        End Function
         Public Shared Sub DuaRaThongBao(ByVal frm As Control, ByVal ctl As Control, Optional ByVal noiDung As String = "")
             ModHieuCom.DuaRaThongBao(frm, ctl, noiDung)
         End Sub

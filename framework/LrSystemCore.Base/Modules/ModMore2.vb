@@ -17,6 +17,12 @@ Namespace LrSystemCore
         ''' bound to the column named by its Tag, or by its name without the lower-case prefix (txtTienMat ->
         ''' tienmat), through Checked, SelectedValue, Value or Text. Nothing as row removes the bindings.
         ''' </summary>
+        Public Sub BindingPullData(ByVal row As DataRow, ByVal recursive As Boolean, ByVal b2 As Boolean, ByVal ParamArray containers() As Control)
+            For Each c In If(containers, New Control() {})
+                BindingPullData(c, row, recursive)
+            Next
+        End Sub
+
         Public Sub BindingPullData(ByVal container As Control, ByVal row As DataRow, Optional ByVal recursive As Boolean = True)
             If container Is Nothing Then Return
             Dim view As DataRowView = If(row Is Nothing, Nothing, row.Table.DefaultView.Cast(Of DataRowView).FirstOrDefault(Function(v) v.Row Is row))
@@ -37,16 +43,6 @@ Namespace LrSystemCore
     End Module
 End Namespace
 
-Namespace CommonComponents.ModEnumUlt
-    Partial Public Module ModEnumUltCC
-        Public Function Name(ByVal value As [Enum]) As String
-            Return value.ToString()
-        End Function
-        Public Function Description(ByVal value As [Enum]) As String
-            Return LrSystemCore.ModEnumUlt.Description(value)
-        End Function
-    End Module
-End Namespace
 
 
 Namespace LrSystemCore

@@ -242,6 +242,16 @@ Namespace LrSystemCore
         Public xml130SuDungKySo As Integer = 0
 
         ''' <summary>
+        ''' Reads the settings table thietlaphethong through the working database (ModConnectData.duLieuLamViec_)
+        ''' and applies it; msg gets the data layer's error. Returns the number of settings applied.
+        ''' </summary>
+        Public Function NapThietLap(Optional ByRef msg As String = "") As Integer
+            Dim db = ModConnectData.duLieuLamViec_
+            If db Is Nothing Then Return 0
+            Return NapThietLap(db.LayBangTheoTen("thietlaphethong", msg))
+        End Function
+
+        ''' <summary>
         ''' Sets every field whose name is a mathietlap of the table to its giatri (converted to the field's
         ''' type; a value that does not convert leaves the default). Returns the number of settings applied.
         ''' </summary>
