@@ -9,6 +9,11 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub TheTestRunShowsNoDialog()
+        Assert.True(LrSystemCore.ModMsgBox.KhongHienHopThoai)
+    End Sub
+
+    <Fact>
     Public Sub frmMainNew_ListsTheScreensOfTheBuild()
         Using frm As New frmMainNew()
             frm.Show()

@@ -6,8 +6,9 @@ Namespace LrSystemCore
     Public Module ModMsgBox
         Public Const _THONGBAO_ As String = "Thông báo"
 
-        ''' <summary>When True no dialog is shown (no modal window can block a test run).</summary>
-        Public Property KhongHienHopThoai As Boolean
+        ''' <summary>When True no dialog is shown (no modal window can block a test run); the test run's
+        ''' settings set LRSYSTEM_KHONG_HIEN_HOP_THOAI=1.</summary>
+        Public Property KhongHienHopThoai As Boolean = Environment.GetEnvironmentVariable("LRSYSTEM_KHONG_HIEN_HOP_THOAI") = "1"
         ''' <summary>The last text given to MsgBox/ThongBao.</summary>
         Public Property ThongBaoCuoi As String
 
