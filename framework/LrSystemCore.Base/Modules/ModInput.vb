@@ -58,7 +58,7 @@ Namespace LrSystemCore
         End Function
     End Module
 
-    Public Module ModDiChuyenConTro
+    Partial Public Module ModDiChuyenConTro
         ''' <summary>
         ''' Enter moves on like Tab: in a grid to the next cell (next row after the last column), elsewhere to the
         ''' next control. Returns True when the key was handled.

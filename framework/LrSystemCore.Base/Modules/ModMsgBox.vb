@@ -82,7 +82,7 @@ Namespace LrSystemCore
     ''' Messages by number. The texts' catalog is missing: the number is shown with what the caller passes.
     ''' Shown through ModMsgBox, so ModMsgBox.KhongHienHopThoai keeps them from blocking.
     ''' </summary>
-    Public NotInheritable Class ThongBao
+    Partial Public NotInheritable Class ThongBao
         Private Sub New()
         End Sub
 

@@ -6,7 +6,7 @@ Namespace LrSystemCore
     ''' thietlaphethong (columns mathietlap, giatri); the values written here are the defaults used where the
     ''' table has no row. The start-up code reads the table through the data layer and hands it to NapThietLap.
     ''' </summary>
-    Public Module ModThietLap
+    Partial Public Module ModThietLap
         Public CamKeDVKhongCoMaBHYT As Boolean = False
         Public KiemTraTraLaiThuoc As Integer = 0
         Public SDTongHopThuoc As Boolean = False

@@ -66,4 +66,97 @@ Namespace LrSystemCore
         End Function
     End Module
 
+    ''' <summary>The kind of order sheet (kieuke, sent to the database as its number).</summary>
+    Public Enum KeYLenh
+        KeYLenh = 0
+        ToDieuTri = 1
+        ToNoiTru = 2
+        ToNgoaiTru = 3
+        ToHoiSuc = 4
+        ToCAnTTC = 5
+        ToPhauThuatThuThuat = 6
+        ToCAnPhauThuatThuThuat = 7
+        TinhNgayLuu = 8
+        TinhNgayKhuyenLuu = 9
+    End Enum
+
+    ''' <summary>The store an order sheet issues from (TuTruc = 1: the ward cabinet, as the cabinet sheet is opened).</summary>
+    Public Enum LoaiKhoXuat
+        None = 0
+        TuTruc = 1
+        KhoaTuDung = 1
+        KhoTuTruc = 1
+        KhoaDieuTri = 2
+        NhanHoSo = 3
+        DonThuocBHYT = 4
+        KyGui = 5
+        KhoCu = 6
+        KhoMoi = 7
+        KhoLe = 8
+        KhoKhac = 9
+        TuKho = 10
+        LoHanNhapKho = 11
+        Vattutheolohan = 12
+        Dich = 13
+        Duoc = 14
+        DuocKhoaPhong = 15
+        DuocPham = 16
+        KeNhanh = 17
+        TuTrucNgoaiTru = 18
+    End Enum
+
+    ''' <summary>The kind of the shown record (column khoa of the patient header's record): exam or treatment.</summary>
+    Public Enum KhoaDieuTri
+        None = 0
+        KhamBenh = 1
+        Ngoai = 1
+        KhoaKham = 1
+        KhoaKhamBenh = 1
+        KberNgoaiTru = 1
+        DieuTri = 2
+        Noi = 2
+        NoiTru = 2
+        KhoaNoiTru = 2
+        KberNoiTru = 2
+        NgoaiTru = 3
+        KhoaNgoaiTru = 3
+        DTNT = 3
+        TatCa = 4
+    End Enum
+
+    ''' <summary>Why a consultation is asked for.</summary>
+    Public Enum HoiChan
+        ChiDintheoToa = 1
+        Khongthoigiantaohochan = 2
+    End Enum
+
+    ''' <summary>The patients a service package is issued for.</summary>
+    Public Enum DoiTuongKhoan
+        NoiTru = 0
+        NgoaiTru = 1
+        NgoaiTruTheoCT = 2
+    End Enum
+
+    ''' <summary>The kind of service package.</summary>
+    Public Enum LoaiGoi
+        KhongKe = 0
+    End Enum
+
+    ''' <summary>
+    ''' Message numbers of the treatment sheet, shown through ThongBao.Hien. IDnnnnn is message nnnnn; the named ones'
+    ''' own numbers are not known, so they show the general error 51002 with the error text.
+    ''' </summary>
+    Public Enum LrMsgID
+        IDError = 51002
+        IDThanhToanLayDuLieuLoi = 51002
+        IDThanhToanLayTamTinhLoi = 51002
+        ID52285 = 52285
+        ID52286 = 52286
+        ID52287 = 52287
+        ID52288 = 52288
+        ID52335 = 52335
+        ID52336 = 52336
+        ID53100 = 53100
+    End Enum
+
 End Namespace

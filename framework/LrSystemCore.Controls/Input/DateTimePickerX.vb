@@ -1,7 +1,7 @@
 Namespace CommonComponents
 
     ''' <summary>Date(-time) picker shown as dd/MM/yyyy [HH:mm] per DateTimeMode, that can be read-only.</summary>
-    Public Class DateTimePickerX
+    Partial Public Class DateTimePickerX
         Inherits DateTimePicker
 
         Public Enum DateTimeModes

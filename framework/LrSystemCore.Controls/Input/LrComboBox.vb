@@ -13,7 +13,7 @@ Namespace LrSystemCore
 
     ''' <summary>A combo box that can be read-only and raises ValueChanged with the reason of the change
     ''' (a user pick, or code through SelectedIndex(kind)).</summary>
-    Public Class LrComboBox
+    Partial Public Class LrComboBox
         Inherits ComboBox
 
         Private _kieu As LrComboBoxChangedType = LrComboBoxChangedType.Selected

@@ -2,7 +2,7 @@ Imports System.ComponentModel
 
 Namespace LrSystemCore
 
-    Public Class LrTextBoxValueChangedEventArgs
+    Partial Public Class LrTextBoxValueChangedEventArgs
         Inherits EventArgs
 
         ''' <summary>The row chosen (Nothing when the box was cleared).</summary>

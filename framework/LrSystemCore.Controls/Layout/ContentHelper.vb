@@ -36,6 +36,8 @@ Namespace CommonComponents.ContentHelper
         Public Property Font As Font
         Public Property ForeColor As Color
         Public Property BackColor As Color
+        ''' <summary>Lines are stretched to the full width of the box.</summary>
+        Public Property Justify As Boolean
         Public Sub New(font As Font, foreColor As Color, backColor As Color)
             Me.Font = font : Me.ForeColor = foreColor : Me.BackColor = backColor
         End Sub

@@ -69,7 +69,7 @@ Namespace LrSystemCore
     End Enum
 
     ''' <summary>A key message that reaches an open popup before its controls.</summary>
-    Public Class ProcessCmdKeyEventArgs
+    Partial Public Class ProcessCmdKeyEventArgs
         Inherits EventArgs
         Public ReadOnly Property Msg As Message
         Public ReadOnly Property KeyData As Keys
