@@ -9,6 +9,8 @@ Public Module ModKhoiDong
     Public Function KhoiDong(Optional ByVal duongDanIni As String = "") As String
         Dim msg As String = ""
         ModConnectData.KhoiTaoKetNoi(duongDanIni)
+        ThanhToanCore.ThanhToanConfigs.DbHelper = ModConnectData.duLieuLamViec_
+        ThanhToanCore.ThanhToanConfigs.HisHelper = New LrHelperCore.ThanhToanHisSupport()
         ModThietLap.NapThietLap(ModConnectData.duLieuLamViec_.LayBangTheoTen("thietlaphethong", msg))
         Return msg
     End Function

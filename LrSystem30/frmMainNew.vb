@@ -11,6 +11,9 @@ Public Class frmMainNew
     Public Shared ReadOnly Property DanhSachManHinh As Dictionary(Of String, Func(Of Form))
         Get
             Dim ds As New Dictionary(Of String, Func(Of Form))(StringComparer.OrdinalIgnoreCase)
+            For Each manHinh In ModManHinh.CacManHinh()
+                ds(manHinh.Key.Name) = manHinh.Value
+            Next
             Return ds
         End Get
     End Property

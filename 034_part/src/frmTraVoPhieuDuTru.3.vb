@@ -341,4 +341,112 @@ EXEC spgetdmkktheoquyen</pre>
     End Function
 
 
+
+    Private iRongDSPhieu_ As Integer
+
+    ''' <summary>Loads the catalogues, lists today's slips; the store boxes read the catalogue of stores.</summary>
+    Private Sub frmTraVoPhieuDuTru_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        If Not dmLoad() Then
+            Me.BeginInvoke(New MethodInvoker(AddressOf Close))
+            Return
+        End If
+        txtkhoatra.LrDuLieu = dtDmkk_
+        txtkhonhan.LrDuLieu = dtDmkk_
+        With multichonkho
+            .DisplayMember = "tenkk"
+            .ValueMember = "makk"
+            .DataSource = dtDmkkkho_.Copy
+        End With
+        ucdatetungay.Value = Today
+        ucdatedenngay.Value = Today.AddDays(1).AddMinutes(-1)
+        bLoading_ = False
+        txtkhoatra_ReadOnlyChanged(txtkhoatra, EventArgs.Empty)
+        lanreNixReadOnlyControl(True, panDortalorPhieu, txtSoPhieu)
+        btnLoad_Click(btnLoad, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Approval state: both boxes (or neither) list every slip, one box only its state.</summary>
+    Private Sub btnLoad_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLoad.Click
+        If bEdit_ Then Return
+        If Not DSPhieuLoad(Nothing, ucdatetungay.Value, ucdatedenngay.Value, If(chkDaDuyet.Checked = chkChuaDuyet.Checked, DBNull.Value, CObj(chkDaDuyet.Checked)), sErrMsg_) Then
+            ThongBao.Hien(71400, sErrMsg_)
+        End If
+    End Sub
+
+    Private Sub dgvDSPhieu_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDSPhieu.RowEnter
+        If bIgnoreFlag_ OrElse bNew_ OrElse e.RowIndex < 0 OrElse IsNothing(dgvDSPhieu.Rows(e.RowIndex).DataBoundItem) Then Return
+        oDrDortalorPhieu_ = CType(dgvDSPhieu.Rows(e.RowIndex).DataBoundItem, DataRowView).Row
+        NapThongTinPhieu(oDrDortalorPhieu_)
+    End Sub
+
+    Private Sub btnThem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnThem.Click
+        If bEdit_ OrElse bMenuDuyet_ Then Return
+        bNew_ = True
+        bEdit_ = True
+        oDrDortalorPhieu_ = Nothing
+        lanreNixClearTextControl(panDortalorPhieu)
+        If Not IsNothing(dtPhieuChiTiet_) Then dtPhieuChiTiet_.Rows.Clear()
+        BatDauSua("Thêm phiếu mới...")
+        ucdatengaylap.Value = ModLinhHel.Now(Nothing)
+        Me.ActiveControl = txtkhoatra
+    End Sub
+
+    ''' <summary>An approved slip can't be edited (70809); its lines are reloaded with the requisition quantities.</summary>
+    Private Sub btnSua_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSua.Click
+        If bEdit_ OrElse bMenuDuyet_ OrElse IsNothing(oDrDortalorPhieu_) Then Return
+        If CBool(oDrDortalorPhieu_("daduyet")) Then
+            ThongBao.Hien(70809, oDrDortalorPhieu_("sophieu"))
+            Return
+        End If
+        If Not modTanchkKhoaSoDuoc(oDrDortalorPhieu_("ngay"), oDrDortalorPhieu_("makknhap"), Nothing, Nothing, 0) Then Return
+        bEdit_ = True
+        BatDauSua(_DANGSUA_)
+        ChiTietLoad(oDrDortalorPhieu_("matravo"), sErrMsg_, True)
+        Me.ActiveControl = dgvChiTietTheoDuTru
+    End Sub
+
+    Private Const _DANGSUA_ As String = "Đang sửa phiếu..."
+
+    Private Sub BatDauSua(ByVal sTrangThai As String)
+        lanreNixReadOnlyControl(False, panDortalorPhieu, txtSoPhieu)
+        lanreNixReadOnlyControl(False, panbtn)
+        dgvChiTietTheoDuTru.ReadOnly = False
+        panDSPhieu.Enabled = False
+        btnThem.Enabled = False
+        btnLuu.Enabled = True
+        btnThoat.Text = "Hủy (Esc)"
+        labStatus.Text = sTrangThai
+        labStatus.Visible = True
+    End Sub
+
+    ''' <summary>A new slip gets the lines of its two stores' requisitions once both stores are chosen.</summary>
+    Private Sub dgvChiTietTheoDuTru_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvChiTietTheoDuTru.Enter
+        If Not bNew_ OrElse IsNothing(txtkhoatra.Tag) OrElse IsNothing(txtkhonhan.Tag) Then Return
+        If Not IsNothing(dtPhieuChiTiet_) AndAlso dtPhieuChiTiet_.Rows.Count > 0 Then Return
+        ChiTietLoad(-1, sErrMsg_, True)
+    End Sub
+
+    Private Sub dgvChiTietTheoDuTru_CellValueChanged(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvChiTietTheoDuTru.CellValueChanged
+        If bEdit_ AndAlso Not bIgnoreFlag_ AndAlso e.RowIndex >= 0 Then bEditCT_ = True
+    End Sub
+
+    ''' <summary>F7 while editing: the current line returns nothing (its quantity goes to 0 and is saved so).</summary>
+    Public Sub XoaDong()
+        If Not bEdit_ OrElse IsNothing(dgvChiTietTheoDuTru.CurrentRow) OrElse dgvChiTietTheoDuTru.CurrentRow.IsNewRow Then Return
+        Dim odr As DataRow = CType(dgvChiTietTheoDuTru.CurrentRow.DataBoundItem, DataRowView).Row
+        If ThongBao.Hien(70802, odr("maview") & " - " & odr("tenhh") & " (" & odr("tendonvitinh") & ")") = MsgBoxResult.Cancel Then Return
+        odr("soluong") = 0
+        bEditCT_ = True
+    End Sub
+
+    ''' <summary>Folds the slip list to its header strip, or opens it again.</summary>
+    Private Sub picShowDS_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picShowDS.Click
+        If panDS2.Visible Then
+            iRongDSPhieu_ = panDSPhieu.Width
+            panDSPhieu.Width = picShowDS.Width + 8
+        Else
+            panDSPhieu.Width = iRongDSPhieu_
+        End If
+        panDS2.Visible = Not panDS2.Visible
+    End Sub
 End Class

@@ -377,4 +377,103 @@ Exec usp_DropSessionLocalTempTables</mSql>.Value, "")
 
         btnClose.Text = "Hủy (Esc)"
     End Sub
+
+    Private Sub btnLamTuoiDS_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnLamTuoiDS.Click
+        If bEdit_ Then Return
+        DSPhieuLoad()
+    End Sub
+
+    Private Sub labxoadong_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles labxoadong.Click
+        XoaDong()
+    End Sub
+
+    ''' <summary>A new slip: the store's lines are loaded as for editing; btnLuu numbers and saves it.</summary>
+    Private Sub btnThem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnThem.Click
+        If bEdit_ OrElse IsNothing(dtDSPhieu_) Then Return
+        If bapdungquyen AndAlso Not CheckQuyen(LoaiQuyen.duocxuatdungchung, Quyens.duocxuatdungchung, ChucNang.Them) Then Return
+        bNew_ = True
+        oDrDortalorPhieu_ = Nothing
+        txtSoPhieu.Text = ""
+        ucdateNgayPhieu.Value = Now
+        ucdateNgayPhieu.ReadOnly = False
+        txtloaiphieu.ReadOnly = False
+        dtChiTiet_ = duLieuLamViec_.StoredToDatatable("[spgetxuatdungchung]", sErrMsg_, _
+            "manx", SqlDbType.Int, DBNull.Value, _
+            "ngay", SqlDbType.DateTime, ucdateNgayPhieu.Value, _
+            "makk", SqlDbType.Int, imakk_, _
+            "laytatca", SqlDbType.Bit, chklaytatca.Checked)
+        If IsNothing(dtChiTiet_) Then ThongBao.Hien(71400, sErrMsg_) : bNew_ = False : Return
+        DinhDangLuoi(dgvchitiet, dtChiTiet_, sDinhDangChiTiet_)
+        dgvchitiet.DataSource = dtChiTiet_
+        dgvchitiet.Columns("dgvcsoluongxuat").ReadOnly = False
+        bEdit_ = True
+        btnThem.Enabled = False
+        btnSua.Enabled = False
+        btnLuu.Enabled = True
+        btnXoa.Enabled = False
+        labStatus.Visible = True
+        labStatus.Text = "Thêm phiếu mới..."
+        pandsphieu.Enabled = False
+        btnClose.Text = "Hủy (Esc)"
+    End Sub
+
+    Private Sub btnXoa_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnXoa.Click
+        If bEdit_ OrElse IsNothing(oDrDortalorPhieu_) Then Return
+        If bapdungquyen AndAlso Not CheckQuyen(LoaiQuyen.duocxuatdungchung, Quyens.duocxuatdungchung, ChucNang.Xoa) Then Return
+        If Not modTanchkKhoaSoDuoc(oDrDortalorPhieu_("ngay"), oDrDortalorPhieu_("makk"), Nothing, Nothing, 0) Then Return
+        If ThongBao.Hien(70800, oDrDortalorPhieu_("sophieu")) = MsgBoxResult.Cancel Then Return
+        sNoidungLuuVet_ = "Xóa phiếu " & txtloaiphieu.Text & ": manx {" & oDrDortalorPhieu_("manx") & "}, sophieu {" & oDrDortalorPhieu_("sophieu") & "}"
+        Dim oRet As Object = duLieuLamViec_.StoredExecReturn("[spdelduocxuatkho]", sErrMsg_, New String() {"sout", "4000"}, _
+            New Object() {"manx", SqlDbType.Int, oDrDortalorPhieu_("manx"), "sout", SqlDbType.NVarChar, ""})
+        If IsNothing(oRet) Then ThongBao.Hien(71400, sErrMsg_) : Return
+        If Not String.IsNullOrEmpty(oRet(0).ToString) Then ThongBao.Hien(71400, oRet(0)) : Return
+        oDrDortalorPhieu_.Delete()
+        dtDSPhieu_.AcceptChanges()
+        LuuVetNguoiDung(DuLieuLV.Xoa, sNoidungLuuVet_, "NHAPXUAT")
+        If dtDSPhieu_.Rows.Count = 0 Then DSPhieuLoad()
+    End Sub
+
+    ''' <summary>The first click opens the slip date for editing; the second saves it to the slip (duocnhapxuat).</summary>
+    Private Sub btnSuaNgay_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSuaNgay.Click
+        If bEdit_ OrElse IsNothing(oDrDortalorPhieu_) Then Return
+        If ucdateNgayPhieu.ReadOnly Then
+            If bapdungquyen AndAlso Not CheckQuyen(LoaiQuyen.duocxuatdungchung, Quyens.duocxuatdungchung, ChucNang.Sua) Then Return
+            If Not modTanchkKhoaSoDuoc(oDrDortalorPhieu_("ngay"), oDrDortalorPhieu_("makk"), Nothing, Nothing, 0) Then Return
+            ucdateNgayPhieu.ReadOnly = False
+            Me.ActiveControl = ucdateNgayPhieu
+            Return
+        End If
+        ucdateNgayPhieu.ReadOnly = True
+        If Not modTanchkKhoaSoDuoc(ucdateNgayPhieu.Value, oDrDortalorPhieu_("makk"), Nothing, Nothing, 0) Then ucdateNgayPhieu.Value = oDrDortalorPhieu_("ngay") : Return
+        oDrDortalorPhieu_("ngay") = ucdateNgayPhieu.Value
+        oDrDortalorPhieu_("ct") = CInt(ucdateNgayPhieu.Value.ToString("yyMM"))
+        LuuDongPhieu("ngay {" & ucdateNgayPhieu.Value.ToString("dd/MM/yyyy HH:mm") & "}")
+    End Sub
+
+    ''' <summary>The first click opens the note for editing; the second saves it to the slip (duocnhapxuat).</summary>
+    Private Sub btnSuaGhiChu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSuaGhiChu.Click
+        If bEdit_ OrElse IsNothing(oDrDortalorPhieu_) Then Return
+        If txtghichu.ReadOnly Then
+            If bapdungquyen AndAlso Not CheckQuyen(LoaiQuyen.duocxuatdungchung, Quyens.duocxuatdungchung, ChucNang.Sua) Then Return
+            txtghichu.ReadOnly = False
+            Me.ActiveControl = txtghichu
+            Return
+        End If
+        txtghichu.ReadOnly = True
+        oDrDortalorPhieu_("ghichu") = txtghichu.Text
+        LuuDongPhieu("ghichu {" & txtghichu.Text & "}")
+    End Sub
+
+    ''' <summary>Writes the changed slip row back (duocnhapxuat); on failure the row is reverted.</summary>
+    Private Sub LuuDongPhieu(ByVal sNoiDung As String)
+        Dim sErr As String = ""
+        If Not duLieuLamViec_.CNDatatable(dtDSPhieu_, "duocnhapxuat", sErr, True) Then
+            ThongBao.Hien(71400, sErr)
+            dtDSPhieu_.RejectChanges()
+            txtghichu.Text = oDrDortalorPhieu_("ghichu").ToString
+            ucdateNgayPhieu.Value = oDrDortalorPhieu_("ngay")
+            Return
+        End If
+        LuuVetNguoiDung(DuLieuLV.DaSua, "Sửa phiếu " & oDrDortalorPhieu_("sophieu") & ": " & sNoiDung, "NHAPXUAT")
+    End Sub
 End Class

@@ -91,6 +91,7 @@ Partial Public Class frmXuatDungChung
     ''' </summary>
     Private sDinhDangChiTiet_ As String() = {";maview|H=Mã số|I=0|R|B|W=100|A=0|T=Mã số;tenhh|H=Tên thuốc, vật tư|I=0|R|B|W=FILL|A=0|T=Tên thuốc, vật tư, hóa chất;hamluong|H=Hàm lượng|I=0|R|B|W=100|A=0|T=Hàm lượng;tendonvitinh|H=ĐVT|I=0|R|B|W=80|A=0|T=Đơn vị tính;losx|H=Lô sx|I=0|R|B|W=90|A=0|T=Lô sản xuất;handung|H=HSD|I=0|R|B|W=80|A=32|T=Hạn sử dụng;dongia|H=Đơn giá|I=9|R|B|W=80|A=64|T=Đơn giá xuất;tonkho|H=Tồn kho|I=0|R|B|W=80|A=0|T=Tồn kho;soluongxuat|H=S lượng|I=9|D|W=80|A=64|F=ML1|T=Số lượng xuất;",
          "", ""}
+    Private Const _DANGSUA_ As String = "Đang sửa phiếu..."
     Private omaloai As Object
     Private imakk_ As Integer
 

@@ -2,7 +2,7 @@ Imports System.Xml.Linq
 
 Namespace LrSystemCore
     ''' <summary>Session values and data calls of the legacy reports, and the signatures (ListCK) the next print shows.</summary>
-    Public Module modReport
+    Partial Public Module modReport
         Public Enum DL
             DuLieuLamViec = 0
             SQL = 1

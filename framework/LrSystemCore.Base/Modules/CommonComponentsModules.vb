@@ -20,7 +20,6 @@ Namespace CommonComponents.ModSystem
         Public Function IsNullOrEmpty(ByVal value As String) As Boolean
             Return String.IsNullOrWhiteSpace(value)
         End Function
-        <Extension()>
         Public Function IsNullOrEmpty(ByVal value As String, ByVal defaultValue As Object) As Object
             Return If(String.IsNullOrWhiteSpace(value), defaultValue, value)
         End Function

@@ -3,7 +3,7 @@ Namespace LrSystemCore
     ''' Message boxes with button texts and an auto-close timer. Set KhongHienHopThoai (tests, batch runs) and
     ''' nothing is shown: the text goes to ThongBaoCuoi and the default button's answer is returned.
     ''' </summary>
-    Public Module ModMsgBox
+    Partial Public Module ModMsgBox
         Public Const _THONGBAO_ As String = "Thông báo"
 
         ''' <summary>When True no dialog is shown (no modal window can block a test run); the test run's

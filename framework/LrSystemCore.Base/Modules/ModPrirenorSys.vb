@@ -24,8 +24,7 @@ Namespace LrSystemCore
             Return String.IsNullOrWhiteSpace(value)
         End Function
 
-        ''' <summary>Instance form for text: msg.IsNullOrEmpty("default").</summary>
-        <Extension()>
+        ''' <summary>The text itself, or defaultValue when it is empty.</summary>
         Public Function IsNullOrEmpty(ByVal value As String, ByVal defaultValue As Object) As Object
             Return If(String.IsNullOrWhiteSpace(value), defaultValue, value)
         End Function

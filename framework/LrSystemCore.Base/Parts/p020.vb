@@ -51,6 +51,62 @@ Namespace LrSystemCore
         End Function
     End Class
 
+    ''' <summary>The general helpers under the names the cashier screen calls (same code as ModPrirenorSys / ModHieuSys).</summary>
+    Public NotInheritable Class PelsaNia
+        Private Sub New()
+        End Sub
+        Public Shared Function IsDBNull(ByVal value As Object) As Boolean
+            Return ModPrirenorSys.IsDBNull(value)
+        End Function
+        Public Shared Function IsDBNull(ByVal value As Object, ByVal defaultValue As Object) As Object
+            Return ModPrirenorSys.IsDBNull(value, defaultValue)
+        End Function
+        Public Shared Function IsNullOrEmpty(ByVal value As Object) As Boolean
+            Return ModPrirenorSys.IsNullOrEmpty(value)
+        End Function
+        Public Shared Function IsNullOrEmpty(ByVal value As Object, ByVal defaultValue As Object) As Object
+            Return ModPrirenorSys.IsNullOrEmpty(value, defaultValue)
+        End Function
+        Public Shared Function Round(ByVal value As Decimal, Optional ByVal digits As Integer = 0) As Decimal
+            Return ModPrirenorSys.Round(value, digits)
+        End Function
+    End Class
+
+    Public NotInheritable Class ZalveVik
+        Private Sub New()
+        End Sub
+        Public Shared Function FormatNumber(ByVal value As Object, Optional ByVal digits As Integer = -1, Optional ByVal leadingDigit As Integer = -2, Optional ByVal giuSo0 As Boolean = True) As String
+            Return ModHieuSys.FormatNumber(value, digits, leadingDigit, giuSo0)
+        End Function
+    End Class
+
+    Partial Public Module ModHieuCom
+        ''' <summary>Gives each column of tb that takes no NULL a default value of its type (0, False, "", now), so new rows
+        ''' of tableName can be written before every column is filled.</summary>
+        Public Sub LayGiaTriMacDinh(ByVal tb As DataTable, ByVal tableName As String)
+            If tb Is Nothing Then Return
+            For Each c As DataColumn In tb.Columns
+                If c.AllowDBNull OrElse c.AutoIncrement OrElse Not (c.DefaultValue Is DBNull.Value) Then Continue For
+                If c.DataType Is GetType(String) Then
+                    c.DefaultValue = ""
+                ElseIf c.DataType Is GetType(Boolean) Then
+                    c.DefaultValue = False
+                ElseIf c.DataType Is GetType(Date) Then
+                    c.DefaultValue = Date.Now
+                ElseIf c.DataType.IsPrimitive OrElse c.DataType Is GetType(Decimal) Then
+                    c.DefaultValue = Convert.ChangeType(0, c.DataType)
+                End If
+            Next
+        End Sub
+    End Module
+
+    Partial Public Module ModMsgBox
+        ''' <summary>A message with its title and an OK button (022's ErrorMessage).</summary>
+        Public Function MsgBox(ByVal text As Object, ByVal title As String) As DialogResult
+            Return MsgBox(text, title, MessageBoxButtons.OK, MessageBoxIcon.None)
+        End Function
+    End Module
+
     Partial Public Module ModOpenForm
         ''' <summary>Opens the screen of a wrapper as a dialog; its result goes to rd.</summary>
         Public Function OpenNewFormWBase(ByVal w As WBase, ByRef rd As DialogResult) As Object
@@ -58,4 +114,13 @@ Namespace LrSystemCore
         End Function
     End Module
 
+End Namespace
+
+Namespace CommonComponents
+    Partial Public NotInheritable Class ComUlt
+        ''' <summary>Binds the controls of the containers to the row (ModPrirenorCom.BindingPullData).</summary>
+        Public Shared Sub BindingPullData(ByVal row As DataRow, ByVal recursive As Boolean, ByVal b2 As Boolean, ByVal ParamArray containers() As Control)
+            LrSystemCore.ModPrirenorCom.BindingPullData(row, recursive, b2, containers)
+        End Sub
+    End Class
 End Namespace

@@ -159,4 +159,103 @@ Namespace LrSystemCore
         ID53100 = 53100
     End Enum
 
+    Partial Public Module ModMsgBox
+        ' The screens' own words: statuses, labels and message parts.
+        Public Const _THEM_ As String = "Thêm"
+        Public Const _SUA_ As String = "Sửa"
+        Public Const _PHAINOP_ As String = "Phải nộp:"
+        Public Const _TRALAI_ As String = "Trả lại:"
+        Public Const _HOANTATMO_ As String = "Hoàn tất mổ"
+        Public Const _HUYHOANTAT_ As String = "Hủy hoàn tất"
+        Public Const _TRABENHNHAN_ As String = "Trả bệnh nhân"
+        Public Const _HUYTRABENHNHAN_ As String = "Hủy trả bệnh nhân"
+        Public Const _KE_ As String = "Kê"
+        Public Const _TON_ As String = "Tồn"
+        Public Const _BCBCACHDUNG_ As String = "Cách dùng"
+    End Module
+
+
+    Partial Public Module ModHieuCom
+        ''' <summary>The column names of a grid layout (";col|H=..|..;col2|..;") joined by commas.</summary>
+        Public Function LayCotTrenLuoi(ByVal sDinhDang As String) As String
+            Return String.Join(",", If(sDinhDang, "").Split({";"c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) s.Split("|"c)(0).Trim()).Where(Function(s) s <> ""))
+        End Function
+    End Module
+
+    Partial Public Module ModHieuSys
+        ''' <summary>Gives the columns of tbl the default values the database table sTenBang declares (simple constants only).</summary>
+        Public Sub LayGiaTriMacDinh(ByVal tbl As DataTable, ByVal sTenBang As String)
+            If tbl Is Nothing Then Return
+            Dim msg As String = ""
+            Dim dt As DataTable = ModConnectData.duLieuLamViec_.LayBangDL("SELECT COLUMN_NAME, COLUMN_DEFAULT FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = N'" & sTenBang.Replace("'", "''") & "' AND COLUMN_DEFAULT IS NOT NULL", msg)
+            If dt Is Nothing Then Return
+            For Each r As DataRow In dt.Rows
+                Dim c As DataColumn = tbl.Columns(r("COLUMN_NAME").ToString)
+                Dim s As String = r("COLUMN_DEFAULT").ToString.Trim("("c, ")"c, "'"c).TrimStart("N"c).Trim("'"c)
+                If c Is Nothing OrElse s.Contains("(") Then Continue For
+                Try
+                    c.DefaultValue = If(c.DataType Is GetType(Boolean), CObj(s <> "0"), Convert.ChangeType(s, c.DataType))
+                Catch ex As Exception
+                End Try
+            Next
+        End Sub
+    End Module
+
+    Partial Public Module ModPrirenorSys
+        Public Const WM_KEYDOWN As Integer = &H100
+
+        ''' <summary>Window style WS_EX_COMPOSITED: the form and its children paint double-buffered.</summary>
+        Public Function SetDoubleBuffered(ByVal cp As CreateParams) As CreateParams
+            cp.ExStyle = cp.ExStyle Or &H2000000
+            Return cp
+        End Function
+
+        ''' <summary>Every control under ctl, depth first, added to ds (a new list when Nothing).</summary>
+        Public Function GetAllChildren(ByVal ctl As Control, ByVal ds As List(Of Control)) As List(Of Control)
+            If ds Is Nothing Then ds = New List(Of Control)
+            For Each c As Control In ctl.Controls
+                ds.Add(c)
+                GetAllChildren(c, ds)
+            Next
+            Return ds
+        End Function
+
+        ''' <summary>True for the numeric types.</summary>
+        Public Function LaKieuSo(ByVal t As Type) As Boolean
+            Return {GetType(Byte), GetType(Short), GetType(Integer), GetType(Long), GetType(Single), GetType(Double), GetType(Decimal)}.Contains(t)
+        End Function
+    End Module
+
+    ''' <summary>The colours of the screens' title bars (ModThietLap's settings).</summary>
+    Public NotInheritable Class ModColor
+        Private Sub New()
+        End Sub
+        Public Shared ReadOnly Property cColorTitle_ As Color
+            Get
+                Return ModThietLap.cColorTitle_
+            End Get
+        End Property
+        Public Shared ReadOnly Property cColorTextTitle_ As Color
+            Get
+                Return ModThietLap.cColorTextTitle_
+            End Get
+        End Property
+    End Class
+
+    Partial Public Module ModThietLap
+        ' Settings of the treatment sheet (025), named as their keys in thietlaphethong.
+        Public bTDTTheoNgayTHYL As Boolean = False
+        Public bKeDichVuTieuHaoPTTT_ As Boolean = False
+        Public isCanhBaoHoatChatKeDonThuoc As Boolean = False
+    End Module
+
+    Partial Public Class ConnectData
+        ''' <summary>A procedure with at most one (name, type, value) parameter, the error text left out when not wanted.</summary>
+        Public Function StoredToDatatable(ByVal procName As String, Optional ByRef msg As String = "", Optional ByVal p1 As Object = Nothing,
+                                          Optional ByVal t1 As Object = Nothing, Optional ByVal v1 As Object = Nothing) As DataTable
+            If p1 Is Nothing Then Return StoredToDatatable(procName, msg, New Object() {})
+            Return StoredToDatatable(procName, msg, New Object() {p1, t1, v1})
+        End Function
+    End Class
+
 End Namespace

@@ -24,7 +24,7 @@ Namespace LrSystemCore
 
     ''' <summary>A grid text cell; its own filter, command parameters and key (when set) replace the
     ''' column's for the look-up, and LrBanGhiMR keeps the row chosen in it.</summary>
-    Public Class DataGridViewLrTextBoxCell
+    Partial Public Class DataGridViewLrTextBoxCell
         Inherits DataGridViewTextBoxCell
 
         Public Property LrDieuKienLoc As String = ""

@@ -35,4 +35,27 @@ Namespace LrSystemCore
         End Sub
     End Class
 
+    Partial Public Class LrComboBox
+        ''' <summary>Binds a new source and selects giaTri, else the entry at chiSo; ValueChanged reports kieu.</summary>
+        Public Sub ReapplySource(nguon As Object, giaTri As Object, chiSo As Integer, kieu As LrComboBoxChangedType)
+            _kieu = kieu
+            Try
+                DataSource = nguon
+                If giaTri IsNot Nothing AndAlso ValueMember <> "" Then SelectedValue = giaTri
+                If SelectedValue Is Nothing OrElse giaTri Is Nothing Then MyBase.SelectedIndex = Math.Min(chiSo, Items.Count - 1)
+            Finally
+                _kieu = LrComboBoxChangedType.Selected
+            End Try
+        End Sub
+    End Class
+
+    Partial Public Class DataGridViewLrTextBoxCell
+        ' The cell's own search settings for its look-up: the extra search columns, the extra parameters of the
+        ' look-up's second command, and the cached command parameters and key.
+        Public Property LrCotTimKiemPr As String = ""
+        Public Property LrPhuThamSoBoSung As String = ""
+        Public Property LrCacheCauLenhThamSo As String = ""
+        Public Property LrCacheKhoaBoSung As String = ""
+    End Class
+
 End Namespace
