@@ -8,6 +8,9 @@ Public Module ModKhoiDong
     ''' </summary>
     Public Function KhoiDong(Optional ByVal duongDanIni As String = "") As String
         Dim msg As String = ""
+        ' The screens read and write dates and numbers in the Vietnamese format (dd/MM/yyyy).
+        Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo("vi-VN")
+        Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.DefaultThreadCurrentCulture
         ModConnectData.KhoiTaoKetNoi(duongDanIni)
         ThanhToanCore.ThanhToanConfigs.DbHelper = ModConnectData.duLieuLamViec_
         ThanhToanCore.ThanhToanConfigs.HisHelper = New LrHelperCore.ThanhToanHisSupport()

@@ -1,16 +1,6 @@
 Partial Class frmPhieuTheoDoiCNS
     Inherits System.Windows.Forms.Form
 
-#Region "Properties"
-    <System.ComponentModel.Category("Northwind Properties"), System.ComponentModel.Description("Mã khám chữa bệnh của bệnh nhân đang thao tác."), System.ComponentModel.Browsable(False)>
-    Public Property LrMaKcb As String
-    <System.ComponentModel.Category("Northwind Properties"), System.ComponentModel.Description("Mã khám bệnh của bệnh nhân đang thao tác."), System.ComponentModel.Browsable(False)>
-    Public Property LrMaKhamBenh As Long
-    <System.ComponentModel.Category("Northwind Properties"), System.ComponentModel.Description("Mã điều trị của bệnh nhân đang thao tác."), System.ComponentModel.Browsable(False)>
-    Public Property LrMaDieuTri As Long
-    <System.ComponentModel.Category("Northwind Properties"), System.ComponentModel.Description("Mã đơn nguyên điều trị của bệnh nhân đang thao tác."), System.ComponentModel.Browsable(False)>
-    Public Property LrMaDieuTriDN As Long
-#End Region
 
     Friend WithEvents chkTLHienNgayHTMT As LrSystemCore.LrCheckBox
     Friend WithEvents chkTLInDamCS1 As LrSystemCore.LrCheckBox

@@ -351,7 +351,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                 Return VeBieuDo7(iBatDau, oDtDS, oDtTD, bTrangDau)
             Case 8
                 'Tâm Lý
-                Return VeBieuDo8(iBatDau, oDtDS, oDtTD, bTrangDau)
+                Return VeBieuDo7CaiTien(iBatDau, oDtDS, oDtTD, bTrangDau)
             Case Else
                 ' Any other template, including 1, draws without the care table.
                 Return VeBieuDo1(iBatDau, oDtDS)

@@ -160,7 +160,7 @@ Partial Public Class frmPhieuTheoDoiCNS
 
 #Region "THAO TAC TRONG BIEU DO"
         'Tren la phan khai bao cac bien tinh toan bieu do cung nhu cac bien thiet lap lay theo thiet lap
-        Dim Anh As New Bitmap(pnHienThi.Width, pnHienThi.Height + nCaoDong * iTongSoHang + nCaoGhiChu)
+        Dim Anh As New Bitmap(pnHienThi.Width, CInt(pnHienThi.Height + nCaoDong * iTongSoHang + nCaoGhiChu))
         Dim g As Graphics = Graphics.FromImage(Anh)
         g.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         g.Clear(Color.White)

@@ -346,7 +346,7 @@ Partial Public Class frmPhieuTheoDoiCNS
 
         ' The width adds the diagnosis column. The height adds one fCaoDong row per lower-table
         ' row, plus the optional footer note.
-        Dim iBmp As New Bitmap(iChieuRong + CInt(inWC), pnHienThi.Height + (fCaoDong * iDong + heightGhiChu))
+        Dim iBmp As New Bitmap(iChieuRong + CInt(inWC), CInt(pnHienThi.Height + (fCaoDong * iDong + heightGhiChu)))
         Dim oG As Graphics = Graphics.FromImage(iBmp)
         oG.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         oG.Clear(Color.White)
@@ -1044,7 +1044,7 @@ Partial Public Class frmPhieuTheoDoiCNS
 
         '------------
         oFont = New Font(oFont.Name, oFont.Size, FontStyle.Regular)
-        Dim oDs As DataSet = NapChanDoanDD(ucHC.LrMaKCB, dNgayVao, dNgayRa, inWC, oDtDS, oDtTD_, oFont, 1)
+        Dim oDs As DataTable = NapChanDoanDD(ucHC.LrMaKCB, dNgayVao, dNgayRa, inWC, oDtDS, oDtTD_, oFont, 1)
         ' iBatDau / iSoNgay + 1 is the page number when iBatDau steps by iSoNgay. With 32 columns,
         ' 0 gives 1 and 32 gives 2.
         VeChanDoanDD(oDs, oG, oFont, oStr, iChieuRong, iBmp.Height, inWC, fCaoDong, fCaoDong, iBatDau / iSoNgay + 1, 1)

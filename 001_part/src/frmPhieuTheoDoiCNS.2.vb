@@ -154,12 +154,13 @@ Partial Public Class frmPhieuTheoDoiCNS
 
 #End Region
 
+    <System.ComponentModel.Category("Northwind Properties"), System.ComponentModel.Description("Mã khám chữa bệnh của bệnh nhân đang thao tác."), System.ComponentModel.Browsable(False)>
     Public Property LrMaKcb As String = ""
-
+    <System.ComponentModel.Category("Northwind Properties"), System.ComponentModel.Description("Mã khám bệnh của bệnh nhân đang thao tác."), System.ComponentModel.Browsable(False)>
     Public Property LrMaKhamBenh As Long = 0
-
+    <System.ComponentModel.Category("Northwind Properties"), System.ComponentModel.Description("Mã điều trị của bệnh nhân đang thao tác."), System.ComponentModel.Browsable(False)>
     Public Property LrMaDieuTri As Long = 0
-
+    <System.ComponentModel.Category("Northwind Properties"), System.ComponentModel.Description("Mã đơn nguyên điều trị của bệnh nhân đang thao tác."), System.ComponentModel.Browsable(False)>
     Public Property LrMaDieuTriDN As Long = 0
 
     ''' <summary>

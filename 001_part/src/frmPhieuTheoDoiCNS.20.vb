@@ -194,7 +194,7 @@ Partial Public Class frmPhieuTheoDoiCNS
         If chkTLHienGhiChu.Checked = True Then iDongHienThiGC = bChiuGoc
         ' Width adds the diagnosis column; height adds the budgeted rows and the footer row. For
         ' example, 12 budgeted rows and a footer give 566 + 40 * 12 + 40 = 1086.
-        Dim oImg As New Bitmap(iW + CInt(WidthCD), pnHienThi.Height + bChiuGoc * mCanChinhBangDaungMach + iDongHienThiGC)
+        Dim oImg As New Bitmap(iW + CInt(WidthCD), CInt(pnHienThi.Height + bChiuGoc * mCanChinhBangDaungMach + iDongHienThiGC))
         Dim g = Graphics.FromImage(oImg)
         g.SmoothingMode = SmoothingMode.HighQuality
         g.Clear(Color.White)

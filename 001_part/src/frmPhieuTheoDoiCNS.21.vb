@@ -216,7 +216,7 @@ Partial Public Class frmPhieuTheoDoiCNS
         ' Height is the graph area (panel height 566), plus one row height per counted row, plus
         ' an optional footnote strip. With row height 40, 20 rows and a footnote: 566 + 800 + 40 =
         ' 1406 px. Width is the grid (1872) plus the diagnosis panel.
-        Dim bmpChart As New Bitmap(vnChieuDaiGhiChu + CInt(vnDaiThaoBenPhai), pnHienThi.Height + Tieuchuan_CaoDong * rowspan + n_ChieuCaoGhiChu)
+        Dim bmpChart As New Bitmap(vnChieuDaiGhiChu + CInt(vnDaiThaoBenPhai), CInt(pnHienThi.Height + Tieuchuan_CaoDong * rowspan + n_ChieuCaoGhiChu))
         Dim oGraphic As Graphics = Graphics.FromImage(bmpChart)
         oGraphic.SmoothingMode = Drawing2D.SmoothingMode.HighQuality
         oGraphic.Clear(Color.White)

@@ -10,11 +10,6 @@ Partial Public Class frmPhieuTheoDoiCNS
 #End Region
 #Region "Chuc nang dung chung voi tat ca cac form con trong form nay (tat ca cac phan)"
 
-    Public Property LrMaKcb As String
-    Public Property LrMaKhamBenh As Long
-    Public Property LrMaDieuTri As Long
-    Public Property LrMaDieuTriDN As Long
-
 #End Region
 
     Private Sub btnChanDoanDD_Click(sender As Object, e As EventArgs) Handles btnChanDoanDD.Click

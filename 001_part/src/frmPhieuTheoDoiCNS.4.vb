@@ -278,8 +278,9 @@ Partial Public Class frmPhieuTheoDoiCNS
         Cursor = Cursors.Default
     End Sub
     Private Sub ptbThuongQuy_Click(sender As Object, e As EventArgs) Handles ptbThuongQuy.Click
-        Dim frmCNSThuongQuy As New frmCNSThuongQuy With {.MaKk = sMaKK_}
-        OpenNewForm(frmCNSThuongQuy)
+        ' frmCNSThuongQuy is a screen of the hospital program that stands in no part: made by name, nothing opens without it.
+        Dim frmCNSThuongQuy As Object = New WBase("frmCNSThuongQuy").TaoForm()
+        If frmCNSThuongQuy IsNot Nothing Then frmCNSThuongQuy.MaKk = sMaKK_ : OpenNewForm(frmCNSThuongQuy)
         ' Templates are reloaded after the template screen so edits made there show in the list.
         LayThuongQuy()
     End Sub

@@ -4,11 +4,6 @@ Imports LrHelperCore
 Partial Public Class frmPhieuTheoDoiCNS
     Inherits System.Windows.Forms.Form
 
-#Region "Base"
-    'Biến cơ bản: trạng thái của form, giá trị hiện tại trên form và một số giá trị mặc định
-    Private bDangNap_ As Boolean, bThem_ As Boolean, bSua_ As Boolean, bThemCT_ As Boolean, bSuaCT_ As Boolean,
-        sTenQuyen_ As String, sMaKK_ As String, iMaTheoDoi_ As Long
-#End Region
 
 
 #Region "Sự kiện bổ sung"

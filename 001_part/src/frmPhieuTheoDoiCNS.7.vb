@@ -5,10 +5,6 @@ Imports LrHelperCore
 Partial Public Class frmPhieuTheoDoiCNS
     Inherits System.Windows.Forms.Form
 
-    Property LrMaKcb As [String]
-    Property LrMaKhamBenh As Long
-    Property LrMaDieuTri As Long
-
     Private Sub btnXoa_Click(sender As Object, e As EventArgs) Handles btnXoa.Click
         If ucHC.LrMaKCB = "" Then Exit Sub
         If dgvDS.CurrentRow Is Nothing OrElse dgvDS.CurrentRow.DataBoundItem Is Nothing Then Exit Sub

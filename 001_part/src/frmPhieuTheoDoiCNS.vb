@@ -33,15 +33,5 @@ Partial Public Class frmPhieuTheoDoiCNS
     ''' </summary>
     Private oBitmap_ As Bitmap
 
-    ''' <summary>
-    ''' Auto-implemented with no default given here. The three Long keys read 0 and LrMaKcb reads
-    ''' Nothing until a caller assigns them, and 0 or Nothing is what the form sees if the caller
-    ''' sets none.
-    ''' </summary>
-    Public Property LrMaKcb() As String
-    Public Property LrMaKhamBenh() As Long
-    Public Property LrMaDieuTri() As Long
-    Public Property LrMaDieuTriDN() As Long
-
     Private oDtDSQU_ As DataTable
 End Class

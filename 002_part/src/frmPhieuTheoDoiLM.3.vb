@@ -179,11 +179,6 @@ Partial Public Class frmPhieuTheoDoiLM
     Private iTrang_ As Integer = 0
     Private iBatDau_ As Integer = 0
 
-    Property LrMaKcb As String = ""
-    Property LrMaKhamBenh As Long = 0
-    Property LrMaDieuTri As Long = 0
-    Property LrMaDieuTriDN As Long = 0
-
     ''' <summary>
     ''' LrMaDieuTriDN is not set here. It is filled when ucHC raises KhoaChanged.
     ''' </summary>

@@ -148,7 +148,7 @@ exit_:
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub btnInPhieu_Click(sender As Object, e As EventArgs)
+    Private Sub btnInPhieu_Click(sender As Object, e As EventArgs) Handles btnInPhieu.Click
         If oDtDS_ Is Nothing Then Exit Sub
         btnInPhieu.HidePopup()
         Me.Cursor = Cursors.WaitCursor

@@ -13,7 +13,6 @@ Partial Public Class frmPhieuTheoDoiLM
 
     'Dữ liệu của bảng chính
 
-    Public Property LrMaKcb As String
 #End Region
 
 #Region "Procedure"

@@ -30,19 +30,6 @@ Partial Public Class frmPhieuTheoDoiLocMau
     Friend WithEvents lblMaDdTh As LrSystemCore.uc_DauNhac
 
     Private oDtDs_ As System.Data.DataTable
-#Region "Thuoc tinh"
-    ''' <summary>
-    ''' These auto-implemented properties have no initializer. The String starts as Nothing and the
-    ''' Long values start at 0 until a caller sets them.
-    ''' </summary>
-    Public Property LrMaKcb As String
-
-    Public Property LrMaKhamBenh As Long
-
-    Public Property LrMaDieuTri As Long
-
-    Public Property LrMaDieuTriDN As Long
-#End Region
 
     'Form overrides dispose to clean up the component list.
     <System.Diagnostics.DebuggerNonUserCode()> _

@@ -981,7 +981,9 @@ Boraw:
         If dgvDuTru.CurrentRow Is Nothing OrElse dgvDuTru.CurrentRow.DataBoundItem Is Nothing Then Exit Sub
 
         Dim drDuTru As DataRow = CType(dgvDuTru.CurrentRow.DataBoundItem, DataRowView).Row
-        Dim frm As New frmPhanUngHoaHop
+        ' frmPhanUngHoaHop is a screen of the hospital program that stands in no part: made by name, nothing opens without it.
+        Dim frm As Object = New WBase("frmPhanUngHoaHop").TaoForm()
+        If frm Is Nothing Then Exit Sub
         frm._oDr = drDuTru
         OpenNewForm(frm, Nothing, True, Me, System.Windows.Forms.DialogResult.Cancel, False, False)
 

@@ -20,6 +20,14 @@ Partial Public Class frmSCYK
     Protected Friend _AccessFlag As AccessFlags = AccessFlags.XemBenhNhan
     Protected Friend _MaKCB As String = Nothing
 
+    ''' <summary>The data parts DoGetData loads (bits); 1021 is every part but ThongTinHC.</summary>
+    <Flags()> Protected Friend Enum Datas
+        TrangThaiBN = 1
+        ThongTinHC = 1 << 1
+        ThanhToanTamUng = 1 << 2
+        TatCa = (1 << 10) - 1
+    End Enum
+
     Sub New()
         ' _bFlgIgnore stays True for the whole constructor so the Validating handlers and
         ' SizeChanged do nothing while controls are being built. It is cleared only after CNSCYK
@@ -149,6 +157,16 @@ Partial Public Class frmSCYK
         Dim sSQL As String = New XElement("S", New XText(vbLf & "IF COL_LENGTH('sucoykhoa', 'duyet') IS NULL ALTER TABLE sucoykhoa ADD duyet Bit; " & vbLf & "                            ")).Value
         ' Cập nhật cấu trúc bảng sự cố y khoa
         Call duLieuLamViec_.ThucThiSQL(sSQL, "")
+    End Sub
+
+    ''' <summary>Cập nhật cấu trúc các bảng sự cố y khoa: runs the Schema_* steps of CreateSchema (each checks before it creates or alters).</summary>
+    Private Sub CNSCYK()
+        Dim oSchema As New CreateSchema()
+        For Each m In GetType(CreateSchema).GetMethods().Where(Function(x) x.Name.StartsWith("Schema_"))
+            For Each s In JsonDeserializeObject(CStr(m.Invoke(oSchema, Nothing)))
+                Call duLieuLamViec_.ThucThiSQL(s("Content").ToString(), "")
+            Next
+        Next
     End Sub
 
     Private Sub LoadDS()

@@ -15,10 +15,6 @@ Partial Public Class frmSCYK
 #End Region
 
 #Region "Public Properties"
-    Public Property MaKCB As String
-
-
-
 #End Region
 
 #Region "Private Methods"
@@ -246,6 +242,38 @@ Partial Public Class frmSCYK
     End Sub
 
 
+    Private Sub btnNaplai_Click(sender As Object, e As EventArgs) Handles btnNaplai.Click
+        LoadDS()
+    End Sub
+
+    ''' <summary>Deletes the incident of the list's current row.</summary>
+    Private Sub btnXoa_Click(sender As Object, e As EventArgs) Handles btnXoa.Click
+        If dtgDS.CurrentRow Is Nothing Then Exit Sub
+        If btnKhoaSCYK.Tag = 1 Then
+            MsgBox("Đã khóa thao tác SCYK của bệnh nhân!", MsgBoxStyle.Exclamation, "Thông báo")
+            Exit Sub
+        End If
+        Dim tbSCYK As DataTable = duLieuLamViec_.LayBangTheoTen("sucoykhoa", , "masc='" & dtgDS.CurrentRow.Cells(dtcSC.Name).Value & "'")
+        For Each r As DataRow In tbSCYK.Rows
+            r.Delete()
+        Next
+        duLieuLamViec_.CNDatatable(tbSCYK, "sucoykhoa")
+        LoadDS()
+    End Sub
+
+    ''' <summary>Locks (duyet = 1) or unlocks the patient's incident reports.</summary>
+    Private Sub btnKhoaSCYK_Click(sender As Object, e As EventArgs) Handles btnKhoaSCYK.Click
+        If IsNullOrEmpty(MaKCB) Then Exit Sub
+        Dim tbSCYK As DataTable = duLieuLamViec_.LayBangTheoTen("sucoykhoa", , "makcb='" & Replace(MaKCB, "'", "''") & "'")
+        btnKhoaSCYK.Tag = If(btnKhoaSCYK.Tag = 1, 0, 1)
+        For Each r As DataRow In tbSCYK.Rows
+            r("duyet") = btnKhoaSCYK.Tag
+        Next
+        duLieuLamViec_.CNDatatable(tbSCYK, "sucoykhoa")
+        btnKhoaSCYK.Image = If(btnKhoaSCYK.Tag = 1, My.Resources.KhoaSo, My.Resources.Unlock)
+        btnKhoaSCYK.Text = If(btnKhoaSCYK.Tag = 1, "Mở SCYK", "Khóa SCYK")
+    End Sub
+
     Private Sub txtnguyennhan_ValueChanged(ByVal sender As System.Object, ByVal e As LrSystemCore.LrTextBoxValueChangedEventArgs) Handles txtnguyennhan.ValueChanged
         ' If no cause record is selected, the previous solution text stays.
         If e.BanGhi Is Nothing Then Exit Sub
@@ -355,7 +383,7 @@ Partial Public Class frmSCYK
         Else
             ShowAiLam(tbTTRV.Rows(0).Item("ailam").ToString())
         End If
-        If Not IsNullOrEmpty(gsSQL) Then ShowMessage(60018, gsSQL)
+        If Not IsNullOrEmpty(gsSQL) Then ShowMessage(60018, New Object() {gsSQL})
     End Sub
     Private Sub uctNgayTt_ValueChanged(sender As Object, e As EventArgs) Handles uctNgayTt.ValueChanged
         If _bFlgIgnore Then Exit Sub

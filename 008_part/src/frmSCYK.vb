@@ -96,7 +96,7 @@ Partial Public Class frmSCYK
                 NapBenhNhan(value)
                 ' Single quotes in the code are doubled so that a quote inside the value cannot
                 ' end the string literal in the filter expression.
-                Dim dt As DataTable = duLieuLamViec_.LayBangTheoTen(, , "makcb='" & Replace(value, "'", "''") & "'")
+                Dim dt As DataTable = duLieuLamViec_.LayBangTheoTen("sucoykhoa", , "makcb='" & Replace(value, "'", "''") & "'")
                 ' When no row matches, the button keeps the Tag, image and text it already had.
                 If dt.Rows.Count > 0 Then
 

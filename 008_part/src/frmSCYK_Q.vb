@@ -11,16 +11,6 @@ Partial Public Class frmSCYK
 #End Region
 
 #Region "DataTables"
-    Protected Friend _rTienBN As DataRow
-    ''' <summary>
-    ''' A String field starts as Nothing, which is distinct from a zero-length string, until it is
-    ''' assigned.
-    ''' </summary>
-    Protected Friend _sFilter As String
-    ''' <summary>
-    ''' This one declaration creates two separate DataTable fields, and each starts as Nothing.
-    ''' </summary>
-    Protected Friend _tbDmKhoanNhom As DataTable
 #End Region
 
 #Region "DataRows"

@@ -76,7 +76,7 @@ Partial Public Class frmTinhGiuongTuDong
     @matuyendangky = <%= If(drBN("matuyendangky").ToString() = "", "NULL", drBN("matuyendangky").ToString()) %>,
     @ngaydk = '<%= CDate(drBN("ngaydk")).ToString("dd/MM/yyyy") %>',
     @ngaylp = '<%= txtNgayRaVien.Value.ToString("dd/MM/yyyy") %>'
-                    </SQL>
+                    </SQL>.Value
 
                     sDkLoc &= "" & <s>(khoansudung IS NULL OR khoansudung LIKE '%/<%= dr("makhoan").ToString() %>/%')</s>.Value
                     sDkLoc &= "" & <s> AND (dichvutheokhoa = '' OR dichvutheokhoa LIKE '%/<%= oKP_("makk") %>/%')</s>.Value

@@ -21,6 +21,10 @@ Imports LrSystemCore.ModDongBoLuoi
 Imports LrHelperCore
 
 Public Class frmTinhGiuongTuDongMoi
+    ''' <summary>The patient's state as ModHieuHel.TrangThai gives it: 0 while nothing is paid (still in hospital).</summary>
+    Private Enum TrangThai
+        NhapVien = 0
+    End Enum
     Private rBN, rXP, rCP As DataRow
     Private DirtyStateChanged As Boolean
     Private tblBN, tblXP, tblCP As DataTable

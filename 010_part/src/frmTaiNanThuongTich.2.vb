@@ -164,6 +164,35 @@ Partial Public Class frmTaiNanThuongTich
     ''' With no return type declared, this returns a boxed Boolean as Object. It is False only for
     ''' empty text.
     ''' </summary>
+    ''' <summary>The saved report of the patient being shown (findtainan), Nothing when it can't be read.</summary>
+    Private Function LayThongTinTaiNan() As DataTable
+        Return duLieuLamViec_.StoredToDatatable("findtainan", "", New Object() {"makcb", SqlDbType.NVarChar, maKcbID})
+    End Function
+
+    ''' <summary>Lists the reports of department iMaKK (0: all) dated tuNgay to denNgay in dtgKCB.</summary>
+    Private Sub loadDataKCB(ByVal iMaKK As Integer, ByVal tuNgay As Date, ByVal denNgay As Date)
+        Dim dt As DataTable = duLieuLamViec_.LayBangTheoTen("tainan", "")
+        If dt Is Nothing Then Exit Sub
+        For Each r As DataRow In dt.Select()
+            If IsDBNull(r("ngay")) OrElse CDate(r("ngay")) < tuNgay OrElse CDate(r("ngay")) > denNgay OrElse (iMaKK <> 0 AndAlso r("makk").ToString() <> iMaKK.ToString()) Then dt.Rows.Remove(r)
+        Next
+        dtgKCB.AutoGenerateColumns = False
+        dtgKCB.DataSource = dt
+    End Sub
+
+    ''' <summary>Shows the patient makcb: header, the department record it was loaded with, and its report.</summary>
+    Private Sub NapBenhNhan(ByVal makcb As String)
+        If Not Uc_HanhChinhTaiNanThuongTich.NapBenhNhan(makcb) Then Exit Sub
+        maKcbID = Uc_HanhChinhTaiNanThuongTich.LrMaKCB
+        Dim r As DataRow = Uc_HanhChinhTaiNanThuongTich.LrBanGhi
+        maKK = If(r IsNot Nothing AndAlso r.Table.Columns.Contains("makk") AndAlso Not IsDBNull(r("makk")), CInt(r("makk")), 0)
+        maKB = If(r IsNot Nothing AndAlso r.Table.Columns.Contains("makhambenh"), r("makhambenh").ToString(), "")
+        maDT = If(r IsNot Nothing AndAlso r.Table.Columns.Contains("madieutri"), r("madieutri").ToString(), "")
+        iBooleRow = False
+        findData(maKcbID)
+        iBooleRow = True
+    End Sub
+
     Public Function checkTextBox(ByVal nameText As TextBox)
         If nameText.Text = "" Then Return False
 

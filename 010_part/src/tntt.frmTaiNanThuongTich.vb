@@ -66,7 +66,9 @@ Partial Public Class frmTaiNanThuongTich
                 ' base handlers.
                 btnLuu.PerformClick()
             Case Keys.F3
+                btnThem_Click()
             Case Keys.F4
+                btnSua_Click()
             Case Keys.F5
                 Me.ActiveControl = Uc_HanhChinhTaiNanThuongTich.txtMaKCB
                 Uc_HanhChinhTaiNanThuongTich.txtMaKCB.Focus()
@@ -95,6 +97,66 @@ Partial Public Class frmTaiNanThuongTich
 
     Private Sub btnThoat_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnThoat.Click
         Me.Close()
+    End Sub
+
+    Private Sub frmTaiNanThuongTich_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        loadDataKCB(CInt(If(cbxKhoa.SelectedValue, 0)), txtTuNgay.Value, txtDenNgay.Value)
+        If sMakcbLink <> "" Then NapBenhNhan(sMakcbLink)
+        iBooleRow = True
+    End Sub
+
+    Private Sub dtgKCB_SelectionChanged(sender As Object, e As EventArgs) Handles dtgKCB.SelectionChanged
+        If Not iBooleRow OrElse dtgKCB.CurrentRow Is Nothing Then Exit Sub
+        NapBenhNhan(dtgKCB.CurrentRow.Cells(makcb.Name).Value.ToString())
+    End Sub
+
+    ''' <summary>Deletes the saved report (settainan Delete); a signed report can't be deleted.</summary>
+    Private Sub btnXoa_Click(sender As Object, e As EventArgs) Handles btnXoa.Click
+        If taiNanThuongTichID = 0 Then Exit Sub
+        If Not Soldaren_ModPhanQuyen.CheckQuyen(LoaiQuyen.KhoaCls, Quyens.TaiNanThuongTich, ChucNang.Xoa, "", True, "", "", True) Then Exit Sub
+        Dim dTaiNan = LayThongTinTaiNan()
+        If dTaiNan IsNot Nothing AndAlso dTaiNan.Rows.Count > 0 AndAlso dTaiNan.Rows(0)("daky").ToString() <> "" Then
+            ThongBao.Hien(90303, "Tai nạn thương tích đã được ký số. Không thể sửa, xóa")
+            Return
+        End If
+        Dim sErr As String = ""
+        If duLieuLamViec_.StoredExec("settainan", sErr, "id", SqlDbType.Int, taiNanThuongTichID, "makcb", SqlDbType.NVarChar, maKcbID, "StatementType", SqlDbType.NVarChar, "Delete") Then
+            Call LuuVetNguoiDung(DuLieuLV.Xoa, "Xóa tai nạn thương tích taiNanID=" & taiNanThuongTichID & " Makcb: " & maKcbID, "Tai nạn thương tích")
+            findData(maKcbID)
+            loadDataKCB(CInt(If(cbxKhoa.SelectedValue, 0)), txtTuNgay.Value, txtDenNgay.Value)
+        Else
+            ThongBao.Hien(90634, sErr)
+        End If
+    End Sub
+
+    Private Sub btnChonDM_Click(sender As Object, e As EventArgs) Handles btnChonDM.Click
+        ' Chọn sự cố: the accident is picked from txtTaiNan's catalog (getdmtainan).
+        ActiveControl = txtTaiNan
+        FocusAndSelectAll(txtTaiNan)
+    End Sub
+
+    Private Sub picKySo_Click(sender As Object, e As EventArgs) Handles picKySo.Click
+        KySoTaiNan(False)
+    End Sub
+
+    Private Sub btnTrinhKy_Click(sender As Object, e As EventArgs) Handles btnTrinhKy.Click
+        KySoTaiNan(True)
+    End Sub
+
+    ''' <summary>Signs (or submits for signing) the saved report.</summary>
+    Private Sub KySoTaiNan(ByVal trinhKy As Boolean)
+        Dim dTaiNan = LayThongTinTaiNan()
+        If dTaiNan Is Nothing OrElse dTaiNan.Rows.Count = 0 Then Exit Sub
+        Dim sNoiDung As String = "", sLoi As String = ""
+        If ModWKySo.KySoXML(KySoPhieu.PHIEUTAINANTHUONGTICH, maKcbID, ModWKySo.KySoKeyKhoiTao(dTaiNan.Rows(0), KySoPhieu.PHIEUTAINANTHUONGTICH), sNoiDung, trinhKy, sLoi) Then
+            findData(maKcbID)
+        Else
+            ModMsgBox.MsgBox(sLoi)
+        End If
+    End Sub
+
+    Private Sub lblTitleAiKham_Click(sender As Object, e As EventArgs) Handles lblTitleAiKham.Click
+        ModJalnolioHel.ShowAiLam(strAiLam)
     End Sub
 
     Private Sub LoadDataForm(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load

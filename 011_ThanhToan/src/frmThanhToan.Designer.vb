@@ -593,9 +593,9 @@ Partial Class frmThanhToan
         Me.btnInCLS.PanelRight.Name = "PnlRight"
         Me.btnInCLS.PanelRight.Size = New System.Drawing.Size(40, 222)
         Me.btnInCLS.PanelRight.TabIndex = 1
-        CType(Me.btnInCLS.ExPanel, LrSystemCore.ExPanelSplitButton).PopupActiveBorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
-        CType(Me.btnInCLS.ExPanel, LrSystemCore.ExPanelSplitButton).PopupDeActiveBorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
-        CType(Me.btnInCLS.ExPanel, LrSystemCore.ExPanelSplitButton).ShowPopupDirection = LrSystemCore.ShowPopupDirections.Right
+        CType(Me.btnInCLS, LrSystemCore.ExPanelSplitButton).PopupActiveBorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        CType(Me.btnInCLS, LrSystemCore.ExPanelSplitButton).PopupDeActiveBorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        CType(Me.btnInCLS, LrSystemCore.ExPanelSplitButton).ShowPopupDirection = LrSystemCore.ShowPopupDirections.Right
         Me.btnInCLS.Size = New System.Drawing.Size(105, 30)
         Me.btnInCLS.SplitImage = Global.ThanhToan.My.Resources.Resources.ArrowDown
         Me.btnInCLS.TabIndex = 7
@@ -644,7 +644,7 @@ Partial Class frmThanhToan
         CType(Me.btnInTDDT.ExPanel, System.Windows.Forms.Control).Padding = New System.Windows.Forms.Padding(1)
         CType(Me.btnInTDDT.ExPanel, System.Windows.Forms.Control).Size = New System.Drawing.Size(388, 530)
         CType(Me.btnInTDDT.ExPanel, System.Windows.Forms.Control).TabIndex = 4
-        CType(Me.btnInTDDT.ExPanel, LrSystemCore.ExPanelSplitButton).ExPanelSize = New System.Drawing.Size(388, 530)
+        CType(Me.btnInTDDT, LrSystemCore.ExPanelSplitButton).ExPanelSize = New System.Drawing.Size(388, 530)
         Me.btnInTDDT.FlatAppearance.BorderColor = System.Drawing.Color.Silver
         '
         'btnInTDDT.FlowPanelCheck
@@ -750,9 +750,9 @@ Partial Class frmThanhToan
         Me.btnInTDDT.PanelRight.Name = "PnlRight"
         Me.btnInTDDT.PanelRight.Size = New System.Drawing.Size(40, 222)
         Me.btnInTDDT.PanelRight.TabIndex = 1
-        CType(Me.btnInTDDT.ExPanel, LrSystemCore.ExPanelSplitButton).PopupActiveBorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
-        CType(Me.btnInTDDT.ExPanel, LrSystemCore.ExPanelSplitButton).PopupDeActiveBorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
-        CType(Me.btnInTDDT.ExPanel, LrSystemCore.ExPanelSplitButton).ShowPopupDirection = LrSystemCore.ShowPopupDirections.Right
+        CType(Me.btnInTDDT, LrSystemCore.ExPanelSplitButton).PopupActiveBorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        CType(Me.btnInTDDT, LrSystemCore.ExPanelSplitButton).PopupDeActiveBorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        CType(Me.btnInTDDT, LrSystemCore.ExPanelSplitButton).ShowPopupDirection = LrSystemCore.ShowPopupDirections.Right
         Me.btnInTDDT.Size = New System.Drawing.Size(105, 30)
         Me.btnInTDDT.SplitImage = Global.ThanhToan.My.Resources.Resources.ArrowDown
         Me.btnInTDDT.TabIndex = 5
@@ -903,9 +903,9 @@ Partial Class frmThanhToan
         Me.btnInChiPhi.PanelRight.Name = "PnlRight"
         Me.btnInChiPhi.PanelRight.Size = New System.Drawing.Size(40, 222)
         Me.btnInChiPhi.PanelRight.TabIndex = 1
-        CType(Me.btnInChiPhi.ExPanel, LrSystemCore.ExPanelSplitButton).PopupActiveBorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
-        CType(Me.btnInChiPhi.ExPanel, LrSystemCore.ExPanelSplitButton).PopupDeActiveBorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
-        CType(Me.btnInChiPhi.ExPanel, LrSystemCore.ExPanelSplitButton).ShowPopupDirection = LrSystemCore.ShowPopupDirections.Right
+        CType(Me.btnInChiPhi, LrSystemCore.ExPanelSplitButton).PopupActiveBorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        CType(Me.btnInChiPhi, LrSystemCore.ExPanelSplitButton).PopupDeActiveBorderColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer))
+        CType(Me.btnInChiPhi, LrSystemCore.ExPanelSplitButton).ShowPopupDirection = LrSystemCore.ShowPopupDirections.Right
         Me.btnInChiPhi.Size = New System.Drawing.Size(105, 30)
         Me.btnInChiPhi.SplitImage = CType(resources.GetObject("btnInChiPhi.SplitImage"), System.Drawing.Image)
         Me.btnInChiPhi.TabIndex = 4

@@ -40,7 +40,7 @@ Partial Public Class frmThanhToanBHYTTuNhan
             _tbDmLyDoDc = tableName.Copy()
             dtcLyDoDc.DataSource = _tbDmLyDoDc
             'Khoa
-            tableName = DB.LayBangTheoTen(TbNames.dmkk, msg, "maloaikk = " & ModEnumUlt.IntVal(LrHelperCore.MaLoaiKKs.Khoa)).DefaultView.ToTable().Copy()
+            tableName = DB.LayBangTheoTen(TbNames.dmkk, msg, "maloaikk = " & ModEnumUlt.IntVal(LrHelperCore.MaLoaiKKs.Khoa))?.DefaultView.ToTable().Copy()
             If Not IsNullOrEmpty(msg) Then
                 msg = "Lỗi khi nạp danh muc khoa: " & msg
                 GoTo ExitSub
@@ -52,7 +52,7 @@ Partial Public Class frmThanhToanBHYTTuNhan
             If mtsKhoa.IsUnSelectedAll Then mtsKhoa.SelectAll()
 
             'Phòng
-            tableName = DB.StoredToDatatable("spgetdmphong", msg).DefaultView.ToTable.Copy()
+            tableName = DB.StoredToDatatable("spgetdmphong", msg)?.DefaultView.ToTable.Copy()
             If Not IsNullOrEmpty(msg) Then
                 msg = "Lỗi khi nạp danh mục phòng: " & msg
                 GoTo ExitSub
@@ -64,7 +64,7 @@ Partial Public Class frmThanhToanBHYTTuNhan
             If mtsPhong.IsUnSelectedAll Then mtsPhong.SelectAll()
 
             'Đơn nguyên
-            tableName = DB.StoredToDatatable("spgetdmdonnguyen", msg).DefaultView.ToTable.Copy()
+            tableName = DB.StoredToDatatable("spgetdmdonnguyen", msg)?.DefaultView.ToTable.Copy()
             ' Set before the error check, so a failed or empty load leaves the flag False.
             _flgSdDonEvrofen = IsNullOrEmpty(msg) AndAlso tableName IsNot Nothing AndAlso tableName.Rows.Count > 0
             If Not IsNullOrEmpty(msg) Then
@@ -78,7 +78,7 @@ Partial Public Class frmThanhToanBHYTTuNhan
             If mtsDonEvrofen.IsUnSelectedAll Then mtsDonEvrofen.SelectAll()
 
             'khoản
-            tableName = DB.LayBangTheoTen(TbNames.dmkhoan, msg).DefaultView.ToTable.Copy()
+            tableName = DB.LayBangTheoTen(TbNames.dmkhoan, msg)?.DefaultView.ToTable.Copy()
             If Not IsNullOrEmpty(msg) Then
                 msg = "Lỗi khi nạp danh mục khoản: " & msg
                 GoTo ExitSub
@@ -90,7 +90,7 @@ Partial Public Class frmThanhToanBHYTTuNhan
             If mtsKhoan.IsUnSelectedAll Then mtsKhoan.SelectAll()
 
             'Loại dịch vụ
-            tableName = DB.LayBangTheoTen(TbNames.dmloaidichvu, msg).DefaultView.ToTable.Copy()
+            tableName = DB.LayBangTheoTen(TbNames.dmloaidichvu, msg)?.DefaultView.ToTable.Copy()
             If Not IsNullOrEmpty(msg) Then
                 msg = "Lỗi khi nạp danh mục loại dịch vụ: " & msg
                 GoTo ExitSub

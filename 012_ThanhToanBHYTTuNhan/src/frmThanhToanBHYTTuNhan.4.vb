@@ -11,6 +11,43 @@ Partial Public Class frmThanhToanBHYTTuNhan
     Inherits System.Windows.Forms.Form
 
 #Region "Declarations"
+    Protected Friend Enum Datas
+        DanhMuc = 1
+        ThongTinHC = 1 << 1
+        TrangThaiBN = 1 << 2
+        BHYTTuNhan = 1 << 3
+        DuLieuTienBN = 1 << 4
+        ChiPhiBN = 1 << 5
+        ChiPhi = ChiPhiBN
+        ThanhToanTongBHYTTuNhan = BHYTTuNhan Or DuLieuTienBN Or ChiPhiBN
+        TatCa = DanhMuc Or ThongTinHC Or TrangThaiBN Or BHYTTuNhan Or DuLieuTienBN Or ChiPhiBN
+    End Enum
+
+    Protected Friend NotInheritable Class ProcNames
+        Public Const spgetthongtinbhyttunhan As String = "spgetthongtinbhyttunhan"
+        Public Const spgettienbenhnhan As String = "spgettienbenhnhan"
+        Public Const spgetchiphibnbhyttunhan As String = "spgetchiphibnbhyttunhan"
+    End Class
+
+    Protected Friend NotInheritable Class CfgKeys
+        Public Const ThanhToanRVSauLuu As String = "ThanhToanRVSauLuu"
+    End Class
+
+    ''' <summary>True for the grid's new (not yet added) row.</summary>
+    Private Shared Function CheckNewRow(ByVal item As Object) As Boolean
+        Return item Is Nothing OrElse (TypeOf item Is DataRowView AndAlso CType(item, DataRowView).IsNew)
+    End Function
+
+    ''' <summary>The log window is open: the wait cursor set before it goes.</summary>
+    Private Sub ShowLuuVetNguoiDung(ByVal sender As Object, ByVal e As EventArgs)
+        SetCursor(Nothing)
+    End Sub
+
+    ''' <summary>Rounds value up to soLe decimals (iTienBHTT for the private-insurer amounts): ceil(1234.01, 0) = 1235, ceil(-1234.5, 0) = -1234.</summary>
+    Public Shared Function ceil(ByVal value As Decimal, ByVal soLe As Integer) As Decimal
+        Dim k As Decimal = CDec(10 ^ soLe)
+        Return Math.Ceiling(value * k) / k
+    End Function
 
 #End Region
 
@@ -53,6 +90,115 @@ Partial Public Class frmThanhToanBHYTTuNhan
 #End Region
 
 #Region "Handles"
+    Private Sub btnThoat_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnThoat.Click
+        Me.Close()
+    End Sub
+
+    Private Sub btnLoc_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnLoc.Click
+        If _frmLocBN Is Nothing OrElse _frmLocBN.IsDisposed Then
+            _frmLocBN = New DanhSachBN.frmDanhSachBn("DsCsThuTien") With {.MultiSelect = False}
+            AddHandler _frmLocBN.MaKCBSelected, Sub(s, a) NapBenhNhan(a.MaKCB)
+        End If
+        If Not _frmLocBN.Visible Then _frmLocBN.Show(Me) Else _frmLocBN.Activate()
+    End Sub
+
+    Private Sub btnLuu_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnLuu.Click
+        If Not (CheckQuyen(LoaiQuyen.VienPhi, QuyenCS, ChucNang.Xem, "", True, "", "", True) AndAlso CheckQuyen(LoaiQuyen.VienPhi, QuyenCS, ChucNang.Sua, "", True, "", "", True)) Then Exit Sub
+        Dim msg As String = ""
+        If Not Luu(msg) Then
+            ErrorMessage(msg, "", True, True)
+            Exit Sub
+        End If
+        ReLoad()
+        ' "Thanh toán ra viện luôn sau khi lưu".
+        If chkThanhToanSauLuu.Checked Then btnThanhToan.PerformClick()
+    End Sub
+
+    ''' <summary>Clears the private-insurer share of every charge that can still be changed and saves.</summary>
+    Private Sub btnXoa_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnXoa.Click
+        If SrcChiPhi Is Nothing Then Exit Sub
+        For Each r As DataRow In SrcChiPhi.Rows
+            If r.RowState <> DataRowState.Deleted AndAlso ChkCoTheThaoTac(r) AndAlso Not IsDBNull(r("tientunhanabs")) Then XoaTienTuNhan(r)
+        Next
+        btnLuu.PerformClick()
+    End Sub
+
+    ''' <summary>Puts the private-insurer share of the chosen charges back to nothing (saved as a removal).</summary>
+    Private Sub btnVeKhong_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnVeKhong.Click
+        For Each r In DongDangChon()
+            XoaTienTuNhan(r)
+        Next
+    End Sub
+
+    ''' <summary>frmDCPhanTram: the percent of the patient's amount (or of the price difference only) the private insurer pays, on the chosen charges.</summary>
+    Private Sub btnPhanTram_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPhanTram.Click
+        Dim rows = DongDangChon()
+        If rows.Length = 0 OrElse IsViewMode Then Exit Sub
+        Using fm As New frmDCPhanTram()
+            fm.cbxLyDoDC.DataSource = _tbDmLyDoDc
+            If fm.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            For Each r In rows
+                TinhTienTuNhan(r, fm.PhanTramDC, If(fm.TinhTren = frmDCPhanTram.TinhTrens.ChiTienChenh, r("tiench"), r("tongtienbntt")))
+                r("malydodc") = fm.MaLyDoDC
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>Enter on the percent or amount cell (also sent here by DoProcessCmdKey from the cell editor) ends the edit and fills the other one.</summary>
+    Private Sub dtgChiPhi_KeyDown(ByVal sender As Object, ByVal e As KeyEventArgs) Handles dtgChiPhi.KeyDown
+        If e.KeyCode <> Keys.Enter OrElse dtgChiPhi.CurrentCell Is Nothing OrElse DefaultView Is Nothing Then Exit Sub
+        Dim col As Integer = dtgChiPhi.CurrentCell.ColumnIndex
+        If col <> dtcPhanTram.Index AndAlso col <> dtcSoTienDC.Index Then Exit Sub
+        dtgChiPhi.EndEdit()
+        Dim r As DataRow = DefaultView(dtgChiPhi.CurrentCell.RowIndex).Row
+        If Not ChkCoTheThaoTac(r) Then Exit Sub
+        If col = dtcPhanTram.Index Then
+            TinhTienTuNhan(r, r("phantramabs"), r("tongtienbntt"))
+        ElseIf IsDBNull(r("tientunhanabs")) Then
+            XoaTienTuNhan(r)
+        Else
+            Dim tien As Decimal = Math.Abs(CDec(r("tientunhanabs"))), tong As Decimal = CDec(IsDBNull(r("tongtienbntt"), 0))
+            r("chon") = True
+            r("phantramdc") = If(tong = 0, DBNull.Value, CObj(tien * 100 / tong))
+            r("phantramabs") = r("phantramdc")
+            r("tientunhan") = -tien
+            r("tientunhanabs") = tien
+        End If
+        e.Handled = True
+    End Sub
+
+    ''' <summary>The ticked charges (dtcChon), else the rows selected in the grid; only those the checks allow.</summary>
+    Private Function DongDangChon() As DataRow()
+        If DefaultView Is Nothing Then Return New DataRow() {}
+        Dim rows = DefaultView.Cast(Of DataRowView).Select(Function(v) v.Row).Where(Function(r) IsDBNull(r("chon"), False) = True).ToArray()
+        If rows.Length = 0 Then rows = dtgChiPhi.SelectedCells.Cast(Of DataGridViewCell).Select(Function(c) c.RowIndex).Distinct().
+            Where(Function(i) i >= 0 AndAlso i < DefaultView.Count).Select(Function(i) DefaultView(i).Row).ToArray()
+        Return rows.Where(Function(r) ChkCoTheThaoTac(r)).ToArray()
+    End Function
+
+    ''' <summary>
+    ''' The private insurer pays phanTram % of coSo on the charge: stored negated in tientunhan (positive in tientunhanabs), as
+    ''' expCheck_RowCheckChanged does for 100 %; a negative percent is an increase. An empty percent clears the share.
+    ''' </summary>
+    Public Shared Sub TinhTienTuNhan(ByVal r As DataRow, ByVal phanTram As Object, ByVal coSo As Object)
+        If IsNullOrEmpty(phanTram) Then
+            XoaTienTuNhan(r)
+            Return
+        End If
+        Dim p As Decimal = CDec(phanTram)
+        Dim tien As Decimal = CDec(IsDBNull(coSo, 0)) * p / 100
+        r("chon") = True
+        r("phantramdc") = p
+        r("phantramabs") = Math.Abs(p)
+        r("tientunhan") = -tien
+        r("tientunhanabs") = Math.Abs(tien)
+    End Sub
+
+    Public Shared Sub XoaTienTuNhan(ByVal r As DataRow)
+        For Each c In {"chon", "phantramdc", "phantramabs", "tientunhan", "tientunhanabs", "malydodc", "ghichu"}
+            If Not IsDBNull(r(c)) Then r(c) = If(c = "chon", CObj(False), DBNull.Value)
+        Next
+    End Sub
 #End Region
 
 #Region "Subs và Functions"
@@ -248,7 +394,7 @@ Partial Public Class frmThanhToanBHYTTuNhan
     ''' With chkState True an Unchanged row returns False at once. Otherwise only these five
     ''' editable columns are compared.
     ''' </summary>
-    Private Function CheckRowModified(row As DataRow, chkState As Boolean) As Boolean
+    Private Function CheckRowModified(row As DataRow, chkState As Boolean, Optional grid As DataGridView = Nothing) As Boolean
         If chkState AndAlso row.RowState = DataRowState.Unchanged Then Return False
         If row.RowState = DataRowState.Added Then Return True
         If Not row("phantramabs", DataRowVersion.Original).Equals(row("phantramabs")) Then Return True
@@ -337,3 +483,20 @@ Partial Public Class frmThanhToanBHYTTuNhan
 #End Region
 
 End Class
+
+''' <summary>The row helpers the private-insurer screen reads its charges with.</summary>
+Friend Module DataRowExtensions
+    ''' <summary>A charge row, not a header row of the grid's groups.</summary>
+    <Runtime.CompilerServices.Extension()>
+    Friend Function IsChildRow(ByVal r As DataRow) As Boolean
+        Return r.RowState <> DataRowState.Deleted AndAlso Not (r.Table.Columns.Contains(LrSystemCore.ColGrNames.IsGroupHeader) AndAlso
+            Not IsDBNull(r(LrSystemCore.ColGrNames.IsGroupHeader)) AndAlso CInt(r(LrSystemCore.ColGrNames.IsGroupHeader)) <> 0)
+    End Function
+
+    ''' <summary>The column's value as T; valueIfNull (converted) when it is DBNull.</summary>
+    <Runtime.CompilerServices.Extension()>
+    Friend Function [Get](Of T)(ByVal r As DataRow, ByVal column As String, Optional ByVal valueIfNull As Object = Nothing) As T
+        Dim v = r(column)
+        Return CType(If(IsDBNull(v), valueIfNull, v), T)
+    End Function
+End Module

@@ -583,7 +583,7 @@ Public Class TrangThaiBN
     ''' <param name="datas">Dữ liệu cần nạp</param>
     ''' <param name="msg">Chuỗi lổi nếu có</param>
     Public Function SetMaKCB(ByVal maKCB As String, Optional ByVal datas As LayTrangThaiBNOptions = LayTrangThaiBNOptions.MacDinh, Optional ByRef msg As String = "") As Boolean
-        Dim old As String = MaKCB
+        Dim old As String = Me.MaKCB
         _MaKCB = maKCB
         If Not RefreshData(datas, msg) Then
             ' On failure the previous MaKCB is restored. _DataRow is left as it was, because

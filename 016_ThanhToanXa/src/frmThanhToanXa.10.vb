@@ -166,8 +166,8 @@ Partial Public Class frmThanhToanXa
                         Dim rMax As DataRow = _SrcTienIch?.AsEnumerable().FirstOrDefault(Function(c As DataRow) c(cCOL) > rRow(cCOL))
                         Dim dgr As DataGridViewRow = If(rMax Is Nothing, Nothing,
                                                         dtgLuoiTienIch.Rows.Cast(Of DataGridViewRow)().
-                                                                           Where(Function(row As DataGridViewRow) row.Cells(dtcMaHHTi.Index).Value = rMax(dtcMaHHTi.Index) AndAlso
-                                                                                                                 row.Cells(dtcLoSXTi.Index).Value = rMax(dtcLoSXTi.Index)).
+                                                                           Where(Function(row As DataGridViewRow) row.Cells(dtcMaViewTi.Index).Value = rMax(dtcMaViewTi.Index) AndAlso
+                                                                                                                 row.Cells(dtcLoSX.Index).Value = rMax(dtcLoSX.Index)).
                                                                            FirstOrDefault())
                         If dgr IsNot Nothing Then dgr.Cells(dtcTonKho.Index).Value = aTon(0)
                     End If

@@ -9,7 +9,7 @@ Partial Public Class frmThanhToanXa
     ''' to DO_EXIT, skipping later sections and leaving _MaThanhToanXa unchanged. Pass
     ''' Integer.MinValue to select the last slip in the list.
     ''' </summary>
-    Private Sub DoGetData(ByVal maThanhToanXa As Integer, _
+    Private Sub DoGetData(Optional ByVal maThanhToanXa As Integer = Integer.MinValue, _
                         Optional ByVal data As Datas = Datas.TatCa, _
                         Optional ByVal show As Boolean = True, _
                         Optional ByRef msg As String = "")
@@ -75,23 +75,23 @@ Partial Public Class frmThanhToanXa
             ' reloading.
             ModPrirenorCom.BindingPullData(pnlCacLoaiTien, _rTienBN, True)
 
-            uctNgayLap.Value = ModPrirenorSys.IsDBNull(_rDortalorPhieu("ngay"))
-            uctNgayTT.Value = ModPrirenorSys.IsDBNull(_rDortalorPhieu("ngaytt"))
+            uctNgayLap.Value = ModPrirenorSys.IsDBNull(_rDortalorPhieu("ngay"), Nothing)
+            uctNgayTT.Value = ModPrirenorSys.IsDBNull(_rDortalorPhieu("ngaytt"), Nothing)
             txtMaQuyenLoi.Text = ModPrirenorSys.IsDBNull(_rDortalorPhieu("maquyenloi"), "")
             txtSoLuot.Text = ModPrirenorSys.IsDBNull(_rDortalorPhieu("soluotbn"), "")
             ' The combo boxes are filled only in edit mode. In view mode only the plain bindings
             ' above show the values.
             If Not IsViewMode Then
-                txtTuyenDuoi.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("matuyenduoi"))
-                txtNoiDangKy.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("manoidangky"))
-                txtDoiTuong.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("madoituong"))
-                txtDangDieuTri.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("dangdieutri"))
-                txtNhomThe.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("manhomthe"))
-                txtMaThe.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("mathe"))
-                txtMaQuyenLoi.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("maquyenloi"))
-                txtNoiCap.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("manoicapthe"))
-                txtTuyenDangKy.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("matuyendangky"))
-                txtNguoiThanhToan.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("nguoithanhtoan"))
+                txtTuyenDuoi.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("matuyenduoi"), Nothing)
+                txtNoiDangKy.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("manoidangky"), Nothing)
+                txtDoiTuong.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("madoituong"), Nothing)
+                txtDangDieuTri.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("dangdieutri"), Nothing)
+                txtNhomThe.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("manhomthe"), Nothing)
+                txtMaThe.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("mathe"), Nothing)
+                txtMaQuyenLoi.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("maquyenloi"), Nothing)
+                txtNoiCap.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("manoicapthe"), Nothing)
+                txtTuyenDangKy.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("matuyendangky"), Nothing)
+                txtNguoiThanhToan.SelectedValue = ModPrirenorSys.IsDBNull(_rDortalorPhieu("nguoithanhtoan"), Nothing)
             End If
 
 

@@ -13,7 +13,7 @@ Partial Public Class frmThanhToanXa
 
     Private Sub AdjustInterface()
         ' Layout is adjusted only in the voucher view.
-        If _eFlgViewMode <> XemPhieu Then Return
+        If _eFlgViewMode <> Views.XemPhieu Then Return
         ' Each setting is written only when it differs, to avoid repeated layout work. Example: at
         ' width 1100 the splitter is 165, the search label is visible and the search box is 120
         ' wide.

@@ -93,7 +93,7 @@ Partial Public Class frmThanhToanXa
         ' replacing the False set for a new row.
         r!datt = IsDBNull(_rDortalorPhieu!datt, False)
         r!ngaytt = IsNullOrEmpty(uctNgayTT.Value, DBNull.Value)
-        r!nguoithanhtoan = txtNguoiThanhToan.SelectedValue
+        r!nguoithanhtoan = If(txtNguoiThanhToan.SelectedValue, DBNull.Value)
 
         ' The paid flag above is read before _rDortalorPhieu is replaced.
         _rDortalorPhieu = r

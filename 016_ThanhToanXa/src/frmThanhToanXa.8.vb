@@ -122,6 +122,11 @@ Partial Public Class frmThanhToanXa
         End If
         Return ModPrirenorSys.IsNullOrEmpty(msg)
     End Function
+    ''' <summary>True when the slip line rChiPhi already holds the item of rTienIch (same mahh, lot and expiry).</summary>
+    Protected Friend Function ChkInThanhToan(ByVal rChiPhi As DataRow, ByVal rTienIch As DataRow) As Boolean
+        Return rChiPhi.RowState <> DataRowState.Deleted AndAlso {"mahh", "losx", "handung"}.All(Function(c) rChiPhi(c).Equals(rTienIch(c)))
+    End Function
+
     Protected Friend Sub CapNhatTienCt(ByVal rChiPhi As DataRow, Optional ByVal refresh As Boolean = True)
         '-- Validate: Default to 0
         Dim bIsNullOrEmpty = ModPrirenorSys.IsDBNull(rChiPhi("soluong")) OrElse ModPrirenorSys.IsDBNull(rChiPhi("dongia")) OrElse ModPrirenorSys.IsDBNull(rChiPhi("tyle"))
@@ -230,7 +235,7 @@ Partial Public Class frmThanhToanXa
         End If
 
         ' Re-entering the slip already shown skips the lookup and reload.
-        If (txtSoPhieu.Text = SoPhieu) Then
+        If (txtSoPhieu.Text = Me.SoPhieu) Then
             Return ModPrirenorSys.IsNullOrEmpty(msg)
         End If
 

@@ -86,6 +86,38 @@ Partial Public Class frmThanhToanXa
 #End Region
 
 #Region "Các biến tĩnh và hằng số"
+    ''' <summary>The screen's modes; ThaoTacPhieu covers the two that work on one slip.</summary>
+    <Flags()> Protected Friend Enum Views
+        LapPhieu = 1
+        XemPhieu = 2
+        XemTongHop = 4
+        ThaoTacPhieu = LapPhieu Or XemPhieu
+    End Enum
+
+    ''' <summary>The sections DoGetData loads, and the sets each mode reloads.</summary>
+    <Flags()> Protected Friend Enum Datas
+        DanhSachPhieu = 1
+        DortalorPhieu = 2
+        ChiTietPhieu = 4
+        DuLieuTienIch = 8
+        DuLieuTien = 16
+        ChiPhiTongHop = 32
+        CauHinhTienIch = DortalorPhieu Or ChiTietPhieu
+        Phieu = DortalorPhieu Or ChiTietPhieu Or DuLieuTien
+        SoPhieu = Phieu
+        TatCaLapPhieu = Phieu
+        TatCaXemPhieu = DanhSachPhieu Or Phieu
+        TatCa = TatCaXemPhieu Or DuLieuTienIch Or ChiPhiTongHop
+    End Enum
+
+    ''' <summary>dmdangdieutri codes the utility lookup tests (as 020 numbers them).</summary>
+    Protected Friend Enum DangDieuTri
+        NgoaiTru = 0
+        NoiTru = 2
+    End Enum
+
+    ''' <summary>Set to each column name of the amount tables as they are read.</summary>
+    Private Mode As String
 #End Region
 
 #Region "Khai báo biến"
@@ -117,7 +149,6 @@ Partial Public Class frmThanhToanXa
     ''' different cell or fall outside the grid.
     ''' </summary>
     Protected Friend _cellRestore As DataGridViewCellEventArgs
-    Private WithEvents _ctrBorderBottom As Control 'The control on the bottom
     Protected Friend _AccessFlag As AccessFlags
 #End Region
 

@@ -32,7 +32,7 @@ Partial Public Class frmThietLapChenh
 
             If rowKhongTonTai.Count > 0 Then
                 msg = "Các chi phí sau không tồn tại hoặc đã bị xóa:"
-                msg &= StrJoin((From r In rowKhongTonTai.Cast(Of DataRow)().ToList() Select r("ten").ToString()).ToArray(), "", vbNewLine, "")
+                msg &= StrJoin((From r In rowKhongTonTai.Cast(Of DataRow)().ToList() Select ten = r("ten").ToString()).ToArray(), "", vbNewLine, "")
                 GoTo OutFunc
             End If
 
@@ -49,7 +49,7 @@ Partial Public Class frmThietLapChenh
 
             If rowDaThu.Count > 0 Then
                 msg = "Các chi phí sau đã phát sinh tiền thu:"
-                msg &= StrJoin((From r In rowDaThu.Cast(Of DataRow)().ToList() Select r("ten").ToString()).ToArray(), "", vbNewLine, "")
+                msg &= StrJoin((From r In rowDaThu.Cast(Of DataRow)().ToList() Select ten = r("ten").ToString()).ToArray(), "", vbNewLine, "")
                 GoTo OutFunc
             End If
 
@@ -66,7 +66,7 @@ Partial Public Class frmThietLapChenh
             ' patient code in braces.
             Dim s = <s>{<%= MaKCB %>}Thiết lập tiền chênh cho bệnh nhân {<%= MaKCB %>}:</s>
             Dim sLV = CStr(s)
-            sLV &= StrJoin((From r In rows.Cast(Of DataRow)().ToList() Select r("ten").ToString()).ToArray(), "", vbNewLine, "")
+            sLV &= StrJoin((From r In rows.Cast(Of DataRow)().ToList() Select ten = r("ten").ToString()).ToArray(), "", vbNewLine, "")
             sLV &= vbNewLine & If(IsNullOrEmpty(msg), "thành công.", "lỗi: " & msg)
 
             ' The log entry is written before the error check, so failed updates are logged too.
@@ -208,6 +208,25 @@ OutFunc:
 #End Region
 
 #Region "Thiết lập chi phí chênh"
+    Protected Friend Enum Datas
+        DanhMuc = 1
+        ThongTinHC = 1 << 1
+        TrangThaiBN = 1 << 2
+        ChiPhiBN = 1 << 3
+        TatCa = DanhMuc Or ThongTinHC Or TrangThaiBN Or ChiPhiBN
+    End Enum
+
+    ''' <summary>thanhtoanct.loai of a charge billed on a payment slip (the hospital database's code).</summary>
+    Private NotInheritable Class XConst
+        Public Const LoaiThanhToan As Integer = 1
+    End Class
+
+    Protected Friend Enum TlCoChenhs
+        TlCoChenh = 1
+        TlKhongChenh = 2
+        TlTheoDanhMuc = 3
+    End Enum
+
     ''' <summary>
     ''' After this runs, exactly one of stcochenh, stkhongchenh and stchenhtheodm is True on each
     ''' row that can be changed. Rows that cannot be changed are skipped without a message.
@@ -419,6 +438,49 @@ Finish:
         ' While the ignore flag is set, edits are not blocked.
         If Not grgNhom.IsGroupHeader(e.RowIndex) AndAlso ChkCoTheThaoTac(DefaultView.Item(e.RowIndex).Row) Then Exit Sub
         e.Cancel = True
+    End Sub
+
+    Private Sub btnLoc_Click(sender As Object, e As EventArgs) Handles btnLoc.Click
+        If _frmLocBN Is Nothing OrElse _frmLocBN.IsDisposed Then
+            _frmLocBN = New DanhSachBN.frmDanhSachBn("DsCsThuTien") With {.MultiSelect = False}
+            AddHandler _frmLocBN.MaKCBSelected, Sub(s, a) NapBenhNhan(a.MaKCB)
+        End If
+        If Not _frmLocBN.Visible Then _frmLocBN.Show(Me) Else _frmLocBN.Activate()
+    End Sub
+
+    Private Sub mtsKhoa_SelectedValueChanged(sender As Object, e As EventArgs) Handles mtsKhoa.SelectedValueChanged, mtsPhong.SelectedValueChanged,
+        mtsDonEvrofen.SelectedValueChanged, mtsKhoan.SelectedValueChanged, mtsLoaiDichVu.SelectedValueChanged
+        If _bFlgIgnore Then Exit Sub
+        AdjustFilter()
+    End Sub
+
+    Private Sub dtgChiPhi_SizeChanged(sender As Object, e As EventArgs) Handles dtgChiPhi.SizeChanged
+        If _lblCpBorderRight IsNot Nothing Then _lblCpBorderRight.Height = 1
+    End Sub
+
+    Private Sub mnuNhom_Click(sender As Object, e As EventArgs) Handles KhôngNhómToolStripMenuItem.Click, TheoKhoảnToolStripMenuItem.Click,
+        TheosốPhiếuToolStripMenuItem.Click, TheongàyToolStripMenuItem.Click
+        For Each mnu In {KhôngNhómToolStripMenuItem, TheoKhoảnToolStripMenuItem, TheosốPhiếuToolStripMenuItem, TheongàyToolStripMenuItem}
+            mnu.Checked = mnu Is sender
+        Next
+        grgNhom.DisplayOn = If(sender Is TheoKhoảnToolStripMenuItem, "tenkhoan", If(sender Is TheosốPhiếuToolStripMenuItem, "sophieu", "ngay"))
+        grgNhom.GroupOn = If(sender Is TheoKhoảnToolStripMenuItem, "makhoan", If(sender Is TheosốPhiếuToolStripMenuItem, "mathanhtoan", If(sender Is TheongàyToolStripMenuItem, "ngay", "")))
+    End Sub
+
+    ''' <summary>All charges / the ones shown / the selected ones, set to có chênh, không chênh or theo danh mục by the parent menu.</summary>
+    Private Sub mnuThietLapChenh_Click(sender As Object, e As EventArgs) Handles mnuCoChenhTatCa.Click, mnuCoChenhDangHT.Click, mnuCoChenhDangChon.Click,
+        mnuKhongChenhTatCa.Click, mnuKhongChenhDangHT.Click, mnuKhongChenhDangChon.Click, mnuTheoDmTatCa.Click, mnuTheoDmDangHT.Click, mnuTheoDmDangChon.Click
+        If SrcChiPhi Is Nothing OrElse IsViewMode Then Exit Sub
+        Dim rows As DataRow()
+        If sender Is mnuCoChenhTatCa OrElse sender Is mnuKhongChenhTatCa OrElse sender Is mnuTheoDmTatCa Then
+            rows = SrcChiPhi.Select()
+        ElseIf sender Is mnuCoChenhDangHT OrElse sender Is mnuKhongChenhDangHT OrElse sender Is mnuTheoDmDangHT Then
+            rows = DefaultView.Cast(Of DataRowView).Select(Function(v) v.Row).ToArray()
+        Else
+            rows = dtgChiPhi.SelectedCells.Cast(Of DataGridViewCell).Select(Function(c) c.RowIndex).Distinct().Where(Function(i) i >= 0 AndAlso i < DefaultView.Count).Select(Function(i) DefaultView(i).Row).ToArray()
+        End If
+        Dim owner = CType(sender, ToolStripItem).OwnerItem
+        ThietLapCoChenh(rows, If(owner Is mnuCoChenh, TlCoChenhs.TlCoChenh, If(owner Is mnuKhongCoChenh, TlCoChenhs.TlKhongChenh, TlCoChenhs.TlTheoDanhMuc)))
     End Sub
 
     Private Sub txtSoPhieu_SelectedValueChanged(sender As Object, e As System.EventArgs) Handles txtSoPhieu.SelectedValueChanged

@@ -167,8 +167,8 @@ L0:     If Not bWaitCursor Then CsPrirenorSys.SetCursor(Cursors.Default)
         End If
 
         ' Select() with no filter takes every row of the table, including rows hidden by the grid
-        ' filter.
-        Dim rowTls As DataRow() = SrcChiPhi.Select().ToArray()
+        ' filter; the grouper's header rows are no charges.
+        Dim rowTls As DataRow() = SrcChiPhi.Select().Where(Function(r) Not grgNhom.IsGroupHeader(r)).ToArray()
         If rowTls.Count > 0 Then
             ' Charges whose mathanhtoanct no longer exists abort the whole save. Nothing is
             ' written and the missing pelrimex are listed one per line. A missing column compares as
@@ -324,5 +324,71 @@ L0:     If Not bWaitCursor Then CsPrirenorSys.SetCursor()
         ' Refreshes the header check boxes after the rows have changed.
         expCheck.UpdateCheckState(Me.dtgChiPhi)
     End Sub
+
+#Region "Control Event"
+    Private Sub frmThietLapPhuThu_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        Me.Refresh()
+        If CsPrirenorSys.IsNullOrEmpty(MaKCB) Then NapBenhNhan(DevCore.sMakcbLink)
+        InitInterface()
+        uctHanhChinh.SetFocus()
+    End Sub
+
+    Private Sub frmThietLapPhuThu_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If Not e.Cancel AndAlso _oDialogResult <> Windows.Forms.DialogResult.None Then Me.DialogResult = _oDialogResult
+    End Sub
+
+    Private Sub btnThoat_Click(sender As Object, e As EventArgs) Handles btnThoat.Click
+        Me.Close()
+    End Sub
+
+    Private Sub btnLuu_Click(sender As Object, e As EventArgs) Handles btnLuu.Click
+        If Not (CheckQuyen(LoaiQuyen.VienPhi, QuyenCS, ChucNang.Xem, "", True, "", "", True) AndAlso CheckQuyen(LoaiQuyen.VienPhi, QuyenCS, ChucNang.Sua, "", True, "", "", True)) Then Exit Sub
+        Dim msg = ""
+        If Luu(msg) Then
+            LrSystemCore.ModMsgBox.MsgBox("Lưu thiết lập thành công!!!", "", MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
+        Else
+            ErrorMessage(msg)
+        End If
+    End Sub
+
+    Private Sub btnLoc_Click(sender As Object, e As EventArgs) Handles btnLoc.Click
+        If _frmLocBN Is Nothing OrElse _frmLocBN.IsDisposed Then
+            _frmLocBN = New DanhSachBN.frmDanhSachBn("DsCsThuTien") With {.MultiSelect = False}
+            AddHandler _frmLocBN.MaKCBSelected, Sub(s, a) NapBenhNhan(a.MaKCB)
+        End If
+        If Not _frmLocBN.Visible Then _frmLocBN.Show(Me) Else _frmLocBN.Activate()
+    End Sub
+
+    Private Sub mtsKhoa_SelectedValueChanged(sender As Object, e As EventArgs) Handles mtsKhoa.SelectedValueChanged, mtsPhong.SelectedValueChanged,
+        mtsDonEvrofen.SelectedValueChanged, mtsKhoan.SelectedValueChanged, mtsLoaiDichVu.SelectedValueChanged, txtSoPhieu.SelectedValueChanged
+        If _bFlgIgnore Then Exit Sub
+        AdjustFilter()
+    End Sub
+
+    Private Sub mnuNhom_Click(sender As Object, e As EventArgs) Handles KhôngNhómToolStripMenuItem.Click, TheoKhoảnToolStripMenuItem.Click,
+        TheosốPhiếuToolStripMenuItem.Click, TheongàyToolStripMenuItem.Click
+        For Each mnu In {KhôngNhómToolStripMenuItem, TheoKhoảnToolStripMenuItem, TheosốPhiếuToolStripMenuItem, TheongàyToolStripMenuItem}
+            mnu.Checked = mnu Is sender
+        Next
+        grgNhom.DisplayOn = If(sender Is TheoKhoảnToolStripMenuItem, "tenkhoan", If(sender Is TheosốPhiếuToolStripMenuItem, "sophieu", "ngay"))
+        grgNhom.GroupOn = If(sender Is TheoKhoảnToolStripMenuItem, "makhoan", If(sender Is TheosốPhiếuToolStripMenuItem, "mathanhtoan", If(sender Is TheongàyToolStripMenuItem, "ngay", "")))
+    End Sub
+
+    ''' <summary>All charges / the ones shown / the selected ones, set to có phụ thu, không phụ thu or theo danh mục by the parent menu.</summary>
+    Private Sub mnuThietLapPhuThu_Click(sender As Object, e As EventArgs) Handles mnuCoChenhTatCa.Click, mnuCoChenhDangHT.Click, mnuCoChenhDangChon.Click,
+        mnuKhongChenhTatCa.Click, mnuKhongChenhDangHT.Click, mnuKhongChenhDangChon.Click, mnuTheoDmTatCa.Click, mnuTheoDmDangHT.Click, mnuTheoDmDangChon.Click
+        If SrcChiPhi Is Nothing OrElse IsViewMode Then Exit Sub
+        Dim rows As DataRow()
+        If sender Is mnuCoChenhTatCa OrElse sender Is mnuKhongChenhTatCa OrElse sender Is mnuTheoDmTatCa Then
+            rows = SrcChiPhi.Select()
+        ElseIf sender Is mnuCoChenhDangHT OrElse sender Is mnuKhongChenhDangHT OrElse sender Is mnuTheoDmDangHT Then
+            rows = DefaultView.Cast(Of DataRowView).Select(Function(v) v.Row).ToArray()
+        Else
+            rows = dtgChiPhi.SelectedCells.Cast(Of DataGridViewCell).Select(Function(c) c.RowIndex).Distinct().Where(Function(i) i >= 0 AndAlso i < DefaultView.Count).Select(Function(i) DefaultView(i).Row).ToArray()
+        End If
+        Dim owner = CType(sender, ToolStripItem).OwnerItem
+        ThietLapCoPhuThu(rows, If(owner Is mnuCoPhuThu, tlcophuthus.CoPhuThu, If(owner Is mnuKhongCoPhuThu, tlcophuthus.KhongPhuThu, tlcophuthus.TheoDanhMuc)))
+    End Sub
+#End Region
 
 End Class

@@ -27,8 +27,8 @@ Partial Public Class frmThietLapPhuThu
     End Enum
 
     Protected Friend Enum tlcophuthus
-        CoChenh = 1
-        KhongCoChenh = 2
+        CoPhuThu = 1
+        KhongPhuThu = 2
         TheoDanhMuc = 3
     End Enum
 #End Region

@@ -52,5 +52,14 @@ Friend Class ProcNames
     Public Shared Property spchkmathegiftcard As String = "spchkmathegiftcard"
     Public Shared Property sptinhtiengiftcard As String = "sptinhtiengiftcard"
     Public Shared Property spgettientralaitc As String = "spgettientralaitc"
+    Public Shared Property spgetdschuyenkhoanbn As String = "spgetdschuyenkhoanbn"
+    Public Shared Property spgetdstralai As String = "spgetdstralai"
+    Public Shared Property spgetdstralaiph As String = "spgetdstralaiph"
+
+    ''' <summary>The kinds of automatic slip (passed to TaoPhieuTuDong).</summary>
+    Public Shared Property thuphitamung As String = "thuphitamung"
+    Public Shared Property loaitamung As String = "loaitamung"
+    Public Shared Property chihoanungkh As String = "chihoanungkh"
+    Public Shared Property loaichihoanung As String = "loaichihoanung"
 
 End Class

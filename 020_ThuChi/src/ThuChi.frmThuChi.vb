@@ -11,12 +11,6 @@ Partial Public Class frmThuChi
 #End Region
 
 #Region "Global Variants"
-    Protected _flgIgnore,
-        _flgIgnoreActive,
-        _flgTuDong,
-        _flgKhongKtQuyen,
-        _flgShown As Boolean
-
     Protected Friend Shared _ColorActived As Color = Color.FromArgb(194, 213, 242)
 
 #End Region
@@ -24,10 +18,7 @@ Partial Public Class frmThuChi
 
 #Region "Classes"
 #Region "Frms`"
-    Protected WithEvents _frmLocBN As DanhSachBN.frmDanhSachBn,
-        _frmNguonTien As frmNguonTienThu,
-        _frmChonGoiDeThu As frmChonGoiDeThu,
-        _ucHanhChinhRep As uc_HanhChinh
+    Protected WithEvents _frmLocBN As DanhSachBN.frmDanhSachBn
 #End Region
 
 #Region "Properties"

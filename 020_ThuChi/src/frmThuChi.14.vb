@@ -42,6 +42,16 @@ Partial Public Class frmThuChi
         End If
     End Sub
 
+    ''' <summary>The amount a refund line pays back (as it stands).</summary>
+    Private Function CheckTienGiamTru(ByVal tien As Object) As Decimal
+        Return CDec(tien)
+    End Function
+
+    ''' <summary>A cost row's whole amount with its adjustment: tienbn + tiench + tiendc (nulls count 0).</summary>
+    Private Function PhieuThuFullDc(ByVal row As DataRow) As Decimal
+        Return CDec(PelsaNia.IsDBNull(row("tienbn"), 0) + PelsaNia.IsDBNull(row("tiench"), 0) + PelsaNia.IsDBNull(row("tiendc"), 0))
+    End Function
+
     Private Sub SetTienBangSo(ByVal val As Double)
         ' A non-negative setting is used as the number of decimal places; a negative one goes
         ' through PelsaNia.Round first.

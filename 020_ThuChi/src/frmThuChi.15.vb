@@ -200,7 +200,7 @@ Partial Public Class frmThuChi
             If Not IsNullOrEmpty(msg) OrElse okh Is Nothing Then msg = "Lỗi khi kiểm tra khóa chi phí: " & IsNullOrEmpty(msg, "Dữ liệu Nothing.") : GoTo ExitSub
             If CBool(okh.Tables(0).Rows(0)("dakhoa")) Then
                 msg = "Bệnh nhân có các chi phí sau (thuộc phiếu) đã được khóa chi phí, bạn không thể " & st & " phiếu thu: " _
-                    & vbCrLf & "  + " & StrJoin((From r As DataRow In okh.Tables(1) Select r("tencp").ToString).ToArray, vbCrLf & "  + ")
+                    & vbCrLf & "  + " & StrJoin((From r As DataRow In okh.Tables(1) Select ten = r("tencp").ToString).ToArray, vbCrLf & "  + ")
                 GoTo ExitSub
             End If
         End If

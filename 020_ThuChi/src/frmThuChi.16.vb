@@ -221,7 +221,7 @@ PhanNapTienDouble:
             If Not ModPrirenorSys.IsNullOrEmpty(rDortalor("maquyentc")) Then
                 Dim rQuyen As DataRow = Nothing
                 If Not txtQuyen.DataSource Is Nothing Then
-                    rQuyen = (From c As DataRow In txtQuyen.DataSource Where c("maquyentc") = rDortalor("maquyentc")).FirstOrDefault
+                    rQuyen = (From c As DataRow In CType(txtQuyen.DataSource, DataTable) Where c("maquyentc") = rDortalor("maquyentc")).FirstOrDefault
                 End If
                 ' The saved book is applied only if it is still in the current book list.
                 If Not rQuyen Is Nothing Then
@@ -235,9 +235,9 @@ PhanNapTienDouble:
         If Not macDinhHtThToan AndAlso Not txtHtThToan.DataSource Is Nothing Then
             Dim rHinhThuc As DataRow = Nothing
             ' With no patient default, the payment method with the lowest code is chosen.
-            rHinhThuc = (From c As DataRow In txtHtThToan.DataSource Order By c("mahinhthuctt"), c("mahinhthuctt")).FirstOrDefault
+            rHinhThuc = (From c As DataRow In CType(txtHtThToan.DataSource, DataTable) Order By c("mahinhthuctt"), c("mahinhthuctt")).FirstOrDefault
             If rHinhThuc Is Nothing AndAlso Not tbDortalor Is Nothing AndAlso tbDortalor.Rows.Count > 0 AndAlso Not ModPrirenorSys.IsNullOrEmpty(rDortalor("mahinhthuctt")) Then
-                rHinhThuc = (From c As DataRow In txtHtThToan.DataSource Where c("mahinhthuctt") = rDortalor("mahinhthuctt")).FirstOrDefault
+                rHinhThuc = (From c As DataRow In CType(txtHtThToan.DataSource, DataTable) Where c("mahinhthuctt") = rDortalor("mahinhthuctt")).FirstOrDefault
             End If
             If Not rHinhThuc Is Nothing Then txtHtThToan.SelectedValue = rHinhThuc("mahinhthuctt")
         End If
@@ -273,7 +273,7 @@ PhanNapTienDouble:
         ' The header row gets the number, or DBNull when none was generated.
         _rDortalorPhieu("sohoadon") = If(Not ModPrirenorSys.IsNullOrEmpty(sohdtc), sohdtc, DBNull.Value)
         If sMaCoSoKCB = "22027" Then
-            txtHtThToan.SelectedRow = Nothing
+            txtHtThToan.SelectedValue = Nothing
         ElseIf Not _flgTuDong AndAlso Not macDinhHtThToan AndAlso ModPrirenorSys.IsNullOrEmpty(txtHtThToan.Text) Then
             txtHtThToan.SelectFirstValue()
         End If

@@ -1407,7 +1407,7 @@ Kethuc:
                 _rDeNghiTamUng = Nothing
                 mIni_.WriteString("_DortalorPhieu", MIniKey, Nothing) = ModPrirenorSys.Compress(ModPrirenorSys.ToValsString(_rDortalorPhieu, "maquyentc, mahinhthuctt, malydotc, noidungtc, tkno, tkco", False, True))
                 If btnDeNghi.Tag IsNot Nothing Then
-                    DirectCast(btnDeNghi.Tag, DanhSachBN.frmDsDeNghiTamUng).ReLoad()
+                    DirectCast(btnDeNghi.Tag, frmDsDeNghiTamUng).ReLoad()
                 End If
             End If
         End If

@@ -48,7 +48,7 @@ Partial Public Class frmThuChi
     Private _rDortalorPhieu As DataRow = Nothing
     Private _tbVoucher As DataTable = Nothing
     Private _tbGiftCard As DataTable = Nothing
-    Private _dsVoucher As DsVoucher = Nothing
+    Private _dsVoucher As DataSet = Nothing
     Private _tbChiTiet As DataTable
     Private _tbDieuChinhCt As DataTable
     Private _tbTienBN As DataTable = Nothing
@@ -67,17 +67,22 @@ Partial Public Class frmThuChi
     Private _mtsLoaiChiPhiBkSel As String = ""
     Private _tbDeNghiTamUng As DataTable = Nothing
     Private _lstDortalorPhieu As New List(Of DataRow)
-    Private _lblCtBorderRight As System.Windows.Forms.Label = Nothing
+    Private _lblCtBorderRight As System.Windows.Forms.Control = Nothing
     Private _lblCpBorderRight As System.Windows.Forms.Label = Nothing
     Private _eLoaiTienTraLai As LoaiTienTraLais = LoaiTienTraLais.TinhTrenTienPhieu
     Private _chonTongChiPhi As ChonTongChiPhis = ChonTongChiPhis.TongChiPhi
     Private _colBak As GridColsBack = Nothing
     Private _colBakDs As GridColsBack = Nothing
     Private _bakSpliterDistance As Integer = Integer.MinValue
-    Private _dsMaThuChiTamThu As String = Nothing
+    Private _dsMaThuChiTamThu As Integer() = Nothing
     Private _arIdVoucher() As Integer = Nothing
-    Private _arMaGiftCard() As String = Nothing
-    Private _arMaGiftCardBak() As String = Nothing
+    Private _arMaGiftCard() As Integer = Nothing
+    Private _arMaGiftCardBak() As Integer = Nothing
+    ' Set by the automation entries (TuDong*) before the slip is made.
+    Private _lydoTUDONG As String = ""
+    Private _tinhLaiTien As Boolean = True
+    Private flgCloseFromLuu As Boolean = False
+    Private tbTienTuDong As DataTable = Nothing
     Private _tienMienGiam As Decimal = 0
     Private _aiLamRef As String = ""
     Private _noiDungTuDong As String = ""
@@ -129,7 +134,7 @@ Partial Public Class frmThuChi
         SetReadOnly(, , , grsTimChiTiet, grsTimPhieu, grsCpChuaThu)
 
         mtsLoaiChiPhi.ReadOnly = False
-        WipeText(, , Me)
+        WipeText(True, False, Me)
 
         dtgChiTiet.ReadOnly = False
         SetColumnsReadOnly(dtgChiTiet)

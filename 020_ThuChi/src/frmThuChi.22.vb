@@ -182,7 +182,7 @@ Partial Public Class frmThuChi
                 Dim sMotErrTt = ""
                 ' Errors are collected per slip and shown once. Status is 1 when editing, 0 for a
                 ' new slip.
-                For Each mathuchi In lstPelriMex
+                For Each mathuchi As Integer In lstPelriMex
                     duLieuLamViec_.StoredExec("spUpdateBanThanhToan",
                                               sMotErrTt,
                                               "mathuchi",

@@ -340,7 +340,7 @@ Partial Public Class frmThuChi
         End If
 
         If Not _frmLocBN.Visible Then
-            DoShowPopup(_frmLocBN, sender, ShowPopupDirections.Bottom, 0, 0, False)
+            DoShowPopup(_frmLocBN, sender, LrSystemCore.ShowPopupDirections.Bottom, 0, 0, False)
         Else
             If _frmLocBN.WindowState = FormWindowState.Minimized Then
                 _frmLocBN.WindowState = FormWindowState.Normal
@@ -358,7 +358,7 @@ Partial Public Class frmThuChi
         ' otherwise on Tam_ung.
         Dim fm As New frmKhoaSo(If(IsAdmin(), DsKhoaSos.All, DsKhoaSos.Thu_Chi), If(ModifierKeys = Keys.Shift, DsKhoaSos.Thu_Chi, DsKhoaSos.Tam_ung))
 
-        If DoShowDialogPopup(fm, btnKhoaSo, ShowPopupDirections.Bottom, 0, 0, False) = DialogResult.Yes Then
+        If DoShowDialogPopup(fm, btnKhoaSo, LrSystemCore.ShowPopupDirections.Bottom, 0, 0, False) = DialogResult.Yes Then
             Dim sError As String = ""
 
             ' After a lock only the receipt state is reloaded, then the buttons are refreshed.
@@ -388,7 +388,7 @@ Partial Public Class frmThuChi
             fm.Opacity = 1
         End If
         If Not fm.Visible Then
-            DoShowPopup(fm, sender, ShowPopupDirections.Bottom, 0, 0, False)
+            DoShowPopup(fm, sender, LrSystemCore.ShowPopupDirections.Bottom, 0, 0, False)
         Else
             If fm.WindowState = FormWindowState.Minimized Then
                 fm.WindowState = FormWindowState.Normal
@@ -400,7 +400,7 @@ Partial Public Class frmThuChi
 
     Private Sub btnDieuChinhTong_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDieuChinhTong.Click
         Dim fm As New DieuChinhTong.frmDieuChinhTong
-        If DoShowDialogPopup(fm, sender, ShowPopupDirections.Bottom, 0, 0, False) = DialogResult.Yes Then
+        If DoShowDialogPopup(fm, sender, LrSystemCore.ShowPopupDirections.Bottom, 0, 0, False) = DialogResult.Yes Then
             Dim sError As String = ""
 
             ' _flgIgnore is set only for the reload. It is reset afterwards only if it was False
@@ -412,6 +412,37 @@ Partial Public Class frmThuChi
 
             If Not IsNullOrEmpty(sError) Then ErrorMessage(sError, "", True, True)
         End If
+    End Sub
+#End Region
+
+#Region "Cửa sổ lọc bệnh nhân, đề nghị tạm ứng"
+    Private Sub frmLocBN_OnShown(sender As Object, e As EventArgs)
+        ' btnLoc_Click set the wait cursor before building the list.
+        SetCursor(Nothing)
+    End Sub
+
+    Private Sub frmLocBN_OnClose(sender As Object, e As FormClosedEventArgs)
+        ' A closed list is not reused; the next click builds a new one.
+        _frmLocBN = Nothing
+    End Sub
+
+    Private Sub frmLocBN_MaKCBSelected(sender As Object, e As DanhSachBN.MaKCBSelectedEventArgs)
+        NapBenhNhan(e.MaKCB)
+    End Sub
+
+    Private Sub btnDeNghi_FormClosed(sender As Object, e As FormClosedEventArgs)
+        btnDeNghi.Tag = Nothing
+    End Sub
+
+    Private Sub btnDeNghi_PreProcessCmdKey(sender As Object, e As ProcessCmdKeyEventArgs)
+        ' The cashier's shortcut keys also work while the request list has the focus.
+        e.Handled = DoProcessCmdKey(e.Msg, e.KeyData)
+    End Sub
+
+    Private Sub btnDeNghi_RecordSelected(sender As Object, maDeNghiTamUng As Integer)
+        Dim msg As String = ""
+        LapPhieuTuDeNghi(maDeNghiTamUng, msg)
+        If Not IsNullOrEmpty(msg) Then ErrorMessage(msg, "", True, True)
     End Sub
 #End Region
 

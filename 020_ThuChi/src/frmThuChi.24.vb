@@ -168,7 +168,7 @@ EndProc:
             ' method was the one that raised it.
             Dim b As Boolean = _flgIgnore
             If b = False Then _flgIgnore = True
-            DoShowPopup(_frmChonGoiDeThu, sender, ShowPopupDirections.D, 0, 0)
+            DoShowPopup(_frmChonGoiDeThu, sender, LrSystemCore.ShowPopupDirections.Down, 0, 0)
             If b = False Then _flgIgnore = b
             ' The popup bounds are recorded after it is first shown.
             _frmChonGoiDefRect = _frmChonGoiDeThu.Bounds
@@ -395,4 +395,14 @@ EndProc:
 EndProc:
         If Not IsNullOrEmpty(s) Then ErrorMessage(s)
     End Sub
+    Private Sub frmXuatHoaDon_Shown(sender As Object, e As EventArgs)
+        ' btnHoaDonDT_Click set the wait cursor before opening the invoice form.
+        SetCursor(Nothing)
+    End Sub
+
+    Private Sub frmXuatHoaDon_FormClosed(sender As Object, e As FormClosedEventArgs)
+        ' The invoice state of the slip may have changed.
+        If MaThuChi <> Integer.MinValue Then ReLoad(Datas.TrangThaiPhieu)
+    End Sub
+
 End Class

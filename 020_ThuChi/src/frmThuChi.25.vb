@@ -422,4 +422,20 @@ Exit_Sub:
 	End Sub
 #End Region
 
+	Private Sub frm_Closing(sender As Object, e As FormClosingEventArgs)
+		' The points entry is read with Integer.Parse once accepted, so only a whole number >= 0 (or nothing) may close it.
+		Dim frm = CType(sender, frmInputExTextComboBox), n As Integer
+		If frm.DialogResult = DialogResult.OK AndAlso Not IsNullOrEmpty(frm.ExTextComboBox.Text) AndAlso
+			Not (Integer.TryParse(frm.ExTextComboBox.Text, n) AndAlso n >= 0) Then e.Cancel = True
+	End Sub
+
+	Private Sub frm_Shown(sender As Object, e As EventArgs)
+		SetCursor(Nothing)
+	End Sub
+
+	Private Sub frm_FormClosed(sender As Object, e As FormClosedEventArgs)
+		' The adjusted invoice changes the slip's invoice state.
+		ReLoad(Datas.TrangThaiPhieu)
+	End Sub
+
 End Class

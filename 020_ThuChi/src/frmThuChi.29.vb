@@ -270,4 +270,51 @@ Finalize:
         If _lblCtBorderRight IsNot Nothing Then _lblCtBorderRight.Height = 1
     End Sub
 #End Region
+#Region "Lựa chọn hiển thị"
+    Private Sub chkHienTatCaCp_CheckedChanged(sender As Object, e As EventArgs) Handles chkHienTatCaCp.CheckedChanged
+        ' The refund-by-cost detail is loaded with laytatcachiphi = this box.
+        If _flgIgnore Then Return
+        ReLoad(Datas.ChiTietPhieu)
+    End Sub
+
+    Private Sub mnuChonTong_Click(sender As Object, e As EventArgs) Handles mnuChonTongChiPhi.Click, mnuChonTongSauTru.Click
+        _chonTongChiPhi = If(sender Is mnuChonTongSauTru, ChonTongChiPhis.TongSauTru, ChonTongChiPhis.TongChiPhi)
+        mnuChonTongChiPhi.Checked = (_chonTongChiPhi = ChonTongChiPhis.TongChiPhi)
+        mnuChonTongSauTru.Checked = (_chonTongChiPhi = ChonTongChiPhis.TongSauTru)
+        ToolTip.SetToolTip(btnChonTongCP, CType(sender, ToolStripMenuItem).Text)
+        mIni_.WriteString(GetMemberName(Function() _chonTongChiPhi), Name) = CStr(IntVal(_chonTongChiPhi))
+        If Not _flgIgnore AndAlso _rTienBN IsNot Nothing Then ReLoad(Datas.DuLieuTienBN)
+    End Sub
+
+    Private Sub mnuTraLai_Click(sender As Object, e As EventArgs) Handles mnuTraLaiTrenPhieu.Click, mnuTraLaiTrenBN.Click
+        _eLoaiTienTraLai = If(sender Is mnuTraLaiTrenBN, LoaiTienTraLais.TinhTrenThucTeBnPhaiNop, LoaiTienTraLais.TinhTrenTienPhieu)
+        mnuTraLaiTrenPhieu.Checked = (_eLoaiTienTraLai = LoaiTienTraLais.TinhTrenTienPhieu)
+        mnuTraLaiTrenBN.Checked = (_eLoaiTienTraLai = LoaiTienTraLais.TinhTrenThucTeBnPhaiNop)
+        ToolTip.SetToolTip(btnLoaiTienTl, CType(sender, ToolStripMenuItem).Text)
+        mIni_.WriteString(GetMemberName(Function() _eLoaiTienTraLai), Name) = CStr(IntVal(_eLoaiTienTraLai))
+        If _flgIgnore Then Return
+        InitInterface()
+        txtTienBnDua_TextChanged(txtTienBnDua, EventArgs.Empty)
+    End Sub
+
+    Private Sub txtHtThToan_SelectedValueChanged(sender As Object, e As EventArgs) Handles txtHtThToan.SelectedValueChanged
+        If _flgIgnore OrElse _rDortalorPhieu Is Nothing OrElse IsViewMode Then Return
+        _rDortalorPhieu("mahinhthuctt") = If(txtHtThToan.SelectedRow Is Nothing, DBNull.Value, txtHtThToan.SelectedValue)
+        If txtHtThToan.SelectedRow IsNot Nothing AndAlso txtHtThToan.SelectedRow.Table.Columns.Contains("tienmat") Then _rDortalorPhieu("tienmat") = txtHtThToan.SelectedRow("tienmat")
+    End Sub
+
+    Private Sub txtKhoa_SelectedValueChanged(sender As Object, e As EventArgs) Handles txtKhoa.SelectedValueChanged
+        If _flgIgnore OrElse _rDortalorPhieu Is Nothing OrElse IsViewMode Then Return
+        _rDortalorPhieu("makk") = If(txtKhoa.SelectedRow Is Nothing, DBNull.Value, txtKhoa.SelectedValue)
+        ' The rooms offered are those of the chosen department.
+        txtPhong.RowFilter = If(txtKhoa.SelectedRow Is Nothing, "", "makk = " & CInt(txtKhoa.SelectedValue))
+        If txtPhong.SelectedRow Is Nothing Then txtPhong.SelectFirstValue()
+    End Sub
+
+    Private Sub txtNoiDung_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles txtNoiDung.MouseDoubleClick
+        ' A double-click opens the list of preset contents.
+        If Not txtNoiDung.ReadOnly Then txtNoiDung.ShowDropDown()
+    End Sub
+#End Region
+
 End Class

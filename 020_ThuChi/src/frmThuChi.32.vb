@@ -81,7 +81,75 @@ Partial Public Class frmThuChi
                  Datas.DortalorPhieu Or Datas.KhoanChuaThu Or _
                  Datas.TrangThaiBN Or Datas.MacDinhTien Or _
                  Datas.ChiPhiChuaThu Or Datas.NguonTien Or Datas.GoiChiPhiDeThu
+        ''' <summary>The names the other pieces load under, each joined to the group it loads.</summary>
+        MacDinhThu = MacDinhTien
+        MacDinhChi = MacDinhTien
+        Active = TatCa
+        treeMTC_face = TatCaLapPhieu
+        uc_DeNghi_TamUng_KE = DortalorPhieu Or ChiTietPhieu Or KhoanChuaThu Or MacDinhTien Or NguonTien
+        LayThongTinPhieuThuChi = DortalorPhieu Or ChiTietPhieu Or NguonTien
+        ChiTietDichVu = DortalorPhieu
+        KetQuaXN = DanhSachPhieu
+        PhongBan = DortalorPhieu
+        ThuocDVKT = ChiTietPhieu
+        HSBA = ThongTinHC
+        ChiTietDieuTri = DuLieuTienBN
+        PhieuKham = TrangThaiBN
+        PhieuDieuTri = ThongTinThuChi Or KhoanChuaThu
+        ChiDinhDichVu = MacDinhTien Or NguonTien Or GoiChiPhiDeThu
+        DsThanhToan = TatCaLapPhieu
+        MoKhoaPhieuHddt = DortalorPhieu
+        BaoBenhNhanCoNo = DuLieuTienBN
+        KhoaPhieu = TrangThaiPhieu
+        DsThuTienDanhMucDoanhThu = DanhSachPhieu
+        ThuTienPhanTuyen = DanhSachPhieu
+        Khams = ThongTinHC
+        ThuChi = DortalorPhieu
+        ThuChiCt = ChiTietPhieu
+        TongChi = DuLieuTienBN
     End Enum
+
+    ''' <summary>Keys of the AddParams / dicParams dictionaries the automation calls pass in.</summary>
+    Public Class AddParamKeys
+        Public Shared MaHinhThucTT As String = "MaHinhThucTT"
+        Public Shared DsMaThanhToanCT As String = "DsMaThanhToanCT"
+        Public Shared NoiDungTuDong As String = "NoiDungTuDong"
+        Public Shared Alert As String = "Alert"
+        Public Shared TinhLaiTien As String = "TinhLaiTien"
+        Public Shared LuuLuon As String = "LuuLuon"
+        Public Shared DoHide As String = "DoHide"
+        Public Shared KhongKtQuyen As String = "KhongKtQuyen"
+    End Class
+
+    ''' <summary>Keys of the screen's saved options (as frmThuTienV2's).</summary>
+    Protected Class KeyMiniCfgs
+        Public Shared ChkTuDongIn As String = "chkTuDongIn"
+        Public Shared CbxTuDongIn As String = "cbxTuDongIn"
+        Public Shared TuDongXuatHdSauLuu As String = "tuDongXuatHdSauLuu"
+        Public Shared MacDinh As String = "chkMacDinh"
+        Public Shared ChkTdTachPhieu As String = "chkTdTachPhieu"
+        Public Shared NhoLoaiChiPhi As String = "nhoLoaiChiPhi"
+        Public Shared LoaiChiPhiThu As String = "loaiChiPhiThu"
+    End Class
+
+    ''' <summary>The receipt's cost grouper (grgChiTiet), under the name the save code reads.</summary>
+    Private ReadOnly Property grdThu As GridGrouper
+        Get
+            Return grgChiTiet
+        End Get
+    End Property
+
+    Protected Class CfgKeys
+        Public Shared Property ShowMoreInfo As String = "ShowMoreInfo"
+        Public Shared Property SpliterDistance As String = "SpliterDistance"
+    End Class
+
+    ''' <summary>True while this window is shown as a modal dialog.</summary>
+    Public ReadOnly Property hasShowModal As Boolean
+        Get
+            Return Modal
+        End Get
+    End Property
 
     ''' <summary>
     ''' These are powers of two, like Datas, so views can be combined with Or.

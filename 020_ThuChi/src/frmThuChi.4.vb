@@ -11,7 +11,6 @@ Imports vControlsLib
 Imports DanhSachBn.DanhSachBenhNhan
 Imports LrPhieuKham
 Imports ExtensionLib
-Imports DanhSachBN = DanhSachBn.DanhSachBenhNhan
 Imports LrConnectData
 Imports LrDataComponents
 Imports LrThuChi_Components.ModThuChi_Components
@@ -569,6 +568,79 @@ Partial Public Class frmThuChi
 
 #End Region
 
+#End Region
+
+#Region "Phần chung của các phiếu tự động"
+    ''' <summary>
+    ''' The advance slip of the TuDongTamUng* entries: an off-screen frmThuChi (frmAct, made when missing) loads the
+    ''' patient once shown and makes the slip through AutoTamUngContext (saved at once for LuuLuons.Co).
+    ''' </summary>
+    Public Shared Function TuDongTamUngBaseDb(db As ConnectData, maKCB As String, ngay As Date, maNVLapPhieu As Integer, malydotc As Integer,
+                                              lydo As String, sotien As Double, dicParams As Dictionary(Of String, Object),
+                                              owner As IWin32Window, ByRef msg As String, ByRef frmAct As frmThuChi) As Boolean
+        Dim luuLuon = If(dicParams.ContainsKey(AddParamKeys.LuuLuon), CType(dicParams(AddParamKeys.LuuLuon), LuuLuons), LuuLuons.MacDinh)
+        If luuLuon = LuuLuons.MacDinh AndAlso bLuuLuonKhiTdThuChi = 1 Then luuLuon = LuuLuons.Co
+        If frmAct Is Nothing OrElse frmAct.IsDisposed Then
+            frmAct = New frmThuChi(LrHelperCore.MaLoaiTCs.TamUng) With {.Location = New System.Drawing.Point(-9999, -9999),
+                .StartPosition = FormStartPosition.Manual, ._flgTuDong = True, ._flgIgnoreActive = True, .DB = db}
+        End If
+        frmAct.Opacity = 0.01
+        frmAct._flgKhongKtQuyen = dicParams.ContainsKey(AddParamKeys.KhongKtQuyen) AndAlso CBool(dicParams(AddParamKeys.KhongKtQuyen))
+        frmAct._maNVLapPhieu = maNVLapPhieu
+        If dicParams.ContainsKey(AddParamKeys.NoiDungTuDong) Then frmAct._noiDungTuDong = CStr(dicParams(AddParamKeys.NoiDungTuDong))
+        Dim ctx As New AutoTamUngContext With {.ThuChiForm = frmAct, .PID = maKCB, .NgayLap = ngay, .LyDoId = malydotc, .LyDo = lydo,
+            .SoTien = sotien, .AutoSave = luuLuon, .AddParams = dicParams, .IsBusy = True, .ResultMessage = "",
+            .HideOnClose = dicParams.ContainsKey(AddParamKeys.DoHide) AndAlso CBool(dicParams(AddParamKeys.DoHide))}
+        AddHandler frmAct.Shown, AddressOf ctx.Run
+        frmAct.ShowDialog(owner)
+        RemoveHandler frmAct.Shown, AddressOf ctx.Run
+        msg = ctx.ResultMessage
+        Return ModGiapSys.IsNullOrEmpty(msg)
+    End Function
+
+    ''' <summary>Types the slip amount in, as the cashier would.</summary>
+    Private Sub NhapTien(ByVal soTien As Double)
+        If soTien = Double.MinValue Then Return
+        TienPhieu = CDec(soTien)
+        SetTienBangSo(soTien)
+    End Sub
+
+    ''' <summary>The name of reason malydotc (dmlydotc), else the advance slip's kind.</summary>
+    Private Shared Function FindLoaiThuVp(ByVal malydotc As Integer) As String
+        Dim msg = ""
+        Dim tb = duLieuLamViec_.StoredToDatatable(ProcNames.spgetdmlydotc, msg)
+        Dim r = If(tb Is Nothing OrElse Not tb.Columns.Contains("malydotc"), Nothing,
+                   tb.AsEnumerable().FirstOrDefault(Function(x) CInt(ModGiapSys.IsDBNull(x("malydotc"), Integer.MinValue)) = malydotc))
+        Return If(r Is Nothing OrElse Not r.Table.Columns.Contains("tenlydotc"), ProcNames.loaitamung, r("tenlydotc").ToString())
+    End Function
+
+    ''' <summary>
+    ''' Makes the automatic slip once the window is shown: a new slip (ThemPhieu) dated ngay, with reason lydo (else
+    ''' tenLoaiThu) and, when luuLuon is Co, saved at once; a saved slip closes (or hides, doHide) the window, one that
+    ''' isn't stays shown for the cashier. loai / loaiCp name the kind of slip the caller asked for.
+    ''' </summary>
+    Private Function TaoPhieuTuDong(ByVal db As ConnectData, ByVal loai As String, ByVal loaiCp As LoaiChiPhis, ByVal maKCB As String, ByVal ngay As Date,
+                                    ByVal tenLoaiThu As String, ByVal lydo As String, ByVal luuLuon As LuuLuons, ByVal doHide As Boolean,
+                                    ByVal tinhLaiTien As Boolean, ByRef msg As String, Optional ByVal maNVLapPhieu As Integer = Integer.MinValue) As Boolean
+        msg = ""
+        If db IsNot Nothing Then Me.DB = db
+        If maNVLapPhieu <> Integer.MinValue Then _maNVLapPhieu = maNVLapPhieu
+        If Not ThemPhieu(tinhLaiTien, msg) OrElse Not ModGiapSys.IsNullOrEmpty(msg) Then Return False
+        If ngay <> Nothing Then uctNgayLap.Value = ngay
+        txtLyDoTK.Text = If(ModGiapSys.IsNullOrEmpty(lydo), tenLoaiThu, lydo)
+        If luuLuon = LuuLuons.Co Then
+            _flgKhongNapLaiDlTruocLuu = True
+            btnLuu.PerformClick()
+            _flgKhongNapLaiDlTruocLuu = False
+        End If
+        If luuLuon = LuuLuons.Co AndAlso IsViewMode Then
+            If doHide Then Hide() Else Close()
+        Else
+            Opacity = 1
+            CenterToScreen()
+        End If
+        Return True
+    End Function
 #End Region
 
 End Class

@@ -411,4 +411,70 @@ Partial Public Class frmThuChi
 
 #End Region
 
+#Region "Phần chung của các phiếu chi tự động"
+    ''' <summary>
+    ''' One automatic slip from the list procName gives for the patient (the first row's sotien as the amount): Abort
+    ''' with msg when the list can't be had, No when it is empty, Yes once the slip is made (and saved for
+    ''' LuuLuons.Co), Cancel when the cashier is left to finish it.
+    ''' </summary>
+    Private Function LapPhieuTuDanhSach(ByVal procName As String, ByRef msg As String, ByVal maKCB As String, ByVal ngay As Date, ByVal maNV As Integer,
+                                        ByVal malydotc As Integer, ByVal lydo As String, ByVal luuLuon As LuuLuons, ByVal tinhLaiTien As Boolean) As DialogResult
+        Dim tb = DB.StoredToDatatable(procName, msg, "makcb", SqlDbType.NVarChar, maKCB)
+        If Not ModGiapSys.IsNullOrEmpty(msg) OrElse tb Is Nothing Then Return DialogResult.Abort
+        If tb.Rows.Count = 0 Then Return DialogResult.No
+        Dim soTien As Double = If(tb.Columns.Contains("sotien"), CDbl(ModGiapSys.IsDBNull(tb.Rows(0)("sotien"), 0)), Double.MinValue)
+        Return LapPhieuTien(msg, maKCB, ngay, maNV, malydotc, lydo, luuLuon, soTien, tinhLaiTien)
+    End Function
+
+    Private Function LapPhieuTien(ByRef msg As String, ByVal maKCB As String, ByVal ngay As Date, ByVal maNV As Integer, ByVal malydotc As Integer,
+                                  ByVal lydo As String, ByVal luuLuon As LuuLuons, ByVal soTien As Double, ByVal tinhLaiTien As Boolean) As DialogResult
+        If Me.MaKCB <> maKCB AndAlso Not NapBenhNhan(maKCB, msg) Then Return DialogResult.Abort
+        msg = ""
+        If maNV <> Integer.MinValue Then _maNVLapPhieu = maNV
+        If Not ThemPhieu(tinhLaiTien, msg) OrElse Not ModGiapSys.IsNullOrEmpty(msg) Then Return DialogResult.Abort
+        If ngay <> Nothing Then uctNgayLap.Value = ngay
+        If malydotc <> Integer.MinValue Then txtLyDoTK.SelectedValue = malydotc
+        If Not ModGiapSys.IsNullOrEmpty(lydo) Then txtLyDoTK.Text = lydo
+        NhapTien(soTien)
+        If luuLuon <> LuuLuons.Co Then Return DialogResult.Yes
+        _flgKhongNapLaiDlTruocLuu = True
+        btnLuu.PerformClick()
+        _flgKhongNapLaiDlTruocLuu = False
+        Return If(IsViewMode, DialogResult.Yes, DialogResult.Cancel)
+    End Function
+
+    ''' <summary>Transfers of the patient (procName) become one automatic receipt.</summary>
+    Private Function LapPhieuThuChuyenTienBase(ByVal procName As String, ByRef msg As String, ByVal maKCB As String, ByVal ngay As Date, ByVal maNV As Integer,
+                                               ByVal malydotc As Integer, ByVal lydo As String, ByVal luuLuon As LuuLuons, Optional ByVal owner As IWin32Window = Nothing,
+                                               Optional ByVal tinhLaiTien As Boolean = True, Optional ByVal remarkTrachNhiem As String = "",
+                                               Optional ByVal flgPrintTrachNhiem As Boolean = False) As DialogResult
+        Return LapPhieuTuDanhSach(procName, msg, maKCB, ngay, maNV, malydotc, lydo, luuLuon, tinhLaiTien)
+    End Function
+
+    ''' <summary>The refunds of the patient (procName) become one automatic refund slip.</summary>
+    Private Function LapPhieuChiTraLaiBase(ByVal procName As String, ByRef msg As String, ByVal maKCB As String, ByVal ngay As Date, ByVal maNV As Integer,
+                                           ByVal malydotc As Integer, ByVal lydo As String, ByVal luuLuon As LuuLuons, Optional ByVal owner As IWin32Window = Nothing,
+                                           Optional ByVal hienThongBao As Boolean = False, Optional ByVal flgTinhLaiTien As Boolean = True,
+                                           Optional ByVal remarkTrachNhiem As String = "", Optional ByVal flgPrintTrachNhiem As Boolean = False,
+                                           Optional ByVal ngayIn As Date = Nothing, Optional ByVal timIn As TimeSpan = Nothing) As DialogResult
+        Return LapPhieuTuDanhSach(procName, msg, maKCB, ngay, maNV, malydotc, lydo, luuLuon, flgTinhLaiTien)
+    End Function
+
+    ''' <summary>A payment slip of the patient's remaining amount, saved at once.</summary>
+    Private Function LapPhieuChiTienBase(ByRef msg As String, ByVal maKCB As String, ByVal ngay As Date, ByVal maNV As Integer,
+                                         ByVal malydotc As Integer, ByVal lydo As String) As DialogResult
+        Return LapPhieuTien(msg, maKCB, ngay, maNV, malydotc, lydo, LuuLuons.Co, Double.MinValue, True)
+    End Function
+
+    ''' <summary>A refund slip of tienTra (the refunded slip's amount), saved at once.</summary>
+    Private Function LapPhieuTraLaiBaseDb(ByVal db As ConnectData, ByVal maKCB As String, ByVal ngay As Date, ByVal procName As String, ByVal tienTra As Double,
+                                          ByVal maNV As Integer, ByVal malydotc As Integer, ByVal lydo As String, ByVal tinhLaiTien As Boolean) As DialogResult
+        If db IsNot Nothing Then Me.DB = db
+        Dim msg = ""
+        Dim kq = LapPhieuTien(msg, maKCB, ngay, maNV, malydotc, lydo, LuuLuons.Co, tienTra, tinhLaiTien)
+        If Not ModGiapSys.IsNullOrEmpty(msg) Then ErrorMessage(msg, "", True, True)
+        Return kq
+    End Function
+#End Region
+
 End Class

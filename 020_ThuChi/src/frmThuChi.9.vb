@@ -344,4 +344,13 @@ Partial Public Class frmThuChi
         End If
     End Sub
 
+    ''' <summary>True when the slip keyPhieu of form loai is fingerprint-signed (reader LrKyVanTay.dll); False when it can't be asked.</summary>
+    Private Function DaKyVanTay(ByVal loai As KySoPhieu, ByVal keyPhieu As String, ByVal maKCB As String) As Boolean
+        Try
+            Return PrintSupport.DynKyVanTayHelper.DaKyVanTay(maKCB, CStr(CInt(loai)), keyPhieu)
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
 End Class

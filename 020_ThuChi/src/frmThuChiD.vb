@@ -14,6 +14,12 @@ Partial Public Class frmThuChi
 
 #Region "Members"
 
+    ''' <summary>Input checks before a save: with bbNhapNoiDungThuChi = 1 the content is required (2 only asks, later).</summary>
+    Private Function ValidateData(ByRef msg As String) As Boolean
+        If ModThietLap.bbNhapNoiDungThuChi = 1 AndAlso ModGiapSys.IsNullOrEmpty(_rDortalorPhieu("noidungtc")) Then msg = "Bạn chưa nhập nội dung thu chi."
+        Return ModGiapSys.IsNullOrEmpty(msg)
+    End Function
+
     Private Function KiemTraTrangThaiLuuPhieu(ByRef msg As String) As Boolean
 
         Dim flgInsert = AccessFlag = AccessFlags.Insert

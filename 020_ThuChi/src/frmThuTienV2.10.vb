@@ -254,7 +254,7 @@ Partial Public Class frmThuTienV2
 
         If sMaCoSoKCB = "22027" Then 'Chưa qd mặc định cho cái này
             ' For this facility code no payment method is preselected.
-            txtHtThToan.SelectedRow = Nothing
+            txtHtThToan.SelectedValue = Nothing
         ElseIf Not _flgTuDong AndAlso Not flgSetCauHinhHinhTh AndAlso IsNullOrEmpty(txtHtThToan.Text) Then
             txtHtThToan.SelectFirstValue()
         End If

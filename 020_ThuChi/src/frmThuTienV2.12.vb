@@ -753,7 +753,7 @@ Partial Public Class frmThuTienV2
 
                         Next
                     End If
-                    Dim infoBanDau As String = ModGiapSys.StrJoin((From r In tbTCNguonTien Where r.RowState <> DataRowState.Deleted Select
+                    Dim infoBanDau As String = ModGiapSys.StrJoin((From r In tbTCNguonTien Where r.RowState <> DataRowState.Deleted Select nguon =
                                         New StrnguonTTc(ModEnumUlt.TenNguonTien(r("manguontien")), r("sotien"), ModGiapSys.IsDBNull(r("tensorekh"))).ToString()).ToArray, vbCrLf, "+ ")
 
                     infoBanDau = <s>{<%= MaKCB %>} Thiết lập nguồn tiền trên phiếu thu [<%= sSoPhieu %>]

@@ -422,4 +422,62 @@ GoTo_Error:
         End If
     End Sub
 
+#Region "Cửa sổ lọc bệnh nhân, lựa chọn hiển thị"
+    Private Sub DoReset(sender As Object, e As FormClosedEventArgs)
+        ' A closed list is not reused; the next click builds a new one.
+        _frmLocBN = Nothing
+    End Sub
+
+    Private Sub DoOpenWindow(sender As Object, e As EventArgs)
+        ' The caller set the wait cursor before opening the window.
+        SetCursor(Nothing)
+    End Sub
+
+    Private Sub DoLocBenhNhan(sender As Object, e As DanhSachBN.MaKCBSelectedEventArgs)
+        NapBenhNhan(e.MaKCB)
+    End Sub
+
+    Private Sub chkNhoMayCon_CheckedChanged(sender As Object, e As EventArgs) Handles chkNhoMayCon.CheckedChanged
+        If Not _flgIgnore AndAlso Not IsViewMode Then
+            mIni_.WriteString(KeyMiniCfgs.NhoLoaiChiPhi, MIniKey) = CStr(chkNhoMayCon.Checked)
+            mIni_.WriteString(KeyMiniCfgs.LoaiChiPhiThu, MIniKey) = mtsLoaiChiPhi.SelectedString
+        End If
+    End Sub
+
+    Private Sub mtsLoaiChiPhi_PopupOpened(sender As Object, e As EventArgs) Handles mtsLoaiChiPhi.PopupOpened
+        _mtsLoaiChiPhiBkSel = mtsLoaiChiPhi.SelectedString
+    End Sub
+
+    Private Sub mnuChonTong_Click(sender As Object, e As EventArgs) Handles mnuChonTongChiPhi.Click, mnuChonTongSauTru.Click
+        _chonTongChiPhi = If(sender Is mnuChonTongSauTru, ChonTongChiPhis.TongSauTru, ChonTongChiPhis.TongChiPhi)
+        mnuChonTongChiPhi.Checked = (_chonTongChiPhi = ChonTongChiPhis.TongChiPhi)
+        mnuChonTongSauTru.Checked = (_chonTongChiPhi = ChonTongChiPhis.TongSauTru)
+        If Not _flgIgnore AndAlso _rTienBN IsNot Nothing Then ReLoad(Datas.DuLieuTienBN)
+    End Sub
+
+    Private Sub mnuXemAiLam_Click(sender As Object, e As EventArgs) Handles mnuXemAiLam.Click
+        If _rDortalorPhieu Is Nothing Then Return
+        LrHelperCore.ModJalnolioHel.ShowAiLam(_rDortalorPhieu("ailam").ToString())
+    End Sub
+
+    Private Sub mnuXemLuuVet_Click(sender As Object, e As EventArgs) Handles mnuXemLuuVet.Click
+        Dim frLuuVet = New LrHelperCore.frmLuuVetNguoiDung With {.TenMenu_ = KeyLuuVet}
+        frLuuVet.ShowDialog(Me)
+    End Sub
+
+    Private Sub rbbView_CheckedChanged(sender As Object, e As EventArgs) Handles rbbLapPhieu.CheckedChanged, rbbXemPhieu.CheckedChanged
+        If _flgIgnore Then Return
+        ' Only the newly checked button reloads, once.
+        If rbbLapPhieu.Checked AndAlso _viewMode <> ViewModes.LapPhieu Then
+            _viewMode = ViewModes.LapPhieu
+            InitInterface()
+            ReLoad(Datas.NapLaiLapPhieu)
+        ElseIf rbbXemPhieu.Checked AndAlso _viewMode <> ViewModes.XemPhieu Then
+            _viewMode = ViewModes.XemPhieu
+            InitInterface()
+            ReLoad(Datas.NapLaiXemPhieu)
+        End If
+    End Sub
+#End Region
+
 End Class

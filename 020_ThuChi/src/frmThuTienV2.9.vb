@@ -11,6 +11,12 @@ Imports LrSystemCore.ProcNames
 Partial Public Class frmThuTienV2
     Inherits Form
 
+    ''' <summary>Input checks before a save: with bbNhapNoiDungThuChi = 1 the content is required (2 only asks, later).</summary>
+    Private Function ValidateData(ByRef msg As String) As Boolean
+        If ModThietLap.bbNhapNoiDungThuChi = 1 AndAlso ModGiapSys.IsNullOrEmpty(_rDortalorPhieu("noidungtc")) Then msg = "Bạn chưa nhập nội dung thu chi."
+        Return ModGiapSys.IsNullOrEmpty(msg)
+    End Function
+
     ''' <summary>
     ''' Returns True only when msg ends empty. Every blocking rule sets msg, and some jump straight
     ''' to HasError.

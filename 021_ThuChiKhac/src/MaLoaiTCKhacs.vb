@@ -15,4 +15,20 @@ Public Enum MaLoaiTcKhacs
 
     <Description("Phiếu thu gói thai sản")> <ZOrder(7)> <DisplayedText("thu gói thai sản")> <Bindable(False)> ThuGoiThaiSan = 7
     <Description("Phiếu chi gói thai sản")> <ZOrder(8)> <DisplayedText("chi gói thai sản")> <Bindable(False)> ChiGoiThaiSan = 8
+
+    ' Kinds the voucher screen names in its branches; not offered in the kind lists.
+    <Bindable(False)> ThuBanLe = 9
+    <Bindable(False)> TraLaiBanLe = 10
+    <Bindable(False)> ThuNgoaiVienPhi = 11
+    <Bindable(False)> ThuDatCocGoiThaiSan = 12
+    <Bindable(False)> PhuChiGoiThaiSan = 13
+    <Bindable(False)> PhuChiMuaThuoc = 14
+    <Bindable(False)> PhuChiNguoiBenh = 15
+    <Bindable(False)> ChiGoiThuThuat = 16
+    <Bindable(False)> ChiThuoc = 17
+    <Bindable(False)> ChiThuocOB = 18
+    <Bindable(False)> ChiTamUngHoanUng = 19
+    <Bindable(False)> QuyetToanChiTamUng = 20
+    <Bindable(False)> PhieuNhapKho = 21
+    <Bindable(False)> PhieuXuatKho = 22
 End Enum

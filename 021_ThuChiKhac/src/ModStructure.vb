@@ -4,7 +4,7 @@ Imports LrSystemCore
 Module ModStructure
     Private _FlgIgnoreUpdatePrirenor As Boolean = False
 
-    Public Property FlgIgnoreUpdatePrirenor() As Boolean
+    Public Property FlgIgnoreUpdateGiap() As Boolean
         Get
             Return _FlgIgnoreUpdatePrirenor
         End Get

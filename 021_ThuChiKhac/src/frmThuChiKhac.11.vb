@@ -379,4 +379,14 @@ Process:
 
 #End Region
 
+
+    ''' <summary>One detail row of the audit text, as the voucher header is written ({col}={value};...).</summary>
+    Private Function PrintItemValueDortalor(ByVal r As DataRow) As String
+        Return ModGiapSys.ToValsString(r, Nothing, False, False)
+    End Function
+
+    ''' <summary>A date of the audit text as dd/MM/yyyy HH:mm ("" for an empty cell).</summary>
+    Private Function FormatDateTime(ByVal value As Object, ByVal ParamArray options() As Boolean) As String
+        Return If(value Is Nothing OrElse IsDBNull(value), "", CDate(value).ToString("dd/MM/yyyy HH:mm"))
+    End Function
 End Class

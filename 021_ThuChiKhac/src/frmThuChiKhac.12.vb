@@ -509,4 +509,22 @@ EndOfSub:
 
 #End Region
 
+
+    ''' <summary>The e-invoice windows are shown: the wait cursor set before opening them ends.</summary>
+    Private Sub ShowFrmHddtDone(ByVal sender As Object, ByVal e As EventArgs)
+        SetCursor(Cursors.Default)
+    End Sub
+
+    ''' <summary>After an invoice adjustment the voucher's header and state are read again.</summary>
+    Private Sub FrmDieuChinhHoaDon_Closed(ByVal sender As Object, ByVal e As FormClosedEventArgs)
+        ReLoad(Datas.DortalorPhieu Or Datas.TrangThaiPhieu, True)
+    End Sub
+
+    ''' <summary>The retail sale and the retail return are screens of the pharmacy program, which is not part of this one.</summary>
+    Private Sub ShowBanLe(ByVal mabanle As Integer)
+        ErrorMessage("Chức năng chưa được hỗ trợ")
+    End Sub
+    Private Sub ShowTraLaiBanLe(ByVal mabanle As Integer, ByVal matralai As Integer)
+        ErrorMessage("Chức năng chưa được hỗ trợ")
+    End Sub
 End Class

@@ -419,4 +419,9 @@ klb_error:
 #End Region
 
 
+
+    ''' <summary>The audit window is shown: the wait cursor set before opening it ends.</summary>
+    Private Sub frmLuuVetNguoiDung_Shown(ByVal sender As Object, ByVal e As EventArgs)
+        SetCursor(Cursors.Default)
+    End Sub
 End Class

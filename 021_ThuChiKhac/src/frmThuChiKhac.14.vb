@@ -340,4 +340,7 @@ Partial Public Class frmThuChiKhac
     End Sub
 
 #End Region
+
+    ''' <summary>The list row that stands for "search everything", when the list has one (none is added here).</summary>
+    Protected DrSearchEntire As DataRow = Nothing
 End Class

@@ -2,15 +2,16 @@ Partial Public Class frmThuChiKhac
     Inherits Form
 
     ''' <summary>
-    ''' Shared key names start as Nothing until assigned, and every form instance shares them.
+    ''' Each key's string value equals its property name; every form instance shares them.
     ''' </summary>
-    Protected Class CfgKeys
-        Public Shared Property ChkNhoMayCon As String
-        Public Shared Property LoaiPhieu As String
-        Public Shared Property MacDinhTlLuu As String
-        Public Shared Property TuDongInSauLuu As String
-        Public Shared Property TuDongXuatHoaDon As String
-        Public Shared Property TuDongTachPhieu As String
+    Protected Friend Class CfgKeys
+        Public Shared Property ChkNhoMayCon As String = "ChkNhoMayCon"
+        Public Shared Property LoaiPhieu As String = "LoaiPhieu"
+        Public Shared Property MacDinhTlLuu As String = "MacDinhTlLuu"
+        Public Shared Property TuDongInSauLuu As String = "TuDongInSauLuu"
+        Public Shared Property TuDongXuatHoaDon As String = "TuDongXuatHoaDon"
+        Public Shared Property TuDongTachPhieu As String = "TuDongTachPhieu"
+        Public Shared Property ValDortalorPhieu As String = "ValDortalorPhieu"
     End Class
 
 End Class

@@ -123,7 +123,8 @@ Partial Public Class frmThuChiKhac
     ''' DanhSachPhieu (2). TatCaXemPhieuChuaThu 448 = 256+128+64. TatCa 511 covers all nine bits, so
     ''' a new member takes 512 and TatCa must include it.
     ''' </summary>
-    Protected Enum Datas As Integer
+    <Flags()> Protected Enum Datas As Integer
+        Chua = 0
         DanhMuc = 1
         DanhSachPhieu = 2
         DortalorPhieu = 4
@@ -137,6 +138,22 @@ Partial Public Class frmThuChiKhac
         TatCaXemPhieu = 414
         TatCaXemPhieuChuaThu = 448
         TatCa = 511
+        All = TatCa
+        ' Names the callers use for the sections above.
+        DsPhieu = DanhSachPhieu
+        NhomTt = DanhMuc
+        DanhMucTks = DanhMuc
+        SearchKind = DanhMuc
+        ChuyenTien = NguonTien
+        ThongTinChung = DortalorPhieu Or TrangThaiPhieu
+        DortalorPhieuVaChiTiet = DortalorPhieu Or ChiTietPhieu
+    End Enum
+
+    ''' <summary>State of a maternity package (trangthai).</summary>
+    Protected Enum TrangThaiGoiThaiSan As Integer
+        DangThucHien = 0
+        RatKet = 1
+        Ngung = 2
     End Enum
 
     Protected Enum Views As Integer

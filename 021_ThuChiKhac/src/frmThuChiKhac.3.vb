@@ -47,6 +47,8 @@ Partial Public Class frmThuChiKhac
     ''' <summary>
     ''' Callers can read the access level, but only this form and its subclasses can change it.
     ''' </summary>
+    Private Const AcFlagThem As LrHelperCore.AccessFlags = LrHelperCore.AccessFlags.Them
+
     Public Property AccessFlag As LrHelperCore.AccessFlags
         Get
             Return _AccessFlag

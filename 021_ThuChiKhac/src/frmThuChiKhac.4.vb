@@ -157,7 +157,7 @@ Partial Public Class frmThuChiKhac
     End Function
 
 #Region "ReLoad"
-    Public Sub ReLoad()
+    Public Overloads Sub ReLoad()
         ' Any other view mode reloads nothing.
         If _viewMode = Views.XemCpChuaThu Then
             ReLoad(Datas.TatCaXemPhieuChuaThu, True)

@@ -9,24 +9,6 @@ Partial Public Class frmThuChiKhac
     Inherits Form
 
 #Region "Enums"
-    ''' <summary>
-    ''' Each bit selects one section of DoGetData, and values can be combined with Or. TatCa = -1
-    ''' has every bit set, so it loads all sections.
-    ''' </summary>
-    <Flags()> Private Enum Datas
-        Chua = 0
-        DanhMuc = 1
-        ThongTinThuChi = 2
-        DanhSachPhieu = 4
-        BanLeChuaThu = 8
-        ChiTietPhieu = 16
-        TrangThaiPhieu = 32
-        ThongTinHC = 64
-        DortalorPhieu = 128
-        NguonTien = 256
-
-        TatCa = -1
-    End Enum
 #End Region
 
 #Region "GetData"

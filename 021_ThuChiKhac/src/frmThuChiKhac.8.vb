@@ -661,4 +661,10 @@ END_FUNC:
 
 #End Region
 
+
+    ''' <summary>Reception settings read by the auto split: a detail row with no VAT rate counts as the empty rate.</summary>
+    Protected Class ThietLapTiepDon
+        Public ReadOnly Property Code_LstPtThueTxt As String = ""
+    End Class
+    Protected ReadOnly tlTiepDon As New ThietLapTiepDon
 End Class

@@ -25,6 +25,7 @@ Partial Public Class frmThuChiKhac
       ' The new number is generated for the book held on _rDortalorPhieu. Any error text in msg ends
       ' the check with failure.
       txtSoHoaDon.Text = ClsThanhToan.SinhSoHoaDon( _
+                                      MaLoaiTCs.ThuChi _
                                       , MaLoaiTcKhac _
                                       , _rDortalorPhieu("maquyentc") _
                                       , iNguoiDungID_ _

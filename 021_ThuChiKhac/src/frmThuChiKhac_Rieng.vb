@@ -194,6 +194,20 @@ Partial Public Class frmThuChiKhac
         ModGiapSys.SetPropertySameValue("Enabled", ModGiapSys.IsNullOrEmpty(txtMaKCB.Text), dtpTuNgayNT, dtpDenNgayNT)
     End Sub
 
+    Private Sub txtMaGoi_TextChanged(sender As Object, e As EventArgs) Handles txtMaGoi.TextChanged
+        AdjustTuNgayDenNgayTS()
+    End Sub
+
+    Private Sub txtMaKCB_TextChanged(sender As Object, e As EventArgs) Handles txtMaKCB.TextChanged
+        AdjustTuNgayDenNgayNT()
+    End Sub
+
+    ''' <summary>The package code or date range, and the KCB code, filter the detail lines: they are read again.</summary>
+    Private Sub LocChiTiet_Changed(sender As Object, e As EventArgs) Handles txtMaGoi.Validated, txtMaKCB.Validated, dtpTuNgayGoiTs.ValueChanged, dtpDenNgayGoiTs.ValueChanged
+        If _flgIgnore Then Return
+        ReLoad(Datas.ChiTietPhieu, True)
+    End Sub
+
     Private Sub UpdateChonGoiThaiSan(ByVal rtg As DataRow, ByVal chon As Boolean)
         ' Unchecking a row clears its amount and leaves the other rows alone.
         If Not CBool(rtg.Item("chon")) Then
@@ -420,7 +434,11 @@ Cleanup:
 
         Dim dkr As DataRow = dt.Rows.Item(0)
         Dim msgThu As String = ""
+        ' Once shown, the package is loaded onto the new voucher (GoiThaiSanLoader), which then becomes visible.
         Dim isShow As EventHandler = Sub(frmMinhThi, args)
+                                         Dim loader As New GoiThaiSanLoader With {.frm = CType(frmMinhThi, frmThuChiKhac), .maGoi = maDangKy, .rowGoi = dkr}
+                                         loader.NapGoi()
+                                         msgThu = loader.thongBaoLoi
                                      End Sub
 
         Dim frmMinhThu As frmThuChiKhac = New frmThuChiKhac(MaLoaiTcKhacs.ThuGoiThaiSan) With _
@@ -450,6 +468,9 @@ Cleanup:
         Dim dkr As DataRow = dt.Rows.Item(0)
         Dim msgChi As String = ""
         Dim isShow As EventHandler = Sub(frmMinhThi, args)
+                                         Dim loader As New GoiThaiSanLoader With {.frm = CType(frmMinhThi, frmThuChiKhac), .maGoi = maDangKy, .rowGoi = dkr}
+                                         loader.NapGoi()
+                                         msgChi = loader.thongBaoLoi
                                      End Sub
 
         Dim frmMinhThu As frmThuChiKhac = New frmThuChiKhac(MaLoaiTcKhacs.ChiGoiThaiSan) With _

@@ -332,7 +332,7 @@ Partial Public Class frmThuThuatLam
         End If
     End Sub
 
-    Private Sub btnInPhieu_PopupOpening(sender As Object, e As ComponentModel.CancelEventArgs) Handles btnInPhieu.PopupOpening
+    Private Sub btnInPhieu_PopupOpening(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles btnInPhieu.PopupOpening
         ucPTTT.NapThietLap(btnInPhieu)
     End Sub
 

@@ -577,7 +577,7 @@ Public Class frmChiTietLieuDung
             If Soldaren_ModPhanQuyen.CheckQuyen(LoaiQuyen.ThucHien, sTenQuyen_, ChucNang.ThemSua, "", True, "", "", True) Then
 
                 '-----------------------------
-                If LrHelperCore.ModJalnolioHel.TrangThai(sMaKcb_, 0, False, True, 0, Nothing) <> TrangThai.DungThuoc Then
+                If LrHelperCore.ModJalnolioHel.TrangThai(sMaKcb_, 0, False, True, 0, Nothing) <> 0 Then
 
                     '- Nạp lại giao diện cũ
                     bDangNap_ = True

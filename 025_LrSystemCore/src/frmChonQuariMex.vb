@@ -107,7 +107,7 @@ Public Class frmChonQuariMex
 
         ' Events raised during NapBenhNhan were skipped, so the current record is applied here
         ' once loading is done.
-        ucHC_KhoaChanged(ucHC, New uc_HanhChinh.KhoaChangedEventArgs(ucHC.LrBanGhi))
+        ucHC_KhoaChanged(ucHC, New uc_HanhChinh.KhoaChangedEventArgs With {.BanGhi = ucHC.LrBanGhi})
 
     End Sub
 

@@ -19,19 +19,6 @@ Partial Public Class frmToDieuTri
 
 #End Region
 
-#Region " Biến truyền tham số "
-    '''<summary>
-    '''kieudangky=1 thì lrmakcb= sobhtn
-    '''kieudangky=0 thì knxn=True thì lrmakcb= Sobhnt
-    '''kieudangky=0 thì knxn=False thì lrmakcb= Sothe
-    '''</summary>
-    Public Property LrMaKcb As String
-    Public Property LrMaKhamBenh As Long
-    Public Property LrMaDieuTri As Long
-    Public Property LrMaCTPT As Long
-    Public Property LrTieuHao As Boolean
-    Public Property LrNoiTru As Boolean
-#End Region
 
 
 #Region " Xử trí bệnh nhân "
@@ -322,7 +309,8 @@ Partial Public Class frmToDieuTri
         Me.Cursor = Cursors.Default
     End Sub
 
-    Private Sub btnNVXuatGoiThuoc_Click(sender As Object, e As EventArgs) Handles btnNVXuatGoiThuoc.Click
+    ' Every package-issue button (drugs, services, consumables, protocol and price-adjusted packages) opens the package dialog.
+    Private Sub btnNVXuatGoiThuoc_Click(sender As Object, e As EventArgs) Handles btnNVXuatGoiThuoc.Click, btnNVXuatGoiDichVu.Click, btnNVXuatGoiDinhMuc.Click, btnNVXuatGoiThuocPD.Click, btnNVXuatGoiDichVuPD.Click, btnNVXuatGoiDieuChinh.Click, btnNVXuatGoiDieuChinhGia.Click
         If bThem_ OrElse bSua_ Then
             ThongBao.Hien(51042)
             Return

@@ -397,14 +397,14 @@ Or (b1.manvtv10=N'{1}'))</Sql>.Value, txtNgayTHYL.Value, ChuoiSql(txtMaNV.Tag))
         End If
 
         ' This check is skipped once bDaCanhBaoTT_ is set. Only settings 1 and 3 enable it.
-        If Not bDaCanhBaoTT_ AndAlso (iCanhBaoHetTienTamUng_ = 1 OrElse iCanhBaoHetTienTamUng_ = 3) AndAlso Not ConTienTamUng() Then
+        If Not bDaCanhBaoTT_ AndAlso (iCanhBaoHetTienTamUng_ = 1 OrElse iCanhBaoHetTienTamUng_ = 3) AndAlso Not ConTienTamUng(0, 0, False, bDaCanhBaoTT_) Then
             Me.Cursor = Cursors.Default
             Return False
         End If
 
         ' When adding, the slip total is checked against the insurance cap. When editing, 0 is
         ' passed instead.
-        If Not bDaCanhBaoVT_ AndAlso iCanhBaoVuotTran_ <> 2 AndAlso iCanhBaoVuotTran_ <> 4 AndAlso VuotTranThanhToan(If(bThem_, txtCPCongPhieu.Text, 0)) Then
+        If Not bDaCanhBaoVT_ AndAlso iCanhBaoVuotTran_ <> 2 AndAlso iCanhBaoVuotTran_ <> 4 AndAlso VuotTranThanhToan(If(bThem_, txtCPCongPhieu.Text, 0), bDaCanhBaoVT_) Then
             Me.Cursor = Cursors.Default
             Return False
         End If

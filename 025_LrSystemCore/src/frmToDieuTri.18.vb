@@ -255,11 +255,11 @@ Partial Public Class frmToDieuTri
                 ' Lists are stored as slash-wrapped codes, so the '/id/' pattern matches whole
                 ' codes only. With department 15, makksd "/12/15/" matches but "/115/" does not.
                 ' An empty room or unit list means every room or unit.
-                sPass = <SQL>(makktt = '{0}' OR makksd LIKE '%/{0}/%')</SQL> & _
-                       <s> AND (maphongsd = '' OR maphongsd LIKE '%/</s> & iMaPhong_ & <s>/%')</s>
+                sPass = <SQL>(makktt = '{0}' OR makksd LIKE '%/{0}/%')</SQL>.Value & _
+                       <s> AND (maphongsd = '' OR maphongsd LIKE '%/</s>.Value & iMaPhong_ & <s>/%')</s>.Value
                 ' The treatment-unit condition is skipped for the outpatient department.
                 If iKhoaDieuTri_ <> KhoaDieuTri.KhoaKhamBenh Then
-                    sPass += <s> AND (madonnguyensd = '' OR madonnguyensd LIKE '%/</s> & sMaDonEvrofen_ & <s>/%')</s>
+                    sPass += <s> AND (madonnguyensd = '' OR madonnguyensd LIKE '%/</s>.Value & sMaDonEvrofen_ & <s>/%')</s>.Value
                 End If
 
                 If bPhongMo_ Then

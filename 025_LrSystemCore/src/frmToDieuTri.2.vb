@@ -115,20 +115,6 @@ Partial Public Class frmToDieuTri
           }
 #End Region
 
-#Region "Thuộc tính"
-    Public Property LrMaKcb As String
-    Public Property LrMaKhamBenh As Long
-    Public Property LrMaDieuTri As Long
-    Public Property LrMaCTPT As Long = 0
-    Public Property LrTieuHao As Boolean = False
-    Public Property LrNoiTru As Boolean = True
-    Public Property LrThuoc As Boolean = True
-    ''' <summary>
-    ''' As a Date, Nothing here means Date.MinValue.
-    ''' </summary>
-    Public Property LrNgayLP As Date = Nothing
-    Public Property LrKiemTraKhoa As Boolean = True
-#End Region
 
     <System.Diagnostics.DebuggerNonUserCode()> _
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)

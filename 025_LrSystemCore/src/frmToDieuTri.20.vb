@@ -98,7 +98,7 @@ Partial Public Class frmToDieuTri
             'kiểm tra các khai báo tương ứng phía trên
             dtsDM = duLieuLamViec_.LayDataset("exec dbo.spgetdmpthinhthucpt;exec dbo.spgetdmptphuongphappt;exec dbo.spgetdmptphuongphaptd", sDbError)
             If dtsDM Is Nothing OrElse sDbError <> "" Then
-                ThongBao.Hien(IDError, sDbError)
+                ThongBao.Hien(LrMsgID.IDError, sDbError)
                 Return False
             End If
             ' All three catalogs must have at least one row, because their first rows are the

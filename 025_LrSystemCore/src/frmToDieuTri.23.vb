@@ -61,7 +61,7 @@ Partial Public Class frmToDieuTri
     End If
 
     If oDrDortalor_ Is Nothing Then
-      ThongBao.Hien(52209, , , , 1)
+      ThongBao.Hien(52209, MsgBoxStyle.OkOnly, "", Nothing, 1, 0)
       Exit Sub
     End If
 

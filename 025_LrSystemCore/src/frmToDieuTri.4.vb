@@ -19,6 +19,9 @@ Partial Public Class frmToDieuTri
 #Region "Các thuộc tính"
 
     ''' <summary>
+    '''kieudangky=1 thì lrmakcb= sobhtn
+    '''kieudangky=0 thì knxn=True thì lrmakcb= Sobhnt
+    '''kieudangky=0 thì knxn=False thì lrmakcb= Sothe
     ''' Browsable(False) hides this from the designer's property grid, so it can only be set from
     ''' code at runtime. The same applies to the other code properties.
     ''' </summary>
@@ -123,7 +126,7 @@ Partial Public Class frmToDieuTri
     <System.ComponentModel.Category("PRIRATEC Properties")> _
     <System.ComponentModel.Description("Nội trú sử dụng?")> _
      <System.ComponentModel.Browsable(True)> _
-    Public Property LrNoiTru() As Boolean
+    Public Property LrNoiTru() As Boolean = True
 
 
     ''' -----------------------------------------------------------------------------
@@ -133,7 +136,7 @@ Partial Public Class frmToDieuTri
     <System.ComponentModel.Category("PRIRATEC Properties")> _
 <System.ComponentModel.Description("Y lệnh thuốc hay dịch vụ?")> _
     <System.ComponentModel.Browsable(False)> _
-    Public Property LrThuoc() As Boolean
+    Public Property LrThuoc() As Boolean = True
 
     ''' -----------------------------------------------------------------------------
     ''' <summary>
@@ -152,7 +155,7 @@ Partial Public Class frmToDieuTri
     <System.ComponentModel.Category("PRIRATEC Properties")> _
 <System.ComponentModel.Description("Kiểm tra khoa kèm tủ trực?")> _
 <System.ComponentModel.Browsable(False)> _
-    Public Property LrKiemTraKhoa() As Boolean
+    Public Property LrKiemTraKhoa() As Boolean = True
 
 #End Region
 

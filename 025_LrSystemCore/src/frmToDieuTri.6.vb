@@ -308,7 +308,7 @@ Partial Public Class frmToDieuTri
                 ' The saved day count falls back to iSoNgaySaoChep_. A non-numeric value, or one
                 ' above that limit, is clamped to it. For example, with a limit of 7, a saved "10"
                 ' becomes 7.
-                txtSCSoNgay.Text = ModReport.mIni.ReadString(txtSCSoNgay.Name, iSoNgaySaoChep_, Me.Name, Nothing)
+                txtSCSoNgay.Text = mIni.ReadString(txtSCSoNgay.Name, iSoNgaySaoChep_, Me.Name, Nothing)
                 If Not IsNumeric(txtSCSoNgay.Text) OrElse Val(txtSCSoNgay.Text) > iSoNgaySaoChep_ Then txtSCSoNgay.Text = iSoNgaySaoChep_
                 SCNgay_ValueChanged(Nothing, Nothing)
             End If

@@ -156,14 +156,14 @@ Partial Public Class frmToDieuTri
                             ' khoansudung is a slash-delimited list; an item applies when the list
                             ' is null, or it holds the payment code, or "object_payment", e.g.
                             ' "/3/" or "/1_3/" for object 1, payment 3.
-                            sDKCauLenhThamSo &= <s>(khoansudung IS NULL OR khoansudung LIKE '%/<%= dr("makhoan").ToString() %>/%' OR khoansudung LIKE '%/<%= ucHC.LrMaDoiTuong.ToString() %>_<%= dr("makhoan").ToString() %>/%')</s>
+                            sDKCauLenhThamSo &= <s>(khoansudung IS NULL OR khoansudung LIKE '%/<%= dr("makhoan").ToString() %>/%' OR khoansudung LIKE '%/<%= ucHC.LrMaDoiTuong.ToString() %>_<%= dr("makhoan").ToString() %>/%')</s>.Value
                             'Hóa chất
                             If dr("maloaik") = LoaiKhoan.hc Then
                                 ' Chemical payments list only items flagged bn100.
-                                sDKCauLenhThamSo &= <s> AND bn100 = 1</s>
+                                sDKCauLenhThamSo &= <s> AND bn100 = 1</s>.Value
                             Else
                                 If (ucHC.LrCoThe OrElse "/19133/".Contains("/" & sMaCoSoKCB & "/")) Then
-                                    sDKCauLenhThamSo &= <s> AND chibn100 = 0</s>
+                                    sDKCauLenhThamSo &= <s> AND chibn100 = 0</s>.Value
                                 End If
                             End If
 
@@ -171,7 +171,7 @@ Partial Public Class frmToDieuTri
                             ' -1 means no source chosen; doubling quotes keeps a name with an
                             ' apostrophe as one SQL literal.
                             If cboTLNguonThuoc.SelectedValue <> -1 Then
-                                sDKCauLenhThamSo &= <s> AND tennguonthuoc = '<%= cboTLNguonThuoc.Text.Replace("'", "''") %>'</s>
+                                sDKCauLenhThamSo &= <s> AND tennguonthuoc = '<%= cboTLNguonThuoc.Text.Replace("'", "''") %>'</s>.Value
                             End If
                             If chkTLTimHoatChatDongThoi.Checked Then
                                 cel.LrCotTimKiemPr = ""
@@ -205,31 +205,31 @@ Partial Public Class frmToDieuTri
                                                 @ngaydk = '<%= CDate(ucHC.LrBN("ngaydk")).ToString("dd/MM/yyyy") %>',
                                                 @ngaylp = '<%= txtNgay.Value.ToString("dd/MM/yyyy") %>'
                                            </par>
-                            sDKCauLenhThamSo &= <s>(khoansudung IS NULL OR khoansudung LIKE '%/<%= dr("makhoan").ToString() %>/%' OR khoansudung LIKE '%/<%= ucHC.LrMaDoiTuong.ToString() %>_<%= dr("makhoan").ToString() %>/%')</s>
+                            sDKCauLenhThamSo &= <s>(khoansudung IS NULL OR khoansudung LIKE '%/<%= dr("makhoan").ToString() %>/%' OR khoansudung LIKE '%/<%= ucHC.LrMaDoiTuong.ToString() %>_<%= dr("makhoan").ToString() %>/%')</s>.Value
                             ' Each dichvutheo* column restricts only when non-empty; otherwise its
                             ' slash-delimited list must contain the current ward, room, specialty,
                             ' doctor or sex.
-                            sDKCauLenhThamSo &= <s> AND (dichvutheokhoa = '' OR dichvutheokhoa LIKE '%/<%= ucHC.LrBanGhi("makk") %>/%')</s>
-                            sDKCauLenhThamSo &= <s> AND (dichvutheophong = '' OR dichvutheophong LIKE '%/<%= ucHC.LrBanGhi("maphong") %>/%')</s>
-                            sDKCauLenhThamSo &= <s> AND (dichvutheochuyenkhoa = '' OR dichvutheochuyenkhoa LIKE '%/<%= ucHC.LrBanGhi("machuyenkhoa") %>/%')</s>
-                            sDKCauLenhThamSo &= <s> AND (dichvutheobacsichidinh = '' OR dichvutheobacsichidinh LIKE '%/<%= txtMaNV.Tag %>/%')</s>
-                            sDKCauLenhThamSo &= <s> AND (dichvutheogioitinh = '' OR dichvutheogioitinh LIKE '%/<%= ucHC.LrBN("maphai").ToString() %>/%')</s>
+                            sDKCauLenhThamSo &= <s> AND (dichvutheokhoa = '' OR dichvutheokhoa LIKE '%/<%= ucHC.LrBanGhi("makk") %>/%')</s>.Value
+                            sDKCauLenhThamSo &= <s> AND (dichvutheophong = '' OR dichvutheophong LIKE '%/<%= ucHC.LrBanGhi("maphong") %>/%')</s>.Value
+                            sDKCauLenhThamSo &= <s> AND (dichvutheochuyenkhoa = '' OR dichvutheochuyenkhoa LIKE '%/<%= ucHC.LrBanGhi("machuyenkhoa") %>/%')</s>.Value
+                            sDKCauLenhThamSo &= <s> AND (dichvutheobacsichidinh = '' OR dichvutheobacsichidinh LIKE '%/<%= txtMaNV.Tag %>/%')</s>.Value
+                            sDKCauLenhThamSo &= <s> AND (dichvutheogioitinh = '' OR dichvutheogioitinh LIKE '%/<%= ucHC.LrBN("maphai").ToString() %>/%')</s>.Value
                             ' An empty service type becomes -999 so the IN list is never empty.
-                            sDKCauLenhThamSo &= <s> AND maloaidichvu IN (<%= If(dr("maloaidichvu").ToString() = "", -999, dr("maloaidichvu").ToString()) %>)</s>
+                            sDKCauLenhThamSo &= <s> AND maloaidichvu IN (<%= If(dr("maloaidichvu").ToString() = "", -999, dr("maloaidichvu").ToString()) %>)</s>.Value
                             ' Items whose thietlapdichvu lists the current mode, 1 inpatient or 2
                             ' otherwise, are excluded.
-                            sDKCauLenhThamSo &= <s> AND (thietlapdichvu = '' OR thietlapdichvu NOT LIKE '%/<%= If(LrNoiTru, 1, 2) %>/%')</s>
+                            sDKCauLenhThamSo &= <s> AND (thietlapdichvu = '' OR thietlapdichvu NOT LIKE '%/<%= If(LrNoiTru, 1, 2) %>/%')</s>.Value
 
                             ' The XML literal's &lt;&gt; yields "<>". Zero-price items are hidden
                             ' unless the patient allows them; at site 48002 with insurance only
                             ' the mien payment type keeps them.
                             If Not ucHC.LrKeGia0 Then
-                                sDKCauLenhThamSo &= <s> AND dongia &lt;&gt; 0</s>
+                                sDKCauLenhThamSo &= <s> AND dongia &lt;&gt; 0</s>.Value
                             Else
                                 If (",48002,".Contains(String.Format(",{0},", sMaCoSoKCB))) Then
                                     If LrHelperCore.ModLinhHel.IsBHYT(LrMaKcb) Then
                                         If dr("maloaik") <> LoaiKhoan.mien Then
-                                            sDKCauLenhThamSo &= <s> AND dongia &lt;&gt; 0</s>
+                                            sDKCauLenhThamSo &= <s> AND dongia &lt;&gt; 0</s>.Value
                                         End If
                                     End If
                                 End If
@@ -237,10 +237,10 @@ Partial Public Class frmToDieuTri
 
                             'Hóa chất
                             If dr("maloaik") = LoaiKhoan.hc Then
-                                sDKCauLenhThamSo &= <s> AND bn100 = 1</s>
+                                sDKCauLenhThamSo &= <s> AND bn100 = 1</s>.Value
                             Else
                                 If (ucHC.LrCoThe OrElse "/19133/".Contains("/" & sMaCoSoKCB & "/")) Then
-                                    sDKCauLenhThamSo &= <s> AND chibn100 = 0</s>
+                                    sDKCauLenhThamSo &= <s> AND chibn100 = 0</s>.Value
                                 End If
                             End If
 

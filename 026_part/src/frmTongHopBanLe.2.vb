@@ -126,7 +126,7 @@ Partial Public Class frmTongHopBanLe
                              Optional ByRef _msg As String = "") As Boolean
         ' With no store ticked, every store in the list is sent. If the list is empty, "-1" is
         ' sent instead of an empty string.
-        Dim _aArr = (From r In multikhoxuat.DataSource Select r("makk")).ToArray
+        Dim _aArr = (From r As DataRow In CType(multikhoxuat.DataSource, DataTable).Rows Select r("makk")).ToArray
         Dim _r As String = If(String.IsNullOrEmpty(multikhoxuat.SelectedString), _
                               If(_aArr.Length > 0, Join(_aArr, ","), "-1"), _
                               multikhoxuat.SelectedString)
@@ -385,6 +385,44 @@ Partial Public Class frmTongHopBanLe
     End Sub
 
 #Region "-----------HÀM SỰ KIỆN----------------"
+    ''' <summary>The ids (mabanle) of the ticked slips of the unconsolidated list.</summary>
+    Private Function DSMaBanLeChon() As Object()
+        If dtDSPhieu_ Is Nothing Then Return New Object() {}
+        Return (From r As DataRow In dtDSPhieu_.Rows Where r.RowState <> DataRowState.Deleted AndAlso Not IsDBNull(r("chon")) AndAlso CBool(r("chon")) Select r("mabanle")).ToArray()
+    End Function
+
+    Private Sub btnLamTuoiDS_Click(sender As Object, e As EventArgs) Handles btnLamTuoiDS.Click
+        If Not DSPhieuLoad(Nothing, cboloaidon.SelectedValue, ucngaygioTuNgay.Value, ucngaygioDenNgay.Value) Then
+            ThongBao.Hien(71400, sErrMsg_)
+            Exit Sub
+        End If
+        DinhDangLuoi(dgvDSPhieuBanLe, dtDSPhieu_, sDinhDangDSPhieu_, 0, "dgvc", False, False, False)
+        dgvDSPhieuBanLe.DataSource = dtDSPhieu_
+        labdemDSChuaTH.Text = DSMaBanLeChon().Length & "/" & dtDSPhieu_.Rows.Count
+        ChiTietLoad(-9999, DSMaBanLeChon())
+    End Sub
+
+    Private Sub btnTHLamTuoi_Click(sender As Object, e As EventArgs) Handles btnTHLamTuoi.Click
+        If Not DSPhieuLoadTH(Nothing, ucdateTHtungay.Value, ucdateTHdenngay.Value) Then
+            ThongBao.Hien(71400, sErrMsg_)
+            Exit Sub
+        End If
+        DinhDangLuoi(dgvDSPhieuTH, dtDSPhieuTH_, sDinhDangDSPhieuTH_, 0, "dgvc", False, False, False)
+        dgvDSPhieuTH.DataSource = dtDSPhieuTH_
+        labdemDSDaTH.Text = If(dtDSPhieuTH_.Rows.Count > 0, 1, 0) & "/" & dtDSPhieuTH_.Rows.Count
+        If dtDSPhieuTH_.Rows.Count > 0 Then ChiTietTHLoad(CInt(dtDSPhieuTH_.Rows(0)("mabanleth")))
+    End Sub
+
+    ''' <summary>Consolidates the ticked slips: their drug lines, merged, in the consolidated detail grid.</summary>
+    Private Sub btnTongHop_Click(sender As Object, e As EventArgs) Handles btnTongHop.Click
+        Dim _arr As Object() = DSMaBanLeChon()
+        If _arr.Length = 0 Then Exit Sub
+        ChiTietTHLoad(-9999, _arr)
+    End Sub
+
+    Private Sub btnThoat_Click(sender As Object, e As EventArgs) Handles btnThoat.Click
+        HuyThaotac()
+    End Sub
 
 #End Region
 End Class

@@ -18,6 +18,11 @@ Public Class frmChotSoQuy
         TatCa = 7
         TatCaTruDanhMuc = 6
     End Enum
+    ''' <summary>Whose cash book a record closes: the employee's own (manv) or the whole staff's (manv null).</summary>
+    Public Enum LoaiChotSoQuys As Integer
+        NhanVien = 1
+        ToanVien = 2
+    End Enum
 
 #Region "Form fields"
     Protected _flgIgnore As Boolean = False
@@ -144,7 +149,7 @@ Public Class frmChotSoQuy
     End Sub
     Protected Overridable Sub DoGetData(ByVal data As Datas, ByRef msg As String)
         If IsSetBitOf(Datas.DanhSachCot, data) Then
-            Dim t = ExEnum(Of LoaiChotSoQuys).ToDataTable
+            Dim t = LrSystemCore.ExEnum(Of LoaiChotSoQuys).ToDataTable
             Dim val = cboLoaiSoQuy.SelectedValue
             cboLoaiSoQuy.DataSource = t
             cboLoaiSoQuy.SelectedValue = val

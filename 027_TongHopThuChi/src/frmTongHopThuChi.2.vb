@@ -65,7 +65,7 @@ Partial Public Class frmTongHopThuChi
         Return DoProcessCmdKey(msg, keyData)
     End Function
 
-    Public Sub ReLoad()
+    Public Overloads Sub ReLoad()
         If rbbTongHopTC.Checked Then ReLoad(Datas.DoiChieu) Else ReLoad(Datas.TatCaCaDaKhoa)
     End Sub
 

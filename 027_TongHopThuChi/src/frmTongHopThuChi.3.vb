@@ -33,19 +33,19 @@ Partial Public Class frmTongHopThuChi
             Dim viTri = ""
             Dim dt As DataTable = Nothing
 
-            dt = ExEnum(Of MaLoaiTCs).ToDataTable(True)
+            dt = LrSystemCore.ExEnum(Of MaLoaiTCs).ToDataTable(True)
             mtsLoaiPhieu.DataSource = dt
             If Not IsNullOrEmpty(viTri) Then mtsLoaiPhieu.SelectedString = viTri
 
             ' The selection is read before the list is rebound, then set again afterwards. It is
             ' set again only when something was selected.
             viTri = mtsDangThuChi.SelectedString
-            dt = ExEnum(Of DangDieuTri).ToDataTable
+            dt = LrSystemCore.ExEnum(Of DangDieuTri).ToDataTable
             mtsDangThuChi.DataSource = dt
             If Not IsNullOrEmpty(viTri) Then mtsDangThuChi.SelectedString = viTri
 
             viTri = mtsDangDieuTri.SelectedString
-            dt = ExEnum(Of DangDieuTri).ToDataTable
+            dt = LrSystemCore.ExEnum(Of DangDieuTri).ToDataTable
             mtsDangDieuTri.DataSource = dt
             If Not IsNullOrEmpty(viTri) Then mtsDangDieuTri.SelectedString = viTri
 
@@ -108,7 +108,7 @@ Partial Public Class frmTongHopThuChi
             If Not IsNullOrEmpty(viTri) Then mtsPhong.SelectedString = viTri
 
             viTri = mtsThanhToan.SelectedString
-            dt = ExEnum(Of GetDsBnThanhToans).ToDataTable(True)
+            dt = LrSystemCore.ExEnum(Of GetDsBnThanhToans).ToDataTable(True)
             ' Renamed to val and text, the same column names as the hand-built shift-lock table.
             dt.Columns("intval").ColumnName = "val"
             dt.Columns("displayedtext").ColumnName = "text"

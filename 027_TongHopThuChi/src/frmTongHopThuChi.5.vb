@@ -166,6 +166,29 @@ Partial Public Class frmTongHopThuChi
         End If
     End Sub
 
+    Private Sub frmTongHopThuChi_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        If (ChkDesignMode()) Then Exit Sub
+        ' Paint first, then the saved options and column layout, then the data of the pickers' range.
+        Refresh()
+        LoadConfigs()
+        _colBak = New CommonComponents.GridColsBack(dtgDsPhieu, CommonComponents.GridColsBack.ColBackOptions.Read_Save_Backup_Save) With {
+            .CfgSection = "GridColsBack_frmTongHopThuChi_dtgDsPhieu"
+        }
+        _colBak.BackupColumns()
+        _colBak.ReadColumns()
+        _tuNgay = uctTuNgay.Value
+        _denNgay = uctDenNgay.Value
+        ReLoad(Datas.TatCa)
+    End Sub
+
+    ''' <summary>Names the vouchers being locked in the shift-lock dialog's title.</summary>
+    Private Sub frmW_Shown(sender As Object, e As EventArgs)
+        Dim frm = TryCast(DirectCast(sender, Form).ActiveControl, IFrmKhoaCa)
+        If frm Is Nothing OrElse SrcDsPhieu Is Nothing Then Exit Sub
+        Dim soPhieu = SrcDsPhieu.AsEnumerable().Count(Function(row) If(row.IsNull("chon"), False, row.Field(Of Boolean)("chon")))
+        frm.Title = "Khóa ca cho " & soPhieu & " phiếu Thu chi được chọn"
+    End Sub
+
     Private Sub frmTongHopThuChi_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Column layout and settings are saved only when nothing has cancelled the close.
         If (Not e.Cancel) Then _colBak.SaveColumns()
@@ -255,10 +278,10 @@ Partial Public Class frmTongHopThuChi
 
         Dim msg As String = ""
 
-        ' A null "sel" counts as unchecked. The query is deferred, so ToArray below takes one
+        ' A null "chon" counts as unchecked. The query is deferred, so ToArray below takes one
         ' snapshot and uses it for both the count and the confirmation text.
         Dim listKhoaCa = From row As DataRow In SrcDsPhieu
-                         Where If(row.IsNull("sel"), CheckState.Unchecked, row.Field(Of CheckState)("sel")) = CheckState.Checked
+                         Where If(row.IsNull("chon"), False, row.Field(Of Boolean)("chon"))
 
         ' An empty selection only builds a message. Nothing is written and no dialog opens.
         Dim arKhoaCa = listKhoaCa.ToArray

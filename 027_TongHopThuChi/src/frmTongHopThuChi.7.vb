@@ -48,6 +48,48 @@ Partial Public Class frmTongHopThuChi
         TatCaTongHopTC = 2 + 4 + 8
         TatCaCaDaKhoa = 4 + 16
         TatCaTruDanhMuc = 2 + 4 + 8 + 16
+        ' ReLoad() on the summary view: everything but the category lists.
+        DoiChieu = TatCaTongHopTC
+        ' The receipt-form list (mtsDangThuChi) is built with the categories; no other list hangs on it.
+        DanhSachDangTc = 32
+    End Enum
+
+    ''' <summary>Treatment forms (dangdieutri) offered by the receipt-form and treatment-form filters.</summary>
+    Protected Enum DangDieuTri
+        <System.ComponentModel.Description("Ngoại trú")> NgoaiTru = 1
+        <System.ComponentModel.Description("Nội trú")> NoiTru = 2
+    End Enum
+
+    ''' <summary>Column names of the voucher and locked-shift lists.</summary>
+    Class ColNames
+        Public Const manv As String = "manv"
+        Public Const makhoaca As String = "makhoaca"
+    End Class
+
+    ''' <summary>Money columns of the voucher list (the grid's DataPropertyNames) summed into the totals.</summary>
+    Class ColNames_TongHop
+        Public Const sotienthu As String = "tienthu"
+        Public Const sotienthuung As String = "thuung"
+        Public Const sotienthutm As String = "thutm"
+        Public Const sotienthuktm As String = "thuktm"
+        Public Const tienhoadon As String = "tienhoadon"
+        Public Const sotienchi As String = "tienchi"
+        Public Const sotienung As String = "tienung"
+        Public Const sotiennopquy As String = "tiennopquy"
+        Public Const sotiennopquytm As String = "nopquytm"
+        Public Const sotiennopquyktm As String = "nopquyktm"
+    End Class
+
+    Class DefaultValues
+        ''' <summary>Days before today that an emptied date box falls back to.</summary>
+        Public Const Ngay_ As Integer = 0
+    End Class
+
+    ''' <summary>Columns of spgetallprocparams' result (one row per parameter).</summary>
+    Protected Enum ProcParamsColumns
+        paramName
+        paramType
+        defaultValue
     End Enum
 
 End Class

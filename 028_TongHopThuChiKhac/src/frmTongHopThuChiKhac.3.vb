@@ -131,6 +131,53 @@ Partial Public Class frmTongHopThuChiKhac
         End Select
     End Sub
 
+    ''' <summary>False for the group rows the grouper adds to the list.</summary>
+    Private Function IsNotGroupHeader(ByVal r As DataRow) As Boolean
+        Return grgDsPhieu.IsContentRow(r)
+    End Function
+    ''' <summary>True for a voucher whose "chon" box is not ticked.</summary>
+    Private Shared Function IsRowUnselected(ByVal r As DataRow) As Boolean
+        Return r.IsNull("chon") OrElse Not CBool(r("chon"))
+    End Function
+    ''' <summary>The amount in column col of the voucher row; an absent or empty cell counts 0.</summary>
+    Private Shared Function GetTien(ByVal r As DataRow, ByVal col As String) As Decimal
+        Return If(r.Table.Columns.Contains(col) AndAlso Not r.IsNull(col), CDec(r(col)), 0D)
+    End Function
+    Private Shared Function GetTienThu(ByVal r As DataRow) As Decimal
+        Return GetTien(r, "tienthu")
+    End Function
+    Private Shared Function GetTienThuNhaThuoc(ByVal r As DataRow) As Decimal
+        Return GetTien(r, "tienthunhathuoc")
+    End Function
+    Private Shared Function GetTienThuKhac(ByVal r As DataRow) As Decimal
+        Return GetTien(r, "tienthukhac")
+    End Function
+    Private Shared Function GetThuTm(ByVal r As DataRow) As Decimal
+        Return GetTien(r, "thutm")
+    End Function
+    Private Shared Function GetThuKtm(ByVal r As DataRow) As Decimal
+        Return GetTien(r, "thuktm")
+    End Function
+    Private Shared Function GetTienChiKhac(ByVal r As DataRow) As Decimal
+        Return GetTien(r, "tienchikhac")
+    End Function
+    Private Shared Function GetTienThuBanHang(ByVal r As DataRow) As Decimal
+        Return GetTien(r, "tienthubanhang")
+    End Function
+    Private Shared Function GetTienChiNhaThuoc(ByVal r As DataRow) As Decimal
+        Return GetTien(r, "tienchinhathuoc")
+    End Function
+    Private Shared Function GetTienTamThu(ByVal r As DataRow) As Decimal
+        Return GetTien(r, "tientamthu")
+    End Function
+    Private Shared Function GetTienNopQuy(ByVal r As DataRow) As Decimal
+        Return GetTien(r, "tiennopquy")
+    End Function
+    ''' <summary>The amount of a total box, read out in words, as its tooltip.</summary>
+    Private Sub ShowAmountInWords(ByVal txt As TextBox)
+        ToolTip.SetToolTip(txt, LrSystemCore.ModDocSo.DocSo(txt.Text, True))
+    End Sub
+
     ' ------------------
     ' | Form Lifecycle |
     ' ------------------
@@ -203,6 +250,16 @@ Partial Public Class frmTongHopThuChiKhac
     Private Sub frmTongHopThuChiKhac_Load(sender As Object, e As EventArgs) Handles MyBase.Load
     End Sub
 
+    Private Sub frmTongHopThuChiKhac_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        If ChkDesignMode() Then Exit Sub
+        ' Paint first, then the saved views, then the data of the pickers' range.
+        Refresh()
+        LoadConfigs()
+        _oTuNgay = uctTuNgay.Value
+        _oDenNgay = uctDenNgay.Value
+        ReLoad(Datas.TatCa)
+    End Sub
+
     ''' <summary>
     ''' Đóng Form: Lưu cấu hình.
     ''' </summary>
@@ -245,7 +302,7 @@ Partial Public Class frmTongHopThuChiKhac
         If Not CheckQuyen(LoaiQuyen.KhoaSoThuChiKhac, Quyens.KhoaCaThuChiKhac, If(isLocking, ChucNang.Them, ChucNang.Xoa), "", True, "", "", True) Then Exit Sub
 
         Dim strErr As String = ""
-        Dim arrSelectedRows As DataRow() = SrcDsPhieu.AsEnumerable().Where(AddressOf IsRowUnselected).ToArray()
+        Dim arrSelectedRows As DataRow() = SrcDsPhieu.AsEnumerable().Where(Function(r) Not IsRowUnselected(r)).ToArray()
         ' With nothing selected the user gets an error and is never asked to confirm.
         If arrSelectedRows.Count = 0 Then
             strErr = "Không có phiếu nào trên danh sách được chọn để " & If(isLocking, "khóa ca", "hủy khóa ca") & "."

@@ -47,7 +47,7 @@ Partial Public Class frmTongHopThuChiKhac
     Protected Overrides Function ProcessCmdKey(ByRef msg As Message, ByVal keyData As Keys) As Boolean
         Return DoProcessCmdKey(msg, keyData)
     End Function
-    Public Sub ReLoad()
+    Public Overloads Sub ReLoad()
         ' The radio button picks between the general summary and the closed-shift data.
         If rbbTongHopTC.Checked Then
             ReLoad(Datas.TatCa)

@@ -211,4 +211,157 @@ Partial Public Class frmToolThanhToan
         Next
     End Sub
 
+#Region "Khởi tạo - nạp dữ liệu - sự kiện"
+    Public Property AccessFlag As AccessFlags
+        Get
+            Return _AccessFlag
+        End Get
+        Protected Friend Set(value As AccessFlags)
+            _AccessFlag = value
+        End Set
+    End Property
+
+    Public ReadOnly Property KeyLuuVet As String
+        Get
+            Return "frmToolThanhToan"
+        End Get
+    End Property
+
+    ''' <summary>The tool opens for one of its usages; its action is the Actions member of the same value.</summary>
+    Public Sub New(Optional loaiSuDung As LoaiSuDungs = LoaiSuDungs.ChayThanhToanLai)
+        InitializeComponent()
+        _LoaiSuDung = loaiSuDung
+        NoiDungThucHien = CType(loaiSuDung, Actions)
+        KyHieu = ModEnumUlt.DisplayedText(NoiDungThucHien)
+        cbxLoaiNgay.SelectedIndex = 1
+        expCheck.SetMultiCheckEnabled(dtcChon, True)
+    End Sub
+
+    Private Sub frmToolThanhToan_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        Dim msg As String = ""
+        DoGetData(Datas.DanhMuc, msg)
+        If Not IsNullOrEmpty(msg) Then ModMsgBox.MsgBox(msg, "", MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, Nothing, 0)
+    End Sub
+
+    Private Sub frmToolThanhToan_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        If _bgDoWork IsNot Nothing AndAlso _bgDoWork.IsBusy Then _bgDoWork.CancelAsync()
+        AccessFlag = AccessFlags.Closing
+    End Sub
+
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+        Dim btn As Button = If(keyData = Keys.F5, btnNap, If(keyData = Keys.F8, btnXoa, If(keyData = Keys.F10, btnExcel, If(keyData = Keys.F12, CType(btnChay, Button), If(keyData = Keys.Escape, btnThoat, Nothing)))))
+        If btn Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
+        btn.PerformClick()
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' DanhMuc fills the filters (keeping what was chosen); DanhSachBenhNhan loads the patients: the
+    ''' codes typed in rtxtMaKCB, or those of the chosen filters (ClsThanhToan.LayDanhSachBNdb).
+    ''' </summary>
+    Private Sub DoGetData(data As Datas, ByRef msg As String)
+        msg = ""
+        If IsSetBitOf(Datas.DanhMuc, data) Then
+            Dim dsDm As Object()() = {New Object() {mtsKhoa, TbNames.DmKhoaKho, "maloaikk = " & IntVal(MaLoaiKKs.Khoa)},
+                        New Object() {mtsDoiTuong, TbNames.DmDoiTuong, ""}, New Object() {mtsDangDT, TbNames.DmDangDieuTri, ""},
+                        New Object() {mtsNoiCapThe, TbNames.DmNoiCapThe, ""}, New Object() {mtsMaThe, TbNames.DmThe, ""}, New Object() {mtsPhong, Nothing, ""}}
+            For Each dm In dsDm
+                Dim tb As DataTable = If(dm(1) Is Nothing, duLieuLamViec_.StoredToDatatable("spgetdmphong", msg),
+                                         duLieuLamViec_.LayBangTheoTen(dm(1), msg, dm(2), False, True, "", ""))
+                If Not IsNullOrEmpty(msg) Then Return
+                Dim mts As LrSystemCore.MultiSelect = dm(0)
+                Dim sVal As String = mts.SelectedString
+                mts.DataSource = tb
+                mts.SelectedString = sVal
+            Next
+            Dim tbTt As DataTable = LrSystemCore.ExEnum(Of ThanhToanCore.GetDsBnThanhToans).ToDataTable()
+            tbTt.Columns("intval").ColumnName = "val"
+            tbTt.Columns("displayedtext").ColumnName = "text"
+            mtsThanhToan.DataSource = tbTt
+        End If
+
+        If IsSetBitOf(Datas.DanhSachBenhNhan, data) Then
+            Dim tb As DataTable
+            If rbbTheoMaKCB.Checked Then
+                Dim maKCBs As String = String.Join(",", rtxtMaKCB.Text.Split({","c, "."c, ";"c, " "c, ChrW(13), ChrW(10), ChrW(9)}, StringSplitOptions.RemoveEmptyEntries))
+                tb = ClsThanhToan.LayDanhSachBNdb(duLieuLamViec_, Nothing, Nothing, ThanhToanCore.GetDsBnLoaiNgays.NgayDangKy, msg, maKCBExc:=maKCBs)
+            Else
+                Dim loaiNgays = {ThanhToanCore.GetDsBnLoaiNgays.NgayDangKy, ThanhToanCore.GetDsBnLoaiNgays.NgayRaVien, ThanhToanCore.GetDsBnLoaiNgays.NgayThanhToan}
+                Dim chon = Function(mts As LrSystemCore.MultiSelect) If(mts.IsIntermediateSelect, mts.SelectedString, "")
+                tb = ClsThanhToan.LayDanhSachBNdb(duLieuLamViec_, uctTuNgay.Value, uctDenNgay.Value, loaiNgays(Math.Max(0, cbxLoaiNgay.SelectedIndex)), msg,
+                                                  chon(mtsKhoa), chon(mtsPhong),
+                                                  thanhToan:=If(mtsThanhToan.IsIntermediateSelect, CType(CInt(mtsThanhToan.SelectedValue(0)), ThanhToanCore.GetDsBnThanhToans), ThanhToanCore.GetDsBnThanhToans.TatCa),
+                                                  maDoiTuongs:=chon(mtsDoiTuong), dangDieuTris:=chon(mtsDangDT), maNoiCapThe:=chon(mtsNoiCapThe), maThe:=chon(mtsMaThe))
+            End If
+            If Not IsNullOrEmpty(msg) Then Return
+            For Each c In {New DataColumn("chon", GetType(Boolean)) With {.DefaultValue = False}, New DataColumn("loi", GetType(Boolean)), New DataColumn("trangthai", GetType(String))}
+                If Not tb.Columns.Contains(c.ColumnName) Then tb.Columns.Add(c)
+            Next
+            dtgDanhSachBN.DataSource = tb
+            lblSoLuong.Text = "Tổng số: " & tb.Rows.Count
+            expCheck.CheckAll(dtcChon, True)
+        End If
+    End Sub
+
+    Private Sub rbbTheoMaKCB_CheckedChanged(sender As Object, e As EventArgs) Handles rbbTheoMaKCB.CheckedChanged, rbbTheoDieuKien.CheckedChanged
+        mtvMode.SelectedPage = If(rbbTheoMaKCB.Checked, mtpNapTheoMaKCB, mtpNapTheoDs)
+    End Sub
+
+    Private Sub chkSuaNgayTt_CheckedChanged(sender As Object, e As EventArgs) Handles chkSuaNgayTt.CheckedChanged
+        pnlSuaNgayTt.Enabled = chkSuaNgayTt.Checked
+    End Sub
+
+    Private Sub btnNap_Click(sender As Object, e As EventArgs) Handles btnNap.Click
+        Dim msg As String = ""
+        DoGetData(Datas.DanhSachBenhNhan, msg)
+        If Not IsNullOrEmpty(msg) Then ModMsgBox.MsgBox(msg, "", MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, Nothing, 0)
+    End Sub
+
+    Private Sub btnXoa_Click(sender As Object, e As EventArgs) Handles btnXoa.Click
+        rtxtMaKCB.Clear()
+    End Sub
+
+    Private Sub btnExcel_Click(sender As Object, e As EventArgs) Handles btnExcel.Click
+        ModPrirenorHel.XuatExcel(dtgDanhSachBN, Text & ".xlsx")
+    End Sub
+
+    Private Sub btnThoat_Click(sender As Object, e As EventArgs) Handles btnThoat.Click
+        If _bgDoWork IsNot Nothing AndAlso _bgDoWork.IsBusy Then _bgDoWork.CancelAsync() Else Close()
+    End Sub
+
+    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+        Dim fr As New frmLuuVetNguoiDung()
+        fr.TenMenu_ = KeyLuuVet
+        fr.ShowDialog(Me)
+    End Sub
+
+    ''' <summary>Runs the action on the ticked patients: RunAllAction on _bgDoWork, ShowProgress beside it.</summary>
+    Private Sub btnChay_Click(sender As Object, e As EventArgs) Handles btnChay.Click
+        Dim tb = TryCast(dtgDanhSachBN.DataSource, DataTable)
+        If tb Is Nothing Then Return
+        dsBnDuyet = tb.Select("chon = True")
+        If dsBnDuyet.Length = 0 Then Return
+        _cultureInfo = Thread.CurrentThread.CurrentCulture
+        _thanhCong = 0 : _thatBai = 0 : _loi = "" : ngayHienTai = Date.Now
+        lblBatDau.Text = "Bắt đầu: " & ngayHienTai.ToString("HH:mm:ss")
+        AccessFlag = AccessFlags.Exe
+        SetEnabled(False, False, btnNap, btnChay, btnXoa, btnExcel, pnlHeader)
+        _bgDoWork = New BackgroundWorker With {.WorkerReportsProgress = True, .WorkerSupportsCancellation = True}
+        AddHandler _bgDoWork.DoWork, AddressOf RunAllAction
+        AddHandler _bgDoWork.RunWorkerCompleted, AddressOf ChayXong
+        _bgDoWork.RunWorkerAsync()
+        Dim bgTienDo As New BackgroundWorker()
+        AddHandler bgTienDo.DoWork, AddressOf ShowProgress
+        bgTienDo.RunWorkerAsync()
+    End Sub
+
+    Private Sub ChayXong(sender As Object, e As RunWorkerCompletedEventArgs)
+        If IsDisposed Then Return
+        AccessFlag = AccessFlags.Enabled
+        SetEnabled(True, False, btnNap, btnChay, btnXoa, btnExcel, pnlHeader)
+        lblHoanThanh.Text = Math.Min(_chiSo + 1, dsBnDuyet.Length) & "/" & dsBnDuyet.Length & " - " & _thanhCong & "/" & _thatBai
+        ModMsgBox.MsgBox("Chạy " & KyHieu & " thành công: " & _thanhCong & " thất bại: " & _thatBai & "!!!", "", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, Nothing, 0)
+    End Sub
+#End Region
+
 End Class

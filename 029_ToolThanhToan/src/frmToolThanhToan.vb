@@ -110,18 +110,4 @@ Partial Public Class frmToolThanhToan
     Protected Friend _AccessFlag As LrHelperCore.AccessFlags
 
 #End Region
-
-#Region "Enum"
-    Protected Friend Enum LoaiSuDungs
-        ''' <summary>
-        ''' Only the first member has an explicit value, so the next two take 2 and 3 in declaration
-        ''' order. Inserting or reordering members shifts those numbers, and any stored or compared
-        ''' numeric value of this enum would then name a different mode.
-        ''' </summary>
-        DANHSACHBENHNHAN = 1
-        NAPDANHSACHTHANHTOAN
-        delegateChay
-    End Enum
-#End Region
-
 End Class

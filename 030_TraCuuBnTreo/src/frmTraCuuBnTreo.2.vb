@@ -440,5 +440,93 @@ KetThuc:
         Return LrSystemCore.ModPrirenorSys.IsNullOrEmpty(smsg)
     End Function
 
+#Region "Khởi tạo - sự kiện"
+    <Flags()> Protected Friend Enum Datas
+        DanhMuc = 1
+        DanhSachBenhNhan = 2
+        TatCa = DanhMuc Or DanhSachBenhNhan
+    End Enum
+
+    ''' <summary>
+    ''' The trangthaibn filter of spgetdsbenhnhantreo, numbered like the other two-way filters of the
+    ''' screen (1 = not yet, 2 = done).
+    ''' </summary>
+    Protected Friend Enum TrangThaiBNs
+        <System.ComponentModel.Description("Chưa đăng ký ra viện")> ChuaRaVien = 1
+        <System.ComponentModel.Description("Đã đăng ký ra viện")> DaRaVien = 2
+    End Enum
+
+    Public Sub New()
+        InitializeComponent()
+        expCheck.SetMultiCheckEnabled(dtcChon, True)
+        SetAccessFlag(LrHelperCore.AccessFlags.ViewMode)
+    End Sub
+
+    Private Sub frmTraCuuBnTreo_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        ReLoad()
+    End Sub
+
+    Private Sub btnNap_Click(sender As Object, e As EventArgs) Handles btnNap.Click
+        ReLoad(Datas.DanhSachBenhNhan)
+    End Sub
+
+    Private Sub btnThoat_Click(sender As Object, e As EventArgs) Handles btnThoat.Click
+        If IsViewMode Then Close() Else _bgDoWork.CancelAsync()
+    End Sub
+
+    Private Sub btnExcel_Click(sender As Object, e As EventArgs) Handles btnExcel.Click
+        LrHelperCore.ModPrirenorHel.XuatExcel(dtgDanhSachBN, Text & ".xlsx")
+    End Sub
+
+    Private Sub btnInPhieu_PrintParamNeeded(sender As Object, e As LrHelperCore.PrintParamNeededEventArgs) Handles btnInPhieu.PrintParamNeeded
+        Dim ds As New DataSet()
+        If SrcDanhSachBN IsNot Nothing Then ds.Tables.Add(DefaultViewDS.ToTable())
+        e.InDuLieuTuDataSet = True
+        e.DsNoiDung = ds
+    End Sub
+
+    Private Sub lblMore_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lblMore.LinkClicked
+        Dim hien As Boolean = Not fpnLine3.Visible
+        SetPropertySameValue("Visible", hien, fpnLine3, fpnLine5)
+        lblMore.Text = If(hien, "Rút gọn", "Nhiều hơn")
+    End Sub
+
+    Private Sub expCheck_RowCanCheckNeeded(sender As Object, e As DataRowActivedEventAgrs) Handles expCheck.RowCanCheckNeeded
+        e.Actived = ChkCoTheThaoTac(e.DataRow)
+    End Sub
+
+    ''' <summary>
+    ''' Deletes the ticked patients one by one (spdelbenhnhantreo) on _bgDoWork; each row gets its
+    ''' error in trangthai/loi, the footer shows the progress and Esc stops the run.
+    ''' </summary>
+    Private Sub btnXoaBenhNhan_Click(sender As Object, e As EventArgs) Handles btnXoaBenhNhan.Click
+        If SrcDanhSachBN Is Nothing Then Return
+        Dim rows = SrcDanhSachBN.Select("chon = True").Where(Function(r) ChkCoTheThaoTac(r)).ToArray()
+        If rows.Length = 0 Then Return
+        Dim batDau As Date = Date.Now, soLoi As Integer = 0
+        lblBatDau.Text = "Bắt đầu: " & batDau.ToString("HH:mm:ss")
+        _bgDoWork = New System.ComponentModel.BackgroundWorker With {.WorkerReportsProgress = True, .WorkerSupportsCancellation = True}
+        AddHandler _bgDoWork.DoWork, Sub(s, ev)
+                                         Dim db = duLieuLamViec_.Clone()
+                                         For i As Integer = 0 To rows.Length - 1
+                                             If _bgDoWork.CancellationPending Then Exit For
+                                             Dim loi As String = ""
+                                             db.StoredExec("spdelbenhnhantreo", loi, "makcb", SqlDbType.NVarChar, rows(i)("makcb"))
+                                             _bgDoWork.ReportProgress(i, loi)
+                                         Next
+                                     End Sub
+        AddHandler _bgDoWork.ProgressChanged, Sub(s, ev)
+                                                  Dim loi As String = CStr(ev.UserState)
+                                                  rows(ev.ProgressPercentage)("loi") = Not String.IsNullOrEmpty(loi)
+                                                  rows(ev.ProgressPercentage)("trangthai") = loi
+                                                  If Not String.IsNullOrEmpty(loi) Then soLoi += 1
+                                                  lblHoanThanh.Text = (ev.ProgressPercentage + 1) & "/" & rows.Length & " - " & (ev.ProgressPercentage + 1 - soLoi) & "/" & soLoi
+                                                  lblDaQua.Text = "→ " & (Date.Now - batDau).ToString("hh\:mm\:ss") & " ←"
+                                              End Sub
+        AddHandler _bgDoWork.RunWorkerCompleted, Sub(s, ev) SetAccessFlag(LrHelperCore.AccessFlags.ViewMode)
+        SetAccessFlag(LrHelperCore.AccessFlags.Exe)
+        _bgDoWork.RunWorkerAsync()
+    End Sub
+#End Region
 
 End Class

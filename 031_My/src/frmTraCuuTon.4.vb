@@ -19,7 +19,7 @@ Partial Public Class frmTraCuuTon
             ' In summary view the cell text looks like "12 - Kho A"; the part before " - " becomes
             ' makk (12 here). Without " - ", or with a non-numeric prefix, makk is left as
             ' Nothing.
-            dlg.makk = If(IsNumeric(Left(dgvchitietton.CurrentCell.Value.ToString(), If(dgvchitietton.CurrentCell.Value.ToString().IndexOf(" - ") = -1, 0, dgvchitietton.CurrentCell.Value.ToString().IndexOf(" - ")))), Left(dgvchitietton.CurrentCell.Value.ToString(), dgvchitietton.CurrentCell.Value.ToString().IndexOf(" - ")), Nothing)
+            dlg.makk = If(IsNumeric(Strings.Left(dgvchitietton.CurrentCell.Value.ToString(), If(dgvchitietton.CurrentCell.Value.ToString().IndexOf(" - ") = -1, 0, dgvchitietton.CurrentCell.Value.ToString().IndexOf(" - ")))), Strings.Left(dgvchitietton.CurrentCell.Value.ToString(), dgvchitietton.CurrentCell.Value.ToString().IndexOf(" - ")), Nothing)
         Else
             dlg.makk = CType(dgvDSKK.CurrentRow.Cells(dgvcDSKKmakk.Name).Value, Integer)
         End If

@@ -313,4 +313,13 @@ Partial Public Class frmTraCuuTon
         CuaSo.Dich(Me, "")
     End Sub
 
+
+    ''' <summary>The summary grid's store columns ("makk - tenkk") and total stock show as quantities.</summary>
+    Private Sub Cell_Formatting(ByVal sender As Object, ByVal e As DataGridViewCellFormattingEventArgs)
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 OrElse IsNothing(e.Value) OrElse IsDBNull(e.Value) OrElse TypeOf e.Value Is String OrElse Not IsNumeric(e.Value) Then Return
+        Dim sCot As String = dgvTonKho.Columns(e.ColumnIndex).DataPropertyName
+        If sCot <> "tonkho" AndAlso Not (sCot.Contains(" - ") AndAlso IsNumeric(sCot.Substring(0, sCot.IndexOf(" - ")))) Then Return
+        e.Value = FormatNumber(e.Value, iDinhDangSoLuong_, 0, False)
+        e.FormattingApplied = True
+    End Sub
 End Class

@@ -164,7 +164,7 @@ Partial Public Class frmTraCuuTon
                 Dim datediffDay As Integer
                 ' Days from today to expiry. A missing or non-date expiry counts as 31/12/2099, so
                 ' it lands in band 9999.
-                datediffDay = DateDiff(DateInterval.Day, Now.Date.ToString("dd/MM/yyyy"), If(IsDate(dtr("handung")), CDate(dtr("handung")).ToString("dd/MM/yyyy"), CDate("31/12/2099")))
+                datediffDay = DateDiff(DateInterval.Day, Now.Date, If(IsDate(dtr("handung")), CDate(dtr("handung")).Date, New Date(2099, 12, 31)))
                 ' Bands: 0 is expired or due today, then 1 up to 30 days, 3 up to 90, 6 up to 180,
                 ' 7 up to 270, 8 up to 366, and 9999 beyond. For example, 45 days gives band 3.
                 If datediffDay <= 366 And datediffDay > 270 Then

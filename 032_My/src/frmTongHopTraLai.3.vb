@@ -289,4 +289,125 @@ Partial Public Class frmTongHopTraLai
             TabTongHop.SelectedTab = TabPageDaTongHop
         End If
     End Sub
+
+    Public Function loadForm() As Boolean
+        Dim tgianhientai_ As Date
+        Dim dtLoc, dtkkCLone As DataTable, drw As DataRow, drr() As DataRow, stest As String, tgian As DateTime
+        ' The approve and cancel-approval buttons appear only for users allowed to approve.
+        If DuocDuyet Then
+            btnDuyetThuocVatTu.Visible = True
+            btnHuyDuyet.Visible = True
+        Else
+            btnDuyetThuocVatTu.Visible = False
+            btnHuyDuyet.Visible = False
+        End If
+
+        txtNgayTongHop.Value = ModLinhHel.Now_
+        tgianhientai_ = ModLinhHel.Now_
+        ' Start date is the first day of the current month at 00:00. For example, on 17/05 it
+        ' moves back 17 - 1 = 16 days to 01/05 00:00.
+        txtTuNgay.Value = CDate(tgianhientai_.AddDays(-ModLinhHel.Now_.Day + 1).ToString("dd/MM/yyyy") & " 00:00")
+        tgian = ModLinhHel.Now_.AddMonths(1)
+        ' Going forward one month and then back by that date's day number lands on the last day of
+        ' the current month. For example, 17/05 becomes 17/06 and then 31/05; 31/01 becomes 28/02
+        ' and then 31/01.
+        tgianhientai_ = tgian.AddDays(-tgian.Day)
+        txtDenNgay.Value = CDate(tgianhientai_.ToString("dd/MM/yyyy") & " 23:59")
+
+        dtgChiTietThuocTH.MultiSelect = True
+
+
+        dtdmkk_ = duLieuLamViec_.StoredToDatatable("[spgetdmkk]", msg)
+        ' Nothing means the stored procedure failed. The message is shown and the caller gets
+        ' False.
+        If IsNothing(dtdmkk_) Then
+            ThongBao.Hien(msg)
+            Return False
+        End If
+        dtLoc = dtdmkk_.Copy
+        dtLoc.DefaultView.RowFilter = "maloaikk = 1"
+
+        makkxuat.ValueMember = "makk"
+        makkxuat.DisplayMember = "tenkk"
+        makkxuat.DataSource = dtLoc.DefaultView.ToTable
+        ' Cancel approval stays disabled at load, even when it is visible.
+        btnHuyDuyet.Enabled = False
+
+        ' Clone copies only the schema. The blank row with a null makk is added before the Merge
+        ' so it heads the ward lists and stands for "no ward chosen".
+        dtkkCLone = dtdmkk_.Clone
+        drw = dtkkCLone.NewRow
+        drw.Item("chon") = False
+        drw.Item("makk") = DBNull.Value
+        drw.Item("maloaikk") = 2
+        drw.Item("tenkk") = ModQuavoVia.layChuoiThongBao(90670)
+        dtkkCLone.Rows.Add(drw)
+        dtkkCLone.Merge(dtdmkk_)
+
+        dtLoc = dtkkCLone.Copy
+        dtLoc.DefaultView.RowFilter = "maloaikk = 2"
+
+        cbbKhoa.ValueMember = "makk"
+        cbbKhoa.DisplayMember = "tenkk"
+        ' Each combo gets its own Copy, so later edits to dtLoc and its filter leave the bound
+        ' lists unchanged.
+        cbbKhoa.DataSource = dtLoc.DefaultView.ToTable.Copy
+        ' Approvers start with no ward chosen. Other users get their working ward, or else the
+        ' ward saved in the ini file, or else the blank row.
+        If DuocDuyet Then
+            cbbKhoa.SelectedValue = DBNull.Value
+        Else
+            Dim oCon = sMakkWorking
+            If Not IsNumeric(oCon.ToString) Then
+                oCon = mIni_.ReadString("cbbKhoa", "", Me.Name)
+                If IsNumeric(oCon) Then
+                    cbbKhoa.SelectedValue = oCon
+                Else
+                    cbbKhoa.SelectedValue = DBNull.Value
+                End If
+            Else
+                cbbKhoa.SelectedValue = oCon
+            End If
+        End If
+
+
+        cbbKhoaTra.DisplayMember = "tenkk"
+        cbbKhoaTra.ValueMember = "makk"
+        cbbKhoaTra.DataSource = dtLoc.DefaultView.ToTable.Copy
+        ' An empty working ward selects the blank row.
+        cbbKhoaTra.SelectedValue = If(sMakkWorking <> "", sMakkWorking, DBNull.Value)
+        ' The blank row is switched to type 1 so that, once the filter changes, it also heads the
+        ' store lists. cbbKhoa and cbbKhoaTra already hold their own copies, so they keep it as a
+        ' ward row.
+        drr = dtLoc.Select("makk IS NULL")
+        If drr.Length > 0 Then drr(0)("maloaikk") = 1
+        dtLoc.DefaultView.RowFilter = "maloaikk = 1"
+
+        cbbKho.DisplayMember = "tenkk"
+        cbbKho.ValueMember = "makk"
+        cbbKho.DataSource = dtLoc.DefaultView.ToTable.Copy
+
+        With cbokhoxuat
+            .DisplayMember = "tenkk"
+            .ValueMember = "makk"
+            .DataSource = dtLoc.DefaultView.ToTable.Copy
+            .SelectedValue = DBNull.Value
+        End With
+
+        With multichonkho
+            .DisplayMember = "tenkk"
+            .ValueMember = "makk"
+            .DataSource = dtdmkk_.Copy
+        End With
+
+        ' An empty saved selection means nothing was stored, so every store is selected.
+        stest = mIni_.ReadString(Me.Name & multichonkho.Name, "", Me.Name)
+        If String.IsNullOrEmpty(stest) Then
+            multichonkho.SelectAll()
+        Else
+            multichonkho.SelectedString = stest
+        End If
+
+        Return True
+    End Function
 End Class

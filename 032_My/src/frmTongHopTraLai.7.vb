@@ -6,7 +6,6 @@ Imports LrHelperCore
 Partial Public Class frmTongHopTraLai
     Inherits System.Windows.Forms.Form
 
-    Public Property DuocDuyet As Boolean
 
 
 #Region "cacdukien"

@@ -455,4 +455,11 @@ Partial Public Class frmTraLaiDichVu
 
 #End Region
 
+
+    Private Sub dtgTraLai_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtgTraLai.RowEnter
+        ' Entering a row shows that slip and its lines (not while adding or editing).
+        If TrangThaiThemSua >= 0 OrElse e.RowIndex < 0 OrElse IsNothing(dtgTraLai.Rows(e.RowIndex).DataBoundItem) Then Exit Sub
+        oDrDortalorPhieu_ = DirectCast(dtgTraLai.Rows(e.RowIndex).DataBoundItem, DataRowView).Row
+        loadTraLaiDV_TraLaiCT()
+    End Sub
 End Class

@@ -4,7 +4,6 @@ Imports LrHelperCore
 Partial Public Class frmTraLaiDichVu
     Inherits Form
 
-    Public Property maKCB_ID As String
 
     ''' <summary>
     ''' Only add mode (TrangThaiThemSua = 0) inserts a slip. In any other mode the click still
@@ -313,4 +312,23 @@ Partial Public Class frmTraLaiDichVu
         CuaSo.Dich(Me, "")
     End Sub
 
+
+    ''' <summary>The wards fill cboKhoa (as in frmTraVoThuoc); then the start's current patient is loaded.</summary>
+    Private Sub frmTraLaiDichVu_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        Dim dt As DataTable = duLieuLamViec_.StoredToDatatable("spgetdmkk", msg, "maloaikk", SqlDbType.Int, 2)
+        If IsNothing(dt) Then ThongBao.Hien(71400, msg) : Return
+        cboKhoa.ValueMember = "makk"
+        cboKhoa.DisplayMember = "tenkk"
+        cboKhoa.DataSource = dt
+        Uc_HanhChinh.NapBenhNhan(ModSystem.sMakcbLink, 0, 0)
+    End Sub
+
+    Private Sub Uc_HanhChinh_MaKcbChanged(ByVal sender As Object, ByVal e As LrHelperCore.uc_HanhChinh.MaKcbChangedEventArgs) Handles Uc_HanhChinh.MaKcbChanged
+        ' Assigning maKCB_ID reloads the patient's slip list through its setter.
+        maKCB_ID = e.BanGhi("makcb").ToString
+    End Sub
+
+    Private Sub Uc_HanhChinh_KhoaChanged(ByVal sender As Object, ByVal e As LrHelperCore.uc_HanhChinh.KhoaChangedEventArgs) Handles Uc_HanhChinh.KhoaChanged
+        cboKhoa.SelectedValue = e.BanGhi("makk")
+    End Sub
 End Class

@@ -415,4 +415,28 @@ Partial Public Class frmTraLaiThuocVatTu
         Call loadTraLai_TraLaiCT()
         Cursor.Current = Cursors.Default
     End Sub
+
+    Private Sub dtgDaDuyet_SelectionChanged(sender As System.Object, e As System.EventArgs) Handles dtgDaDuyet.SelectionChanged
+        ' As dtgChuaDuyet_SelectionChanged, for the approved slips.
+        If bDangNap OrElse dtgDaDuyet.CurrentRow Is Nothing OrElse grsDSPhieu.OnSearching OrElse Not IsNothing(tabTraLai.Tag) Then Exit Sub
+        If grgDSDaDuyet.IsGroupHeader(dtgDaDuyet.CurrentRow.Index) OrElse IsNothing(dtgDaDuyet.CurrentRow.DataBoundItem) Then Exit Sub
+        oDrDortalorPhieu_ = DirectCast(dtgDaDuyet.CurrentRow.DataBoundItem, DataRowView).Row
+        If IsDBNull(oDrDortalorPhieu_("matralai")) Then Exit Sub
+        Cursor.Current = Cursors.WaitCursor
+        Uc_HanhChinh.NapBenhNhan(oDrDortalorPhieu_("makcb"), 0, 0)
+        Call loadTraLai_TraLaiCT()
+        Cursor.Current = Cursors.Default
+    End Sub
+
+    ''' <summary>Leaving the slip header while adding or editing goes on to its lines.</summary>
+    Private Sub pancuongphieu_Validated(sender As Object, e As EventArgs) Handles pancuongphieu.Validated
+        If TrangThaiThemSua = enumTrangThai.eChuaCo OrElse bSuaDortalor_ Then Exit Sub
+        dtgChiTietTra.Focus()
+    End Sub
+
+    ''' <summary>A setting box of btnCauHinh is kept in the registry under TRALAITHUOC_&lt;name&gt;.</summary>
+    Private Sub ee_Changed(sender As Object, e As EventArgs)
+        Dim ee As CommonComponents.CheckBoxX = DirectCast(sender, CommonComponents.CheckBoxX)
+        SetRegedit(Me.Name, "TRALAITHUOC_" & ee.Name, ee.Checked)
+    End Sub
 End Class

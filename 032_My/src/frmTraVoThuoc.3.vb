@@ -353,4 +353,11 @@ Partial Public Class frmTraVoThuoc
     End Sub
 
 #End Region
+
+    ''' <summary>After a save: the slip shown again with its stored lines.</summary>
+    Private Sub loadLaiDuLieu()
+        If IsNothing(dtgTraLai.CurrentRow) Then Exit Sub
+        matralaivothuocID = dtgTraLai.CurrentRow.Cells(matralaivothuoc.Name).Value
+        loadTraLai_TraLaiVoThuocCT()
+    End Sub
 End Class

@@ -271,7 +271,6 @@ Partial Public Class frmXuatKho
 
     Public sMaLyDoLuu_ As String = ""
 
-    Public bLayGiaXuat = False
     Public bVanphongpham As Boolean = False
 
     Public bXuatMau As Boolean = False

@@ -336,4 +336,309 @@ Partial Public Class frmXuatKho
         Dich(Me, "")
     End Sub
 
+
+#Region "Chi tiết, hủy thao tác"
+    ''' <summary>The lines of slip _manx through _sProc (viewing and editing use different procedures), with the total.</summary>
+    Public Function ChiTietLoad(ByVal _manx As Integer, Optional ByRef _msg As String = "", Optional ByVal _sProc As String = "spgetduocnhapxuatctxuatkho", Optional ByVal _bSua As Boolean = False) As Boolean
+        dtPhieuChiTiet_ = duLieuLamViec_.StoredToDatatable("[" & _sProc & "]", _msg, "manx", SqlDbType.Int, _manx, "sua", SqlDbType.Bit, _bSua)
+        If IsNothing(dtPhieuChiTiet_) Then
+            ThongBao.Hien(71400, _msg)
+            Return False
+        End If
+        dgvChiTietPhieu.AutoGenerateColumns = False
+        If IsNothing(dgvChiTietPhieu.Columns("dgvctenhh")) Then DinhDangLuoi(dgvChiTietPhieu, dtPhieuChiTiet_, sDinhDangCTPhieu_, 0, "dgvc", 0, False, False)
+        dgvChiTietPhieu.DataSource = dtPhieuChiTiet_
+        Dim tongtien As Decimal = 0
+        If dtPhieuChiTiet_.Columns.Contains("thanhtienxuat") Then
+            For Each r As DataRow In dtPhieuChiTiet_.Rows
+                If IsNumeric(r("thanhtienxuat")) Then tongtien += CDec(r("thanhtienxuat"))
+            Next
+        End If
+        labtongtienxuat.Text = "Tổng tiền: " & FormatNumber(tongtien, iDinhDangThanhTien_)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Escape undoes one level: a line edit first (False, so the key goes on), then the slip edit (unlocking the
+    ''' slip and showing it again), and only then closes the form.
+    ''' </summary>
+    Public Function HuyThaotac(Optional ByRef _msg As String = "") As Boolean
+        If bEditCT_ Then
+            Dim bCo As Boolean = False
+            lanreNixChkFlag(bCo, bIgnoreFlag_)
+            dgvChiTietPhieu.CancelEdit()
+            If Not IsNothing(dtPhieuChiTiet_) Then dtPhieuChiTiet_.RejectChanges()
+            bEditCT_ = False
+            bNewCT_ = False
+            lanreNixChkFlag(bCo, bIgnoreFlag_)
+            Return False
+        End If
+        If Not bEdit_ Then
+            Me.Close()
+            Return True
+        End If
+        If Not bNew_ AndAlso Not IsNothing(oDrDortalorPhieu_) Then KhoaPhieu(False, oDrDortalorPhieu_, _msg)
+        bEdit_ = False : bNew_ = False : bEditCP_ = False
+        Dim bFlag As Boolean = False
+        lanreNixChkFlag(bFlag, bIgnoreFlag_)
+        lanreNixReadOnlyControl(True, panDortalorPhieu, txtSoPhieu)
+        lanreNixReadOnlyControl(True, panbtn)
+        lanreNixReadOnlyDgvc(dgvChiTietPhieu, True, dgvChiTietPhieu.Columns("dgvcmaview"), dgvChiTietPhieu.Columns("dgvctenhh"), dgvChiTietPhieu.Columns("dgvcsoluong"))
+        dgvChiTietPhieu.AllowUserToAddRows = False
+        dgvLookUp.Visible = False
+        If Not IsNothing(dtDSPhieu_) Then dtDSPhieu_.RejectChanges()
+        If Not IsNothing(dgvDSPhieu.CurrentRow) Then
+            oDrDortalorPhieu_ = CType(dgvDSPhieu.CurrentRow.DataBoundItem, DataRowView).Row
+            NapThongTinPhieu(oDrDortalorPhieu_)
+        Else
+            oDrDortalorPhieu_ = Nothing
+            lanreNixClearTextControl(panDortalorPhieu)
+            If Not IsNothing(dtPhieuChiTiet_) Then dtPhieuChiTiet_.Rows.Clear()
+        End If
+        lanreNixChkFlag(bFlag, bIgnoreFlag_)
+        txtSoPhieu.ReadOnly = False
+        btnThoat.Text = "Thoát (Esc)"
+        btnLuu.Enabled = False
+        labStatus.Visible = False
+        panDS.Enabled = True
+        _msg = ""
+        ActiveControl = dgvDSPhieu
+        Return True
+    End Function
+
+    ''' <summary>Copies the header of the form into the slip row (the reverse of NapThongTinPhieu).</summary>
+    Public Sub LayDuLieuCP(ByRef _oDr As DataRow)
+        _oDr("manx") = txtmanx.Text
+        _oDr("sophieu") = txtSoPhieu.Text
+        _oDr("maloai") = txtloaiphieu.Tag
+        _oDr("noidung") = txtNoiDung.Text
+        _oDr("ngay") = ucdateNgayPhieu.Value
+        _oDr("ct") = CInt(ucdateNgayPhieu.Value.ToString("yyMM"))
+        _oDr("madvg") = txtDonViGiao.Tag
+        _oDr("nguoigiao") = txtnguoigiao.Text
+        _oDr("mabpn") = txtBoPhanNhan.Tag
+        _oDr("nguoinhan") = txtnguoinhan.Text
+        _oDr("manxhoadontra") = If(IsNothing(txtsohoadontra.Tag), DBNull.Value, txtsohoadontra.Tag)
+        _oDr("diadiem") = txtDiaDiem.Text
+        _oDr("madoituong") = If(IsNothing(txtDoiTuong.Tag), DBNull.Value, txtDoiTuong.Tag)
+        _oDr("makk") = txtKhoNhap.Tag
+        _oDr("ghichu") = txtghichu.Text
+        _oDr("mabpnmau") = If(IsNothing(txtmabpnmau.Tag), DBNull.Value, txtmabpnmau.Tag)
+        _oDr("phieudutrumau") = txtSoPhieuDTMau.Text
+        If _oDr.Table.Columns.Contains("manvgiao") AndAlso iSuDungKySo_ > 0 Then _oDr("manvgiao") = If(IsNothing(txtnguoigiao.Tag), DBNull.Value, txtnguoigiao.Tag)
+        If _oDr.Table.Columns.Contains("manvnhan") AndAlso iSuDungKySo_ > 0 Then _oDr("manvnhan") = If(IsNothing(txtnguoinhan.Tag), DBNull.Value, txtnguoinhan.Tag)
+        _oDr("manv") = iNguoiDungID_
+        _oDr("ailam") = AiLam()
+    End Sub
+
+    ''' <summary>
+    ''' F7 / picXoaDong: the current line of the slip being edited leaves it (spdelchitietxuatkhohanghoa for a
+    ''' saved line; an unsaved one is just dropped).
+    ''' </summary>
+    Public Sub XoaDong()
+        If Not bEdit_ OrElse IsNothing(dgvChiTietPhieu.CurrentRow) OrElse dgvChiTietPhieu.CurrentRow.IsNewRow OrElse IsNothing(oDrDortalorPhieu_) Then Return
+        Dim odr As DataRow = CType(dgvChiTietPhieu.CurrentRow.DataBoundItem, DataRowView).Row
+        If ThongBao.Hien(70802, odr("maview") & " - " & odr("tenhh") & " (" & odr("tendonvitinh") & ")") = MsgBoxResult.Cancel Then Return
+        If odr.RowState <> DataRowState.Added Then
+            Dim oOut As Object = duLieuLamViec_.StoredExecReturn("[spdelchitietxuatkhohanghoa]", sErrMsg_, New String() {"sOut", "4000", "oOut", "8"},
+                "manx", SqlDbType.Int, oDrDortalorPhieu_("manx"),
+                "mahh", SqlDbType.Int, odr("mahh"),
+                "dongia", SqlDbType.Decimal, odr("dongia"),
+                "soluong", SqlDbType.Decimal, odr("soluong"),
+                "losx", SqlDbType.NVarChar, odr("losx").ToString,
+                "handung", SqlDbType.NVarChar, If(IsDate(odr("handung")), CDate(odr("handung")).ToString("dd/MM/yyyy"), ""),
+                "ailam", SqlDbType.NVarChar, DBNull.Value,
+                "sOut", SqlDbType.NVarChar, "",
+                "oOut", SqlDbType.Int, 0)
+            If IsNothing(oOut) Then ThongBao.Hien(71400, sErrMsg_) : Return
+            If oOut(0).ToString.Length > 0 Then ThongBao.Hien(oOut(1), oOut(0)) : Return
+            LuuVetNguoiDung(DuLieuLV.DuocXuat, "Xóa chi tiết phiếu " & oDrDortalorPhieu_("sophieu") & ": mahh {" & odr("mahh") & "}, soluong {" & odr("soluong") & "}", "NHAPXUAT", 0, "")
+        End If
+        Dim bCo As Boolean = False
+        lanreNixChkFlag(bCo, bIgnoreFlag_)
+        odr.Delete()
+        odr.AcceptChanges()
+        bEditCT_ = False
+        lanreNixChkFlag(bCo, bIgnoreFlag_)
+    End Sub
+
+    ''' <summary>
+    ''' Enter in the code/name cell of a line: the stock of the issuing store (spgettonxuatkho) matching the typed
+    ''' text shows in dgvLookUp; Enter there fills the line with the chosen lot (its price, lot and expiry).
+    ''' </summary>
+    Public Sub LookUp()
+        If Not bEdit_ OrElse IsNothing(dgvChiTietPhieu.CurrentCell) OrElse IsNothing(oDrDortalorPhieu_) Then Return
+        Dim sCot As String = dgvChiTietPhieu.Columns(dgvChiTietPhieu.CurrentCell.ColumnIndex).Name
+        If dgvLookUp.Visible AndAlso Not IsNothing(dgvLookUp.CurrentRow) Then
+            Dim rTon As DataRow = CType(dgvLookUp.CurrentRow.DataBoundItem, DataRowView).Row
+            dgvChiTietPhieu.EndEdit()
+            Dim odr As DataRow
+            If dgvChiTietPhieu.CurrentRow.IsNewRow OrElse IsNothing(dgvChiTietPhieu.CurrentRow.DataBoundItem) Then
+                odr = dtPhieuChiTiet_.NewRow() : odr("soluong") = 1 : dtPhieuChiTiet_.Rows.Add(odr)
+            Else
+                odr = CType(dgvChiTietPhieu.CurrentRow.DataBoundItem, DataRowView).Row
+            End If
+            For Each c As DataColumn In rTon.Table.Columns
+                If dtPhieuChiTiet_.Columns.Contains(c.ColumnName) AndAlso Not dtPhieuChiTiet_.Columns(c.ColumnName).ReadOnly AndAlso c.ColumnName <> "soluong" Then odr(c.ColumnName) = rTon(c)
+            Next
+            dgvLookUp.Visible = False
+            bEditCT_ = True
+            btnLuu.Enabled = True
+            Dim iRow As Integer = dtPhieuChiTiet_.DefaultView.Cast(Of DataRowView).ToList.FindIndex(Function(v) v.Row Is odr)
+            If iRow >= 0 AndAlso iRow < dgvChiTietPhieu.RowCount Then dgvChiTietPhieu.CurrentCell = dgvChiTietPhieu.Rows(iRow).Cells("dgvcsoluong")
+            Return
+        End If
+        If sCot <> "dgvcmaview" AndAlso sCot <> "dgvctenhh" Then Return
+        Dim sTim As String = If(IsNothing(DgvFilterText), "", DgvFilterText.Text.Trim)
+        If sTim.Length = 0 Then Return
+        dtTonXuat = duLieuLamViec_.StoredToDatatable("[spgettonxuatkho]", sErrMsg_,
+            "makk", SqlDbType.Int, oDrDortalorPhieu_("makk"),
+            "ngay", SqlDbType.DateTime, oDrDortalorPhieu_("ngay"),
+            "manx", SqlDbType.Int, oDrDortalorPhieu_("manx"))
+        If IsNothing(dtTonXuat) Then ThongBao.Hien(71400, sErrMsg_) : Return
+        Dim sLoc As String = sTim.Replace("'", "''")
+        dtTonXuat.DefaultView.RowFilter = If(colLookUp_, "maview LIKE '" & sLoc & "%'", "tenhh LIKE '%" & sLoc & "%'")
+        If dgvLookUp.ColumnCount = 0 Then DinhDangLuoi(dgvLookUp, dtTonXuat, sDinhDangLookUpThuoc_, 0, "dgvc", 0, False, False)
+        dgvLookUp.AutoGenerateColumns = False
+        dgvLookUp.DataSource = dtTonXuat.DefaultView
+        dgvLookUp.Visible = dtTonXuat.DefaultView.Count > 0
+        If dgvLookUp.Visible Then dgvLookUp.BringToFront()
+    End Sub
+
+    Private Sub dgvChiTietPhieu_EditingControlShowing(ByVal sender As Object, ByVal e As DataGridViewEditingControlShowingEventArgs) Handles dgvChiTietPhieu.EditingControlShowing
+        DgvFilterText = TryCast(e.Control, TextBox)
+        colLookUp_ = dgvChiTietPhieu.CurrentCell IsNot Nothing AndAlso dgvChiTietPhieu.Columns(dgvChiTietPhieu.CurrentCell.ColumnIndex).Name = "dgvcmaview"
+    End Sub
+#End Region
+
+#Region "Sự kiện"
+    ''' <summary>Approves the slip (its stock is issued: spduyetnhapduocnhapxuat), or takes the approval back.</summary>
+    Private Sub btnDuyet_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnDuyet.Click
+        If bEdit_ OrElse bIgnoreFlag_ Then Return
+        If IsNothing(oDrDortalorPhieu_) Then
+            ThongBao.Hien(70804, MsgBoxStyle.OkOnly, "", Nothing, 1, 0)
+            Return
+        End If
+        If Not CheckQuyen(LoaiQuyen.NhapXuat, If(bTachQuyenXuat, Quyens.DuocNhapXuatPhieuXuat, Quyens.DuocNhapXuat), ChucNang.CapNhat, "", True, "", "", True) Then Return
+        If Not modTanchkKhoaSoDuoc(oDrDortalorPhieu_("ngay"), oDrDortalorPhieu_("makk"), Nothing, Nothing, 0) Then Return
+        Dim bDuyet As Boolean = Not CBool(oDrDortalorPhieu_("danhap"))
+        If iSuDungKySo_ <> 0 Then
+            Dim oKy As Object = duLieuLamViec_.StoredExecReturn("[spchkkysoduocnhapxuat]", sErrMsg_, New String() {"sOut", "4000", "oOut", "8"},
+                New Object() {"manx", SqlDbType.Int, oDrDortalorPhieu_("manx"), "bduyet", SqlDbType.Bit, True, "bsuaxoa", SqlDbType.Bit, False, "sOut", SqlDbType.NVarChar, "", "oOut", SqlDbType.Int, 0})
+            If IsNothing(oKy) Then ThongBao.Hien(71400, sErrMsg_) : Return
+            If Not String.IsNullOrEmpty(oKy(0).ToString) Then ThongBao.Hien(oKy(1), oDrDortalorPhieu_("sophieu")) : Return
+        End If
+        Dim oRet As Object = duLieuLamViec_.StoredExecReturn("[spduyetnhapduocnhapxuat]", sErrMsg_, {"sout", 4000},
+            {"manx", SqlDbType.Int, oDrDortalorPhieu_("manx"), "danhap", SqlDbType.Bit, bDuyet, "sout", SqlDbType.NVarChar, "", "manvduyetphieu", SqlDbType.Int, iNguoiDungID_})
+        If IsNothing(oRet) Then ThongBao.Hien(71400, sErrMsg_) : Return
+        If Not String.IsNullOrEmpty(oRet(0).ToString) Then ThongBao.Hien(71400, oRet(0).ToString) : Return
+        oDrDortalorPhieu_("danhap") = bDuyet
+        oDrDortalorPhieu_.AcceptChanges()
+        LuuVetNguoiDung(DuLieuLV.NhapXuat, If(bDuyet, "Duyệt", "Hủy duyệt") & " phiếu xuất: manx {" & oDrDortalorPhieu_("manx") & "}, sophieu {" & oDrDortalorPhieu_("sophieu") & "}", "NHAPXUAT", 0, "")
+        NapThongTinPhieu(oDrDortalorPhieu_)
+    End Sub
+
+    ''' <summary>The first click opens the slip date for change; the second writes the slip with it (LuuDortalorPhieu checks it).</summary>
+    Private Sub btnSuaNgay_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSuaNgay.Click
+        SuaTruongPhieu(btnSuaNgay, ucdateNgayPhieu)
+    End Sub
+
+    Private Sub btnSuaLoaiPhieu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSuaLoaiPhieu.Click
+        SuaTruongPhieu(btnSuaLoaiPhieu, txtloaiphieu)
+    End Sub
+
+    Private Sub SuaTruongPhieu(ByVal btn As Button, ByVal ctl As Control)
+        If bEdit_ OrElse IsNothing(oDrDortalorPhieu_) Then Return
+        Dim pReadOnly = ctl.GetType().GetProperty("ReadOnly")
+        If Not CBool(btn.Tag) Then
+            If CBool(oDrDortalorPhieu_("danhap")) Then ThongBao.Hien(70809, oDrDortalorPhieu_("sophieu")) : Return
+            If Not modTanchkKhoaSoDuoc(oDrDortalorPhieu_("ngay"), oDrDortalorPhieu_("makk"), Nothing, Nothing, 0) Then Return
+            btn.Tag = True
+            pReadOnly.SetValue(ctl, False)
+            ActiveControl = ctl
+            Return
+        End If
+        btn.Tag = False
+        pReadOnly.SetValue(ctl, True)
+        ActiveControl = btn
+        bEditCP_ = True
+        If Not LuuDortalorPhieu(sErrMsg_) Then NapThongTinPhieu(oDrDortalorPhieu_)
+        bEditCP_ = False
+    End Sub
+
+    ''' <summary>The blood bags issued on the current line (frmchongoimau); the chosen bag's values go into the line.</summary>
+    Private Sub btngoimau_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btngoimau.Click
+        If IsNothing(oDrDortalorPhieu_) Then Return
+        Dim f As New frmchongoimau With {.makk = CInt(oDrDortalorPhieu_("makk"))}
+        If Not IsNothing(dgvChiTietPhieu.CurrentRow) AndAlso Not dgvChiTietPhieu.CurrentRow.IsNewRow AndAlso IsNumeric(dgvChiTietPhieu.CurrentRow.Cells("dgvcmanxct").Value) Then f.manxct = CInt(dgvChiTietPhieu.CurrentRow.Cells("dgvcmanxct").Value)
+        If f.ShowDialog(Me) <> DialogResult.OK OrElse IsNothing(f.RowSelect) OrElse Not bEdit_ OrElse IsNothing(dgvChiTietPhieu.CurrentRow) OrElse IsNothing(dgvChiTietPhieu.CurrentRow.DataBoundItem) Then Return
+        Dim odr As DataRow = CType(dgvChiTietPhieu.CurrentRow.DataBoundItem, DataRowView).Row
+        For Each c As DataColumn In f.RowSelect.Table.Columns
+            If dtPhieuChiTiet_.Columns.Contains(c.ColumnName) AndAlso Not dtPhieuChiTiet_.Columns(c.ColumnName).ReadOnly Then odr(c.ColumnName) = f.RowSelect(c)
+        Next
+        bEditCT_ = True
+    End Sub
+
+    ''' <summary>Shows (or hides) the issue price and amount columns.</summary>
+    Private Sub chkhiendongiaban_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles chkhiendongiaban.CheckedChanged
+        For Each sCot In {"dgvcdongiaxuat", "dgvcthanhtienxuat"}
+            If Not IsNothing(dgvChiTietPhieu.Columns(sCot)) Then dgvChiTietPhieu.Columns(sCot).Visible = chkhiendongiaban.Checked
+        Next
+    End Sub
+
+    ''' <summary>Keeps the delete-line picture at the right of the name column's header.</summary>
+    Private Sub dgvChiTietPhieu_ColumnWidthChanged(ByVal sender As Object, ByVal e As DataGridViewColumnEventArgs) Handles dgvChiTietPhieu.ColumnWidthChanged
+        If IsNothing(dgvChiTietPhieu.Columns("dgvctenhh")) OrElse Not dgvChiTietPhieu.Columns("dgvctenhh").Visible OrElse IsNothing(picXoaDong.Parent) Then Return
+        LocationControlInDTG(picXoaDong, dgvChiTietPhieu, dgvChiTietPhieu.Columns("dgvctenhh"), -2, 2)
+    End Sub
+
+    Private Sub extbtnLocDS_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles extbtnLocDS.Click
+        btnLamTuoiDS_Click(sender, e)
+    End Sub
+
+    Private Sub picDSInfo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picDSInfo.Click
+        If IsNothing(oDrDortalorPhieu_) OrElse IsDBNull(oDrDortalorPhieu_("ailam")) Then Return
+        ThongBao.Hien(71613, LayAiLam(oDrDortalorPhieu_("ailam")))
+    End Sub
+
+    Private Sub picChitietInfo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picChitietInfo.Click
+        If IsNothing(dgvChiTietPhieu.CurrentRow) OrElse dgvChiTietPhieu.CurrentRow.IsNewRow OrElse IsNothing(dgvChiTietPhieu.CurrentRow.DataBoundItem) Then Return
+        Dim odr As DataRow = CType(dgvChiTietPhieu.CurrentRow.DataBoundItem, DataRowView).Row
+        If IsDBNull(odr("ailam")) Then Return
+        ThongBao.Hien(71613, LayAiLam(odr("ailam")))
+    End Sub
+
+    ''' <summary>Frees a slip left locked (picMoKhoaPhieu shows only on one).</summary>
+    Private Sub picMoKhoaPhieu_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picMoKhoaPhieu.Click
+        If bEdit_ OrElse IsNothing(oDrDortalorPhieu_) Then Return
+        If KhoaPhieu(False, oDrDortalorPhieu_, sErrMsg_) Then picMoKhoaPhieu.Visible = False
+    End Sub
+
+    ''' <summary>Folds the slip list to 30 pixels, or opens it to the width kept in panDS.Tag.</summary>
+    Private Sub picShowDS_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picShowDS.Click
+        If panDS.Width > 30 Then
+            panDS.Width = 30
+        Else
+            panDS.Width = CInt(panDS.Tag)
+        End If
+    End Sub
+
+    Private Sub picXoaDong_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picXoaDong.Click
+        XoaDong()
+    End Sub
+
+    ''' <summary>The deliverer is picked among the staff of the giving unit (unless the slip type is signed).</summary>
+    Private Sub txtDonViGiao_ValueChanged(ByVal sender As Object, ByVal e As LrTextBoxValueChangedEventArgs) Handles txtDonViGiao.ValueChanged
+        If iSuDungKySo_ = 0 OrElse IsNothing(txtloaiphieu.LrBanGhi) OrElse Not txtloaiphieu.LrBanGhi("kyso") Then
+            txtnguoigiao.LrDieuKienLoc = If(Not IsNothing(txtDonViGiao.Tag) AndAlso IsNumeric(txtDonViGiao.Tag), "makk = " & txtDonViGiao.Tag, "")
+        End If
+    End Sub
+
+    ''' <summary>The receiver is picked among the staff of the receiving department (unless the slip type is signed).</summary>
+    Private Sub txtBoPhanNhan_ValueChanged(ByVal sender As Object, ByVal e As LrTextBoxValueChangedEventArgs) Handles txtBoPhanNhan.ValueChanged
+        If iSuDungKySo_ = 0 OrElse IsNothing(txtloaiphieu.LrBanGhi) OrElse Not txtloaiphieu.LrBanGhi("kyso") Then
+            txtnguoinhan.LrDieuKienLoc = If(Not IsNothing(txtBoPhanNhan.Tag) AndAlso IsNumeric(txtBoPhanNhan.Tag), "makk = " & txtBoPhanNhan.Tag, "")
+        End If
+    End Sub
+#End Region
 End Class

@@ -16,7 +16,6 @@ Partial Public Class frmXuatKho
     Inherits System.Windows.Forms.Form
 
 
-    Private bLayGiaXuat As Boolean
     ' tách quyền giữa nhập và xuất: phiếu xuất cần có quyền xuất
 
 

@@ -137,6 +137,7 @@ Namespace LrHelperCore
             ExPanel.Controls.Add(_pnlFooter)
             chkInLuon = _chkInLuonGoc
             AddHandler _lnkLichSu.LinkClicked, Sub() HienLichSuInGiay()
+            AddHandler _lnkThietLap.LinkClicked, Sub() ThietLapMauIn()
             AddHandler PopupOpening, Sub() NapDsMauIn()
         End Sub
 
@@ -371,6 +372,7 @@ Namespace LrHelperCore
                 If e.CancelAll Then Return False
                 If e.Cancel Then Continue For
                 Dim ep As New ObjPrePrintEventArgs With {.IdMauIn = idMauIn}
+                DocLanInGiay(e, ep)
                 RaiseEvent PrePrint(Me, ep)
                 If ep.Cancel Then Continue For
                 Dim r As PrintResult = TaoBanIn(e)
@@ -382,6 +384,18 @@ Namespace LrHelperCore
             Next
             Return True
         End Function
+
+        ''' <summary>How often (and when last) this template was printed on paper for KeyData (table laningiay).</summary>
+        Private Sub DocLanInGiay(e As PrintParamNeededEventArgs, ep As ObjPrePrintEventArgs)
+            If String.IsNullOrEmpty(KeyData) OrElse duLieuLamViec_ Is Nothing Then Return
+            Dim msg As String = ""
+            Dim tb As DataTable = duLieuLamViec_.LayBangTheoTen("laningiay", msg, "idmauin = " & e.IdMauIn & " and loaimauin = " & CInt(e.LoaiMauIn) &
+                                                                " and keydata = '" & KeyData.Replace("'", "''") & "'")
+            If tb Is Nothing OrElse tb.Rows.Count = 0 Then Return
+            Dim r As DataRow = tb.Rows(0)
+            If tb.Columns.Contains("solandain") AndAlso Not IsDBNull(r("solandain")) Then ep.SoLanDaInGiay = CInt(r("solandain"))
+            If tb.Columns.Contains("ngayincuoi") AndAlso Not IsDBNull(r("ngayincuoi")) Then ep.NgayInGiayCuoi = CDate(r("ngayincuoi"))
+        End Sub
 
         ''' <summary>Builds the document of one template through PrintSupport's PrtReportHelper.</summary>
         Protected Overridable Function TaoBanIn(e As PrintParamNeededEventArgs) As PrintResult
@@ -399,17 +413,56 @@ Namespace LrHelperCore
             Return New PrintResult With {.IdMauIn = e.IdMauIn, .LoaiMauIn = e.LoaiMauIn, .PrtDocument = doc}
         End Function
 
-        ''' <summary>Shows the built documents, one preview window each.</summary>
+        ''' <summary>
+        ''' Shows the built documents, one preview window each (CommonPrint's preview, which prints, exports
+        ''' and shows the document's message); with InLuon they go straight to the printer.
+        ''' </summary>
         Private Sub HienThi(lst As PrintResultList)
             For Each r As PrintResult In lst
                 Dim doc = If(r.PrtDocument, If(r.ClsPrint Is Nothing, Nothing, PrintSupport.PrtDocumentConverter.ClsPrintToPrintDocument(r.ClsPrint)))
                 If doc Is Nothing Then Continue For
-                Using frm As New Form With {.Text = Text, .WindowState = FormWindowState.Maximized}
-                    frm.Controls.Add(New CommonPrint.DocumentViewer With {.Dock = DockStyle.Fill, .Document = doc})
-                    frm.ShowDialog(FindForm())
-                End Using
+                If InLuon Then
+                    Try
+                        CommonPrint.PrintConfigs.ActionHandler.PrintDocument(doc, False)
+                    Catch ex As Exception
+                        ModMsgBox.MsgBox(ex.Message)
+                        Continue For
+                    End Try
+                Else
+                    Using frm As New CommonPrint.frmPrintPreview(doc)
+                        frm.ShowDialog(FindForm())
+                    End Using
+                End If
                 RaiseEvent ReportPrinted(Me, r, 1)
             Next
+        End Sub
+
+        ''' <summary>
+        ''' Opens the template designer on the template chosen in the list; the designer's parameters come from
+        ''' PrintParamNeeded with ForDesign set.
+        ''' </summary>
+        Private Sub ThietLapMauIn()
+            If _tbMauIn Is Nothing Then NapDsMauIn()
+            Dim drv = TryCast(If(_dgv.CurrentRow, _dgv.Rows.Cast(Of DataGridViewRow).FirstOrDefault())?.DataBoundItem, DataRowView)
+            If drv Is Nothing Then Return
+            Dim idMauIn As Integer = CInt(drv("idmauin"))
+            PrintSupport.ModPrintSupport.InitAgents()
+            Using d As New PrintSupport.TORSATECPrintDesigner
+                AddHandler d.PrintParamNeeded,
+                    Sub(s As Object, ea As CommonPrint.PrintParamNeededEventArgs)
+                        Dim e As New PrintParamNeededEventArgs With {.ForDesign = True, .IdMauIn = idMauIn, .KeyMauIn = KeyMauIn, .LoaiMauIn = LoaiMauIn}
+                        PrintSupport.BtnPrintHelper.PreparePrintParamNeededEventArgs(e)
+                        RaiseEvent PrintParamNeeded(Me, e)
+                        For Each kv In e.Params : ea.Params.TrySetValue(kv.Key, kv.Value, True) : Next
+                        For Each kv In e.Images : ea.Images(kv.Key) = kv.Value : Next
+                    End Sub
+                Dim msg As String = ""
+                If Not d.LoadTemplate(idMauIn, msg) Then
+                    ModMsgBox.MsgBox(msg)
+                    Return
+                End If
+                d.ShowDialog(FindForm())
+            End Using
         End Sub
 
         ''' <summary>Shows the paper-print history (table laningiay) of KeyData.</summary>

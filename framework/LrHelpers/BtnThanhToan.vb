@@ -29,7 +29,7 @@ Namespace LrHelperCore
     ''' The Pay button of the billing screens: pays the loaded patient, or cancels the payment when
     ''' the patient is already paid, through the billing library; StateChanged follows a change.
     ''' </summary>
-    Public Class BtnThanhToan
+    Partial Public Class BtnThanhToan
         Inherits LrSystemCore.ExPanelSplitButton
 
         Public Event StateChanged(sender As Object, e As EventArgs)
@@ -78,13 +78,17 @@ Namespace LrHelperCore
             If MaKCB = "" Then Return
             Dim msg As String = ""
             Dim ok As Boolean
-            If StInfo IsNot Nothing AndAlso StInfo.DaThanhToan Then
-                ok = If(Db Is Nothing, ClsThanhToan.HuyThanhToanBN(MaKCB, msg:=msg), ClsThanhToan.HuyThanhToanBNDb(Db, MaKCB, msg:=msg))
-            Else
-                Dim ngayTt As Date = If(NgayTT = Date.MinValue, Now, NgayTT)
-                Dim ngayRv As Date = If(NgayRV = Date.MinValue, ngayTt, NgayRV)
-                ok = If(Db Is Nothing, ClsThanhToan.ThanhToanBN(MaKCB, ngayTt, ngayRv, msg:=msg), ClsThanhToan.ThanhToanBNdb(Db, MaKCB, ngayTt, ngayRv, msg:=msg))
-            End If
+            Try
+                If StInfo IsNot Nothing AndAlso StInfo.DaThanhToan Then
+                    ok = If(Db Is Nothing, ClsThanhToan.HuyThanhToanBN(MaKCB, msg:=msg), ClsThanhToan.HuyThanhToanBNDb(Db, MaKCB, msg:=msg))
+                Else
+                    Dim ngayTt As Date = If(NgayTT = Date.MinValue, ModLinhHel.Now(Nothing), NgayTT)
+                    Dim ngayRv As Date = If(NgayRV = Date.MinValue, ngayTt, NgayRV)
+                    ok = If(Db Is Nothing, ClsThanhToan.ThanhToanBN(MaKCB, ngayTt, ngayRv, msg:=msg), ClsThanhToan.ThanhToanBNdb(Db, MaKCB, ngayTt, ngayRv, msg:=msg))
+                End If
+            Catch ex As Exception
+                ok = False : msg = ex.Message
+            End Try
             If Not ok OrElse Not String.IsNullOrEmpty(msg) Then
                 ModMsgBox.MsgBox(msg)
                 Return
@@ -96,8 +100,9 @@ Namespace LrHelperCore
             RaiseEvent StateChanged(Me, EventArgs.Empty)
         End Sub
 
-        ''' <summary>The shortcut named in the button text, e.g. "Thanh toán (F10)", clicks it.</summary>
+        ''' <summary>Escape closes the open drop-down; the shortcut named in the button text, e.g. "Thanh toán (F10)", clicks it.</summary>
         Public Function DoProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+            If keyData = Keys.Escape AndAlso IsPopupVisible Then HidePopup() : Return True
             If Not Visible OrElse Not Enabled Then Return False
             Dim m = System.Text.RegularExpressions.Regex.Match(If(Text, ""), "\((F\d{1,2})\)")
             Dim k As Keys

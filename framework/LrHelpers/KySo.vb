@@ -3,12 +3,11 @@ Imports LrSystemCore
 Namespace LrHelperCore
 
     ''' <summary>
-    ''' Digital signing of records (KySoKey). The signing device is not on these machines: a signing
-    ''' call returns False with the reason in its error text, and nothing is written.
+    ''' Digital signing of records (KySoKey): the signature is made by the signing device (LrKySo.dll,
+    ''' through PrintSupport.DynKySoHelper; a stand-in on these machines) and stored by the record's
+    ''' signing procedure (KySoKey.SpKy). A failure in either gives False with the reason.
     ''' </summary>
     Partial Public Module ModWKySo
-        Public Const ThietBiKySoKhongCo As String = "Không có thiết bị ký số."
-
         ''' <summary>The signed-state picture: a non-empty daky value shows the signed image.</summary>
         Public Function KySoBitmap(daKy As String) As Bitmap
             Dim b As New Bitmap(16, 16)
@@ -18,21 +17,46 @@ Namespace LrHelperCore
             Return b
         End Function
 
-        ''' <summary>Signs the record of key (template loai, patient/record keyData) as XML; False with sLoi when not signed.</summary>
+        ''' <summary>
+        ''' Signs the record of key for form loai and patient/record keyData: the device signs noiDung (or the
+        ''' key), noiDung gets the daky XML (&lt;kyso&gt;&lt;chuky vaiky manv ngay chuky/&gt;&lt;/kyso&gt;; vaiky
+        ''' "trinhky" when only submitted) and key.SpKy stores it with key's parameters and @daky.
+        ''' False with sLoi when the device or the store refuses.
+        ''' </summary>
         Public Function KySoXML(loai As Object, keyData As Object, key As KySoKey, ByRef noiDung As String, Optional trinhKy As Boolean = False, Optional ByRef sLoi As String = "") As Boolean
-            sLoi = ThietBiKySoKhongCo
-            Return False
+            sLoi = ""
+            Dim chuKy As LrSystemCore.BVSTSignatureData = Nothing
+            Dim param As New LrSystemCore.BVSTSignParameter With {.MaNV = CStr(ModSystem.iNguoiDungID_), .KeyData = CStr(keyData),
+                .SubKeyData = String.Join(",", key.ThamSo), .TableName = key.SpKy, .Data = noiDung}
+            Try
+                If Not PrintSupport.DynKySoHelper.ThucHienKy(param, chuKy, sLoi) Then Return False
+            Catch ex As Exception
+                sLoi = If(ex.InnerException, ex).Message
+                Return False
+            End Try
+            Dim x As New XElement("kyso", New XElement("chuky", New XAttribute("vaiky", If(trinhKy, "trinhky", "ky")), New XAttribute("manv", chuKy.MaNVKy),
+                                                       New XAttribute("ngay", chuKy.NgayKy.ToString("yyyy-MM-dd HH:mm:ss")), New XAttribute("loai", CInt(loai)),
+                                                       New XAttribute("chuky", If(chuKy.SignedData, ""))))
+            If ModConnectData.duLieuLamViec_ Is Nothing Then sLoi = key.SpKy : Return False
+            Dim ts As New List(Of Object)(key.ThamSo)
+            ts.AddRange({"daky", SqlDbType.NVarChar, x.ToString()})
+            If Not ModConnectData.duLieuLamViec_.StoredExec(key.SpKy, sLoi, ts.ToArray()) OrElse Not String.IsNullOrEmpty(sLoi) Then Return False
+            noiDung = x.ToString()
+            Return True
         End Function
 
-        ''' <summary>Who signed the record of key: sTrangThai gets the daky text ("" when unsigned).</summary>
+        ''' <summary>Shows who signed: sTrangThai holds the record's daky text, shown as its signers (it is left as given).</summary>
         Public Sub KySoAiLam(loai As Object, key As KySoKey, ByRef sTrangThai As String)
-            sTrangThai = ""
+            Dim tb As DataTable = ModSelteTroHel.LayAnhChuKy(sTrangThai)
+            If tb IsNot Nothing AndAlso tb.Rows.Count > 0 Then ModMsgBox.MsgBox(String.Join(vbNewLine, tb.Rows.Cast(Of DataRow).Select(Function(r) r("vaiky").ToString() & ": " & r("manv").ToString())))
         End Sub
 
-        ''' <summary>The signing template (kyso_mauphieuct rows) of form loai.</summary>
-        Public Function KySoMauPhieuTL(loai As Object) As DataTable
+        ''' <summary>The signing template of form loai (its kyso_mauphieuct row: spky, cotma...); Nothing when the form has none.</summary>
+        Public Function KySoMauPhieuTL(loai As Object) As DataRow
             Dim msg As String = ""
-            Return ModConnectData.duLieuLamViec_.LayBangTheoTen("kyso_mauphieuct", msg, "idphieu = " & CInt(loai))
+            If ModConnectData.duLieuLamViec_ Is Nothing Then Return Nothing
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("kyso_mauphieuct", msg, "idphieu = " & CInt(loai))
+            Return If(tb Is Nothing OrElse tb.Rows.Count = 0, Nothing, tb.Rows(0))
         End Function
 
         ''' <summary>True when the record keyData of form loai has been submitted for signing.</summary>

@@ -3,19 +3,17 @@ Imports LrSystemCore
 Namespace LrHelperCore
 
     ''' <summary>Medical-record rules after discharge.</summary>
-    Public NotInheritable Class ModBAHel
-        Private Sub New()
-        End Sub
+    Partial Public Module ModBAHel
 
         ''' <summary>
         ''' A record stored in the archive (daLuuTru) may not be changed any more; otherwise changes
         ''' are allowed. True when the change may go on.
         ''' </summary>
-        Public Shared Function SuaToBenhAnSauRaVien(maKCB As String, Optional ngay As Date = Nothing, Optional daLuuTru As Boolean = False,
+        Public Function SuaToBenhAnSauRaVien(maKCB As String, Optional ngay As Date = Nothing, Optional daLuuTru As Boolean = False,
                                                    Optional tenForm As String = "", Optional maKK As Object = Nothing, Optional chucNangs As ChucNang() = Nothing) As Boolean
             Return Not daLuuTru
         End Function
-    End Class
+    End Module
 
     ''' <summary>Export, system lock and default-row helpers.</summary>
     Public NotInheritable Class ModPrirenorHel
@@ -54,12 +52,10 @@ Namespace LrHelperCore
     End Class
 
     ''' <summary>Inpatient helpers.</summary>
-    Public NotInheritable Class ModNoiTruHel
-        Private Sub New()
-        End Sub
+    Public Module ModNoiTruHel
 
         ''' <summary>True when the staff member maNV has a time-sheet row (chamcong) on the day of ngay.</summary>
-        Public Shared Function DaChamCong(maNV As Object, ngay As Date) As Boolean
+        Public Function DaChamCong(maNV As Object, ngay As Date) As Boolean
             If maNV Is Nothing OrElse IsDBNull(maNV) OrElse maNV.ToString() = "" Then Return False
             Dim msg As String = ""
             Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("chamcong", msg, "manv = " & CInt(maNV))
@@ -68,13 +64,13 @@ Namespace LrHelperCore
         End Function
 
         ''' <summary>Drops the trailing zeros of a decimal number text ("12.50" gives "12.5").</summary>
-        Public Shared Function BoSoKhongThua(s As String) As String
+        Public Function BoSoKhongThua(s As String) As String
             If String.IsNullOrEmpty(s) OrElse Not s.Contains(".") Then Return s
             Return s.TrimEnd("0"c).TrimEnd("."c)
         End Function
 
         ''' <summary>The values of cols in rows joined: values by giua (with duoi appended), rows by ngan.</summary>
-        Public Shared Function LayChuoiGiaTri(rows As IEnumerable(Of DataRow), cols As String(), Optional duoi As String = "",
+        Public Function LayChuoiGiaTri(rows As IEnumerable(Of DataRow), cols As String(), Optional duoi As String = "",
                                              Optional giua As String = ",", Optional ngan As String = ";", Optional boTrung As Boolean = False) As String
             Dim ds = rows.Select(Function(r) String.Join(giua, cols.Select(Function(c) r(c).ToString() & duoi)))
             If boTrung Then ds = ds.Distinct()
@@ -85,7 +81,7 @@ Namespace LrHelperCore
         ''' True (telling the user) when service mahh is already ordered for the patient on the day of
         ''' ngay in another line (thanhtoanct) than maThanhToanCt.
         ''' </summary>
-        Public Shared Function KeTrungDichVuTrongNhom(maKCB As String, ngay As Object, maThanhToan As Object, maHH As Object, maThanhToanCt As Object) As Boolean
+        Public Function KeTrungDichVuTrongNhom(maKCB As String, ngay As Object, maThanhToan As Object, maHH As Object, maThanhToanCt As Object) As Boolean
             Dim msg As String = ""
             Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("thanhtoanct", msg, "makcb = '" & maKCB.Replace("'", "''") & "' and mahh = '" & maHH.ToString().Replace("'", "''") & "'")
             If tb Is Nothing OrElse Not tb.Columns.Contains("ngay") OrElse IsDBNull(ngay) Then Return False
@@ -96,7 +92,7 @@ Namespace LrHelperCore
         End Function
 
         ''' <summary>True (telling the user) when the order sheet maThanhToan is already gathered into a supply request (thanhtoan.datonghop).</summary>
-        Public Shared Function YLenhDaTongHop(maThanhToan As Long) As Boolean
+        Public Function YLenhDaTongHop(maThanhToan As Long) As Boolean
             Dim msg As String = ""
             Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("thanhtoan", msg, "mathanhtoan = " & maThanhToan)
             Dim da As Boolean = tb IsNot Nothing AndAlso tb.Rows.Count > 0 AndAlso tb.Columns.Contains("datonghop") AndAlso
@@ -110,7 +106,7 @@ Namespace LrHelperCore
         ''' order day, iSoNgay the days from it to ngay. False (sError set) when ngay falls inside the
         ''' days of that order (soluongngay).
         ''' </summary>
-        Public Shared Function SoNgayKeTiep(maKCB As String, maHH As Object, ngay As Date, laThuoc As Boolean, ByRef sError As String,
+        Public Function SoNgayKeTiep(maKCB As String, maHH As Object, ngay As Date, laThuoc As Boolean, ByRef sError As String,
                                             ByRef dNgayTH As Date, ByRef iSoNgay As Integer, Optional hienThongBao As Boolean = True) As Boolean
             sError = "" : dNgayTH = ngay : iSoNgay = 0
             Dim msg As String = ""
@@ -130,10 +126,10 @@ Namespace LrHelperCore
         End Function
 
         ''' <summary>0 when the start lies before the end, 2 when it does not.</summary>
-        Public Shared Function CheckThoiGianLam(maHH As Object, batDau As Date, ketThuc As Date) As Integer
+        Public Function CheckThoiGianLam(maHH As Object, batDau As Date, ketThuc As Date) As Integer
             Return If(batDau < ketThuc, 0, 2)
         End Function
-    End Class
+    End Module
 
     ''' <summary>The user-activity log of one menu key (table luuvetnguoidung).</summary>
     Public Class frmLuuVetNguoiDung
@@ -164,8 +160,10 @@ Namespace LrHelperCore
         Public ReadOnly Property Url As String
         Public ReadOnly Property Method As String
 
+        ''' <summary>A URL without a host (the setting left empty) goes to this machine.</summary>
         Public Sub New(url As String, method As String)
-            Me.Url = url : Me.Method = method
+            Me.Url = If(url IsNot Nothing AndAlso url.StartsWith("/"), "http://localhost" & url, url)
+            Me.Method = method
         End Sub
 
         Private Function Gui(url As String, body As String, ByRef msg As String) As Boolean

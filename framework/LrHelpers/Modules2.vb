@@ -74,15 +74,13 @@ Namespace LrHelperCore
     End Class
 
     ''' <summary>Nursing-sheet print helpers: signature pictures and the sheets' print through their BtnPrint.</summary>
-    Public NotInheritable Class ModSelteTroHel
-        Private Sub New()
-        End Sub
+    Public Module ModSelteTroHel
 
         ''' <summary>
         ''' The signatures held in a daky text (XML elements with a vaiky attribute and a manv), one row
         ''' each: vaiky, manv, AnhChuKy (the signed-state picture). Nothing when daky is empty or not XML.
         ''' </summary>
-        Public Shared Function LayAnhChuKy(daKy As String) As DataTable
+        Public Function LayAnhChuKy(daKy As String) As DataTable
             If String.IsNullOrEmpty(daKy) Then Return Nothing
             Dim x As XElement
             Try
@@ -102,7 +100,7 @@ Namespace LrHelperCore
         ''' Prints the blood-filtration sheet through btn (its templates) with the sheet's charts,
         ''' signatures and notes as images/parameters. objCA stays Nothing: the print is a document.
         ''' </summary>
-        Public Shared Sub InPhieuTheoDoiLM(btn As BtnPrint, maKCB As String, maKhamBenh As Long, maDieuTri As Long, ngay As Date, soBA As String,
+        Public Sub InPhieuTheoDoiLM(btn As BtnPrint, maKCB As String, maKhamBenh As Long, maDieuTri As Long, ngay As Date, soBA As String,
                                            bieuDo As Object, luocDo As Image, anhChuKy As Image(), tenBS As String(), ghiChu As String(),
                                            inMaBenh As Boolean, inDienGiai As Boolean, inGopMau As Boolean, inTrucTiep As Boolean, ByRef objCA As clsPrint)
             Dim anh As Image() = If(TypeOf bieuDo Is Image, {DirectCast(bieuDo, Image)}, If(TryCast(bieuDo, Image()), New Image() {}))
@@ -117,7 +115,7 @@ Namespace LrHelperCore
         End Sub
 
         ''' <summary>Prints the transfusion sheet of one blood unit through btn; objCA stays Nothing.</summary>
-        Public Shared Sub InPhieuTheoDoiTM(btn As BtnPrint, maKCB As String, maDuTru As Object, idDonViMau As Object, soBA As String,
+        Public Sub InPhieuTheoDoiTM(btn As BtnPrint, maKCB As String, maDuTru As Object, idDonViMau As Object, soBA As String,
                                            inChiDinh As Boolean, inMaBenh As Boolean, inDienGiai As Boolean, inTrucTiep As Boolean, ByRef objCA As clsPrint)
             Dim ts As New Dictionary(Of String, Object) From {{"makcb", maKCB}, {"madutru", maDuTru}, {"iddonvimau", idDonViMau}, {"sobenhan", soBA},
                 {"inchidinh", inChiDinh}, {"inmabenh", inMaBenh}, {"indiengiai", inDienGiai}}
@@ -125,7 +123,7 @@ Namespace LrHelperCore
             objCA = Nothing
         End Sub
 
-        Private Shared Sub InQuaNut(btn As BtnPrint, ts As Dictionary(Of String, Object), hinh As Dictionary(Of String, Image), inTrucTiep As Boolean)
+        Private Sub InQuaNut(btn As BtnPrint, ts As Dictionary(Of String, Object), hinh As Dictionary(Of String, Image), inTrucTiep As Boolean)
             Dim h As BtnPrint.PrintParamNeededEventHandler =
                 Sub(s, e)
                     For Each kv In ts : e.Params.TrySetValue(kv.Key, kv.Value, True) : Next
@@ -141,15 +139,13 @@ Namespace LrHelperCore
                 RemoveHandler btn.PrintParamNeeded, h
             End Try
         End Sub
-    End Class
+    End Module
 
     ''' <summary>Nursing diagnoses drawn under the vital-signs chart.</summary>
-    Public NotInheritable Class ModMauInNoiTru
-        Private Sub New()
-        End Sub
+    Public Module ModMauInNoiTru
 
         ''' <summary>The nursing diagnoses (cnschandoandieuduong) of the patient between the two dates, by date.</summary>
-        Public Shared Function NapChanDoanDD(maKCB As String, tuNgay As Date, denNgay As Date, daiThao As Integer, dtDS As DataTable,
+        Public Function NapChanDoanDD(maKCB As String, tuNgay As Date, denNgay As Date, daiThao As Integer, dtDS As DataTable,
                                              dtTD As DataTable, coChu As Font, kieu As Integer) As DataTable
             Dim msg As String = ""
             Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("cnschandoandieuduong", msg, "makcb = '" & maKCB.Replace("'", "''") & "'")
@@ -162,7 +158,7 @@ Namespace LrHelperCore
         End Function
 
         ''' <summary>Writes each diagnosis (noidung) as one row under the chart, from y = chartHeight.</summary>
-        Public Shared Sub VeChanDoanDD(dt As DataTable, g As Graphics, coChu As Font, fm As StringFormat, rong As Integer, chartHeight As Integer,
+        Public Sub VeChanDoanDD(dt As DataTable, g As Graphics, coChu As Font, fm As StringFormat, rong As Integer, chartHeight As Integer,
                                        daiThao As Integer, caoDong As Integer, caoDong2 As Integer, trang As Double, kieu As Integer)
             If dt Is Nothing OrElse Not dt.Columns.Contains("noidung") Then Return
             Dim y As Integer = chartHeight
@@ -171,7 +167,7 @@ Namespace LrHelperCore
                 y += caoDong
             Next
         End Sub
-    End Class
+    End Module
 
     ''' <summary>Opens the other-receipts voucher window (part ThuChiKhac) on a voucher number.</summary>
     Public NotInheritable Class ThuChiKhacHelper

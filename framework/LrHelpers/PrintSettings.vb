@@ -4,7 +4,7 @@ Namespace LrHelperCore
     ''' Print options placed in a BtnPrint's drop-down: NapThietLap reads them from the button's
     ''' KeyMIni, NapThamSo passes them to the print (as parameters of the button's next print).
     ''' </summary>
-    Public Class uc_TLInBase
+    Partial Public Class uc_TLInBase
         Inherits UserControl
 
         Public Property LrHienVien As String = ""

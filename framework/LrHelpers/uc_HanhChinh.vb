@@ -23,7 +23,7 @@ Namespace LrHelperCore
 
         Public Class MaKcbChangedEventArgs
             Inherits EventArgs
-            ''' <summary>The registration row of the loaded patient (Nothing when cleared).</summary>
+            ''' <summary>The registration row of the patient just loaded (raised only when the code changes).</summary>
             Public Property BanGhi As DataRow
         End Class
 
@@ -182,6 +182,7 @@ Namespace LrHelperCore
                     If Not tb.Columns.Contains(c.ColumnName) Then tb.Columns.Add(c.ColumnName, c.DataType) : bn(c.ColumnName) = tbBn.Rows(0)(c)
                 Next
             End If
+            Dim doiMa As Boolean = ma <> LrMaKCB
             _LrMaKCB = ma
             _LrBN = bn
             _LrChanBenh = Bang("chanbenh", "makcb = '" & ma.Replace("'", "''") & "'")
@@ -195,7 +196,7 @@ Namespace LrHelperCore
             chkDTNT.Checked = CoDanh(bn, "dieutringoaitru")
             _lblHoTen.Text = Cot(bn, "hoten").ToString()
             _lblDiaChi.Text = Cot(bn, "diachi").ToString()
-            RaiseEvent MaKcbChanged(Me, New MaKcbChangedEventArgs With {.BanGhi = bn})
+            If doiMa Then RaiseEvent MaKcbChanged(Me, New MaKcbChangedEventArgs With {.BanGhi = bn})
             ChonKhoa(maKhamBenh, maDieuTri)
             Return True
         End Function
@@ -226,7 +227,6 @@ Namespace LrHelperCore
             Next
             _lblHoTen.Text = "" : _lblDiaChi.Text = "" : _lblKhoa.Text = ""
             chkDKRV.Checked = False : chkDTNT.Checked = False
-            RaiseEvent MaKcbChanged(Me, New MaKcbChangedEventArgs)
         End Sub
 
         ''' <summary>

@@ -7,7 +7,7 @@ Namespace LrHelperCore
     ''' The patient header of the billing screens: the header of the clinical sheets plus the payment
     ''' state (StInfo) of the loaded patient, loaded with the parts named in TrangThaiBNCanNap.
     ''' </summary>
-    Public Class uc_HanhChinh_TT
+    Partial Public Class uc_HanhChinh_TT
         Inherits uc_HanhChinh
 
         Public Shadows Event MaKCBChanged(sender As Object, e As EventArgs)

@@ -4,7 +4,7 @@ Imports LrSystem30
 Public Class StartTests
     <Fact>
     Public Sub KhoiDong_ReadsTheSettingsFileAndTheSettingsTable()
-        Assert.Equal("", ModKhoiDong.KhoiDong())
+        Assert.Equal("", ModKhoiDong.KhoiDong(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "LrSystem30.ini")))
         Assert.NotNull(LrSystemCore.ModConnectData.duLieuLamViec_)
     End Sub
 
@@ -21,5 +21,20 @@ Public Class StartTests
             Assert.Equal(frmMainNew.DanhSachManHinh.Count, frm.lstManHinh.Items.Count)
             Assert.Null(frmMainNew.MoManHinh("KhongCoManHinhNay"))
         End Using
+    End Sub
+    <Fact>
+    Public Sub EveryListedScreenIsCreatedByTheProgram()
+        ModKhoiDong.KhoiDong(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "LrSystem30.ini"))
+        Dim loi As New List(Of String)
+        For Each manHinh In ModManHinh.CacManHinh()
+            Try
+                Using frm As Form = manHinh.Value.Invoke()
+                    Assert.IsType(manHinh.Key, frm)
+                End Using
+            Catch ex As Exception
+                loi.Add(manHinh.Key.Name & ": " & ex.ToString())
+            End Try
+        Next
+        Assert.True(loi.Count = 0, String.Join(Environment.NewLine, loi))
     End Sub
 End Class

@@ -1,7 +1,7 @@
 Namespace LrHelperCore
 
     ''' <summary>The billing library's patient state (ThanhToanCore.TrangThaiBN).</summary>
-    Public Class TrangThaiBN
+    Partial Public Class TrangThaiBN
         Inherits ThanhToanCore.TrangThaiBN
 
         Public Sub New(Optional maKCB As String = "", Optional datas As LayTrangThaiBNOptions = LayTrangThaiBNOptions.MacDinh, Optional db As CommonComponents.IDatabaseAccess = Nothing)

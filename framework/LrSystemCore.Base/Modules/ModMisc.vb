@@ -136,7 +136,7 @@ Namespace LrSystemCore
     End Class
 
     ''' <summary>Files kept on the file server: paths are used as given, or under Goc when relative.</summary>
-    Public Class clsFileServer
+    Partial Public Class clsFileServer
         Public Property Goc As String = ""
 
         Private Function DuongDan(ByVal path As String) As String

@@ -3,7 +3,7 @@ Namespace LrSystemCore
     ''' Permissions. The software account and administrators may do everything; other users hold the rights
     ''' listed in ModSystem.DanhSachQuyen_ (columns loaiquyen, tenquyen, chucnang, makk; filled at log-in).
     ''' </summary>
-    Public Module Soldaren_ModPhanQuyen
+    Partial Public Module Soldaren_ModPhanQuyen
         Public Function CheckQuyen(ByVal loai As LoaiQuyen, ByVal tenQuyen As String, Optional ByVal chucNang As ChucNang = 0, Optional ByVal ghiChu As String = "",
                                    Optional ByVal thongBao As Boolean = False, Optional ByVal maKK As String = "", Optional ByVal maPhong As String = "",
                                    Optional ByVal adminDuocPhep As Boolean = True, Optional ByVal thamSoKhac As Object = Nothing) As Boolean
@@ -25,9 +25,9 @@ Namespace LrSystemCore
         Private Sub New()
         End Sub
         Public Shared Function CheckQuyen(ByVal loai As LoaiQuyen, ByVal tenQuyen As String, Optional ByVal chucNang As ChucNang = 0, Optional ByVal ghiChu As String = "",
-                                          Optional ByVal thongBao As Boolean = False, Optional ByVal maKK As String = "", Optional ByVal maPhong As String = "",
+                                          Optional ByVal thongBao As Boolean = False, Optional ByVal sMaKK As String = "", Optional ByVal maPhong As String = "",
                                           Optional ByVal adminDuocPhep As Boolean = True, Optional ByVal thamSoKhac As Object = Nothing) As Boolean
-            Return Soldaren_ModPhanQuyen.CheckQuyen(loai, tenQuyen, chucNang, ghiChu, thongBao, maKK, maPhong, adminDuocPhep, thamSoKhac)
+            Return Soldaren_ModPhanQuyen.CheckQuyen(loai, tenQuyen, chucNang, ghiChu, thongBao, sMaKK, maPhong, adminDuocPhep, thamSoKhac)
         End Function
     End Class
 End Namespace

@@ -1,7 +1,7 @@
 Imports Newtonsoft.Json
 
 Namespace LrSystemCore
-    Public Module ModSolvoNix
+    Partial Public Module ModSolvoNix
         ''' <summary>JSON text of the object (Json.NET).</summary>
         Public Function JsonSerializeObject(ByVal value As Object) As String
             Return JsonConvert.SerializeObject(value)

@@ -100,6 +100,36 @@ Namespace LrSystemCore
         End Sub
     End Module
 
+    Partial Public Module ModThietLap
+        ''' <summary>The automatic refund slips print the responsibility note (020 reads it as ThietLap.bPhieuThuChiInTrachNhiem).</summary>
+        Public bPhieuThuChiInTrachNhiem As Boolean = False
+        ''' <summary>The invoice-book symbol prefixes of the automatic transfer invoices (020 frmThuTienV2).</summary>
+        Public sKyHieu_QuyenHoaDon_TuDong_HDCK1 As String = ""
+        Public sKyHieu_QuyenHoaDon_TuDong_HDCK2 As String = ""
+        Public KyHieuMauHD_Quyen As String = ""
+    End Module
+
+    ''' <summary>The code generator under the name the older cashier screen calls (ModConnectData.fSinhMaDb).</summary>
+    Public NotInheritable Class ModHeThong
+        Private Sub New()
+        End Sub
+        Public Shared Function fSinhMaDb(ByVal db As CommonComponents.IDatabaseAccess, ByVal tableName As String, ByVal columnName As String, Optional ByVal chuoiNoiThem As String = "",
+                                         Optional ByVal dieuKien As String = "", Optional ByVal dinhDang As String = "", Optional ByVal bonho As Boolean = False,
+                                         Optional ByVal boxonglay As Boolean = False, Optional ByRef msgErr As String = "", Optional ByVal chuoiNoiThem1 As String = "") As String
+            Return ModConnectData.fSinhMaDb(db, tableName, columnName, chuoiNoiThem, dieuKien, dinhDang, bonho, boxonglay, msgErr, chuoiNoiThem1)
+        End Function
+    End Class
+
+    Partial Public Module ModEnumUlt
+        ''' <summary>The name of payment source ma (dmnguontien.tennguontien); the code itself when the catalog has none.</summary>
+        Public Function TenNguonTien(ByVal ma As Object) As String
+            Dim msg = ""
+            Dim tb = If(duLieuLamViec_ Is Nothing, Nothing, duLieuLamViec_.LayBangThamSo("SELECT * FROM dmnguontien WHERE manguontien = @ma", msg, "ma", SqlDbType.Int, CInt(ma)))
+            If tb Is Nothing OrElse tb.Rows.Count = 0 OrElse Not tb.Columns.Contains("tennguontien") Then Return CStr(ma)
+            Return tb.Rows(0)("tennguontien").ToString()
+        End Function
+    End Module
+
     Partial Public Module ModMsgBox
         ''' <summary>A message with its title and an OK button (022's ErrorMessage).</summary>
         Public Function MsgBox(ByVal text As Object, ByVal title As String) As DialogResult

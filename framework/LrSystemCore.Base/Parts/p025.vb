@@ -159,8 +159,8 @@ Namespace LrSystemCore
         ID53100 = 53100
     End Enum
 
-    Partial Public Module ModMsgBox
-        ' The screens' own words: statuses, labels and message parts.
+    ''' <summary>The screens' own words (statuses, labels, message parts), as the bilingual module names them.</summary>
+    Partial Public Module ModSongNguHieu
         Public Const _THEM_ As String = "Thêm"
         Public Const _SUA_ As String = "Sửa"
         Public Const _PHAINOP_ As String = "Phải nộp:"
@@ -180,25 +180,6 @@ Namespace LrSystemCore
         Public Function LayCotTrenLuoi(ByVal sDinhDang As String) As String
             Return String.Join(",", If(sDinhDang, "").Split({";"c}, StringSplitOptions.RemoveEmptyEntries).Select(Function(s) s.Split("|"c)(0).Trim()).Where(Function(s) s <> ""))
         End Function
-    End Module
-
-    Partial Public Module ModHieuSys
-        ''' <summary>Gives the columns of tbl the default values the database table sTenBang declares (simple constants only).</summary>
-        Public Sub LayGiaTriMacDinh(ByVal tbl As DataTable, ByVal sTenBang As String)
-            If tbl Is Nothing Then Return
-            Dim msg As String = ""
-            Dim dt As DataTable = ModConnectData.duLieuLamViec_.LayBangDL("SELECT COLUMN_NAME, COLUMN_DEFAULT FROM INFORMATION_SCHEMA.COLUMNS WHERE TABLE_NAME = N'" & sTenBang.Replace("'", "''") & "' AND COLUMN_DEFAULT IS NOT NULL", msg)
-            If dt Is Nothing Then Return
-            For Each r As DataRow In dt.Rows
-                Dim c As DataColumn = tbl.Columns(r("COLUMN_NAME").ToString)
-                Dim s As String = r("COLUMN_DEFAULT").ToString.Trim("("c, ")"c, "'"c).TrimStart("N"c).Trim("'"c)
-                If c Is Nothing OrElse s.Contains("(") Then Continue For
-                Try
-                    c.DefaultValue = If(c.DataType Is GetType(Boolean), CObj(s <> "0"), Convert.ChangeType(s, c.DataType))
-                Catch ex As Exception
-                End Try
-            Next
-        End Sub
     End Module
 
     Partial Public Module ModPrirenorSys
@@ -255,6 +236,117 @@ Namespace LrSystemCore
                                           Optional ByVal t1 As Object = Nothing, Optional ByVal v1 As Object = Nothing) As DataTable
             If p1 Is Nothing Then Return StoredToDatatable(procName, msg, New Object() {})
             Return StoredToDatatable(procName, msg, New Object() {p1, t1, v1})
+        End Function
+    End Class
+
+    ''' <summary>The kinds of account (maloaik) the order look-ups filter on: hc the patient-paid ones, mien the free ones.</summary>
+    Public Enum LoaiKhoan
+        hc = 2
+        mien = 4
+    End Enum
+
+    Partial Public Module ModHieuSys
+        ''' <summary>
+        ''' The audit text of the changed rows of tbl: (0) the changed rows' key values (the columns named in sCotKhoa,
+        ''' "/a/b/"), (1) sTieuDe followed by one line per row with its key values and each changed column (old-&gt;new);
+        ''' (1) is empty when nothing changed.
+        ''' </summary>
+        Public Function GetChanges(ByVal tbl As DataTable, ByVal sTieuDe As String, ByVal sCotKhoa As String) As String()
+            Dim khoa = If(sCotKhoa, "").Split({"/"c}, StringSplitOptions.RemoveEmptyEntries)
+            Dim dsKhoa As New List(Of String), dsDong As New List(Of String)
+            If tbl IsNot Nothing Then
+                For Each r As DataRow In tbl.Rows
+                    If r.RowState = DataRowState.Unchanged Then Continue For
+                    Dim ban = If(r.RowState = DataRowState.Deleted, DataRowVersion.Original, DataRowVersion.Current)
+                    Dim k = String.Join(";", khoa.Where(Function(c) tbl.Columns.Contains(c)).Select(Function(c) "{" & c & "}={" & r(c, ban).ToString & "}"))
+                    Dim thayDoi = tbl.Columns.Cast(Of DataColumn).Where(Function(c) Not khoa.Contains(c.ColumnName) AndAlso r.RowState = DataRowState.Modified AndAlso
+                                                                        Not Equals(r(c, DataRowVersion.Original), r(c, DataRowVersion.Current))).
+                                   Select(Function(c) "{" & c.ColumnName & "}={" & r(c, DataRowVersion.Original).ToString & "->" & r(c, DataRowVersion.Current).ToString & "}")
+                    dsKhoa.Add(k)
+                    dsDong.Add(k & If(thayDoi.Any(), ";" & String.Join(";", thayDoi), ""))
+                Next
+            End If
+            Return {String.Join(vbCrLf, dsKhoa), If(dsDong.Count = 0, "", sTieuDe & vbCrLf & String.Join(vbCrLf, dsDong))}
+        End Function
+    End Module
+
+    Partial Public Module ModSolvoNix
+        ''' <summary>The install batch of an array of SQL steps, serialized (arrSql.JsonSerializeObject).</summary>
+        <Runtime.CompilerServices.Extension()>
+        Public Function JsonSerializeObject(ByVal arrSql As SQL()) As String
+            Return JsonSerializeObject(CObj(arrSql))
+        End Function
+    End Module
+
+    Partial Public Class clsFileServer
+        ''' <summary>Stores the bytes at path on the server (folders created).</summary>
+        Public Function SetFile(ByVal path As Object, ByVal data As Byte()) As Boolean
+            Dim p = DuongDan(If(path, "").ToString())
+            Dim dir = IO.Path.GetDirectoryName(p)
+            If Not String.IsNullOrEmpty(dir) Then IO.Directory.CreateDirectory(dir)
+            IO.File.WriteAllBytes(p, If(data, New Byte() {}))
+            Return True
+        End Function
+    End Class
+
+    Partial Public Module ModPrirenorSys
+        ''' <summary>The image as PNG bytes (Nothing for no image).</summary>
+        Public Function ImageToByteArray(ByVal img As Image) As Byte()
+            If img Is Nothing Then Return Nothing
+            Using ms As New IO.MemoryStream()
+                img.Save(ms, Drawing.Imaging.ImageFormat.Png)
+                Return ms.ToArray()
+            End Using
+        End Function
+
+        ''' <summary>The bytes of a file read from the file server as a stream (e.g. for New Bitmap).</summary>
+        Public Function fGetFile(ByVal data As Byte(), ByVal tenTep As String) As IO.Stream
+            Return New IO.MemoryStream(If(data, New Byte() {}))
+        End Function
+    End Module
+
+    ''' <summary>The rows a look-up procedure gives (DuLieu), for the tables it reads.</summary>
+    Public Class DuLieuTienIch
+        Public Property TenBang As String()
+        Public Property DuLieu As DataTable
+    End Class
+
+    Partial Public Module ModHieuSys
+        ''' <summary>Runs the look-up procedure (its (name, type, value) parameters in thamSo); Nothing when it fails.</summary>
+        Public Function LayDuLieuTienIch(ByVal tenBang As String(), ByVal tenThuTuc As String, ByVal s1 As String, ByVal s2 As String, ByVal b As Boolean,
+                                         ByVal s3 As String, ByVal thamSo As Object()) As DuLieuTienIch
+            Dim msg As String = ""
+            Dim dt As DataTable = ModConnectData.duLieuLamViec_.StoredToDatatable(tenThuTuc, msg, If(thamSo, New Object() {}))
+            If dt Is Nothing OrElse msg <> "" Then Return Nothing
+            Return New DuLieuTienIch With {.TenBang = tenBang, .DuLieu = dt}
+        End Function
+
+        ''' <summary>Gives tbl's columns the default values the database tables declare.</summary>
+        Public Sub SetDefaultValueToTable(ByVal tbl As DataTable, ByVal tenBang As String())
+            For Each t In If(tenBang, New String() {})
+                LayGiaTriMacDinh(tbl, t)
+            Next
+        End Sub
+    End Module
+
+    Partial Public Module ModDiChuyenConTro
+        ''' <summary>Makes current the first row of grid whose column sCot holds sGiaTri; False when none does.</summary>
+        Public Function TimKiem(ByVal grid As DataGridView, ByVal sCot As String, ByVal sGiaTri As String) As Boolean
+            If grid Is Nothing OrElse Not grid.Columns.Contains(sCot) Then Return False
+            For Each r As DataGridViewRow In grid.Rows
+                If Convert.ToString(r.Cells(sCot).Value) = sGiaTri AndAlso r.Cells(sCot).Visible Then
+                    grid.CurrentCell = r.Cells(sCot)
+                    Return True
+                End If
+            Next
+            Return False
+        End Function
+    End Module
+
+    Partial Public NotInheritable Class ThongBao
+        ''' <summary>A message given as its text (the callers that write it out).</summary>
+        Public Shared Function Hien(ByVal noiDung As String) As MsgBoxResult
+            Return ModMsgBox.MsgBox(noiDung, MsgBoxStyle.OkOnly, ModMsgBox._THONGBAO_)
         End Function
     End Class
 

@@ -58,4 +58,28 @@ Namespace LrSystemCore
         Public Property LrCacheKhoaBoSung As String = ""
     End Class
 
+    ''' <summary>The look-up grid an entry box drops down: HienThi shows it under the box, TimDuLieu moves to the row of a value.</summary>
+    Public Class LrLuoiTienIch
+        Inherits DataGridView
+
+        Public Sub HienThi(ByVal owner As Form, ByVal ctl As Control)
+            If owner Is Nothing OrElse ctl Is Nothing Then Return
+            If Parent IsNot owner Then owner.Controls.Add(Me)
+            Location = owner.PointToClient(ctl.Parent.PointToScreen(New Point(ctl.Left, ctl.Bottom)))
+            Visible = True
+            BringToFront()
+        End Sub
+
+        ''' <summary>Makes the row whose first cell holds giaTri current; False when none does.</summary>
+        Public Function TimDuLieu(ByVal giaTri As Object, Optional ByVal bChon As Boolean = True) As Boolean
+            For Each r As DataGridViewRow In Rows
+                If r.Cells.Count > 0 AndAlso CStr(If(r.Cells(0).Value, "")) = CStr(If(giaTri, "")) Then
+                    If bChon Then CurrentCell = r.Cells(0)
+                    Return True
+                End If
+            Next
+            Return False
+        End Function
+    End Class
+
 End Namespace

@@ -1,0 +1,47 @@
+Namespace My.Resources
+    ''' <summary>The project's resources; every image is the one blank placeholder of framework/Resources.</summary>
+    <Global.Microsoft.VisualBasic.HideModuleName()> Friend Module Resources
+        Private resourceMan As Global.System.Resources.ResourceManager
+        Friend ReadOnly Property ResourceManager As Global.System.Resources.ResourceManager
+            Get
+                If resourceMan Is Nothing Then resourceMan = New Global.System.Resources.ResourceManager("TongHopThuChiKhac.Resources", GetType(Resources).Assembly)
+                Return resourceMan
+            End Get
+        End Property
+        Friend ReadOnly Property DigitalSign As Global.System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("DigitalSign"), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Excel As Global.System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Excel"), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property HuyKhoaSo As Global.System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("HuyKhoaSo"), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property KhoaSo As Global.System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("KhoaSo"), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Print As Global.System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Print"), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Refresh As Global.System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Refresh"), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property Thoat As Global.System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("Thoat"), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
+    End Module
+End Namespace

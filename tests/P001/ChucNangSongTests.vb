@@ -1,0 +1,110 @@
+Imports LrSystemCore
+Imports Xunit
+
+''' <summary>001: the vital-signs sheet and its sub-screens, against the SQL Server stand-in.</summary>
+<Collection("Controls")>
+Public Class ChucNangSongTests
+    Shared Sub New()
+        ModMsgBox.KhongHienHopThoai = True
+    End Sub
+
+    <Fact>
+    Public Sub MoPhieuCNS_NapMauThuongQuy_DenChoMayChuTuChoiCauLenh()
+        TruyenMauTests.KetNoi()
+        Using frm As New frmPhieuTheoDoiCNS("BN01")
+            TruyenMauTests.Mo(frm)
+            Assert.StartsWith("52303", ModMsgBox.ThongBaoCuoi)
+            Assert.Contains("stand-in", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    ''' <summary>Template 2 draws one column per reading and one row per care note of the page ("x" where held).</summary>
+    <Fact>
+    Public Sub VeBieuDo2_MotCotMoiLanDo_MotDongMoiGhiChu()
+        Dim ds As New DataTable
+        ds.Columns.Add("matheodoi", GetType(Integer)) : ds.Columns.Add("ngay", GetType(Date)) : ds.Columns.Add("gio") : ds.Columns.Add("mach")
+        ds.Columns.Add("nhietdo") : ds.Columns.Add("huyetap") : ds.Columns.Add("tennv")
+        ds.Rows.Add(1, #12/1/2026 8:00#, "08:00", "80", "37.50", "120/80", "NV1")
+        ds.Rows.Add(2, #12/1/2026 14:00#, "14:00", "82", "37", "", "NV1")
+        Dim td As New DataTable
+        td.Columns.Add("matheodoi", GetType(Integer)) : td.Columns.Add("manhomtheodoi", GetType(Integer))
+        td.Columns.Add("maghichu", GetType(Integer)) : td.Columns.Add("tenghichu")
+        td.Rows.Add(1, 0, 3, "Thay băng") : td.Rows.Add(2, 0, 3, "Thay băng") : td.Rows.Add(2, 0, 4, "Hút đờm") : td.Rows.Add(2, 5, 9, "Khác nhóm")
+        TruyenMauTests.KetNoi()
+        Using frm As New frmPhieuTheoDoiCNS("")
+            Dim m = GetType(frmPhieuTheoDoiCNS).GetMethod("VeBieuDo2", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim bmp1 = CType(m.Invoke(frm, {0, ds, td.Clone()}), Bitmap)
+            Dim bmp2 = CType(m.Invoke(frm, {0, ds, td}), Bitmap)
+            ' Two care notes of group 0 on the page: two more rows, the other group's note not drawn.
+            Dim caoDong = (bmp1.Height - 2) \ 10
+            Assert.Equal(bmp1.Height + 2 * caoDong, bmp2.Height)
+            Assert.Equal(bmp1.Width, bmp2.Width)
+        End Using
+    End Sub
+
+    ''' <summary>Saving a sheet: the nurse and (when required) the readings are checked.</summary>
+    <Fact>
+    Public Sub LuuPhieu_KiemTraKhoaNhanVienChiSo()
+        TruyenMauTests.KetNoi()
+        Dim theoKhoa = ModThietLap.bPhieuTheoDoiTheoKhoa_
+        Using frm As New frmPhieuTheoDoiCNS("")
+            Dim luu = Function() CBool(GetType(frmPhieuTheoDoiCNS).GetMethod("Luu", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, Nothing))
+            Try
+                ModThietLap.bPhieuTheoDoiTheoKhoa_ = False
+                TruyenMauTests.DatTruong(frm, "bThem_", True)
+                Assert.False(luu())
+                Assert.StartsWith("51004", ModMsgBox.ThongBaoCuoi)
+                TruyenMauTests.DieuKhien(frm, "txtMaNV").Text = "NV1"
+                CType(TruyenMauTests.DieuKhien(frm, "chkTLBatBuocNhapChiSo"), CheckBox).Checked = True
+                ModMsgBox.ThongBaoCuoi = ""
+                Assert.False(luu())
+                Assert.StartsWith("51004", ModMsgBox.ThongBaoCuoi)
+                Assert.DoesNotContain(TruyenMauTests.DieuKhien(frm, "lblMaNV").Text.TrimEnd(":"c), ModMsgBox.ThongBaoCuoi)
+            Finally
+                ModThietLap.bPhieuTheoDoiTheoKhoa_ = theoKhoa
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub MoCSSTVaoRa_DenChoMayChuTuChoiThuTuc()
+        TruyenMauTests.KetNoi()
+        Using frm As New frmPhieuTheoDoiCNSVaoRa("BN01")
+            TruyenMauTests.Mo(frm)
+            Assert.Contains("spgetcsstvaora", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChanDoanDieuDuong_Luu_BatBuocChanDoan()
+        TruyenMauTests.KetNoi()
+        Using frm As New frmChanDoanDieuDuong() With {.sMakcb = "BN01"}
+            TruyenMauTests.Mo(frm)
+            TruyenMauTests.DatTruong(frm, "machandoan_", 5)
+            ModMsgBox.ThongBaoCuoi = ""
+            frm.LuuPhieu()
+            Assert.StartsWith("Không được để trống ", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CDDDThuongQuy_Luu_BatBuocTenMau()
+        TruyenMauTests.KetNoi()
+        Using frm As New frmCDDDThuongQuy()
+            TruyenMauTests.Mo(frm)
+            TruyenMauTests.DatTruong(frm, "machandoan_", 5)
+            frm.LuuPhieu()
+            Assert.Equal("Không được để trống Tên Mẫu", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub CDDDThuongQuy_Them_ChuaChonKhoa()
+        TruyenMauTests.KetNoi()
+        Using frm As New frmCDDDThuongQuy()
+            TruyenMauTests.Mo(frm)
+            TruyenMauTests.Nut(frm, "btnThem").PerformClick()
+            Assert.Equal("Chưa chọn khoa khai báo", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+End Class

@@ -1,0 +1,122 @@
+Imports LrSystemCore
+Imports Xunit
+
+''' <summary>027: the receipts/payments summary and the cash-book closing records, run against the SQL Server stand-in.</summary>
+<Collection("Controls")>
+Public Class TongHopThuChiTests
+    Private Const Provider As String = "SqlServerStandIn.StandInFactory, SqlServerStandIn"
+
+    Shared Sub New()
+        ModMsgBox.KhongHienHopThoai = True
+    End Sub
+
+    ''' <summary>A data file with the catalogues the summary reads by table and an empty chottonquy.</summary>
+    Private Shared Sub KetNoi()
+        Dim ds As New DataSet("StandIn")
+        For Each ten In {"dmdoituong", "dmhinhthuctt", "dmkk", "dmnhanvien", "maythuchien", "dmquyentc", "chottonquy", "khoaca"}
+            Dim t = ds.Tables.Add(ten)
+            t.Columns.Add("id", GetType(Integer))
+            t.PrimaryKey = {t.Columns("id")}
+        Next
+        ds.Tables("dmkk").Columns.Add("maloaikk", GetType(Integer))
+        ds.Tables("dmquyentc").Columns.Add("maloaitc", GetType(Integer))
+        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p027_" & Guid.NewGuid().ToString("N") & ".xml")
+        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
+        ModConnectData.duLieuLamViec_ = New ConnectData(Provider, "Data Source=" & tep, "standin")
+    End Sub
+
+    <Fact>
+    Public Sub TongHop_MoCuaSo_NapDenChoMayChuTuChoiThuTuc_VaDongDuoc()
+        KetNoi()
+        ModMsgBox.ThongBaoCuoi = ""
+        Dim frm As New TongHopThuChi.frmTongHopThuChi()
+        frm.Show()
+        Application.DoEvents()
+        Assert.Contains("stored procedure sp", ModMsgBox.ThongBaoCuoi)
+        ' Shown has read the options and the column layout, so closing saves them without failing.
+        frm.Close()
+        Assert.True(frm.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub ChotSoQuy_MoCuaSo_DenThuTucDanhSachCot()
+        KetNoi()
+        ModMsgBox.ThongBaoCuoi = ""
+        Using frm As New TongHopThuChi.frmChotSoQuy()
+            frm.Show()
+            Application.DoEvents()
+            Assert.Contains("Lỗi khi nạp thiết lập danh sách cột chốt tồn quỹ: ", ModMsgBox.ThongBaoCuoi)
+            Assert.Contains("spgetdscolchottonquy", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ChotSoQuy_XoaKhiKhongCoDong_BaoKhongCoDongDuocChon()
+        KetNoi()
+        Dim quanTri = ModSystem.bTaiKhoanQuanTri_
+        ModSystem.bTaiKhoanQuanTri_ = True
+        Try
+            Using frm As New TongHopThuChi.frmChotSoQuy()
+                frm.Show()
+                Application.DoEvents()
+                ModMsgBox.ThongBaoCuoi = ""
+                DirectCast(frm.Controls.Find("btnXoa", True)(0), IButtonControl).PerformClick()
+                Assert.Equal("Không có dòng chốt tồn nào được chọn để xóa.", ModMsgBox.ThongBaoCuoi)
+            End Using
+        Finally
+            ModSystem.bTaiKhoanQuanTri_ = quanTri
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub KhoaCa_HopThoaiHienTieuDeVaBanGhiKhoaCa()
+        Dim tb As New DataTable()
+        tb.Columns.Add("makhoaca", GetType(Integer)) : tb.Columns.Add("ghichu", GetType(String))
+        Dim r = tb.Rows.Add(12, "ca sáng")
+        Using frm As New TongHopThuChi.frmKhoaCaThuChi()
+            frm.Show()
+            Application.DoEvents()
+            Dim uc = DirectCast(frm.ActiveControl, LrHelperCore.IFrmKhoaCa)
+            uc.Title = "Khóa ca cho 3 phiếu Thu chi được chọn"
+            uc.LoadDefaultValue(r)
+            Assert.Equal("Khóa ca cho 3 phiếu Thu chi được chọn", uc.Title)
+            Assert.Contains("makhoaca: 12", CType(uc, Control).Controls.OfType(Of TextBox)().First().Text)
+        End Using
+    End Sub
+    <Fact>
+    Public Sub KhoaCa_KhongCoPhieuDuocChon_BaoLoi()
+        KetNoi()
+        Dim quanTri = ModSystem.bTaiKhoanQuanTri_
+        ModSystem.bTaiKhoanQuanTri_ = True
+        Try
+            Using frm As New TongHopThuChi.frmTongHopThuChi()
+                frm.Show()
+                Application.DoEvents()
+                ' One voucher on the list, its box not ticked.
+                Dim tb As New DataTable()
+                For Each c In {"tienthu", "thuung", "thutm", "thuktm", "tienhoadon", "tienchi", "tienung", "tiennopquy", "nopquytm", "nopquyktm"}
+                    tb.Columns.Add(c, GetType(Decimal)).DefaultValue = 0D
+                Next
+                tb.Columns.Add("chon", GetType(Boolean))
+                tb.Rows.Add().Item("chon") = False
+                Dim t = GetType(TongHopThuChi.frmTongHopThuChi)
+                Dim bf = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                t.GetProperty("SrcDsPhieu", bf).SetValue(frm, tb)
+                ModMsgBox.ThongBaoCuoi = ""
+                t.GetMethod("btnKhoaCa_Click", bf).Invoke(frm, {Nothing, EventArgs.Empty})
+                Assert.Equal("Không có phiếu nào trên danh sách được chọn để khóa ca.", ModMsgBox.ThongBaoCuoi)
+            End Using
+        Finally
+            ModSystem.bTaiKhoanQuanTri_ = quanTri
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MoPhieu_NhapDupDong_DenThuTucKiemTraPhieuCuaThuChi()
+        KetNoi()
+        ModMsgBox.ThongBaoCuoi = ""
+        Assert.True(LrHelperCore.ThuChiHelper.MoCuaSoNapPhieu("T24000001"))
+        Assert.Contains("Lỗi khi kiểm tra phiếu: ", ModMsgBox.ThongBaoCuoi)
+        Assert.Contains("spchkphieuthuchi", ModMsgBox.ThongBaoCuoi)
+    End Sub
+End Class

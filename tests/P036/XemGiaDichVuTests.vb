@@ -1,0 +1,83 @@
+Imports LrSystemCore
+Imports Xunit
+
+''' <summary>036: the service price view, run against the SQL Server stand-in (catalogue tables only).</summary>
+<Collection("Controls")>
+Public Class XemGiaDichVuTests
+    Private Const Provider As String = "SqlServerStandIn.StandInFactory, SqlServerStandIn"
+
+    Shared Sub New()
+        ModMsgBox.KhongHienHopThoai = True
+    End Sub
+
+    ''' <summary>A data file with two patient groups (1, 2) and service 5 ("Siêu âm", maview SA01).</summary>
+    Private Shared Sub KetNoi()
+        Dim ds As New DataSet("StandIn")
+        Dim t = ds.Tables.Add("dmdoituong")
+        t.Columns.Add("madoituong", GetType(Integer)) : t.Columns.Add("tendoituong", GetType(String))
+        t.PrimaryKey = {t.Columns("madoituong")}
+        t.Rows.Add(1, "BHYT") : t.Rows.Add(2, "Thu phí")
+        Dim d = ds.Tables.Add("dmdichvu")
+        d.Columns.Add("mahh", GetType(Integer)) : d.Columns.Add("tendichvu", GetType(String)) : d.Columns.Add("maview", GetType(String))
+        d.PrimaryKey = {d.Columns("mahh")}
+        d.Rows.Add(5, "Siêu âm", "SA01")
+        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p036_" & Guid.NewGuid().ToString("N") & ".xml")
+        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
+        ModConnectData.duLieuLamViec_ = New ConnectData(Provider, "Data Source=" & tep, "standin")
+    End Sub
+
+    Private Shared Function Tim(Of T As Control)(frm As Form, ten As String) As T
+        Return CType(frm.Controls.Find(ten, True)(0), T)
+    End Function
+
+    <Fact>
+    Public Sub MoCuaSo_NapDanhMuc_DenChoMayChuTuChoiThuTucNgayApDung()
+        KetNoi()
+        ModMsgBox.ThongBaoCuoi = ""
+        Using frm As New XemGiaDichVu.frmXemGiaDichVu(5, 2)
+            frm.Show()
+            Application.DoEvents()
+            ' The group list gets the "Tất cả" row first and the caller's default group is chosen.
+            Dim cbx = Tim(Of ComboBox)(frm, "cbxDoiTuong")
+            Assert.Equal("Tất cả", CType(cbx.DataSource, DataTable).Rows(0)("tendoituong"))
+            Assert.Equal(2, CInt(cbx.SelectedValue))
+            Assert.Contains("Lỗi khi nạp danh mục ngày áp dụng giá dịch vụ: ", ModMsgBox.ThongBaoCuoi)
+            Assert.Contains("getdmngayapdunggia", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NhomMacDinhKhongCoTrongDanhMuc_ChonTatCa()
+        KetNoi()
+        Using frm As New XemGiaDichVu.frmXemGiaDichVu(5, 9)
+            frm.Show()
+            Application.DoEvents()
+            Assert.Equal(0, Tim(Of ComboBox)(frm, "cbxDoiTuong").SelectedIndex)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub NapDichVu_HienTenDichVu_RoiDenThuTucGiaDichVu()
+        KetNoi()
+        Using frm As New XemGiaDichVu.frmXemGiaDichVu()
+            frm.Show()
+            Application.DoEvents()
+            ModMsgBox.ThongBaoCuoi = ""
+            frm.NapDichVu(5)
+            Assert.Equal(5, frm.MaHH)
+            Assert.Equal("Siêu âm (mahh: 5; maview: SA01)", Tim(Of TextBox)(frm, "txtTenDichVu").Text)
+            Assert.Contains("Lỗi khi nạp dữ liệu giá dịch vụ: ", ModMsgBox.ThongBaoCuoi)
+            Assert.Contains("spgetdmgiadichvu", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub KhongCoDichVu_TenDichVuTrong()
+        KetNoi()
+        Using frm As New XemGiaDichVu.frmXemGiaDichVu()
+            frm.Show()
+            Application.DoEvents()
+            Assert.Equal("", Tim(Of TextBox)(frm, "txtTenDichVu").Text)
+        End Using
+    End Sub
+End Class
