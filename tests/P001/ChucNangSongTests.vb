@@ -66,6 +66,18 @@ Public Class ChucNangSongTests
         End Using
     End Sub
 
+    ''' <summary>The care-phrase picker: its list comes from sgetdmcnschamsoc (refused here, so empty); nothing chosen gives "".</summary>
+    <Fact>
+    Public Sub NhapNoiDung_KhongChonGi_NoiDungRong()
+        TruyenMauTests.KetNoi()
+        Using frm As New frmNhapNoiDung() With {.manhomtheodoi = 2}
+            Assert.Empty(TruyenMauTests.Mo(frm))
+            TruyenMauTests.Nut(frm, "btnChen").PerformClick()
+            Assert.True(frm.bChen)
+            Assert.Equal("", frm.sNoiDung)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub MoCSSTVaoRa_DenChoMayChuTuChoiThuTuc()
         TruyenMauTests.KetNoi()

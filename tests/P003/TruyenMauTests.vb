@@ -141,6 +141,21 @@ Public Class TruyenMauTests
         End Using
     End Sub
 
+    ''' <summary>Clearing the end of an unsigned unit goes to the database; the stand-in refuses the procedure (52548), the row stays.</summary>
+    <Fact>
+    Public Sub KetThucTM_Xoa_DenChoMayChuTuChoiThuTuc()
+        Dim r = DonViMau()
+        r("ngaykt") = Date.Now
+        KetNoi(r.Table.Copy())
+        Using frm As New frmKetThucTM(r, Date.Now.AddHours(-2))
+            Assert.Empty(Mo(frm))
+            Nut(frm, "btnXoa").PerformClick()
+            Assert.StartsWith("52548", ModMsgBox.ThongBaoCuoi)
+            Assert.Contains("spupdketthugalbemexmau", ModMsgBox.ThongBaoCuoi)
+            Assert.False(IsDBNull(r("ngaykt")))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub KetThucTM_DaKySo_KhongLuuKhongXoa()
         Dim r = DonViMau("<ky/>")
