@@ -307,7 +307,7 @@ Namespace LrHelperCore
         Public Function GetDsMauIn() As DataTable
             If duLieuLamViec_ Is Nothing Then Return Nothing
             Dim msg As String = ""
-            Dim tb As DataTable = duLieuLamViec_.LayBangTheoTen("prtdmmauin", msg, "keymauin = '" & KeyMauIn.Replace("'", "''") & "'")
+            Dim tb As DataTable = duLieuLamViec_.LayBangTheoTenThamSo("prtdmmauin", msg, "keymauin = @key", "key", SqlDbType.NVarChar, KeyMauIn)
             If tb Is Nothing Then
                 If Not String.IsNullOrEmpty(msg) Then ModMsgBox.MsgBox(msg)
                 Return Nothing
@@ -389,8 +389,8 @@ Namespace LrHelperCore
         Private Sub DocLanInGiay(e As PrintParamNeededEventArgs, ep As ObjPrePrintEventArgs)
             If String.IsNullOrEmpty(KeyData) OrElse duLieuLamViec_ Is Nothing Then Return
             Dim msg As String = ""
-            Dim tb As DataTable = duLieuLamViec_.LayBangTheoTen("laningiay", msg, "idmauin = " & e.IdMauIn & " and loaimauin = " & CInt(e.LoaiMauIn) &
-                                                                " and keydata = '" & KeyData.Replace("'", "''") & "'")
+            Dim tb As DataTable = duLieuLamViec_.LayBangTheoTenThamSo("laningiay", msg, "idmauin = @idmauin and loaimauin = @loai and keydata = @keydata",
+                                                                      "idmauin", SqlDbType.Int, CInt(e.IdMauIn), "loai", SqlDbType.Int, CInt(e.LoaiMauIn), "keydata", SqlDbType.NVarChar, KeyData)
             If tb Is Nothing OrElse tb.Rows.Count = 0 Then Return
             Dim r As DataRow = tb.Rows(0)
             If tb.Columns.Contains("solandain") AndAlso Not IsDBNull(r("solandain")) Then ep.SoLanDaInGiay = CInt(r("solandain"))
@@ -469,7 +469,7 @@ Namespace LrHelperCore
         Public Sub HienLichSuInGiay()
             If duLieuLamViec_ Is Nothing Then Return
             Dim msg As String = ""
-            Dim tb As DataTable = duLieuLamViec_.LayBangTheoTen("laningiay", msg, "keydata = '" & KeyData.Replace("'", "''") & "'")
+            Dim tb As DataTable = duLieuLamViec_.LayBangTheoTenThamSo("laningiay", msg, "keydata = @keydata", "keydata", SqlDbType.NVarChar, KeyData)
             If tb Is Nothing Then
                 If Not String.IsNullOrEmpty(msg) Then ModMsgBox.MsgBox(msg)
                 Return

@@ -69,7 +69,7 @@ Namespace LrHelperCore
             NgayRV = StInfo.NgayRaVien
             NgayTT = StInfo.NgayThanhToan
             Dim msg As String = ""
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("thanhtoanrv", msg, "makcb = '" & Me.MaKCB.Replace("'", "''") & "'")
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("thanhtoanrv", msg, "makcb = @makcb", "makcb", SqlDbType.NVarChar, Me.MaKCB)
             If tb IsNot Nothing AndAlso tb.Rows.Count > 0 AndAlso tb.Columns.Contains("stt") Then STT = tb.Rows(0)("stt").ToString()
             If BtnInPhoi IsNot Nothing Then BtnInPhoi.MaKCB = Me.MaKCB : BtnInPhoi.StInfo = StInfo
         End Sub

@@ -69,7 +69,7 @@ Namespace LrHelperCore
         ''' <summary>The print templates (prtdmmauin) of key keyMauIn.</summary>
         Public Function LoadMauInTheoKey(keyMauIn As String) As DataTable
             Dim msg As String = ""
-            Return ModConnectData.duLieuLamViec_.LayBangTheoTen("prtdmmauin", msg, "keymauin = '" & If(keyMauIn, "").Replace("'", "''") & "'")
+            Return ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("prtdmmauin", msg, "keymauin = @key", "key", SqlDbType.NVarChar, If(keyMauIn, ""))
         End Function
     End Module
 

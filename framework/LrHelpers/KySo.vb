@@ -55,7 +55,7 @@ Namespace LrHelperCore
         Public Function KySoMauPhieuTL(loai As Object) As DataRow
             Dim msg As String = ""
             If ModConnectData.duLieuLamViec_ Is Nothing Then Return Nothing
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("kyso_mauphieuct", msg, "idphieu = " & CInt(loai))
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("kyso_mauphieuct", msg, "idphieu = @id", "id", SqlDbType.Int, CInt(loai))
             Return If(tb Is Nothing OrElse tb.Rows.Count = 0, Nothing, tb.Rows(0))
         End Function
 

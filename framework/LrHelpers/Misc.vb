@@ -58,7 +58,7 @@ Namespace LrHelperCore
         Public Function DaChamCong(maNV As Object, ngay As Date) As Boolean
             If maNV Is Nothing OrElse IsDBNull(maNV) OrElse maNV.ToString() = "" Then Return False
             Dim msg As String = ""
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("chamcong", msg, "manv = " & CInt(maNV))
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("chamcong", msg, "manv = @manv", "manv", SqlDbType.Int, CInt(maNV))
             Return tb IsNot Nothing AndAlso tb.Columns.Contains("ngay") AndAlso
                 tb.Rows.Cast(Of DataRow).Any(Function(r) Not IsDBNull(r("ngay")) AndAlso CDate(r("ngay")).Date = ngay.Date)
         End Function
@@ -83,7 +83,7 @@ Namespace LrHelperCore
         ''' </summary>
         Public Function KeTrungDichVuTrongNhom(maKCB As String, ngay As Object, maThanhToan As Object, maHH As Object, maThanhToanCt As Object) As Boolean
             Dim msg As String = ""
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("thanhtoanct", msg, "makcb = '" & maKCB.Replace("'", "''") & "' and mahh = '" & maHH.ToString().Replace("'", "''") & "'")
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("thanhtoanct", msg, "makcb = @makcb and mahh = @mahh", "makcb", SqlDbType.NVarChar, maKCB, "mahh", SqlDbType.NVarChar, maHH.ToString())
             If tb Is Nothing OrElse Not tb.Columns.Contains("ngay") OrElse IsDBNull(ngay) Then Return False
             Dim trung As Boolean = tb.Rows.Cast(Of DataRow).Any(Function(r) Not IsDBNull(r("ngay")) AndAlso CDate(r("ngay")).Date = CDate(ngay).Date AndAlso
                 (maThanhToanCt Is Nothing OrElse Not tb.Columns.Contains("mathanhtoanct") OrElse r("mathanhtoanct").ToString() <> maThanhToanCt.ToString()))
@@ -94,7 +94,7 @@ Namespace LrHelperCore
         ''' <summary>True (telling the user) when the order sheet maThanhToan is already gathered into a supply request (thanhtoan.datonghop).</summary>
         Public Function YLenhDaTongHop(maThanhToan As Long) As Boolean
             Dim msg As String = ""
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("thanhtoan", msg, "mathanhtoan = " & maThanhToan)
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("thanhtoan", msg, "mathanhtoan = @ma", "ma", SqlDbType.BigInt, maThanhToan)
             Dim da As Boolean = tb IsNot Nothing AndAlso tb.Rows.Count > 0 AndAlso tb.Columns.Contains("datonghop") AndAlso
                 Not IsDBNull(tb.Rows(0)("datonghop")) AndAlso CBool(tb.Rows(0)("datonghop"))
             If da Then ModMsgBox.MsgBox(maThanhToan.ToString())
@@ -110,7 +110,7 @@ Namespace LrHelperCore
                                             ByRef dNgayTH As Date, ByRef iSoNgay As Integer, Optional hienThongBao As Boolean = True) As Boolean
             sError = "" : dNgayTH = ngay : iSoNgay = 0
             Dim msg As String = ""
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("thanhtoanct", msg, "makcb = '" & maKCB.Replace("'", "''") & "' and mahh = '" & maHH.ToString().Replace("'", "''") & "'")
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("thanhtoanct", msg, "makcb = @makcb and mahh = @mahh", "makcb", SqlDbType.NVarChar, maKCB, "mahh", SqlDbType.NVarChar, maHH.ToString())
             If tb Is Nothing OrElse tb.Rows.Count = 0 OrElse Not tb.Columns.Contains("ngay") Then Return True
             Dim cuoi As DataRow = tb.Select("ngay is not null", "ngay desc").FirstOrDefault()
             If cuoi Is Nothing Then Return True
@@ -148,7 +148,7 @@ Namespace LrHelperCore
             MyBase.OnLoad(e)
             Text = TenMenu_
             Dim msg As String = ""
-            _dgv.DataSource = ModConnectData.duLieuLamViec_.LayBangTheoTen("luuvetnguoidung", msg, "tenmenu = '" & TenMenu_.Replace("'", "''") & "'")
+            _dgv.DataSource = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("luuvetnguoidung", msg, "tenmenu = @tenmenu", "tenmenu", SqlDbType.NVarChar, TenMenu_)
         End Sub
     End Class
 
@@ -160,9 +160,8 @@ Namespace LrHelperCore
         Public ReadOnly Property Url As String
         Public ReadOnly Property Method As String
 
-        ''' <summary>A URL without a host (the setting left empty) goes to this machine.</summary>
         Public Sub New(url As String, method As String)
-            Me.Url = If(url IsNot Nothing AndAlso url.StartsWith("/"), "http://localhost" & url, url)
+            Me.Url = url
             Me.Method = method
         End Sub
 

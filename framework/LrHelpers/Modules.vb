@@ -82,7 +82,7 @@ Namespace LrHelperCore
         ''' <summary>The period key (ct) of the patient's registration: dangky.ct, else the registration month as yyyyMM.</summary>
         Public Function getNgayDKCT(maKCB As String) As Integer
             Dim msg As String = ""
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("dangky", msg, "makcb = '" & CStr(maKCB).Replace("'", "''") & "'")
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("dangky", msg, "makcb = @makcb", "makcb", SqlDbType.NVarChar, CStr(maKCB))
             If tb Is Nothing OrElse tb.Rows.Count = 0 Then Return 0
             Dim r As DataRow = tb.Rows(0)
             If tb.Columns.Contains("ct") AndAlso Not IsDBNull(r("ct")) Then Return CInt(r("ct"))
@@ -93,7 +93,7 @@ Namespace LrHelperCore
         ''' <summary>Recomputes the patient's money (billing library) after line maThanhToanCt changed, so its adjustments follow.</summary>
         Public Function TuDongDieuChinh(maThanhToanCt As Object) As Boolean
             Dim msg As String = ""
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("thanhtoanct", msg, "mathanhtoanct = " & CLng(maThanhToanCt))
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("thanhtoanct", msg, "mathanhtoanct = @ma", "ma", SqlDbType.BigInt, CLng(maThanhToanCt))
             If tb Is Nothing OrElse tb.Rows.Count = 0 OrElse Not tb.Columns.Contains("makcb") Then Return False
             Return ClsThanhToan.TinhTienBN(tb.Rows(0)("makcb").ToString(), msg:=msg)
         End Function
@@ -101,9 +101,9 @@ Namespace LrHelperCore
         ''' <summary>True when the patient's object is health insurance (BHYT).</summary>
         Public Function IsBHYT(maKCB As String) As Boolean
             Dim msg As String = ""
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("dangky", msg, "makcb = '" & maKCB.Replace("'", "''") & "'")
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("dangky", msg, "makcb = @makcb", "makcb", SqlDbType.NVarChar, maKCB)
             If tb Is Nothing OrElse tb.Rows.Count = 0 OrElse Not tb.Columns.Contains("madoituong") Then Return False
-            Dim dt As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("dmdoituong", msg, "madoituong = " & CInt(tb.Rows(0)("madoituong")))
+            Dim dt As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("dmdoituong", msg, "madoituong = @ma", "ma", SqlDbType.Int, CInt(tb.Rows(0)("madoituong")))
             Return dt IsNot Nothing AndAlso dt.Rows.Count > 0 AndAlso dt.Columns.Contains("bhyt") AndAlso Not IsDBNull(dt.Rows(0)("bhyt")) AndAlso CBool(dt.Rows(0)("bhyt"))
         End Function
 
@@ -145,9 +145,9 @@ Namespace LrHelperCore
             Return LuuVetNguoiDungDb(Nothing, luuVet, diengiai, tenMenu, idLuuVet, thucHien)
         End Function
 
-        Private Shared Function Bang(ten As String, loc As String) As DataTable
+        Private Shared Function Bang(ten As String, loc As String, ParamArray thamSo() As Object) As DataTable
             Dim msg As String = ""
-            Return ModConnectData.duLieuLamViec_.LayBangTheoTen(ten, msg, loc)
+            Return ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo(ten, msg, loc, thamSo)
         End Function
 
         ''' <summary>Recomputes the patient's money (billing library) after a return, so the adjustments follow it.</summary>
@@ -157,7 +157,7 @@ Namespace LrHelperCore
 
         ''' <summary>True when the patient has registered discharge (dangkyravien holds a row).</summary>
         Public Shared Function checkDangKyRaVien(maKCB As String) As Boolean
-            Dim tb As DataTable = Bang("dangkyravien", "makcb = '" & CStr(maKCB).Replace("'", "''") & "'")
+            Dim tb As DataTable = Bang("dangkyravien", "makcb = @makcb", "makcb", SqlDbType.NVarChar, CStr(maKCB))
             Return tb IsNot Nothing AndAlso tb.Rows.Count > 0
         End Function
 
@@ -235,8 +235,7 @@ Namespace LrHelperCore
         ''' <summary>Payment state of the patient: 0 open, 1 paid (thanhtoanrv holds a row), 2 discharge registered.</summary>
         Public Shared Function TrangThai(maKCB As String, Optional maDoiTuong As Object = Nothing, Optional hienThongBao As Boolean = True, Optional kiemTraRaVien As Boolean = False,
                                          Optional loai As Integer = 0, Optional ByRef msg As String = Nothing) As Integer
-            Dim k As String = "makcb = '" & CStr(maKCB).Replace("'", "''") & "'"
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("thanhtoanrv", msg, k)
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("thanhtoanrv", msg, "makcb = @makcb", "makcb", SqlDbType.NVarChar, CStr(maKCB))
             Dim kq As Integer = If(tb IsNot Nothing AndAlso tb.Rows.Count > 0, 1, 0)
             If kq = 0 AndAlso kiemTraRaVien AndAlso ModQuavoVia.checkDangKyRaVien(maKCB) Then kq = 2
             If kq <> 0 AndAlso hienThongBao Then ThongBao.Hien(90580, maKCB)
@@ -262,7 +261,7 @@ Namespace LrHelperCore
         Public Shared Function KiemSoatBenhTheoDoiTuong(loai As Object, maKK As String, maKCB As String, dangDieuTri As Object, r As DataRow) As Boolean
             If r Is Nothing OrElse Not r.Table.Columns.Contains("maicd") Then Return True
             Dim msg As String = ""
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("dmbenhtheodoituong", msg, "maicd = '" & r("maicd").ToString().Replace("'", "''") & "'")
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("dmbenhtheodoituong", msg, "maicd = @maicd", "maicd", SqlDbType.NVarChar, r("maicd").ToString())
             If tb Is Nothing OrElse tb.Rows.Count = 0 OrElse Not tb.Columns.Contains("dangdieutri") Then Return True
             Dim ok As Boolean = tb.Rows.Cast(Of DataRow).Any(Function(x) x("dangdieutri").ToString() = CStr(dangDieuTri))
             If Not ok Then ModMsgBox.MsgBox(r("maicd").ToString())
@@ -287,10 +286,15 @@ Namespace LrHelperCore
         Public Shared ReadOnly Property DuocdateMinValue_ As Date = New Date(1900, 1, 1)
         Public Shared ReadOnly Property DuocdateMaxValue_ As Date = New Date(9998, 12, 31)
 
-        ''' <summary>True when the handler should ignore the event: a list still loading or the ignore flag set.</summary>
-        Public Shared Function lanreNixChkFlag(ByVal daNap As Boolean, ByVal boQua As Boolean) As Boolean
-            Return Not daNap OrElse boQua
-        End Function
+        ''' <summary>
+        ''' One half of the paired guard around work whose events the handlers must skip: each call flips the flag
+        ''' (bCo, the ignore flag the handlers test), so the first call of a pair raises it and the second puts it back;
+        ''' bLuu (the caller's saved value, or a literal False) gets the flag's value before the call.
+        ''' </summary>
+        Public Shared Sub lanreNixChkFlag(ByRef bLuu As Boolean, ByRef bCo As Boolean)
+            bLuu = bCo
+            bCo = Not bCo
+        End Sub
 
         ''' <summary>Places ctrl over the header of column col of grid (shifted by dx, dy).</summary>
         Public Shared Sub LocationControlInDTG(ctrl As Control, grid As DataGridView, col As DataGridViewColumn, Optional dx As Integer = 0, Optional dy As Decimal = 0D)
@@ -300,16 +304,15 @@ Namespace LrHelperCore
         End Sub
 
         ''' <summary>
-        ''' True when the stock of makk is closed (khoasoduoc) at ngay, so the
-        ''' voucher may not be written.
+        ''' True when the stock of makk is open at ngay (no closing in khoasoduoc reaches that date), so the
+        ''' voucher may be written; False when it is closed, or when there is no date, stock or table to check.
         ''' </summary>
         Public Shared Function modTanchkKhoaSoDuoc(ngay As Object, makk As Object, Optional hienThongBao As Boolean = True, Optional db As Object = Nothing, Optional loai As Integer = 0) As Boolean
-            If ngay Is Nothing OrElse IsDBNull(ngay) OrElse makk Is Nothing OrElse IsDBNull(makk) Then Return False
+            If ngay Is Nothing OrElse IsDBNull(ngay) OrElse makk Is Nothing OrElse IsDBNull(makk) OrElse ModConnectData.duLieuLamViec_ Is Nothing Then Return False
             Dim msg As String = ""
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("khoasoduoc", msg, "makk = " & CInt(makk))
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangThamSo("SELECT * FROM khoasoduoc WHERE makk = @makk", msg, "makk", SqlDbType.NVarChar, makk.ToString())
             If tb Is Nothing OrElse Not tb.Columns.Contains("ngaykhoa") Then Return False
-            Dim khoa As Boolean = tb.Rows.Cast(Of DataRow).Any(Function(r) Not IsDBNull(r("ngaykhoa")) AndAlso CDate(ngay) <= CDate(r("ngaykhoa")))
-            Return khoa
+            Return Not tb.Rows.Cast(Of DataRow).Any(Function(r) Not IsDBNull(r("ngaykhoa")) AndAlso CDate(ngay) <= CDate(r("ngaykhoa")))
         End Function
     End Class
 

@@ -27,7 +27,7 @@ Namespace LrHelperCore
         ''' <summary>True when the payment sheet maThanhToan is already matched to codes (thanhtoan.dakhopcode).</summary>
         Public Shared Function KiemTraPhieuDaKhopCode(maThanhToan As Object, Optional hienThongBao As Boolean = True) As Boolean
             Dim msg As String = ""
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("thanhtoan", msg, "mathanhtoan = " & CLng(maThanhToan))
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("thanhtoan", msg, "mathanhtoan = @ma", "ma", SqlDbType.BigInt, CLng(maThanhToan))
             Dim da As Boolean = tb IsNot Nothing AndAlso tb.Rows.Count > 0 AndAlso tb.Columns.Contains("dakhopcode") AndAlso
                 Not IsDBNull(tb.Rows(0)("dakhopcode")) AndAlso CBool(tb.Rows(0)("dakhopcode"))
             If da AndAlso hienThongBao Then ModMsgBox.MsgBox(CStr(maThanhToan))
@@ -49,9 +49,9 @@ Namespace LrHelperCore
         Private Shared Function CheckBenh(bang As String, oDr As DataRow, maKCB As String) As Boolean
             If oDr Is Nothing OrElse Not oDr.Table.Columns.Contains("mahh") Then Return True
             Dim msg As String = ""
-            Dim luat As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen(bang, msg, "mahh = '" & oDr("mahh").ToString().Replace("'", "''") & "'")
+            Dim luat As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo(bang, msg, "mahh = @mahh", "mahh", SqlDbType.NVarChar, oDr("mahh").ToString())
             If luat Is Nothing OrElse luat.Rows.Count = 0 OrElse Not luat.Columns.Contains("maicd") Then Return True
-            Dim benh As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("chanbenh", msg, "makcb = '" & maKCB.Replace("'", "''") & "'")
+            Dim benh As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("chanbenh", msg, "makcb = @makcb", "makcb", SqlDbType.NVarChar, maKCB)
             If benh Is Nothing OrElse Not benh.Columns.Contains("maicd") Then Return False
             Dim co As New HashSet(Of String)(benh.Rows.Cast(Of DataRow).Select(Function(r) r("maicd").ToString()))
             Dim ok As Boolean = luat.Rows.Cast(Of DataRow).Any(Function(r) co.Contains(r("maicd").ToString()))
@@ -148,7 +148,7 @@ Namespace LrHelperCore
         Public Function NapChanDoanDD(maKCB As String, tuNgay As Date, denNgay As Date, daiThao As Integer, dtDS As DataTable,
                                              dtTD As DataTable, coChu As Font, kieu As Integer) As DataTable
             Dim msg As String = ""
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("cnschandoandieuduong", msg, "makcb = '" & maKCB.Replace("'", "''") & "'")
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("cnschandoandieuduong", msg, "makcb = @makcb", "makcb", SqlDbType.NVarChar, maKCB)
             If tb Is Nothing OrElse Not tb.Columns.Contains("ngay") Then Return tb
             Dim kq As DataTable = tb.Clone()
             For Each r As DataRow In tb.Select("", "ngay")
@@ -175,17 +175,11 @@ Namespace LrHelperCore
         End Sub
 
         ''' <summary>
-        ''' Creates frmThuChiKhac (found by name among the loaded assemblies), loads voucher sophieu
-        ''' through its NapPhieu and shows it; frm gets the window. False when the window is not built in.
+        ''' Calls ThuChiKhac.frmThuChiKhac.MoCuaSoNapPhieu (found as ThuChiHelper finds frmThuChi, else in ThuChiKhac.dll), which
+        ''' checks the voucher, loads it and shows its window; frm gets the window. False when the window is not built in.
         ''' </summary>
         Public Shared Function MoCuaSoNapPhieu(sophieu As String, Optional ByRef frm As Object = Nothing) As Boolean
-            Dim t As Type = AppDomain.CurrentDomain.GetAssemblies().Select(Function(a) a.GetType("ThuChiKhac.frmThuChiKhac", False, True)).FirstOrDefault(Function(x) x IsNot Nothing)
-            If t Is Nothing Then Return False
-            frm = Activator.CreateInstance(t)
-            Dim m = t.GetMethod("NapPhieu", New Type() {GetType(String)})
-            If m IsNot Nothing Then m.Invoke(frm, {sophieu})
-            DirectCast(frm, Form).Show()
-            Return True
+            Return ThuChiHelper.GoiMoCuaSoNapPhieu("ThuChiKhac", "ThuChiKhac.frmThuChiKhac", sophieu, frm)
         End Function
     End Class
 

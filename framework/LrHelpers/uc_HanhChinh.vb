@@ -91,9 +91,11 @@ Namespace LrHelperCore
         <Browsable(False)> Public ReadOnly Property LrMaKCB As String = ""
         ''' <summary>Registration row (dangky) joined with the patient's own columns (benhnhan).</summary>
         <Browsable(False)> Public ReadOnly Property LrBN As DataRow
-        ''' <summary>The current treatment record (dieutri, else khambenh, else the registration).</summary>
+        ''' <summary>The current treatment record (dieutri, else khambenh, else the registration), with khoa (KhoaDieuTri:
+        ''' KhamBenh for an exam, NoiTru or NgoaiTru for a treatment, None for the registration) and ma (its key).</summary>
         <Browsable(False)> Public ReadOnly Property LrBanGhi As DataRow
-        <Browsable(False)> Public ReadOnly Property LrChanBenh As DataTable
+        ''' <summary>The diagnoses (chanbenh) of the patient; empty, never Nothing, when none is loaded.</summary>
+        <Browsable(False)> Public ReadOnly Property LrChanBenh As DataTable = New DataTable("chanbenh")
         <Browsable(False)> Public ReadOnly Property LrMaBN As String
             Get
                 Return Cot(LrBN, "mabn").ToString()
@@ -158,10 +160,11 @@ Namespace LrHelperCore
             Return v IsNot "" AndAlso CBool(v)
         End Function
 
-        Private Shared Function Bang(ten As String, loc As String) As DataTable
+        ''' <summary>The rows of table ten matching loc, whose values come as (name, SqlDbType, value) parameter triples.</summary>
+        Private Shared Function Bang(ten As String, loc As String, ParamArray thamSo() As Object) As DataTable
             Dim msg As String = ""
             If ModConnectData.duLieuLamViec_ Is Nothing Then Return Nothing
-            Return ModConnectData.duLieuLamViec_.LayBangTheoTen(ten, msg, loc)
+            Return ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo(ten, msg, loc, thamSo)
         End Function
 
         ''' <summary>
@@ -170,13 +173,13 @@ Namespace LrHelperCore
         ''' </summary>
         Public Function NapBenhNhan(maKCB As String, Optional maKhamBenh As Long = 0, Optional maDieuTri As Long = 0) As Boolean
             Dim ma As String = ModLinhHel.getMaKCBfromBarcode(If(maKCB, ""))
-            Dim tb As DataTable = If(ma = "", Nothing, Bang("dangky", "makcb = '" & ma.Replace("'", "''") & "'"))
+            Dim tb As DataTable = If(ma = "", Nothing, Bang("dangky", "makcb = @makcb", "makcb", SqlDbType.NVarChar, ma))
             If tb Is Nothing OrElse tb.Rows.Count = 0 Then
                 XoaBenhNhan()
                 Return False
             End If
             Dim bn As DataRow = tb.Rows(0)
-            Dim tbBn As DataTable = Bang("benhnhan", "mabn = '" & Cot(bn, "mabn").ToString().Replace("'", "''") & "'")
+            Dim tbBn As DataTable = Bang("benhnhan", "mabn = @mabn", "mabn", SqlDbType.NVarChar, Cot(bn, "mabn").ToString())
             If tbBn IsNot Nothing AndAlso tbBn.Rows.Count > 0 Then
                 For Each c As DataColumn In tbBn.Columns
                     If Not tb.Columns.Contains(c.ColumnName) Then tb.Columns.Add(c.ColumnName, c.DataType) : bn(c.ColumnName) = tbBn.Rows(0)(c)
@@ -185,7 +188,7 @@ Namespace LrHelperCore
             Dim doiMa As Boolean = ma <> LrMaKCB
             _LrMaKCB = ma
             _LrBN = bn
-            _LrChanBenh = Bang("chanbenh", "makcb = '" & ma.Replace("'", "''") & "'")
+            _LrChanBenh = If(Bang("chanbenh", "makcb = @makcb", "makcb", SqlDbType.NVarChar, ma), New DataTable("chanbenh"))
             txtMaKCB.Text = ma
             txtSoBA.Text = Cot(bn, "sobenhan").ToString()
             Dim the As String = Cot(bn, "mabhyt").ToString()
@@ -201,16 +204,27 @@ Namespace LrHelperCore
             Return True
         End Function
 
-        ''' <summary>Picks the treatment record (dieutri), else the exam (khambenh), and raises KhoaChanged.</summary>
+        ''' <summary>Picks the treatment record (dieutri), else the exam (khambenh), gives it khoa and ma (where it has
+        ''' none) and raises KhoaChanged.</summary>
         Public Sub ChonKhoa(maKhamBenh As Long, maDieuTri As Long)
             Dim r As DataRow = Nothing
-            Dim tb As DataTable = Bang("dieutri", "makcb = '" & LrMaKCB.Replace("'", "''") & "'" & If(maDieuTri > 0, " and madieutri = " & maDieuTri, ""))
-            If tb IsNot Nothing AndAlso tb.Rows.Count > 0 AndAlso maKhamBenh <= 0 Then r = tb.Rows(tb.Rows.Count - 1)
+            Dim khoa As KhoaDieuTri = KhoaDieuTri.None, cotMa As String = ""
+            Dim tb As DataTable = Bang("dieutri", "makcb = @makcb" & If(maDieuTri > 0, " and madieutri = @ma", ""), "makcb", SqlDbType.NVarChar, LrMaKCB, "ma", SqlDbType.BigInt, maDieuTri)
+            If tb IsNot Nothing AndAlso tb.Rows.Count > 0 AndAlso maKhamBenh <= 0 Then
+                r = tb.Rows(tb.Rows.Count - 1) : cotMa = "madieutri"
+                khoa = If(CoDanh(LrBN, "dieutringoaitru"), KhoaDieuTri.NgoaiTru, KhoaDieuTri.NoiTru)
+            End If
             If r Is Nothing Then
-                tb = Bang("khambenh", "makcb = '" & LrMaKCB.Replace("'", "''") & "'" & If(maKhamBenh > 0, " and makhambenh = " & maKhamBenh, ""))
-                If tb IsNot Nothing AndAlso tb.Rows.Count > 0 Then r = tb.Rows(tb.Rows.Count - 1)
+                tb = Bang("khambenh", "makcb = @makcb" & If(maKhamBenh > 0, " and makhambenh = @ma", ""), "makcb", SqlDbType.NVarChar, LrMaKCB, "ma", SqlDbType.BigInt, maKhamBenh)
+                If tb IsNot Nothing AndAlso tb.Rows.Count > 0 Then r = tb.Rows(tb.Rows.Count - 1) : cotMa = "makhambenh" : khoa = KhoaDieuTri.KhamBenh
             End If
             _LrBanGhi = If(r, LrBN)
+            If _LrBanGhi IsNot Nothing AndAlso Not _LrBanGhi.Table.Columns.Contains("khoa") Then
+                _LrBanGhi.Table.Columns.Add("khoa", GetType(Integer)) : _LrBanGhi("khoa") = CInt(khoa)
+            End If
+            If _LrBanGhi IsNot Nothing AndAlso Not _LrBanGhi.Table.Columns.Contains("ma") Then
+                _LrBanGhi.Table.Columns.Add("ma", GetType(Object)) : _LrBanGhi("ma") = If(cotMa = "", DBNull.Value, _LrBanGhi(cotMa))
+            End If
             _lblKhoa.Text = Cot(_LrBanGhi, "tenkk").ToString()
             RaiseEvent KhoaChanged(Me, New KhoaChangedEventArgs With {.BanGhi = _LrBanGhi})
         End Sub
@@ -220,8 +234,9 @@ Namespace LrHelperCore
             NapBenhNhan(txtMaKCB.Text)
         End Sub
 
+        ''' <summary>Clears the header; raises no MaKcbChanged (its handlers read the row of e).</summary>
         Public Sub XoaBenhNhan()
-            _LrMaKCB = "" : _LrBN = Nothing : _LrBanGhi = Nothing : _LrChanBenh = Nothing
+            _LrMaKCB = "" : _LrBN = Nothing : _LrBanGhi = Nothing : _LrChanBenh = New DataTable("chanbenh")
             For Each t As TextBox In {txtSoBA, txtThe1, txtThe2}
                 t.Text = ""
             Next
@@ -237,7 +252,7 @@ Namespace LrHelperCore
             If LrBanGhi Is Nothing Then Return False
             Dim da As Boolean = kiemTraRaVien AndAlso chkDKRV.Checked
             If Not da AndAlso noiTru AndAlso LrBanGhi.Table.Columns.Contains("madieutri") Then
-                Dim tb As DataTable = Bang("dieutri", "makcb = '" & LrMaKCB.Replace("'", "''") & "' and madieutri > " & CLng(Cot(LrBanGhi, "madieutri")))
+                Dim tb As DataTable = Bang("dieutri", "makcb = @makcb and madieutri > @ma", "makcb", SqlDbType.NVarChar, LrMaKCB, "ma", SqlDbType.BigInt, CLng(Cot(LrBanGhi, "madieutri")))
                 da = tb IsNot Nothing AndAlso tb.Rows.Count > 0
             End If
             If da AndAlso hienThongBao Then ModMsgBox.MsgBox(If(String.IsNullOrEmpty(thongBao), CObj(LrMaKCB), thongBao))
@@ -261,7 +276,7 @@ Namespace LrHelperCore
 
         ''' <summary>The room (maphong) of treatment maDieuTri on ngay, from the bed moves (chuyengiuong).</summary>
         Public Function LayPhongBenh(maDieuTri As Long, ngay As Date, ByRef maPhong As Object) As Boolean
-            Dim tb As DataTable = Bang("chuyengiuong", "madieutri = " & maDieuTri)
+            Dim tb As DataTable = Bang("chuyengiuong", "madieutri = @ma", "ma", SqlDbType.BigInt, maDieuTri)
             maPhong = DBNull.Value
             If tb Is Nothing Then Return False
             For Each r As DataRow In tb.Select("", "ngay")

@@ -25,13 +25,15 @@ Namespace LrHelperCore
             End Get
         End Property
 
+        ''' <summary>Loads the header, then the payment state into the same StInfo (the screens have handed it to their
+        ''' buttons); with no patient, or a state that does not load, StInfo is emptied.</summary>
         Public Overloads Function NapBenhNhan(maKCB As String) As Boolean
             Dim ok As Boolean = MyBase.NapBenhNhan(maKCB, 0, 0)
-            StInfo = New TrangThaiBN()
-            If ok Then
-                Dim msg As String = ""
-                StInfo.SetMaKCB(LrMaKCB, TrangThaiBNCanNap, msg)
-                If Not String.IsNullOrEmpty(msg) Then ModMsgBox.MsgBox(msg) : ok = False
+            If StInfo Is Nothing Then StInfo = New TrangThaiBN()
+            Dim msg As String = ""
+            If Not StInfo.SetMaKCB(If(ok, LrMaKCB, ""), TrangThaiBNCanNap, msg) Then
+                StInfo.SetMaKCB("")
+                If ok Then ModMsgBox.MsgBox(msg) : ok = False
             End If
             RaiseEvent MaKCBChanged(Me, EventArgs.Empty)
             Return ok

@@ -233,7 +233,7 @@ Public Class InputControlsTests
         t.Text = "zzz"
         t.LrChonTheoChu()
         Assert.Equal("zzz", t.Text)
-        Assert.Null(t.LrGiaTri)
+        Assert.Equal(DBNull.Value, t.LrGiaTri)
     End Sub
 
     <Fact>

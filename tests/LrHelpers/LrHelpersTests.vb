@@ -257,8 +257,8 @@ Public Class LrHelpersTests
     End Sub
 
     <Fact>
-    Public Sub PacsInext_EmptySettingPointsAtThisMachine()
-        Dim p As New PacsInext("" & "/baseR4/Bundle", "POST")
+    Public Sub PacsInext_SettingPointsAtThisMachine()
+        Dim p As New PacsInext(LrSystemCore.ModThietLap.sUrlInext & "/baseR4/Bundle", "POST")
         Assert.Equal("http://localhost/baseR4/Bundle", p.Url)
     End Sub
 

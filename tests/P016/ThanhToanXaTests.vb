@@ -113,19 +113,41 @@ Public Class ThanhToanXaTests
 
     ''' <summary>Delete and mark-paid reload the slip's stub first: both stop at its procedure.</summary>
     <Theory>
-    <InlineData("btnXoa_Click")>
-    <InlineData("btnThanhToan_Click")>
-    Public Sub XoaVaThanhToan_NapLaiCuongPhieu_DenMayChuTuChoiThuTuc(nut As String)
+    <InlineData("btnXoa_Click", False)>
+    <InlineData("btnThanhToan_Click", True)>
+    Public Sub XoaVaThanhToan_NapLaiCuongPhieu_DenMayChuTuChoiThuTuc(nut As String, coNhanVien As Boolean)
         KetNoi()
         Dim quanTri = ModSystem.bTaiKhoanQuanTri_
         ModSystem.bTaiKhoanQuanTri_ = True
         Try
             Using f As New Form016()
                 f.SetMa(5)
+                If coNhanVien Then
+                    Dim nv As New DataTable()
+                    nv.Columns.Add("manv", GetType(Integer)) : nv.Columns.Add("tennv", GetType(String))
+                    nv.Rows.Add(ModSystem.iNguoiDungID_, "Thu ngân")
+                    CType(f.O("txtNguoiThanhToan"), ExTextComboBox).DataSource = nv
+                End If
                 ModMsgBox.ThongBaoCuoi = ""
                 f.GetType().BaseType.GetMethod(nut, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
                 Assert.StartsWith("Lỗi khi nạp cuống phiếu: ", ModMsgBox.ThongBaoCuoi)
                 Assert.Contains("spgetcpthanhtoanxa with @mathanhtoanxa (Int32) = 5", ModMsgBox.ThongBaoCuoi)
+            End Using
+        Finally
+            ModSystem.bTaiKhoanQuanTri_ = quanTri
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub ThanhToan_ChuaCoNguoiThanhToan_BaoLoi()
+        KetNoi()
+        Dim quanTri = ModSystem.bTaiKhoanQuanTri_
+        ModSystem.bTaiKhoanQuanTri_ = True
+        Try
+            Using f As New Form016()
+                f.SetMa(5)
+                f.GetType().BaseType.GetMethod("btnThanhToan_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+                Assert.Equal("Người thanh toán không được phép để trống.", ModMsgBox.ThongBaoCuoi)
             End Using
         Finally
             ModSystem.bTaiKhoanQuanTri_ = quanTri

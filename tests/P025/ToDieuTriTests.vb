@@ -95,6 +95,24 @@ Public Class ToDieuTriTests
     End Sub
 
     <Fact>
+    Public Sub NutBam_XemVaThem_HienNutTheoMa()
+        Using frm = MoToDieuTri()
+            Dim nut = Function(ten As String) CType(Truong(frm, "_" & ten), Button)
+            ' Viewing ("122211113"): Thêm works; Sửa, Lưu, Xóa show disabled; Thoát shows.
+            Assert.True(nut("btnThem").Visible AndAlso nut("btnThem").Enabled)
+            For Each ten In {"btnSua", "btnLuu", "btnXoa"}
+                Assert.True(nut(ten).Visible, ten)
+                Assert.False(nut(ten).Enabled, ten)
+            Next
+            Assert.True(nut("btnThoat").Visible AndAlso nut("btnThoat").Enabled)
+            ' Adding ("221222224"): only Lưu and Thoát (cancel) work.
+            nut("btnThem").PerformClick()
+            Assert.False(nut("btnThem").Enabled)
+            Assert.True(nut("btnLuu").Enabled AndAlso nut("btnThoat").Enabled)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Thoat_KhiDangThem_HuyThem()
         Using frm = MoToDieuTri()
             CType(Truong(frm, "_btnThem"), Button).PerformClick()

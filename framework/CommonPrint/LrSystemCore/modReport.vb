@@ -3,9 +3,14 @@ Imports System.Xml.Linq
 Namespace LrSystemCore
     ''' <summary>Session values and data calls of the legacy reports, and the signatures (ListCK) the next print shows.</summary>
     Partial Public Module modReport
+        ''' <summary>The database a call names; the program has one connection, the working database, which serves them all.</summary>
         Public Enum DL
             DuLieuLamViec = 0
+            LamViec = 0
             SQL = 1
+            Thuoc = 2
+            DUOCKHAI = 3
+            DONGY = 4
         End Enum
 
         ''' <summary>Signatures of the print being prepared, by signature cell name.</summary>
@@ -54,12 +59,14 @@ Namespace LrSystemCore
             Return New String(n.Where(Function(c) Globalization.CharUnicodeInfo.GetUnicodeCategory(c) <> Globalization.UnicodeCategory.NonSpacingMark).ToArray()).Normalize(Text.NormalizationForm.FormC)
         End Function
 
-        ''' <summary>Fills tbl with the rows of sql on the working database; False with msg on error.</summary>
-        Public Function CnDLServer(ByRef tbl As DataTable, sql As String, kieu As DL, ByRef msg As String, Optional tableName As String = "", Optional clear As Boolean = True) As Boolean
-            Dim t = LayBangDL(sql, kieu, msg)
-            If t Is Nothing OrElse Not String.IsNullOrEmpty(msg) Then Return False
-            If tbl Is Nothing OrElse clear Then tbl = t Else tbl.Merge(t)
-            Return True
+        ''' <summary>
+        ''' Writes the changes of tbl (rows added, edited, deleted) back to the table that sql selects from, on the
+        ''' working database; sLoi gets the error text. False on error.
+        ''' </summary>
+        Public Function CnDLServer(ByRef tbl As DataTable, ByVal sql As String, Optional ByVal kieu As DL = DL.DuLieuLamViec, Optional ByVal sKhoa As String = "",
+                                   Optional ByRef sLoi As String = "", Optional ByVal acceptChanges As Boolean = True) As Boolean
+            If ModConnectData.duLieuLamViec_ Is Nothing OrElse tbl Is Nothing Then Return False
+            Return ModConnectData.duLieuLamViec_.CNDLServer(tbl, sql, sLoi, acceptChanges) AndAlso String.IsNullOrEmpty(sLoi)
         End Function
 
         ''' <summary>The rows of sql on the working database (Nothing with msg on error).</summary>

@@ -15,7 +15,7 @@ Namespace LrHelperCore
         ''' <summary>True when the patient maKCB is an inpatient: a treatment record (dieutri) exists.</summary>
         Public Shared Function Isnoitru(ByVal maKCB As Object) As Boolean
             If ModConnectData.duLieuLamViec_ Is Nothing OrElse maKCB Is Nothing OrElse IsDBNull(maKCB) Then Return False
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("dieutri", "", "makcb = '" & maKCB.ToString().Replace("'", "''") & "'")
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("dieutri", "", "makcb = @makcb", "makcb", SqlDbType.NVarChar, maKCB.ToString())
             Return tb IsNot Nothing AndAlso tb.Rows.Count > 0
         End Function
     End Class

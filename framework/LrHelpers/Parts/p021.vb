@@ -8,14 +8,24 @@ Namespace LrHelperCore
         ''' and shows its window; frm gets the window. False when the window is not built in.
         ''' </summary>
         Public Shared Function MoCuaSoNapPhieu(ByVal sophieu As String, Optional ByRef frm As Object = Nothing) As Boolean
-            Dim t As Type = AppDomain.CurrentDomain.GetAssemblies().Select(Function(a) a.GetType("ThuChi.frmThuChi", False, True)).FirstOrDefault(Function(x) x IsNot Nothing)
+            Return GoiMoCuaSoNapPhieu("ThuChi", "ThuChi.frmThuChi", sophieu, frm)
+        End Function
+
+        ''' <summary>The shared method ten of class tenLop, found among the loaded assemblies, else in assembly tenDll; Nothing when neither has it.</summary>
+        Friend Shared Function TimHamChung(ByVal tenDll As String, ByVal tenLop As String, ByVal ten As String) As Reflection.MethodInfo
+            Dim t As Type = AppDomain.CurrentDomain.GetAssemblies().Select(Function(a) a.GetType(tenLop, False, True)).FirstOrDefault(Function(x) x IsNot Nothing)
             If t Is Nothing Then
                 Try
-                    t = Reflection.Assembly.Load("ThuChi").GetType("ThuChi.frmThuChi")
+                    t = Reflection.Assembly.Load(tenDll).GetType(tenLop)
                 Catch ex As IO.IOException
                 End Try
             End If
-            Dim m = If(t Is Nothing, Nothing, t.GetMethod("MoCuaSoNapPhieu", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static))
+            Return If(t Is Nothing, Nothing, t.GetMethod(ten, Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static))
+        End Function
+
+        ''' <summary>Calls tenLop.MoCuaSoNapPhieu(String, ByRef frm) of assembly tenDll; frm gets the window. False when it is not built in.</summary>
+        Friend Shared Function GoiMoCuaSoNapPhieu(ByVal tenDll As String, ByVal tenLop As String, ByVal sophieu As String, ByRef frm As Object) As Boolean
+            Dim m = TimHamChung(tenDll, tenLop, "MoCuaSoNapPhieu")
             If m Is Nothing Then Return False
             Dim args As Object() = {sophieu, Nothing}
             m.Invoke(Nothing, args)

@@ -11,18 +11,24 @@ Namespace LrHelperCore
     ''' </summary>
     Public Module ModPTHel
 
-        Private Function BangPT(ByVal sLoc As String, ByRef sLoi As String) As DataTable
-            Return ModConnectData.duLieuLamViec_.LayBangTheoTen("phauthuat", sLoi, sLoc)
+        Private Function BangPT(ByVal sLoc As String, ByRef sLoi As String, ByVal ParamArray thamSo() As Object) As DataTable
+            Return ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("phauthuat", sLoi, sLoc, thamSo)
         End Function
 
-        Private Function Loc(ByVal sMaKcb As String, ByVal sMaPhauThuat As String) As String
-            Return "makcb = '" & sMaKcb.Replace("'", "''") & "' AND maphauthuat IN (" & String.Join(",", sMaPhauThuat.Split(","c).Select(Function(s) CLng(Val(s)).ToString)) & ")"
+        ''' <summary>The surgeries sMaPhauThuat (comma list) of the patient.</summary>
+        Private Function BangPTTheoMa(ByVal sMaKcb As String, ByVal sMaPhauThuat As String, ByRef sLoi As String) As DataTable
+            Dim ma = sMaPhauThuat.Split(","c).Select(Function(s) CLng(Val(s))).ToArray()
+            Dim thamSo As New List(Of Object) From {"makcb", SqlDbType.NVarChar, sMaKcb}
+            For i As Integer = 0 To ma.Length - 1
+                thamSo.AddRange({"pt" & i, SqlDbType.BigInt, ma(i)})
+            Next
+            Return BangPT("makcb = @makcb AND maphauthuat IN (" & String.Join(",", ma.Select(Function(x, i) "@pt" & i)) & ")", sLoi, thamSo.ToArray())
         End Function
 
         ''' <summary>Sets flag column sCot of the surgery to bGiaTri and saves it; the audit gets sNoiDung.</summary>
         Private Function DatCo(ByVal sMaKcb As String, ByVal iMaPhauThuat As Long, ByVal sCot As String, ByVal bGiaTri As Boolean, ByVal sHoTen As String, ByVal sNoiDung As String, ByVal bThongBao As Boolean) As Boolean
             Dim sLoi As String = ""
-            Dim dt As DataTable = BangPT(Loc(sMaKcb, iMaPhauThuat.ToString), sLoi)
+            Dim dt As DataTable = BangPTTheoMa(sMaKcb, iMaPhauThuat.ToString, sLoi)
             If dt IsNot Nothing AndAlso sLoi = "" Then
                 For Each r As DataRow In dt.Rows
                     r(sCot) = bGiaTri
@@ -58,7 +64,7 @@ Namespace LrHelperCore
         ''' </summary>
         Public Function PTTrangThai(ByVal sMaKcb As String, ByVal sMaPhauThuat As String, ByVal sTrangThai As String) As Boolean
             Dim sLoi As String = ""
-            Dim dt As DataTable = BangPT(Loc(sMaKcb, sMaPhauThuat), sLoi)
+            Dim dt As DataTable = BangPTTheoMa(sMaKcb, sMaPhauThuat, sLoi)
             If dt Is Nothing OrElse sLoi <> "" Then ThongBao.Hien(51002, sLoi) : Return False
             Dim sCot() As String = {"datra", "hoantatmo", "duyetmo"}
             For i As Integer = 0 To Math.Min(sTrangThai.Length, sCot.Length) - 1
@@ -70,7 +76,7 @@ Namespace LrHelperCore
         ''' <summary>True when another surgery of the patient overlaps this one's time (the surgery of iMaPhauThuat).</summary>
         Public Function PTKiemTraTrungGio(ByVal sMaKcb As String, ByVal iMaPhauThuat As Long) As Boolean
             Dim sLoi As String = ""
-            Dim dt As DataTable = BangPT(Loc(sMaKcb, iMaPhauThuat.ToString), sLoi)
+            Dim dt As DataTable = BangPTTheoMa(sMaKcb, iMaPhauThuat.ToString, sLoi)
             If dt Is Nothing OrElse dt.Rows.Count = 0 Then Return False
             Dim r = dt.Rows(0)
             Return PTKiemTraTrungGio(sMaKcb, r("mathanhtoanct"), r("ngaybatdaumo"), r("ngayketthucmo"), r("ngayketthucth"), "")
@@ -78,17 +84,17 @@ Namespace LrHelperCore
 
         ''' <summary>True when another surgery of the patient (not on line mathanhtoanct) overlaps from dBatDau to dKetThucMo.</summary>
         Public Function PTKiemTraTrungGio(ByVal sMaKcb As String, ByVal iMaThanhToanCT As Object, ByVal dBatDau As Object, ByVal dKetThucMo As Object, ByVal dKetThucTH As Object, ByVal sNguoiThucHien As String) As Boolean
-            Return TrungGio("makcb = '" & sMaKcb.Replace("'", "''") & "' AND mathanhtoanct <> " & CLng(Val(iMaThanhToanCT)), dBatDau, dKetThucMo)
+            Return TrungGio("makcb = @makcb AND mathanhtoanct <> @ma", dBatDau, dKetThucMo, "makcb", SqlDbType.NVarChar, sMaKcb, "ma", SqlDbType.BigInt, CLng(Val(iMaThanhToanCT)))
         End Function
 
         ''' <summary>True when the machine is used by another surgery over the same time (called by name through reflection).</summary>
         Public Function PTKiemTraTrungMay(ByVal sMaKcb As String, ByVal iMaPhauThuat As Long, ByVal dBatDau As Date, ByVal dKetThucMo As Date, ByVal dKetThucTH As Date, ByVal oInstrumentID As Object, ByVal sMaHH As String) As Boolean
-            Return TrungGio("instrumentid = '" & oInstrumentID.ToString.Replace("'", "''") & "' AND maphauthuat <> " & iMaPhauThuat, dBatDau, dKetThucMo)
+            Return TrungGio("instrumentid = @may AND maphauthuat <> @ma", dBatDau, dKetThucMo, "may", SqlDbType.NVarChar, oInstrumentID.ToString, "ma", SqlDbType.BigInt, iMaPhauThuat)
         End Function
 
-        Private Function TrungGio(ByVal sLoc As String, ByVal dBatDau As Object, ByVal dKetThuc As Object) As Boolean
+        Private Function TrungGio(ByVal sLoc As String, ByVal dBatDau As Object, ByVal dKetThuc As Object, ByVal ParamArray thamSo() As Object) As Boolean
             If Not IsDate(dBatDau) OrElse Not IsDate(dKetThuc) Then Return False
-            Dim dt As DataTable = BangPT(sLoc, "")
+            Dim dt As DataTable = BangPT(sLoc, "", thamSo)
             If dt Is Nothing Then Return False
             Return dt.Rows.Cast(Of DataRow).Any(Function(r) IsDate(r("ngaybatdaumo")) AndAlso IsDate(r("ngayketthucmo")) AndAlso
                                                 CDate(r("ngaybatdaumo")) < CDate(dKetThuc) AndAlso CDate(dBatDau) < CDate(r("ngayketthucmo")))
@@ -207,10 +213,9 @@ Namespace LrHelperCore
     Partial Public Module ModCLS
         ''' <summary>The patient's kind of care for the order barcodes: 2 inpatient (a treatment record), 3 day treatment, 1 outpatient.</summary>
         Public Function GetDangDT(ByVal sMaKcb As String) As Integer
-            Dim sLoc As String = "makcb = '" & sMaKcb.Replace("'", "''") & "'"
-            Dim dt As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("dieutri", "", sLoc)
+            Dim dt As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("dieutri", "", "makcb = @makcb", "makcb", SqlDbType.NVarChar, sMaKcb)
             If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then Return 2
-            dt = ModConnectData.duLieuLamViec_.LayBangTheoTen("dangky", "", sLoc)
+            dt = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("dangky", "", "makcb = @makcb", "makcb", SqlDbType.NVarChar, sMaKcb)
             If dt IsNot Nothing AndAlso dt.Rows.Count > 0 AndAlso dt.Columns.Contains("dieutringoaitru") AndAlso Not IsDBNull(dt.Rows(0)("dieutringoaitru")) AndAlso CBool(dt.Rows(0)("dieutringoaitru")) Then Return 3
             Return 1
         End Function
@@ -313,7 +318,7 @@ Namespace LrHelperCore
     Partial Public Class PacsInext
         ''' <summary>POSTs the imaging orders of slip iMaThanhToan (its service lines) to the PACS, one ServiceRequest each.</summary>
         Public Function GuiChiDinhPacsTheoPhieu(ByVal iMaThanhToan As Integer, Optional ByRef msg As String = "") As Boolean
-            Dim dt As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTen("thanhtoanct", msg, "mathanhtoan = " & iMaThanhToan & " AND ladichvu = 1")
+            Dim dt As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("thanhtoanct", msg, "mathanhtoan = @ma AND ladichvu = 1", "ma", SqlDbType.Int, iMaThanhToan)
             If dt Is Nothing Then Return False
             Dim ok As Boolean = True
             For Each r As DataRow In dt.Rows
@@ -342,7 +347,7 @@ Namespace LrHelperCore
             Name = "frmNhapBenh"
             Size = New Size(640, 360)
             Controls.Add(dgvChanBenh)
-            dgvChanBenh.DataSource = ModConnectData.duLieuLamViec_.LayBangTheoTen("chanbenh", "", "makcb = '" & If(sMaKcb, "").Replace("'", "''") & "'")
+            dgvChanBenh.DataSource = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("chanbenh", "", "makcb = @makcb", "makcb", SqlDbType.NVarChar, If(sMaKcb, ""))
         End Sub
     End Class
 

@@ -92,3 +92,28 @@ Namespace LrHelperCore
         End Sub
     End Class
 End Namespace
+
+Namespace LrHelperCore
+    Partial Public NotInheritable Class ThuChiHelper
+        ''' <summary>
+        ''' Calls ThuChi.frmThuChi.ChiTraLaiTheoPhieu (found as MoCuaSoNapPhieu finds it), which issues the payout voucher of
+        ''' return slip matralai; msg gets its reason when none is issued. False when the window is not built in.
+        ''' </summary>
+        Public Shared Function ChiTraLaiTheoPhieu(ByVal maKCB As String, ByVal matralai As Integer, Optional ByVal ngay As Date = Nothing, Optional ByVal malydotc As Integer = Integer.MinValue,
+                                                  Optional ByVal lydo As String = "", Optional ByRef msg As String = "", Optional ByVal owner As IWin32Window = Nothing) As Boolean
+            Dim t As Type = AppDomain.CurrentDomain.GetAssemblies().Select(Function(a) a.GetType("ThuChi.frmThuChi", False, True)).FirstOrDefault(Function(x) x IsNot Nothing)
+            If t Is Nothing Then
+                Try
+                    t = Reflection.Assembly.Load("ThuChi").GetType("ThuChi.frmThuChi")
+                Catch ex As IO.IOException
+                End Try
+            End If
+            Dim m = If(t Is Nothing, Nothing, t.GetMethod("ChiTraLaiTheoPhieu", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static))
+            If m Is Nothing Then Return False
+            Dim args As Object() = {maKCB, matralai, ngay, malydotc, lydo, msg, owner}
+            Dim ok = CBool(m.Invoke(Nothing, args))
+            msg = CStr(args(5))
+            Return ok
+        End Function
+    End Class
+End Namespace

@@ -286,6 +286,13 @@ Namespace LrSystemCore
             Return dt
         End Function
 
+        ''' <summary>SELECT * FROM tableName WHERE where, its values given as (name, SqlDbType, value) parameter triples.</summary>
+        Public Function LayBangTheoTenThamSo(ByVal tableName As String, ByRef msg As String, ByVal [where] As String, ByVal ParamArray thamSo() As Object) As DataTable
+            Dim dt = LayBangThamSo("SELECT * FROM " & tableName & " WHERE " & [where], msg, thamSo)
+            If dt IsNot Nothing Then dt.TableName = tableName
+            Return dt
+        End Function
+
         ''' <summary>The database server's clock; the local clock when the server can't be asked.</summary>
         Public Function Now() As Date
             Dim msg = ""

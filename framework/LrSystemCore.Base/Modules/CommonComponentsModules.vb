@@ -73,7 +73,7 @@ Namespace CommonComponents.ModSystem
         End Sub
         <Extension()>
         Public Function BeginOfDay(ByVal d As Date, Optional ByVal keep As Boolean = False) As Date
-            Return d.Date
+            Return LrSystemCore.ModPrirenorSys.BeginOfDay(d, keep)
         End Function
         <Extension()>
         Public Function EndOfDay(ByVal d As Date, Optional ByVal keep As Boolean = False) As Date

@@ -82,7 +82,7 @@ Namespace LrSystemCore
     Public Class frmNhapGiaTri
         Inherits Form
         Public Property GiaTri As Object
-        Friend WithEvents btnHuy As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel}
+        Public WithEvents btnHuy As New Button With {.Text = "Cancel", .DialogResult = DialogResult.Cancel}
         Friend WithEvents btnOk As New Button With {.Text = "OK", .DialogResult = DialogResult.OK}
         Private ReadOnly _kieu As NhapGiaTri
         Private ReadOnly _grid As DataGridView

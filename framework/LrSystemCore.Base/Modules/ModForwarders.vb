@@ -3,8 +3,8 @@ Namespace LrSystemCore
     ''' ModGiapSys: the names the Giap screens call. Shared members (not a module) so that files importing the
     ''' namespace reach one declaration of each helper (ModPrirenorSys); the code is the same.
     ''' </summary>
-    Partial Public NotInheritable Class ModGiapSys
-        Private Sub New()
+    Partial Public Class ModGiapSys
+        Protected Sub New()
         End Sub
         Public Shared Function IsNullOrEmpty(ByVal value As Object) As Boolean
             Return ModPrirenorSys.IsNullOrEmpty(value)

@@ -83,13 +83,16 @@ Namespace LrSystemCore
         End Function
 
         ''' <summary>
-        ''' Places a button of a button bar: hien "1" shows it at (x, y) and moves x past it by spacing (leftwards
-        ''' when fromRight); any other value hides it.
+        ''' Places a button of a button bar by its code: "0" hides it; any other code shows it at (x, y) and moves x
+        ''' past it by spacing (leftwards when fromRight): "2" shows it disabled, "1" enabled, "3"/"4" (the exit
+        ''' button: close / cancel the edit, which its own handler tells apart) enabled.
         ''' </summary>
         Public Sub DinhViNutBam(ByVal hien As Object, ByVal btn As Control, ByRef x As Integer, ByVal y As Integer, ByVal spacing As Integer, Optional ByVal fromRight As Boolean = False)
             If btn Is Nothing Then Return
-            btn.Visible = CStr(hien) = "1"
-            If Not btn.Visible Then Return
+            Dim ma As String = CStr(hien)
+            btn.Visible = ma <> "0"
+            If ma = "0" Then Return
+            btn.Enabled = ma <> "2"
             If fromRight Then
                 x -= btn.Width : btn.Location = New Point(x, y) : x -= spacing
             Else

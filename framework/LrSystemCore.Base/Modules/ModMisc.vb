@@ -177,7 +177,7 @@ Namespace LrSystemCore
         End Function
     End Module
 
-    Partial Public NotInheritable Class ModGiapSys
+    Partial Public Class ModGiapSys
         Public Shared Function IsNullOrEmpty(ByVal value As Object, ByVal ifEmpty As Object, ByVal ifNotEmpty As Object) As Object
             Return ModPrirenorSys.IsNullOrEmpty(value, ifEmpty, ifNotEmpty)
         End Function

@@ -245,7 +245,7 @@ Namespace LrSystemCore
         End Function
     End Module
 
-    Partial Public NotInheritable Class ModGiapSys
+    Partial Public Class ModGiapSys
         Public Shared Function GetAllChild(ByVal parent As Control, ByVal type As Type) As Control()
             Return ModPrirenorSys.GetAllChild(parent, type)
         End Function

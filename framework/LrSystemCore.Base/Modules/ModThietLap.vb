@@ -23,7 +23,7 @@ Namespace LrSystemCore
         Public bBatBuocNhapNguoiThucHienPTTT_ As Boolean = False
         Public bBbChiHoanUngTruocTt As Boolean = False
         Public bBbCoTienThuMoiChoChi As Boolean = False
-        Public bBbThuHetBnVpTruocTt As Boolean = False
+        Public bBbThuHetBnVpTruocTt As Integer = 0
         Public bBoHangHetHan As Boolean = False
         Public bBoKiemTraNgayTraLaiThuocKhiRV As Boolean = False
         Public bCamChiTraLaiQuaTien As Boolean = False
@@ -64,7 +64,7 @@ Namespace LrSystemCore
         Public bKiemSoatDaChamCong As Boolean = False
         Public bKiemTraQuyenKhoaThuoc As Boolean = False
         Public bLuuLsInGiayPhThuNhaThuoc As Boolean = False
-        Public bLuuLuonKhiTdThuChi As Boolean = False
+        Public bLuuLuonKhiTdThuChi As Integer = 0
         Public bLuuTienBnDuaThuNhThuoc As Boolean = False
         Public bMdNapCpChuaThuCsThuTien As Boolean = False
         Public bMdNapTatCaCpLenCsThanhToan As Boolean = False
@@ -221,7 +221,9 @@ Namespace LrSystemCore
         Public sTenDonVi_ As String = ""
         Public sTenFontChuTenBenhNhan_ As String = ""
         Public sTenSoYTe_ As String = ""
-        Public sUrlInext As String = ""
+        ''' <summary>The PACS (iNext FHIR endpoint) base URL; by default this machine (no PACS here), a thietlaphethong row
+        ''' sets the real one, an empty value sends nothing.</summary>
+        Public sUrlInext As String = "http://localhost"
         Public sdChiHoanUngTheoPhieu As Integer = 0
         Public sdChuTKChiNhanhNgHang As Integer = 0
         Public sdChucNangDuyetHuyThuChi As Integer = 0

@@ -26,7 +26,7 @@ Namespace LrSystemCore
         Title
     End Enum
 
-    Partial Public NotInheritable Class ModGiapSys
+    Partial Public Class ModGiapSys
         ''' <summary>A question titled title, its heading tieuDe above text; maPhim and soLan are the message's key and repeat count.</summary>
         Public Shared Function DangMess(ByVal kieu As ThuongYeu, ByVal title As String, ByVal text As String, ByVal tieuDe As String, ByVal style As MsgBoxStyle,
                                         Optional ByVal maPhim As String = "", Optional ByVal soLan As Integer = 1) As MsgBoxResult

@@ -51,22 +51,11 @@ Namespace LrSystemCore
         End Function
     End Class
 
-    ''' <summary>The general helpers under the names the cashier screen calls (same code as ModPrirenorSys / ModHieuSys).</summary>
+    ''' <summary>The general helpers under the names the cashier screen calls: ModGiapSys's (IsDBNull, IsNullOrEmpty...) and Round.</summary>
     Public NotInheritable Class PelsaNia
+        Inherits ModGiapSys
         Private Sub New()
         End Sub
-        Public Shared Function IsDBNull(ByVal value As Object) As Boolean
-            Return ModPrirenorSys.IsDBNull(value)
-        End Function
-        Public Shared Function IsDBNull(ByVal value As Object, ByVal defaultValue As Object) As Object
-            Return ModPrirenorSys.IsDBNull(value, defaultValue)
-        End Function
-        Public Shared Function IsNullOrEmpty(ByVal value As Object) As Boolean
-            Return ModPrirenorSys.IsNullOrEmpty(value)
-        End Function
-        Public Shared Function IsNullOrEmpty(ByVal value As Object, ByVal defaultValue As Object) As Object
-            Return ModPrirenorSys.IsNullOrEmpty(value, defaultValue)
-        End Function
         Public Shared Function Round(ByVal value As Decimal, Optional ByVal digits As Integer = 0) As Decimal
             Return ModPrirenorSys.Round(value, digits)
         End Function

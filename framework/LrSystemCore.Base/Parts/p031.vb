@@ -79,10 +79,13 @@ Namespace LrSystemCore
         Public bLayTrangThaiInRaGiay As Boolean = False
     End Module
 
-    ''' <summary>The state of a slip on a screen: none shown, being added (then edited = 1).</summary>
+    ''' <summary>
+    ''' The state of a slip on a screen: none open (-1), or a stored slip open for editing, whose header is written
+    ''' back when a changed field is left (1; adding is 0).
+    ''' </summary>
     Public Enum enumTrangThai
         eChuaCo = -1
-        eThemMoi = 0
+        eThemMoi = 1
     End Enum
 
     ''' <summary>How a question is asked (ThongBao.HienLap's count): PhimTuChon asks once, the user choosing the key.</summary>

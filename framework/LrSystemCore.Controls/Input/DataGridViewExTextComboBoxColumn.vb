@@ -21,7 +21,7 @@ Namespace LrSystemCore
             MyBase.New(New DataGridViewExTextComboBoxCell())
         End Sub
 
-        Public Property DataSource As Object
+        Public Property DataSource As DataTable
         Public Property DisplayMember As String = ""
         Public Property ValueMember As String = ""
         Public Property CodeMember As String = ""

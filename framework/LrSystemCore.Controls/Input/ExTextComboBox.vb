@@ -45,7 +45,7 @@ Namespace LrSystemCore
             AnyControlKeyDown = 4
         End Enum
 
-        Private _nguon As Object
+        Private _nguon As DataTable
         Private _view As DataView
         Private _hang As DataRow
         Private _giaTriCho As Object
@@ -114,11 +114,11 @@ Namespace LrSystemCore
         <DesignerSerializationVisibility(DesignerSerializationVisibility.Content)>
         Public ReadOnly Property Items As New List(Of Object)
 
-        Public Property DataSource As Object
+        Public Property DataSource As DataTable
             Get
                 Return _nguon
             End Get
-            Set(value As Object)
+            Set(value As DataTable)
                 _nguon = value
                 ApDungNguon()
             End Set
@@ -154,10 +154,14 @@ Namespace LrSystemCore
         End Property
 
         <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
-        Public ReadOnly Property SelectedRow As DataRow
+        Public Property SelectedRow As DataRow
             Get
                 Return _hang
             End Get
+            Set(value As DataRow)
+                ChonHang(value)
+                If value Is Nothing Then _dangGan = True : MyBase.Text = "" : _dangGan = False
+            End Set
         End Property
 
         <Browsable(False), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)>
@@ -222,13 +226,6 @@ Namespace LrSystemCore
         Private Sub ApDungNguon()
             Dim giaTri As Object = If(_hang IsNot Nothing, SelectedValue, _giaTriCho)
             _view = PopupLuoi.TaoView(_nguon, _rowFilter, _sort)
-            If _view Is Nothing AndAlso TypeOf _nguon Is IEnumerable AndAlso Not TypeOf _nguon Is String Then
-                Items.Clear()
-                For Each o As Object In DirectCast(_nguon, IEnumerable)
-                    Items.Add(o)
-                Next
-                TaoViewItems()
-            End If
             _giaTriCho = Nothing
             If _popup IsNot Nothing Then _popup.Grid.DataSource = Nothing : _popup.Grid.Columns.Clear()
             ' The former selection stays when it is still among the rows; otherwise nothing is selected.

@@ -33,7 +33,8 @@ Namespace LrSystemCore
         ''' <summary>When True the user can't change the choice; code still can.</summary>
         Public Property [ReadOnly] As Boolean
 
-        ''' <summary>Selects by index from code; ValueChanged reports the given kind of change.</summary>
+        ''' <summary>Selects by index from code (an index past the list selects nothing); ValueChanged reports the given
+        ''' kind of change.</summary>
         Public Overloads Property SelectedIndex(kieu As LrComboBoxChangedType) As Integer
             Get
                 Return MyBase.SelectedIndex
@@ -41,7 +42,7 @@ Namespace LrSystemCore
             Set(value As Integer)
                 _kieu = kieu
                 Try
-                    MyBase.SelectedIndex = value
+                    MyBase.SelectedIndex = If(value < Items.Count, value, -1)
                 Finally
                     _kieu = LrComboBoxChangedType.Selected
                 End Try

@@ -245,7 +245,7 @@ Namespace LrSystemCore
         End Sub
 
         ''' <summary>Chooses a row: asks ValueChanging (which may cancel), shows the row, keeps its value
-        ''' in Tag and raises ValueChanged.</summary>
+        ''' in Tag (DBNull.Value, as the designers store it, when no row) and raises ValueChanged.</summary>
         Private Function Chon(r As DataRow, bPhatSuKien As Boolean, bNguoiDung As Boolean) As Boolean
             If bPhatSuKien AndAlso r IsNot Nothing Then
                 Dim ec As New LrTextBoxValueChangingEventArgs(r, Name)
@@ -254,7 +254,7 @@ Namespace LrSystemCore
             End If
             Dim doi As Boolean = r IsNot _banGhi
             _banGhi = r
-            Tag = If(r Is Nothing, Nothing, If(LrCotGiaTri <> "" AndAlso r.Table.Columns.Contains(LrCotGiaTri), r(LrCotGiaTri), Nothing))
+            Tag = If(r IsNot Nothing AndAlso LrCotGiaTri <> "" AndAlso r.Table.Columns.Contains(LrCotGiaTri), r(LrCotGiaTri), DBNull.Value)
             _LrGiaTriPhu = Nothing
             If r IsNot Nothing AndAlso LrPhuCauLenh <> "" Then DocGiaTriPhu(r)
             DatChu(If(r Is Nothing, "", If(LrCotHienThi <> "", Cot(r, LrCotHienThi), Cot(r, LrCotGiaTri))))
@@ -283,7 +283,7 @@ Namespace LrSystemCore
             Dim s As String = Text.Trim()
             If _banGhi IsNot Nothing AndAlso s = Cot(_banGhi, LrCotHienThi) Then Return True
             If s = "" Then
-                If _banGhi IsNot Nothing OrElse Tag IsNot Nothing Then Chon(Nothing, Not LrDangNap, True)
+                If _banGhi IsNot Nothing OrElse Not (Tag Is Nothing OrElse IsDBNull(Tag)) Then Chon(Nothing, Not LrDangNap, True)
                 Return True
             End If
             Dim ds As List(Of DataRow) = LrTimKiem(s)
@@ -291,7 +291,7 @@ Namespace LrSystemCore
             If LrNhapTuDo Then ds = ds.Where(Function(r) CotTim().Any(Function(c) PopupLuoi.BoDau(Cot(r, c)) = PopupLuoi.BoDau(s))).ToList()
             If ds.Count > 0 Then Return Chon(ds(0), Not LrDangNap, True)
             If LrNhapTuDo Then
-                If _banGhi IsNot Nothing Then _banGhi = Nothing : Tag = Nothing
+                If _banGhi IsNot Nothing Then _banGhi = Nothing : Tag = DBNull.Value
                 Return True
             End If
             DatChu(If(_banGhi Is Nothing, "", Cot(_banGhi, LrCotHienThi)))

@@ -34,6 +34,7 @@ Namespace LrSystemCore
         None
         AutoSize
         AutoFitDirection
+        AlignedBottom
     End Enum
 
     ''' <summary>When an opened popup closes by itself.</summary>

@@ -1,7 +1,7 @@
 ' Stands in for the report designer's parameter panel (DesignForms.dll, the hospital program's form designer), which
 ' isn't here: it builds the fields of a designed exam sheet from the designer's own tables. Here no designed field
 ' exists, so the panel stays empty and its control/property lists come back empty (see README).
-Namespace Global.DesignForms
+Namespace DesignForms
 
     Public Class ReportParameter
         Inherits Panel

@@ -1,6 +1,6 @@
 ' Stands in for the CareSchema PACS connector (CareSchemaConnector.dll), which isn't here: with the PACS link set to
 ' CareSchema (iKieuKetNoiPacs_), a new imaging order is sent to it. Here nothing is sent (see README).
-Namespace Global.CareSchemaConnector
+Namespace CareSchemaConnector
 
     ''' <summary>The PACS link of the facility (ModThietLap.iKieuKetNoiPacs_).</summary>
     Public Enum PacsConfigKey
