@@ -12,7 +12,7 @@ Module ModStructure
   Public _dicXDocRes As Dictionary(Of String, XmlDocument) = New Dictionary(Of String, XmlDocument)
   Private _FlgIgnoreUpdateGiap As Boolean = False
 
-  Public Property FlgIgnoreUpdateGiap As Boolean
+  Public Property FlgIgnoreUpdatePrirenor As Boolean
     Get
       Return _FlgIgnoreUpdateGiap
     End Get

@@ -279,7 +279,7 @@ Partial Public Class frmXuatXML
                     Case LoaiNgayLocBNs.NgayRaVien
                         lNgay = GetDsBnLoaiNgays.NgayRaVien
                     Case LoaiNgayLocBNs.NgayTheoDangDieuTri
-                        lNgay = GetDsBnLoaiNgays.NgayTheoDangDieuTri
+                        lNgay = GetDsBnLoaiNgays.NgayXmlTheoDangDT
                     Case Else
                         lNgay = GetDsBnLoaiNgays.NgayThanhToan
                 End Select
@@ -337,7 +337,7 @@ Partial Public Class frmXuatXML
                 If Not _hasNotNapTrocoso.Contains(LrSystemCore.ModThietLap.sMaCoSoKCB) Then
                     rowsBN = tbBN.AsEnumerable.
                                             Where(Function(r)
-                                                      Return (ds - r("ngaythanhtoan")).Days >= XmlConfigs.SoNgayNapBenhNhanTT
+                                                      Return (ds - CDate(r("ngaythanhtoan"))).Days >= XmlConfigs.SoNgayNapBenhNhanTT
                                                   End Function).
                                             ToArray
                     tbBN = If(rowsBN.Count = 0, tbBN.Clone, rowsBN.CopyToDataTable)

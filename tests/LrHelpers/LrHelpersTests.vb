@@ -259,7 +259,7 @@ Public Class LrHelpersTests
     <Fact>
     Public Sub PacsInext_SettingPointsAtThisMachine()
         Dim p As New PacsInext(LrSystemCore.ModThietLap.sUrlInext & "/baseR4/Bundle", "POST")
-        Assert.Equal("http://localhost/baseR4/Bundle", p.Url)
+        Assert.Equal("http://localhost:8768/baseR4/Bundle", p.Url)
     End Sub
 
     <Fact>

@@ -221,9 +221,9 @@ Namespace LrSystemCore
         Public sTenDonVi_ As String = ""
         Public sTenFontChuTenBenhNhan_ As String = ""
         Public sTenSoYTe_ As String = ""
-        ''' <summary>The PACS (iNext FHIR endpoint) base URL; by default this machine (no PACS here), a thietlaphethong row
-        ''' sets the real one, an empty value sends nothing.</summary>
-        Public sUrlInext As String = "http://localhost"
+        ''' <summary>The PACS (iNext FHIR endpoint) base URL; by default the PACS stand-in on this machine (stubs/Pacs, run at
+        ''' http://localhost:8768/), a thietlaphethong row sets the real one, an empty value sends nothing.</summary>
+        Public sUrlInext As String = "http://localhost:8768"
         Public sdChiHoanUngTheoPhieu As Integer = 0
         Public sdChuTKChiNhanhNgHang As Integer = 0
         Public sdChucNangDuyetHuyThuChi As Integer = 0
