@@ -20,9 +20,10 @@ Partial Public Class ThanhToanHelper
         Dim tb As DataTable = Nothing
         Try
             If Not IsNullOrEmpty(maKCB) AndAlso IsSetBitOf(LayTienBNOptions.TinhLaiTien, options) Then
-                Dim trangThai As TrangThaiBN = New TrangThaiBN(maKCB, LayTrangThaiBNOptions.DaThanhToan, db)
-                ' Only visits not yet settled are recalculated, so settled charges stay as stored.
-                If Not trangThai.DaThanhToan Then
+                Dim trangThai As TrangThaiBN = New TrangThaiBN("", LayTrangThaiBNOptions.DaThanhToan, db)
+                ' Only visits not yet settled are recalculated, so settled charges stay as stored. A status that
+                ' does not load comes back in msg (the loading constructor would throw it).
+                If trangThai.SetMaKCB(maKCB, LayTrangThaiBNOptions.DaThanhToan, msg) AndAlso Not trangThai.DaThanhToan Then
                     TinhTienBNdb(db, maKCB, TinhTienBNOptions.TinhLaiCtDaThu, msg, tb)
                 End If
             End If

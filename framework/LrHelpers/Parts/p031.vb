@@ -101,14 +101,7 @@ Namespace LrHelperCore
         ''' </summary>
         Public Shared Function ChiTraLaiTheoPhieu(ByVal maKCB As String, ByVal matralai As Integer, Optional ByVal ngay As Date = Nothing, Optional ByVal malydotc As Integer = Integer.MinValue,
                                                   Optional ByVal lydo As String = "", Optional ByRef msg As String = "", Optional ByVal owner As IWin32Window = Nothing) As Boolean
-            Dim t As Type = AppDomain.CurrentDomain.GetAssemblies().Select(Function(a) a.GetType("ThuChi.frmThuChi", False, True)).FirstOrDefault(Function(x) x IsNot Nothing)
-            If t Is Nothing Then
-                Try
-                    t = Reflection.Assembly.Load("ThuChi").GetType("ThuChi.frmThuChi")
-                Catch ex As IO.IOException
-                End Try
-            End If
-            Dim m = If(t Is Nothing, Nothing, t.GetMethod("ChiTraLaiTheoPhieu", Reflection.BindingFlags.Public Or Reflection.BindingFlags.Static))
+            Dim m = TimHamChung("ThuChi", "ThuChi.frmThuChi", "ChiTraLaiTheoPhieu")
             If m Is Nothing Then Return False
             Dim args As Object() = {maKCB, matralai, ngay, malydotc, lydo, msg, owner}
             Dim ok = CBool(m.Invoke(Nothing, args))
