@@ -93,7 +93,7 @@ Partial Public Class frmThanhToan
         SetPropertySameValue("Enabled", coBN, btnInPhoi, btnInChiPhi, btnXemLuuVet, btnKiemTra, btnGoiBenhNhan, btnThanhToan, btnXml, btnKhoaRaVien)
         SetPropertySameValue("Enabled", sua, btnTinhLaiTien, btnTinhLaiChenh, btnThietLapChenh, btnDcTongCp, btnThuTien, btnTamUng, btnChiTien,
                              btnXuTriThuTien, btnXuTriTamUng, btnXuTriChiTien, btnDangKyLai)
-        ' The header loads its status object anew with each patient: the buttons follow it.
+        ' The buttons share the header's status object (one for every patient it loads).
         btnThanhToan.StInfo = StInfo : btnInPhoi.StInfo = StInfo
         ' The loaded patient is the program's current one (Activated follows a change made elsewhere).
         If coBN Then ModSystem.sMakcbLink = MaKCB
