@@ -320,6 +320,9 @@ Partial Public Class frmTraLaiDichVu
         cboKhoa.ValueMember = "makk"
         cboKhoa.DisplayMember = "tenkk"
         cboKhoa.DataSource = dt
+        dtDmKK_ = duLieuLamViec_.StoredToDatatable("getdmkk", msg)
+        If IsNothing(dtDmKK_) Then ThongBao.Hien(71400, msg) : Return
+        GetDefChecked(chkLapPhieuChi, chkSuaDongThoiThem, chkxuathddtkhiluu)
         Uc_HanhChinh.NapBenhNhan(ModSystem.sMakcbLink, 0, 0)
     End Sub
 
@@ -329,6 +332,132 @@ Partial Public Class frmTraLaiDichVu
     End Sub
 
     Private Sub Uc_HanhChinh_KhoaChanged(ByVal sender As Object, ByVal e As LrHelperCore.uc_HanhChinh.KhoaChangedEventArgs) Handles Uc_HanhChinh.KhoaChanged
-        cboKhoa.SelectedValue = e.BanGhi("makk")
+        khoaDangDung = e.BanGhi("makk")
+        cboKhoa.SelectedValue = khoaDangDung
+    End Sub
+
+    ''' <summary>The options are kept as the user's defaults; "edit while adding" also loads every line on edit (sua_them).</summary>
+    Private Sub chkLapPhieuChi_CheckedChanged(sender As Object, e As EventArgs) Handles chkLapPhieuChi.CheckedChanged, chkSuaDongThoiThem.CheckedChanged, chkxuathddtkhiluu.CheckedChanged
+        bHienTatCa = chkSuaDongThoiThem.Checked
+        SetDefChecked(sender)
+    End Sub
+
+    ''' <summary>Prints the slip shown (intralai), keyed by its id and number for the print count (laningiay).</summary>
+    Private Sub btnIn_PrintParamNeeded(sender As Object, e As LrHelperCore.PrintParamNeededEventArgs) Handles btnIn.PrintParamNeeded
+        If IsNothing(oDrDortalorPhieu_) OrElse Not CheckQuyen(LoaiQuyen.BaoCao, Quyens.TraLaiDichVu, ChucNang.InPhieu, "", True, "", "", True) Then
+            e.CancelAll = True
+            Exit Sub
+        End If
+        btnIn.KeyData = "TL_" & oDrDortalorPhieu_("matralai").ToString & "|" & txtSoPhieu.Text
+        e.Params.Clear()
+        e.Params.TrySetValue("makcb", maKCB_ID, True)
+        e.Params.TrySetValue("matralai", oDrDortalorPhieu_("matralai"), True)
+    End Sub
+
+    ''' <summary>A returned quantity must be a number from 0 up to what is left (conlai) plus this slip's share (datra).</summary>
+    Private Sub dtgChiTietTra_CellValidating(sender As Object, e As DataGridViewCellValidatingEventArgs) Handles dtgChiTietTra.CellValidating
+        If TrangThaiThemSua < 0 OrElse dtgChiTietTra.Columns(e.ColumnIndex).Name <> "dgvctralai" OrElse e.FormattedValue.ToString = "" Then Exit Sub
+        Dim r As DataRowView = TryCast(dtgChiTietTra.Rows(e.RowIndex).DataBoundItem, DataRowView)
+        If r Is Nothing Then Exit Sub
+        Dim toiDa As Decimal = ThayTheRong(r("conlai"), True) + ThayTheRong(r("datra"), True)
+        If toiDa <= 0 Then
+            ThongBao.Hien(90561)
+            e.Cancel = True
+        ElseIf Not IsNumeric(e.FormattedValue) OrElse CDec(e.FormattedValue) < 0 OrElse CDec(e.FormattedValue) > toiDa Then
+            ThongBao.Hien(90555, FormatNumber(toiDa, 2, 0))
+            e.Cancel = True
+        End If
+    End Sub
+
+    Private Sub dtgChiTietTra_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles dtgChiTietTra.CurrentCellDirtyStateChanged
+        If dtgChiTietTra.IsCurrentCellDirty Then rowEdit = True
+    End Sub
+
+    ''' <summary>Keeps the grid from showing its own error dialog for a value it can't convert.</summary>
+    Private Sub dtgChiTietTra_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles dtgChiTietTra.DataError
+    End Sub
+
+    ''' <summary>
+    ''' An edited line gets its totals again (tongtra, datra, conlai, thanhtien); while a stored slip is edited the
+    ''' line is saved at once (settralaict), as frmTraLaiThuocVatTu does.
+    ''' </summary>
+    Private Sub dtgChiTietTra_RowValidated(sender As Object, e As DataGridViewCellEventArgs) Handles dtgChiTietTra.RowValidated
+        If Not rowEdit Then Exit Sub
+        Dim drv As DataRowView = TryCast(dtgChiTietTra.Rows(e.RowIndex).DataBoundItem, DataRowView)
+        If drv Is Nothing Then Exit Sub
+        Dim row As DataRow = drv.Row
+        Dim tralai As Decimal = ThayTheRong(row("tralai"), True), datra As Decimal = ThayTheRong(row("datra"), True), tongtra As Decimal = ThayTheRong(row("tongtra"), True)
+        If TrangThaiThemSua = 1 AndAlso Not IsNothing(oDrDortalorPhieu_) Then
+            Dim kq As Object = duLieuLamViec_.StoredExecReturn("[settralaict]", msg, New String() {"output", "8"},
+                                                               New Object() {"matralaict", SqlDbType.Int, If(IsDBNull(row("matralaict")), 0, row("matralaict")),
+                                                                             "matralai", SqlDbType.Int, oDrDortalorPhieu_("matralai"),
+                                                                             "mathanhtoan", SqlDbType.Int, row("mathanhtoan"),
+                                                                             "mathanhtoanct", SqlDbType.BigInt, row("mathanhtoanct"),
+                                                                             "soluong", SqlDbType.Decimal, tralai,
+                                                                             "dongia", SqlDbType.Decimal, row("dongia"),
+                                                                             "thanhtien", SqlDbType.Decimal, tralai * ThayTheRong(row("dongia"), True),
+                                                                             "makk", SqlDbType.Int, row("makk"),
+                                                                             "mahh", SqlDbType.Int, row("mahh"),
+                                                                             "ct", SqlDbType.Int, oDrDortalorPhieu_("ct"),
+                                                                             "output", SqlDbType.Int, 0})
+            If IsNothing(kq) Then
+                row.RejectChanges()
+                ThongBao.Hien(71400, msg)
+                Exit Sub
+            End If
+            row("matralaict") = kq(0)
+            TuDongDieuChinh(row("mathanhtoanct"))
+        End If
+        row("conlai") = ThayTheRong(row("soluong"), True) - (tongtra - datra + tralai)
+        row("tongtra") = tongtra - datra + tralai
+        row("datra") = If(row("tralai").ToString = "", DBNull.Value, CObj(tralai))
+        row("thanhtien") = tralai * ThayTheRong(row("dongia"), True)
+        row.AcceptChanges()
+        rowEdit = False
+    End Sub
+
+    ''' <summary>Leaving the slip header while adding or editing goes on to its lines.</summary>
+    Private Sub pancuongphieu_Validated(sender As Object, e As EventArgs) Handles pancuongphieu.Validated
+        If TrangThaiThemSua < 0 Then Exit Sub
+        dtgChiTietTra.Focus()
+    End Sub
+
+    ''' <summary>A header field changed while a stored slip is edited: it is saved when the field is left.</summary>
+    Private Sub txtLyDo_TextChanged(sender As Object, e As EventArgs) Handles txtLyDo.TextChanged, txtNguoiNhan.TextChanged, txtNguoiTra.TextChanged, ucdatengay.ValueChanged
+        If Not bDangNap AndAlso TrangThaiThemSua = 1 Then bSuaDortalor_ = True
+    End Sub
+
+    ''' <summary>
+    ''' Leaving a changed header field of a stored slip saves the header (settralai), after the date (90545) and
+    ''' returner (90546) checks; leaving the reason goes on to the lines.
+    ''' </summary>
+    Private Sub txtLyDo_Validated(sender As Object, e As EventArgs) Handles txtLyDo.Validated, txtNguoiNhan.Validated, txtNguoiTra.Validated, ucdatengay.Validated
+        If TrangThaiThemSua = 1 AndAlso bSuaDortalor_ AndAlso Not IsNothing(oDrDortalorPhieu_) Then
+            If ucdatengay.Value > ModLinhHel.Now(Nothing) Then
+                ThongBao.Hien(90545, MsgBoxStyle.OkOnly, "", Nothing, 1, 0)
+                Exit Sub
+            ElseIf txtNguoiTra.Text = "" Then
+                ThongBao.Hien(90546, MsgBoxStyle.OkOnly, "", Nothing, 1, 0)
+                Exit Sub
+            End If
+            If Not duLieuLamViec_.StoredExec("settralai", msg, New Object() {"matralai", SqlDbType.Int, oDrDortalorPhieu_("matralai"),
+                                                                              "sophieu", SqlDbType.NVarChar, txtSoPhieu.Text,
+                                                                              "makcb", SqlDbType.NVarChar, smakcb,
+                                                                              "ngay", SqlDbType.DateTime, ucdatengay.Value,
+                                                                              "manv", SqlDbType.NVarChar, iNguoiDungID_,
+                                                                              "ailam", SqlDbType.NVarChar, AiLam(),
+                                                                              "nguoitra", SqlDbType.NVarChar, txtNguoiTra.Tag,
+                                                                              "nguoinhan", SqlDbType.NVarChar, If(ModGiapSys.IsNullOrEmpty(txtNguoiNhan.Tag), DBNull.Value, txtNguoiNhan.Tag),
+                                                                              "duyet", SqlDbType.Bit, daDuyet,
+                                                                              "lydo", SqlDbType.NVarChar, txtLyDo.Text,
+                                                                              "ct", SqlDbType.Int, oDrDortalorPhieu_("ct"),
+                                                                              "ttduyet", SqlDbType.Bit, daDuyet}) Then
+                ThongBao.Hien(71400, msg)
+                Exit Sub
+            End If
+            LuuVetNguoiDung(DuLieuLV.NhapLieu, LayDuLieuLuuVet(oDrDortalorPhieu_, "phiếu trả lại dịch vụ", 0, "", True), "Trả lại dịch vụ", 0, "")
+            bSuaDortalor_ = False
+        End If
+        If sender Is txtLyDo Then pancuongphieu_Validated(pancuongphieu, e)
     End Sub
 End Class

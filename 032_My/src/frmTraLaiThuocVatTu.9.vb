@@ -439,4 +439,68 @@ Partial Public Class frmTraLaiThuocVatTu
         Dim ee As CommonComponents.CheckBoxX = DirectCast(sender, CommonComponents.CheckBoxX)
         SetRegedit(Me.Name, "TRALAITHUOC_" & ee.Name, ee.Checked)
     End Sub
+
+    ''' <summary>A returned quantity must be from 0 up to what is left (conlai) plus this slip's share (datra): 90561 when nothing is left, else 90555 with the limit.</summary>
+    Private Sub dtgChiTietTra_RowValidating(sender As Object, e As DataGridViewCellCancelEventArgs) Handles dtgChiTietTra.RowValidating
+        If Not rowEdit OrElse bXoa Then Return
+        Dim drv As DataRowView = TryCast(dtgChiTietTra.Rows(e.RowIndex).DataBoundItem, DataRowView)
+        If drv Is Nothing OrElse drv("tralai").ToString = "" Then Return
+        Dim toiDa As Decimal = ThayTheRong(drv("conlai"), True) + ThayTheRong(drv("datra"), True)
+        If toiDa <= 0 Then
+            ThongBao.Hien(90561)
+            e.Cancel = True
+        ElseIf drv("tralai") < 0 OrElse drv("tralai") > toiDa Then
+            ThongBao.Hien(90555, FormatNumber(toiDa, 2, 0))
+            e.Cancel = True
+        End If
+    End Sub
+
+    ''' <summary>After a search of a list, the slip now selected in it is shown.</summary>
+    Private Sub grsDSPhieu_SearchingEnd(sender As Object, e As EventArgs) Handles grsDSPhieu.SearchingEnd
+        If grsDSPhieu.DataGridView Is dtgDaDuyet Then dtgDaDuyet_SelectionChanged(dtgDaDuyet, e) Else dtgChuaDuyet_SelectionChanged(dtgChuaDuyet, e)
+    End Sub
+
+    ''' <summary>
+    ''' Signs the slip shown (the approver's signature when approving, else the maker's); spchkkysotralai may refuse
+    ''' it, showing its message with the slip number.
+    ''' </summary>
+    Private Sub picKySo_Click(sender As Object, e As EventArgs) Handles picKySo.Click
+        If IsNothing(oDrDortalorPhieu_) OrElse Not oDrDortalorPhieu_.Table.Columns.Contains("daky") Then Return
+        Dim oTmp = duLieuLamViec_.StoredExecReturn("[spchkkysotralai]", msg, New String() {"sOut", "4000", "oOut", "8"},
+                                                   "matralai", SqlDbType.Int, oDrDortalorPhieu_("matralai"),
+                                                   "bduyet", SqlDbType.Bit, DuocDuyet,
+                                                   "bsuaxoa", SqlDbType.Bit, False,
+                                                   "sOut", SqlDbType.NVarChar, "",
+                                                   "oOut", SqlDbType.Int, 0)
+        If IsNothing(oTmp) Then ThongBao.Hien(71400, msg) : Return
+        If Not String.IsNullOrEmpty(oTmp(0).ToString) Then ThongBao.Hien(oTmp(1), oDrDortalorPhieu_("sophieu")) : Return
+        Dim sKySo As String = ""
+        Dim tbPhieu As DataTable = oDrDortalorPhieu_.Table.Clone
+        tbPhieu.ImportRow(oDrDortalorPhieu_)
+        tbPhieu.TableName = "PH"
+        If modWKySo.KySoXML(tbPhieu, KySoPhieu.PhatHanhTra, CDate(oDrDortalorPhieu_("ngay")), modWKySo.KySoKeyKhoiTao(oDrDortalorPhieu_, KySoPhieu.PhatHanhTra), sKySo) Then
+            oDrDortalorPhieu_("daky") = sKySo
+            oDrDortalorPhieu_.AcceptChanges()
+            picKySo.Image = KySoBitmap(If(sKySo.Contains(If(DuocDuyet, "|aiduyet|", "|manv|")), "1", ""))
+        End If
+    End Sub
+
+    ''' <summary>Opens the approval date of a slip not yet approved for editing; approval takes it.</summary>
+    Private Sub picSuaNgayDuyet_Click(sender As Object, e As EventArgs) Handles picSuaNgayDuyet.Click
+        If IsNothing(oDrDortalorPhieu_) OrElse chkDuyet.Checked Then Return
+        ucdatengayduyet.ReadOnly = False
+        FocusAndSelectAll(ucdatengayduyet)
+    End Sub
+
+    ''' <summary>A header field changed while a stored slip is edited: it is saved when the field is left (txtNguoiNhan_Validated).</summary>
+    Private Sub txtLyDo_TextChanged(sender As Object, e As EventArgs) Handles txtLyDo.TextChanged, txtNguoiNhan.TextChanged, txtNguoiTra.TextChanged, ucdateNgay.ValueChanged
+        If Not bDangNap AndAlso TrangThaiThemSua = enumTrangThai.eThemMoi AndAlso Not IsNothing(oDrDortalorPhieu_) Then bSuaDortalor_ = True
+    End Sub
+
+    ''' <summary>While a slip is being added, choosing another ward loads the lines it can return.</summary>
+    Private Sub txtkhoake_ValueChanged(sender As Object, e As LrTextBoxValueChangedEventArgs) Handles txtkhoake.ValueChanged
+        If bDangNap OrElse TrangThaiThemSua <> 0 OrElse Not IsNumeric(txtkhoake.Tag) Then Return
+        loadChiTiet(DBNull.Value, smakcb_, txtkhoake.Tag, False)
+        TongTien()
+    End Sub
 End Class

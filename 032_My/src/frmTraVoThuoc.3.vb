@@ -360,4 +360,100 @@ Partial Public Class frmTraVoThuoc
         matralaivothuocID = dtgTraLai.CurrentRow.Cells(matralaivothuoc.Name).Value
         loadTraLai_TraLaiVoThuocCT()
     End Sub
+
+    ''' <summary>While a stored slip is edited, a changed line is saved at once (settralaivothuocct); a refused one goes back.</summary>
+    Private Sub dtgChiTietTra_RowValidated(sender As Object, e As DataGridViewCellEventArgs) Handles dtgChiTietTra.RowValidated
+        Dim drv As DataRowView = TryCast(dtgChiTietTra.Rows(e.RowIndex).DataBoundItem, DataRowView)
+        If TrangThaiThemSua <> 1 OrElse drv Is Nothing OrElse drv.Row.RowState <> DataRowState.Modified Then Exit Sub
+        Dim ct As DataRow = drv.Row
+        Dim kq As Object = duLieuLamViec_.StoredExecReturn("settralaivothuocct", msg, New String() {"output", "8"},
+                                                           "matralaivothuocct", SqlDbType.Int, If(IsDBNull(ct("matralaict")), 0, ct("matralaict")),
+                                                           "matralaivothuoc", SqlDbType.Int, matralaivothuocID,
+                                                           "mathanhtoan", SqlDbType.Int, ct("mathanhtoan"),
+                                                           "mathanhtoanct", SqlDbType.BigInt, ct("mathanhtoanct"),
+                                                           "soluong", SqlDbType.Decimal, If(ct("tralai").ToString = "", 0, ct("tralai")),
+                                                           "sophieulinh", SqlDbType.NVarChar, ct("asophieulinh"),
+                                                           "ghichu", SqlDbType.NVarChar, ct("ghichu"),
+                                                           "makkxuat", SqlDbType.Int, ct("makkxuat"),
+                                                           "makk", SqlDbType.Int, ct("makk"),
+                                                           "mahh", SqlDbType.Int, ct("mahh"),
+                                                           "ct", SqlDbType.Int, getNgayDKCT(makcbID),
+                                                           "output", SqlDbType.Int, 0)
+        If IsNothing(kq) Then
+            ct.RejectChanges()
+            ThongBao.Hien(71400, msg)
+            Exit Sub
+        End If
+        ct("matralaict") = kq(0)
+        ct.AcceptChanges()
+    End Sub
+
+    ''' <summary>The unapproved and approved container-return slips (tralaivothuoc.duyet) fill the approval lists.</summary>
+    Private Sub loadDSDuyet()
+        dangNapDuLieu = True
+        dtChuaDuyet = duLieuLamViec_.LayBangThamSo("SELECT * FROM tralaivothuoc WHERE duyet = @duyet", msg, "duyet", SqlDbType.Bit, False)
+        dtDaDuyet = duLieuLamViec_.LayBangThamSo("SELECT * FROM tralaivothuoc WHERE duyet = @duyet", msg, "duyet", SqlDbType.Bit, True)
+        If IsNothing(dtChuaDuyet) OrElse IsNothing(dtDaDuyet) Then ThongBao.Hien(71400, msg)
+        dtgChuaDuyet.AutoGenerateColumns = False
+        dtgChuaDuyet.DataSource = dtChuaDuyet
+        dtgDaDuyet.AutoGenerateColumns = False
+        dtgDaDuyet.DataSource = dtDaDuyet
+        dangNapDuLieu = False
+    End Sub
+
+    Private Sub frmTraVoThuoc_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+        loadDSDuyet()
+        tabTraLai_SelectedIndexChanged(tabTraLai, e)
+    End Sub
+
+    ''' <summary>The unapproved tab approves, the approved tab cancels approval.</summary>
+    Private Sub tabTraLai_SelectedIndexChanged(sender As Object, e As EventArgs) Handles tabTraLai.SelectedIndexChanged
+        isChuaDuyet = tabTraLai.SelectedTab Is TabPageChuaDuyet
+        isDaDuyet = Not isChuaDuyet
+        btnDuyetTraLai.Visible = isChuaDuyet
+        btnHuyDuyet.Visible = isDaDuyet
+    End Sub
+
+    ''' <summary>Choosing a slip in an approval list loads its patient and shows the slip.</summary>
+    Private Sub dtgChuaDuyet_SelectionChanged(sender As Object, e As EventArgs) Handles dtgChuaDuyet.SelectionChanged, dtgDaDuyet.SelectionChanged
+        Dim dgv As DataGridView = If(sender Is dtgDaDuyet, dtgDaDuyet, dtgChuaDuyet)
+        If dangNapDuLieu OrElse dgv.CurrentRow Is Nothing Then Exit Sub
+        Dim drv As DataRowView = TryCast(dgv.CurrentRow.DataBoundItem, DataRowView)
+        If drv Is Nothing OrElse IsDBNull(drv("matralaivothuoc")) Then Exit Sub
+        Uc_HanhChinh.NapBenhNhan(drv("makcb").ToString, 0, 0)
+        matralaivothuocID = drv("matralaivothuoc")
+        loadTraLai_TraLaiVoThuocCT()
+    End Sub
+
+    Private Sub btnDuyetTraLai_Click(sender As Object, e As EventArgs) Handles btnDuyetTraLai.Click
+        If matralaivothuocID <= 0 OrElse Not CheckQuyen(LoaiQuyen.LR_PhanHe_BaoCao, Quyens.DuocDuyetTongHopTraLaiVoThuoc, ChucNang.ThemMoi, "", True) Then Exit Sub
+        If chkDuyet.Checked Then ThongBao.Hien(90757, MsgBoxStyle.OkOnly, "", Nothing, 1, 0) : Exit Sub
+        DuyetPhieu(True)
+    End Sub
+
+    Private Sub btnHuyDuyet_Click(sender As Object, e As EventArgs) Handles btnHuyDuyet.Click
+        If matralaivothuocID <= 0 OrElse Not CheckQuyen(LoaiQuyen.LR_PhanHe_BaoCao, Quyens.HuyDuyetTongHopTraLaiVoThuoc, ChucNang.ThemMoi, "", True) Then Exit Sub
+        If Not chkDuyet.Checked Then ThongBao.Hien(90756, MsgBoxStyle.OkOnly, "", Nothing, 1, 0) : Exit Sub
+        DuyetPhieu(False)
+    End Sub
+
+    ''' <summary>Once confirmed (90318), the slip shown is approved or its approval cancelled (tralaivothuoc.duyet, ngayduyet, aiduyet) and the lists reload.</summary>
+    Private Sub DuyetPhieu(ByVal duyet As Boolean)
+        If ThongBao.HienLap(90318, iSoLanHoiThaoTac_, "") = MsgBoxResult.Cancel Then Exit Sub
+        Dim tb As DataTable = duLieuLamViec_.LayBangThamSo("SELECT * FROM tralaivothuoc WHERE matralaivothuoc = @ma", msg, "ma", SqlDbType.Int, matralaivothuocID)
+        If IsNothing(tb) OrElse tb.Rows.Count = 0 Then ThongBao.Hien(71400, msg) : Exit Sub
+        With tb.Rows(0)
+            .Item("duyet") = duyet
+            If tb.Columns.Contains("ngayduyet") Then .Item("ngayduyet") = If(duyet, CObj(ModLinhHel.Now(Nothing)), DBNull.Value)
+            If tb.Columns.Contains("aiduyet") Then .Item("aiduyet") = If(duyet, CObj(iNguoiDungID_), DBNull.Value)
+        End With
+        If Not duLieuLamViec_.CNDatatable(tb, "tralaivothuoc", msg) Then ThongBao.Hien(71400, msg) : Exit Sub
+        LuuVetNguoiDung(DuLieuLV.CapNhat, If(duyet, "Duyệt", "Hủy duyệt") & " trả lại vỏ thuốc Mã phiếu =" & txtSoPhieu.Text & " makcb:" & makcbID, "Trả lại vỏ thuốc")
+        loadDSDuyet()
+        loadTraLai_TraLaiVoThuocCT()
+    End Sub
+
+    Private Sub lblTitleAiKham_Click(sender As Object, e As EventArgs) Handles lblTitleAiKham.Click
+        LrHelperCore.ModHieuHel.ShowAiLam(strAiLam)
+    End Sub
 End Class

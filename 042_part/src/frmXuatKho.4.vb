@@ -640,5 +640,58 @@ Partial Public Class frmXuatKho
             txtnguoinhan.LrDieuKienLoc = If(Not IsNothing(txtBoPhanNhan.Tag) AndAlso IsNumeric(txtBoPhanNhan.Tag), "makk = " & txtBoPhanNhan.Tag, "")
         End If
     End Sub
+
+    ''' <summary>The drug-destruction council of the slip (its screen, frmHoiDongKiemNhap, stands in no part: nothing opens).</summary>
+    Private Sub btnSuaHoiDongKiemNhap_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnSuaHoiDongKiemNhap.Click
+        If bEdit_ OrElse IsNothing(oDrDortalorPhieu_) Then Return
+        OpenNewFormWBase(New WBase("frmHoiDongKiemNhap", oDrDortalorPhieu_("manx")), "", "", True)
+    End Sub
+
+    ''' <summary>The position of the line entered among the slip's lines, as labdemds shows it for the slips.</summary>
+    Private Sub dgvChiTietPhieu_RowEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvChiTietPhieu.RowEnter
+        labTTChiTietPhieu.Text = "(" & (e.RowIndex + 1) & "/" & If(IsNothing(dtPhieuChiTiet_), 0, dtPhieuChiTiet_.DefaultView.Count) & ")"
+    End Sub
+
+    ''' <summary>The lot entered in the lookup stays in view, so Enter (LookUp) takes the one shown.</summary>
+    Private Sub dgvLookUp_RowEnter(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvLookUp.RowEnter
+        If dgvLookUp.Visible AndAlso e.RowIndex >= 0 AndAlso Not dgvLookUp.Rows(e.RowIndex).Displayed Then dgvLookUp.FirstDisplayedScrollingRowIndex = e.RowIndex
+    End Sub
+
+    ''' <summary>
+    ''' Signs the slip shown as its approver (|manvduyetphieu|); spchkkysoduocnhapxuat may refuse it, showing its message
+    ''' with the slip number.
+    ''' </summary>
+    Private Sub picKySo_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles picKySo.Click
+        If bEdit_ OrElse IsNothing(oDrDortalorPhieu_) OrElse Not oDrDortalorPhieu_.Table.Columns.Contains("daky") Then Return
+        Dim oOut As Object = duLieuLamViec_.StoredExecReturn("[spchkkysoduocnhapxuat]", sErrMsg_, New String() {"sOut", "4000", "oOut", "8"},
+            New Object() {"manx", SqlDbType.Int, oDrDortalorPhieu_("manx"), "bduyet", SqlDbType.Bit, True, "bsuaxoa", SqlDbType.Bit, False, "sOut", SqlDbType.NVarChar, "", "oOut", SqlDbType.Int, 0})
+        If IsNothing(oOut) Then ThongBao.Hien(71400, sErrMsg_) : Return
+        If Not String.IsNullOrEmpty(oOut(0).ToString) Then ThongBao.Hien(oOut(1), oDrDortalorPhieu_("sophieu")) : Return
+        Dim sKySo As String = ""
+        Dim tbPhieu As DataTable = oDrDortalorPhieu_.Table.Clone
+        tbPhieu.ImportRow(oDrDortalorPhieu_)
+        tbPhieu.TableName = "PH"
+        If ModWKySo.KySoXML(tbPhieu, KySoPhieu.PhieuLinh, CDate(oDrDortalorPhieu_("ngay")), ModWKySo.KySoKeyKhoiTao(oDrDortalorPhieu_, KySoPhieu.PhieuLinh), sKySo) Then
+            oDrDortalorPhieu_("daky") = sKySo
+            oDrDortalorPhieu_.AcceptChanges()
+            picKySo.Image = KySoBitmap(If(sKySo.Contains("|manvduyetphieu|"), "1", ""))
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' While browsing, a slip number typed here selects that slip in the list; until one is found, add/edit/delete wait
+    ''' (bDangTimTheoPhieu_).
+    ''' </summary>
+    Private Sub txtSoPhieu_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSoPhieu.TextChanged
+        If bIgnoreFlag_ OrElse bEdit_ OrElse Not txtSoPhieu.Modified OrElse IsNothing(dtDSPhieu_) Then Return
+        Dim i As Integer = dtDSPhieu_.DefaultView.Cast(Of DataRowView).ToList.FindIndex(Function(v) String.Equals(v("sophieu").ToString, txtSoPhieu.Text.Trim, StringComparison.OrdinalIgnoreCase))
+        bDangTimTheoPhieu_ = i < 0
+        If i >= 0 AndAlso i < dgvDSPhieu.RowCount Then dgvDSPhieu.CurrentCell = dgvDSPhieu.Rows(i).Cells.Cast(Of DataGridViewCell).FirstOrDefault(Function(c) c.Visible)
+    End Sub
+
+    ''' <summary>Entering the return-invoice box reads its list (spgetdsphieunhaphoadoncongnoduoc) again, so invoices entered meanwhile show.</summary>
+    Private Sub txtsohoadontra_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtsohoadontra.Enter
+        If Not txtsohoadontra.ReadOnly Then txtsohoadontra.LrDuLieu = Nothing
+    End Sub
 #End Region
 End Class

@@ -275,10 +275,10 @@ Namespace CommonPrint
         ''' <summary>Loads template idMauIn (prtdmmauin, prtthietlapcell) into the designer.</summary>
         Public Overridable Function LoadTemplate(idMauIn As Integer, ByRef msg As String) As Boolean
             _idMauIn = idMauIn
-            Dim tb = PrintConfigs.DbHelper.GetTableByName("prtdmmauin", "idmauin = " & CInt(idMauIn), msg)
+            Dim tb = PrintHelper.BangTheoMauIn(PrintConfigs.DbHelper, "prtdmmauin", idMauIn, msg)
             If Not String.IsNullOrEmpty(msg) OrElse tb Is Nothing OrElse tb.Rows.Count = 0 Then Return False
             _RptInfo = CType(Activator.CreateInstance(If(PrintConfigs.RptInfoType, GetType(RptInfo)), tb.Rows(0)), RptInfo)
-            _tbCells = PrintConfigs.DbHelper.GetTableByName("prtthietlapcell", "idmauin = " & CInt(idMauIn), msg)
+            _tbCells = PrintHelper.BangTheoMauIn(PrintConfigs.DbHelper, "prtthietlapcell", idMauIn, msg)
             grdCells.DataSource = _tbCells
             Text = "Thiết kế mẫu in - " & _RptInfo.Text
             Return String.IsNullOrEmpty(msg)

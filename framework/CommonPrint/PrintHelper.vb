@@ -191,6 +191,14 @@ Namespace CommonPrint
         Private Sub New()
         End Sub
 
+        ''' <summary>The rows of table whose idmauin is idMauIn. The id goes as a parameter where the database is the data
+        ''' layer's ConnectData (BtnPrint prints through duLieuLamViec_); IDatabaseAccess takes no parameters.</summary>
+        Friend Shared Function BangTheoMauIn(db As CommonComponents.IDatabaseAccess, table As String, idMauIn As Integer, ByRef msg As String) As DataTable
+            Dim cd = TryCast(db, LrSystemCore.ConnectData)
+            If cd IsNot Nothing Then Return cd.LayBangTheoTenThamSo(table, msg, "idmauin = @idmauin", "idmauin", SqlDbType.Int, idMauIn)
+            Return db.GetTableByName(table, "idmauin = " & CInt(idMauIn), msg)
+        End Function
+
         Public Shared Function CreateInputDialogKey(keyMauIn As String, idMauIn As Integer, idLoaiMauIn As Integer) As String
             Return keyMauIn & "_" & idMauIn & "_" & idLoaiMauIn
         End Function
@@ -202,12 +210,12 @@ Namespace CommonPrint
         Public Shared Function GetPrtConfigDb(db As CommonComponents.IDatabaseAccess, idMauIn As Integer, ByRef msg As String) As PrtConfig
             msg = ""
             If db Is Nothing Then msg = "PrintConfigs.DbHelper Nothing." : Return Nothing
-            Dim tb = db.GetTableByName("prtdmmauin", "idmauin = " & CInt(idMauIn), msg)
+            Dim tb = BangTheoMauIn(db, "prtdmmauin", idMauIn, msg)
             If Not String.IsNullOrEmpty(msg) Then Return Nothing
             If tb Is Nothing OrElse tb.Rows.Count = 0 Then msg = "Không tìm thấy mẫu in [" & idMauIn & "]." : Return Nothing
             Dim cfg As New PrtConfig
             cfg.RptInfo = CType(Activator.CreateInstance(If(PrintConfigs.RptInfoType, GetType(RptInfo)), tb.Rows(0)), RptInfo)
-            Dim tbCell = db.GetTableByName("prtthietlapcell", "idmauin = " & CInt(idMauIn), msg)
+            Dim tbCell = BangTheoMauIn(db, "prtthietlapcell", idMauIn, msg)
             If Not String.IsNullOrEmpty(msg) Then Return Nothing
             If tbCell IsNot Nothing Then
                 For Each r As DataRow In tbCell.Rows

@@ -14,7 +14,7 @@ Namespace CommonPrint
             msg = ""
             Dim ds As New DataSet("PrtConfig")
             For Each t In PrtTables
-                Dim tb = db.GetTableByName(t, "idmauin = " & CInt(idMauIn), msg)
+                Dim tb = PrintHelper.BangTheoMauIn(db, t, idMauIn, msg)
                 If Not String.IsNullOrEmpty(msg) Then Return Nothing
                 If tb Is Nothing Then Continue For
                 tb = tb.Copy() : tb.TableName = t

@@ -324,9 +324,22 @@ Namespace LrHelperCore
             _dgv.DataSource = _tbMauIn
         End Sub
 
-        ' The base raises Click only for the button part; the arrow opens the list.
-        Private Sub BtnPrint_Click(sender As Object, e As EventArgs) Handles Me.Click
-            PerformPrint()
+        Private _soLanIn As Integer
+        Private _trongPrePrintAll As Boolean
+
+        ' The base raises Click only for the button part; the arrow opens the list. The form's Click handlers run
+        ' first: one that prints through the button (001 CNS, 002 LM: InPhieuTheoDoiCNS/LM) stands for the click's
+        ' print, so the button prints only when none did.
+        Protected Overrides Sub OnClick(e As EventArgs)
+            Dim soLanIn As Integer = _soLanIn, nutIn As Boolean = False
+            Dim h As EventHandler = Sub() nutIn = True
+            AddHandler Click, h
+            Try
+                MyBase.OnClick(e)
+            Finally
+                RemoveHandler Click, h
+            End Try
+            If nutIn AndAlso _soLanIn = soLanIn Then PerformPrint()
         End Sub
 
         ''' <summary>
@@ -335,10 +348,20 @@ Namespace LrHelperCore
         ''' PrePrint; ReportShowing gets the built list before it is shown.
         ''' </summary>
         Public Sub PerformPrint(Optional kieuIn As KieuIns = KieuIns.NutIn)
+            _soLanIn += 1
             RaiseEvent PreProcessing(Me, EventArgs.Empty)
             Dim ea As New PrePrintAllEventArgs With {.KeuIn = kieuIn}
-            RaiseEvent PrePrintAll(Me, ea)
-            If ea.Cancel Then Return
+            ' A print started by a PrePrintAll handler (002 LM prints "In mẫu cứng" through InPhieuTheoDoiLM, and so
+            ' PerformPrint(FormMau), not excluding FormMau) is not asked again.
+            If Not _trongPrePrintAll Then
+                _trongPrePrintAll = True
+                Try
+                    RaiseEvent PrePrintAll(Me, ea)
+                Finally
+                    _trongPrePrintAll = False
+                End Try
+                If ea.Cancel Then Return
+            End If
             Dim lst As New PrintResultList
             For lanIn As Integer = 1 To Math.Max(1, ea.SoLanIn)
                 If Not InMotLan(lanIn, lst) Then Return

@@ -205,7 +205,7 @@ Namespace LrHelperCore
         End Function
 
         ''' <summary>Picks the treatment record (dieutri), else the exam (khambenh), gives it khoa and ma (where it has
-        ''' none) and raises KhoaChanged.</summary>
+        ''' none) and the columns the handlers read (makk, manv, madieutridn, madonnguyen) and raises KhoaChanged.</summary>
         Public Sub ChonKhoa(maKhamBenh As Long, maDieuTri As Long)
             Dim r As DataRow = Nothing
             Dim khoa As KhoaDieuTri = KhoaDieuTri.None, cotMa As String = ""
@@ -225,6 +225,12 @@ Namespace LrHelperCore
             If _LrBanGhi IsNot Nothing AndAlso Not _LrBanGhi.Table.Columns.Contains("ma") Then
                 _LrBanGhi.Table.Columns.Add("ma", GetType(Object)) : _LrBanGhi("ma") = If(cotMa = "", DBNull.Value, _LrBanGhi(cotMa))
             End If
+            ' The handlers of KhoaChanged also read these: a record without one takes the registration's value, else DBNull.
+            For Each cot As String In {"makk", "manv", "madieutridn", "madonnguyen"}
+                If _LrBanGhi IsNot Nothing AndAlso Not _LrBanGhi.Table.Columns.Contains(cot) Then
+                    _LrBanGhi.Table.Columns.Add(cot, GetType(Object)) : _LrBanGhi(cot) = If(LrBN.Table.Columns.Contains(cot), LrBN(cot), DBNull.Value)
+                End If
+            Next
             _lblKhoa.Text = Cot(_LrBanGhi, "tenkk").ToString()
             RaiseEvent KhoaChanged(Me, New KhoaChangedEventArgs With {.BanGhi = _LrBanGhi})
         End Sub

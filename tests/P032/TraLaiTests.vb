@@ -4,6 +4,7 @@ Imports Xunit
 ''' <summary>032 returns (drugs/supplies, services, empty containers, their consolidation), run against the SQL Server stand-in.</summary>
 <Collection("Controls")>
 Public Class TraLaiTests
+    Implements IDisposable
     Private Const Provider As String = "SqlServerStandIn.StandInFactory, SqlServerStandIn"
     Private Const Rieng As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
 
@@ -133,6 +134,23 @@ Public Class TraLaiTests
             Assert.Contains("spchkkysotralai", ModMsgBox.ThongBaoCuoi)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub TraLaiThuoc_SuaDauPhieuRoiRoiO_DenMayChuTuChoiThuTuc()
+        KetNoi()
+        Using f As New frmTraLaiThuocVatTu()
+            Gan(f, "bDangNap", False)
+            Gan(f, "TrangThaiThemSua", 1)
+            Gan(f, "dtTraLaiCT", DongTra(2D))
+            Gan(f, "oDrDortalorPhieu_", Bang("tralai", "matralai:System.Int32,sophieu,ngay:System.DateTime", New Object() {5, "TL001", Now}).Rows(0))
+            C(f, "ucdateNgay").Value = Now.AddHours(-1)
+            C(f, "txtLyDo").Text = "Sai số lượng"
+            Assert.True(CBool(Lay(f, "bSuaDortalor_")))
+            f.GetType().GetMethod("txtNguoiNhan_Validated", Rieng).Invoke(f, {C(f, "txtLyDo"), EventArgs.Empty})
+            Assert.StartsWith("71400", ModMsgBox.ThongBaoCuoi)
+            Assert.Contains("spchkngaytralaict", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
 #End Region
 
 #Region "frmTraLaiDichVu"
@@ -193,6 +211,30 @@ Public Class TraLaiTests
             f.GetType().GetMethod("dtgChiTietTra_RowValidated", Rieng).Invoke(f, {Nothing, New DataGridViewCellEventArgs(0, 0)})
             Assert.StartsWith("71400", ModMsgBox.ThongBaoCuoi)
             Assert.Contains("settralaict", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TraLaiDichVu_SuaDauPhieuRoiRoiO_DenMayChuTuChoiSettralai()
+        KetNoi()
+        Using f = DichVu()
+            Gan(f, "bDangNap", False)
+            Gan(f, "TrangThaiThemSua", 1)
+            Gan(f, "oDrDortalorPhieu_", Bang("tralai", "matralai:System.Int32,sophieu,ct:System.Int32", New Object() {5, "TLD001", 2412}).Rows(0))
+            C(f, "txtNguoiTra").Text = "Trần B"
+            f.GetType().GetMethod("txtLyDo_Validated", Rieng).Invoke(f, {C(f, "txtNguoiTra"), EventArgs.Empty})
+            Assert.StartsWith("71400", ModMsgBox.ThongBaoCuoi)
+            Assert.Contains("settralai", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TraLaiDichVu_InKhiChuaChonPhieu_KhongIn()
+        KetNoi()
+        Using f As New frmTraLaiDichVu()
+            Dim e As New LrHelperCore.PrintParamNeededEventArgs()
+            f.GetType().GetMethod("btnIn_PrintParamNeeded", Rieng).Invoke(f, {Nothing, e})
+            Assert.True(e.CancelAll)
         End Using
     End Sub
 
@@ -307,4 +349,34 @@ Public Class TraLaiTests
         End Using
     End Sub
 #End Region
+
+    <Fact>
+    Public Sub CacManHinh_MoDuocTuChuongTrinh()
+        KetNoi()
+        Dim loi As New List(Of String)
+        Dim cac As Func(Of Form)() = {Function() New frmTraLaiThuocVatTu(), Function() New frmTraLaiThuocVatTu() With {.DuocDuyet = True},
+                                      Function() New frmTongHopTraLai(), Function() New frmTongHopTraLai() With {.DuocDuyet = True},
+                                      Function() New frmTraVoThuoc(), Function() New frmTraLaiDichVu(),
+                                      Function() New frmTongHopTraVo(), Function() New frmTongHopTraVo() With {._bDuocDuyet = True}, Function() New frmTimKiemNangCao()}
+        For Each tao In cac
+            Try
+                Using f = tao()
+                    Try
+                        f.Show()
+                        Application.DoEvents()
+                    Catch ex As ObjectDisposedException When f.IsDisposed
+                        ' frmTongHopTraLai closes itself when its lists are refused (loadForm False).
+                    End Try
+                End Using
+            Catch ex As Exception
+                loi.Add(ex.ToString())
+            End Try
+        Next
+        Assert.True(loi.Count = 0, String.Join(Environment.NewLine, loi))
+    End Sub
+
+    ''' <summary>Each test runs as the administrator; the next one starts as a plain user again.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ModSystem.bTaiKhoanQuanTri_ = False
+    End Sub
 End Class

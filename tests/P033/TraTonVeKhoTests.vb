@@ -4,6 +4,7 @@ Imports Xunit
 ''' <summary>033 frmTraTonVeKho (return of leftover ward stock), run against the SQL Server stand-in.</summary>
 <Collection("Controls")>
 Public Class TraTonVeKhoTests
+    Implements IDisposable
     Private Const Provider As String = "SqlServerStandIn.StandInFactory, SqlServerStandIn"
     Private Const Rieng As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
 
@@ -85,5 +86,10 @@ Public Class TraTonVeKhoTests
             Assert.StartsWith("71400", ModMsgBox.ThongBaoCuoi)
             Assert.Contains("sphuyphieunhaptraton", ModMsgBox.ThongBaoCuoi)
         End Using
+    End Sub
+
+    ''' <summary>Each test runs as the administrator; the next one starts as a plain user again.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ModSystem.bTaiKhoanQuanTri_ = False
     End Sub
 End Class

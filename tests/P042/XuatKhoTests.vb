@@ -4,6 +4,7 @@ Imports Xunit
 ''' <summary>042 frmXuatKho (store issue slips) and frmchongoimau (blood bags), run against the SQL Server stand-in.</summary>
 <Collection("Controls")>
 Public Class XuatKhoTests
+    Implements IDisposable
     Private Const Provider As String = "SqlServerStandIn.StandInFactory, SqlServerStandIn"
     Private Const Rieng As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
 
@@ -59,15 +60,21 @@ Public Class XuatKhoTests
     <Fact>
     Public Sub LuuDauPhieu_ThieuTruongBatBuoc_71601()
         KetNoi()
-        Using f As New frmXuatKho()
-            Gan(f, "bEditCP_", True)
-            C(f, "ucdateNgayPhieu").Value = Now
-            f.ActiveControl = C(f, "btnLuu")
-            Assert.False(f.LuuDortalorPhieu())
-            Assert.StartsWith("71601", ModMsgBox.ThongBaoCuoi)
-            Assert.Contains("Loại phiếu", ModMsgBox.ThongBaoCuoi)
-            Assert.Contains("Bộ phận nhận", ModMsgBox.ThongBaoCuoi)
-        End Using
+        Dim vanHoa = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("vi-VN")
+        Try
+            Using f As New frmXuatKho()
+                Gan(f, "bEditCP_", True)
+                C(f, "ucdateNgayPhieu").Value = Now
+                f.ActiveControl = C(f, "btnLuu")
+                Assert.False(f.LuuDortalorPhieu())
+                Assert.StartsWith("71601", ModMsgBox.ThongBaoCuoi)
+                Assert.Contains("Loại phiếu", ModMsgBox.ThongBaoCuoi)
+                Assert.Contains("Bộ phận nhận", ModMsgBox.ThongBaoCuoi)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = vanHoa
+        End Try
     End Sub
 
     <Fact>
@@ -121,5 +128,10 @@ Public Class XuatKhoTests
             Assert.Contains("spLayChiTietXuatMau", ModMsgBox.ThongBaoCuoi)
             Assert.Null(f.RowSelect)
         End Using
+    End Sub
+
+    ''' <summary>Each test runs as the administrator; the next one starts as a plain user again.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        ModSystem.bTaiKhoanQuanTri_ = False
     End Sub
 End Class

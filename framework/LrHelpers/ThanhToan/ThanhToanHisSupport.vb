@@ -138,7 +138,10 @@ Namespace LrHelperCore
         ''' <summary>Registers the end of the visit (a dangkyravien row at ngayRaVien) when the patient has none.</summary>
         Public Overrides Function TuDongTaoKetThucKhamBenhDb(db As CommonComponents.IDatabaseAccess, makcb As String, ngayRaVien As Date, Optional ByRef msg As String = "", Optional khongKiemTra As Boolean = False, Optional manhanvienkham As Integer = -1) As Boolean
             msg = ""
-            Dim tb = db.GetTableByName("dangkyravien", "makcb = '" & makcb.Replace("'", "''") & "'", "", "", msg)
+            ' The code goes as a parameter where the data layer takes one (ConnectData); IDatabaseAccess has no such call.
+            Dim cd = TryCast(db, ConnectData)
+            Dim tb = If(cd IsNot Nothing, cd.LayBangTheoTenThamSo("dangkyravien", msg, "makcb = @makcb", "makcb", SqlDbType.NVarChar, makcb),
+                        db.GetTableByName("dangkyravien", "makcb = '" & makcb.Replace("'", "''") & "'", "", "", msg))
             If tb Is Nothing OrElse Not String.IsNullOrEmpty(msg) Then Return False
             If tb.Rows.Count > 0 Then Return True
             Dim r = tb.NewRow()

@@ -54,10 +54,13 @@ Namespace LrSystemCore
             Return label.Text.Replace("*", "").Trim().TrimEnd(":"c).Trim()
         End Function
 
-        ''' <summary>DBNull.Value for Nothing, empty text and Date.MinValue; the value otherwise (for SQL parameters).</summary>
+        ''' <summary>DBNull.Value for Nothing, empty text, a zero number (an id or weight not set) and Date.MinValue; the
+        ''' value otherwise (for SQL parameters).</summary>
         Public Function ValNull(ByVal value As Object) As Object
             If value Is Nothing OrElse TypeOf value Is DBNull Then Return DBNull.Value
             If TypeOf value Is String AndAlso CStr(value).Trim() = "" Then Return DBNull.Value
+            Dim kieu = Type.GetTypeCode(value.GetType())
+            If kieu >= TypeCode.SByte AndAlso kieu <= TypeCode.Decimal AndAlso Convert.ToDouble(value) = 0 Then Return DBNull.Value
             If TypeOf value Is Date AndAlso CDate(value) = Date.MinValue Then Return DBNull.Value
             Return value
         End Function

@@ -53,6 +53,17 @@ Namespace LrSystemCore
             End Set
         End Property
 
+        ''' <summary>Empty text (a DBNull value's ToString, a cleared box) shows the box's zero: LrGiaTriKhong, else the
+        ''' formatted 0 (003 frmKetThucTM reads CDbl(Text) of boxes filled from a row).</summary>
+        Public Overrides Property Text As String
+            Get
+                Return MyBase.Text
+            End Get
+            Set(value As String)
+                MyBase.Text = If(String.IsNullOrEmpty(value), If(LrGiaTriKhong, DinhDang(0)), value)
+            End Set
+        End Property
+
         Private Function DinhDang(value As Double) As String
             Dim dau As String = "", soLe, coDinh As Integer
             DocMau(dau, soLe, coDinh)
