@@ -21,6 +21,8 @@ Public Module ModManHinh
             {GetType(frmTaiNanThuongTich), Function() New frmTaiNanThuongTich()},
             {GetType(ThanhToan.frmThanhToan), Function() New ThanhToan.frmThanhToan()},
             {GetType(ThanhToanBHYTTuNhan.frmThanhToanBHYTTuNhan), Function() New ThanhToanBHYTTuNhan.frmThanhToanBHYTTuNhan() With {.MaKCB = ModSystem.sMakcbLink}},
+            {GetType(ThanhToanVpNgoaiTru.frmThanhToanVpNgoaiTru), Function() New ThanhToanVpNgoaiTru.frmThanhToanVpNgoaiTru()},
+            {GetType(ThanhToanVpNoiTru.frmThanhToanVpNoiTru), Function() New ThanhToanVpNoiTru.frmThanhToanVpNoiTru()},
             {GetType(ThanhToanXa.frmThanhToanXa), Function() New ThanhToanXa.frmThanhToanXa()},
             {GetType(ThietLapChenh.frmThietLapChenh), Function() New ThietLapChenh.frmThietLapChenh()},
             {GetType(ThietLapPhuThu.frmThietLapPhuThu), Function() New ThietLapPhuThu.frmThietLapPhuThu()},

@@ -142,6 +142,7 @@ Partial Public Class frmThanhToanVpNgoaiTru
         _flgIgnore = True
         InitializeComponent()
         expCheck.SetMultiCheckEnabled(dtcChon, True)
+        _lblBorderRight = New Label With {.Width = 1, .Dock = DockStyle.Right, .BackColor = dtgDanhSachBN.GridColor, .Parent = dtgDanhSachBN}
         cbxDanhSach.SelectedIndex = 0
         uctTuNgay.Value = Date.Today
         uctDenNgay.Value = Date.Today.AddDays(1).AddSeconds(-1)
@@ -282,6 +283,14 @@ Partial Public Class frmThanhToanVpNgoaiTru
         AddHandler bgTienDo.DoWork, AddressOf tt.HienThiTienDo
         bgTienDo.RunWorkerAsync()
     End Sub
+
+    ''' <summary>The buttons' shortcuts: F5 load, F10 Excel, F12 run, Esc exit/stop.</summary>
+    Protected Overrides Function ProcessCmdKey(ByRef msg As Message, keyData As Keys) As Boolean
+        Dim btn As Button = If(keyData = Keys.F5, btnNap, If(keyData = Keys.F10, btnExcel, If(keyData = Keys.F12, CType(btnChay, Button), If(keyData = Keys.Escape, btnThoat, Nothing))))
+        If btn Is Nothing Then Return MyBase.ProcessCmdKey(msg, keyData)
+        btn.PerformClick()
+        Return True
+    End Function
 
     Private Sub btnNap_Click(sender As Object, e As EventArgs) Handles btnNap.Click
         ReLoad(Datas.DanhSachBenhNhan)

@@ -311,9 +311,10 @@ Public Class frmThietLapKhungGio
                 If dtgKhungGio.Rows(e.RowIndex).IsNewRow Then
                     ' The new row stays blank even if its cells already hold values.
                     e.Value = DBNull.Value
-                Else
+                ElseIf TypeOf e.Value Is TimeSpan Then
                     ' Only the Hours and Minutes parts are shown. A value of 1.02:30 (26.5 hours)
-                    ' displays as "02:30". The value must be a TimeSpan or the cast throws.
+                    ' displays as "02:30". Any other value (Mono formats a cell being bound with
+                    ' its text "") is left as it is.
                     e.Value = CType(e.Value, TimeSpan).Hours.ToString.PadLeft(2, "0"c) + ":" + CType(e.Value, TimeSpan).Minutes.ToString.PadLeft(2, "0"c)
                 End If
             End If

@@ -4,7 +4,7 @@
 '     Provider=SqlServerStandIn.StandInFactory, SqlServerStandIn
 '     Server=<path of the data file (absolute, or relative to the program's folder)>
 ' It keeps the tables in memory, loaded from and saved to that one file (a DataSet XML file with its schema,
-' primary keys included). It answers SELECT * (or a plain column list) FROM <table> [alias] [table hints] [WHERE <filter>]
+' primary keys included). It answers SELECT * (alias.*, or a plain column list) FROM <table> [alias] [table hints] [WHERE <filter>]
 ' [ORDER BY ...],
 ' the filter run through DataTable.Select after a light T-SQL adaptation (N'..', aliases, @parameters), and it
 ' stores the rows the data layer writes back through its command builder (INSERT / UPDATE / DELETE by key).
@@ -345,7 +345,7 @@ Public Class StandInCommand
     Private Const Name As String = "(?:\[[^\]]+\]|[\w#]+)"
     Private Const Obj As String = Name & "(?:\." & Name & ")*"
     Private Const Opt As RegexOptions = RegexOptions.IgnoreCase Or RegexOptions.Singleline
-    Private Shared ReadOnly ReSelect As New Regex("^\s*SELECT\s+(?:TOP\s*\(?\s*(?<top>\d+)\s*\)?\s+)?(?<cols>\*|" & Obj & "(?:\s*,\s*" & Obj & ")*)\s+FROM\s+(?<tbl>" & Obj & ")(?:\s+(?:AS\s+)?(?!WHERE\b|ORDER\b|WITH\b)(?<alias>\w+))?(?:\s*(?:WITH\s*)?\(\s*\w+(?:\s*,\s*\w+)*\s*\))?(?:\s+WHERE\s+(?<where>.+?))?(?:\s+ORDER\s+BY\s+(?<order>[^;()]+?))?\s*;?\s*$", Opt)
+    Private Shared ReadOnly ReSelect As New Regex("^\s*SELECT\s+(?:TOP\s*\(?\s*(?<top>\d+)\s*\)?\s+)?(?<cols>(?:" & Name & "\.)?\*|" & Obj & "(?:\s*,\s*" & Obj & ")*)\s+FROM\s+(?<tbl>" & Obj & ")(?:\s+(?:AS\s+)?(?!WHERE\b|ORDER\b|WITH\b)(?<alias>\w+))?(?:\s*(?:WITH\s*)?\(\s*\w+(?:\s*,\s*\w+)*\s*\))?(?:\s+WHERE\s+(?<where>.+?))?(?:\s+ORDER\s+BY\s+(?<order>[^;()]+?))?\s*;?\s*$", Opt)
     Private Shared ReadOnly ReInsert As New Regex("^\s*INSERT\s+INTO\s+(?<tbl>" & Obj & ")\s*\((?<cols>[^)]*)\)\s*VALUES\s*\((?<vals>[^)]*)\)\s*(?<ident>;\s*SELECT\s+SCOPE_IDENTITY\(\)\s*)?;?\s*$", Opt)
     Private Shared ReadOnly ReUpdate As New Regex("^\s*UPDATE\s+(?<tbl>" & Obj & ")\s+SET\s+(?<sets>.+?)\s+WHERE\s+(?<where>.+?)\s*;?\s*$", Opt)
     Private Shared ReadOnly ReDelete As New Regex("^\s*DELETE\s+(?:FROM\s+)?(?<tbl>" & Obj & ")\s+WHERE\s+(?<where>.+?)\s*;?\s*$", Opt)
@@ -443,7 +443,11 @@ Public Class StandInCommand
         Dim tbl = store.Table(m.Groups("tbl").Value)
         Dim prefix = "(?<![\w\]])(?:" & Regex.Escape(m.Groups("alias").Value) & "|" & Regex.Escape(tbl.TableName) & ")\."
         Dim cols As New List(Of DataColumn)
-        If m.Groups("cols").Value = "*" Then
+        If m.Groups("cols").Value.EndsWith("*") Then
+            ' alias.* (025 frmPhieuKhamCK: Select b1.* From t b1) names the one table.
+            Dim ten = m.Groups("cols").Value.TrimEnd("*"c).TrimEnd("."c)
+            If ten <> "" AndAlso Not ten.Equals(m.Groups("alias").Value, StringComparison.OrdinalIgnoreCase) AndAlso
+               Not Unquote(ten).Equals(tbl.TableName, StringComparison.OrdinalIgnoreCase) Then Throw New StandInException($"The multi-part identifier ""{ten}.*"" could not be bound.")
             cols.AddRange(tbl.Columns.Cast(Of DataColumn))
         Else
             For Each s In m.Groups("cols").Value.Split(","c)
