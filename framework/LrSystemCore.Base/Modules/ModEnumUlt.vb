@@ -74,7 +74,8 @@ Namespace LrSystemCore
         End Function
     End Module
 
-    ''' <summary>Lists built from an enum: ExEnum(Of T).ToDataTable gives columns intval, name, displayedtext.</summary>
+    ''' <summary>Lists built from an enum: ExEnum(Of T).ToDataTable gives columns intval, name, displayedtext and
+    ''' description (the member's Description attribute, else its displayed text).</summary>
     Public NotInheritable Class ExEnum(Of T As Structure)
         Private Sub New()
         End Sub
@@ -84,6 +85,7 @@ Namespace LrSystemCore
             tb.Columns.Add("intval", GetType(Integer))
             tb.Columns.Add("name", GetType(String))
             tb.Columns.Add("displayedtext", GetType(String))
+            tb.Columns.Add("description", GetType(String))
             Dim items = [Enum].GetValues(GetType(T)).Cast(Of [Enum]).Select(Function(v)
                                                                                  Dim f = GetType(T).GetField(v.ToString())
                                                                                  Dim z = If(f Is Nothing, Nothing, CType(Attribute.GetCustomAttribute(f, GetType(CommonComponents.ZOrderAttribute)), CommonComponents.ZOrderAttribute))
@@ -91,7 +93,9 @@ Namespace LrSystemCore
                                                                              End Function)
             For Each it In items.OrderBy(Function(x) x.Z).ThenBy(Function(x) Convert.ToInt64(x.V))
                 If Not all AndAlso Not ModEnumUlt.Bindable(it.V) Then Continue For
-                tb.Rows.Add(Convert.ToInt32(it.V), it.V.ToString(), ModEnumUlt.DisplayedText(it.V))
+                Dim f = GetType(T).GetField(it.V.ToString())
+                Dim d = If(f Is Nothing, Nothing, CType(Attribute.GetCustomAttribute(f, GetType(System.ComponentModel.DescriptionAttribute)), System.ComponentModel.DescriptionAttribute))
+                tb.Rows.Add(Convert.ToInt32(it.V), it.V.ToString(), ModEnumUlt.DisplayedText(it.V), If(d Is Nothing, ModEnumUlt.DisplayedText(it.V), d.Description))
             Next
             Return tb
         End Function

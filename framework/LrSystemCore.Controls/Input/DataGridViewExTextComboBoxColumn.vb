@@ -90,7 +90,7 @@ Namespace LrSystemCore
 
         Public Overrides ReadOnly Property EditType As Type
             Get
-                Return GetType(DataGridViewExTextComboBoxEditingControl)
+                Return GetType(ExTextComboBoxDataGridViewEditingControl)
             End Get
         End Property
 
