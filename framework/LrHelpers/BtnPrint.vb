@@ -265,11 +265,14 @@ Namespace LrHelperCore
         Public Property LuuLichSuInGiay As Boolean
         ''' <summary>Every template of the list is ticked by default, not only the first.</summary>
         Public Property MacDinhInTatCaMau As Boolean
+        ''' <summary>Kept apart from the check box's Visible, which reads False while the drop-down (where it is ticked) is closed.</summary>
+        Private _choPhepInMauCung As Boolean
         Public Property ChoPhepInMauCung As Boolean
             Get
-                Return _chkInMauCung.Visible
+                Return _choPhepInMauCung
             End Get
             Set(value As Boolean)
+                _choPhepInMauCung = value
                 _chkInMauCung.Visible = value
             End Set
         End Property

@@ -97,6 +97,13 @@ Public Class FrameworkFix2Tests
     End Sub
 
     <Fact>
+    Public Sub BtnPrint_InMauCung_GiuKhiDongDanhSach()
+        Dim b As New BtnPrint With {.ChoPhepInMauCung = True, .InMauCung = True}
+        Assert.NotNull(b.Popup)
+        Assert.True(b.InMauCung)
+    End Sub
+
+    <Fact>
     Public Sub StandIn_AliasSao()
         Dim ds As New DataSet("StandIn")
         Dim t = ds.Tables.Add("phieukhamck")

@@ -39,6 +39,9 @@ Public Class ThuChiTests
         Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p020_" & Guid.NewGuid().ToString("N") & ".xml")
         ds.WriteXml(tep, XmlWriteMode.WriteSchema)
         ModConnectData.duLieuLamViec_ = New ConnectData(Provider, "Data Source=" & tep, "standin")
+        ' The billing library reaches the database through its host, as the program's start sets it.
+        ThanhToanCore.ThanhToanConfigs.DbHelper = ModConnectData.duLieuLamViec_
+        ThanhToanCore.ThanhToanConfigs.HisHelper = New LrHelperCore.ThanhToanHisSupport()
         Return ModConnectData.duLieuLamViec_
     End Function
 
