@@ -30,7 +30,7 @@ Public Class GiuongTests
         End Using
     End Sub
 
-    <Fact(Skip:="LrTextBox (framework) leaves Tag Nothing when no row is chosen; the screen reads Tag.ToString (DBNull in the designer's resources)")>
+    <Fact(Skip:="The screen clears the preset bed when its department/room/bed lookups find no rows, and the stand-in data holds no bed catalogue to look up.")>
     Public Sub ChiTietGiuong_NapLichSu_DenThuTuc()
         SuaXepPhongGiuongTests.KetNoi()
         MoDenThuTuc(New frmChiTietGiuongBenh(1, 1, 1), "spgetchitietgiuong")
