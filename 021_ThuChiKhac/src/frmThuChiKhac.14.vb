@@ -298,6 +298,19 @@ Partial Public Class frmThuChiKhac
         txtTamThuTruoc.Modified = False
     End Sub
 
+    ''' <summary>
+    ''' The receipt a payment voucher refers to: the typed number, trimmed, is kept in the voucher's column named by
+    ''' the box (sophieuthu); empty text clears it.
+    ''' </summary>
+    Private Sub txtPhieuThu_Validating(sender As Object, e As System.ComponentModel.CancelEventArgs) Handles txtPhieuThu.Validating
+        If _flgIgnore OrElse txtPhieuThu.ReadOnly OrElse Not txtPhieuThu.Modified OrElse _rDortalorPhieu Is Nothing Then Return
+        txtPhieuThu.Text = txtPhieuThu.Text.Trim
+        If _rDortalorPhieu.Table.Columns.Contains(txtPhieuThu.AccessibleName) Then
+            _rDortalorPhieu(txtPhieuThu.AccessibleName) = If(txtPhieuThu.Text = "", DBNull.Value, CObj(txtPhieuThu.Text))
+        End If
+        txtPhieuThu.Modified = False
+    End Sub
+
     Private Sub mtsKhoXuat_SelectedValueChanged(sender As Object, e As System.EventArgs) Handles mtsKhoXuat.SelectedValueChanged
         If _flgIgnore Then Return
         ReLoad(If(_viewMode = Views.XemCpChuaThu, Datas.BanLeChuaThu, Datas.DsPhieu), True)

@@ -483,4 +483,182 @@ Partial Public Class frmToDieuTri
     End Sub
 #End Region
 
+#Region "Màn hình khác, khoản, phụ thu, chuyển mổ"
+    ''' <summary>
+    ''' The buttons that open a screen of the hospital program standing in no part (WBase makes it by class name, so
+    ''' nothing opens here): pharmacist's notes, the department allowed to edit costs, treatment history, insurance
+    ''' card, other exam and relatives' information, the eye test, sending a service to another hospital.
+    ''' </summary>
+    Private Sub ManHinhKhac_Click(sender As Object, e As EventArgs) Handles btnDuocGhiChu.Click, btnNVChonKhoaSua.Click, btnNVLichSuDieuTri.Click, btnNVSuaThe.Click,
+                                                                            btnNVThongTinKhamKhac.Click, btnNVThongTinNguoiNha.Click, btnXTDoThiLuc.Click, ptbChuyenDichVu.Click
+        If LrMaKcb = "" Then Exit Sub
+        If sender Is btnXTDoThiLuc Then btnXuTri.HidePopup()
+        Dim w As WBase
+        If sender Is btnDuocGhiChu Then
+            w = New WBase("frmDuocGhiChu", LrMaKcb, iMaThanhToan_)
+        ElseIf sender Is btnNVChonKhoaSua Then
+            w = New WBase("frmChonKhoaSua", LrMaKcb, LrMaDieuTri)
+        ElseIf sender Is btnNVLichSuDieuTri Then
+            w = New WBase("frmLichSuDieuTri", LrMaKcb)
+        ElseIf sender Is btnNVSuaThe Then
+            w = New WBase("frmSuaThe", LrMaKcb)
+        ElseIf sender Is btnNVThongTinKhamKhac Then
+            w = New WBase("frmThongTinKhamKhac", LrMaKcb, LrMaKhamBenh, LrMaDieuTri)
+        ElseIf sender Is btnNVThongTinNguoiNha Then
+            w = New WBase("frmThongTinNguoiNha", LrMaKcb)
+        ElseIf sender Is btnXTDoThiLuc Then
+            w = New WBase("frmDoThiLuc", LrMaKcb, LrMaKhamBenh, LrMaDieuTri)
+        Else
+            Dim oDr As DataRow = DongHienTai()
+            If oDr Is Nothing OrElse IsDBNull(oDr("mathanhtoanct")) Then Exit Sub
+            w = New WBase("frmChuyenDichVu", LrMaKcb, oDr("mathanhtoanct"))
+        End If
+        Dim dlr As DialogResult = DialogResult.Cancel
+        OpenNewFormWBase(w, , , True, Me, dlr)
+        ' A changed card or a service sent away changes the patient header or the lines.
+        If dlr = DialogResult.OK AndAlso sender Is btnNVSuaThe Then ucHC.NapBenhNhan(LrMaKcb, LrMaKhamBenh, LrMaDieuTri)
+        If dlr = DialogResult.OK AndAlso sender Is ptbChuyenDichVu Then LayChiTiet()
+    End Sub
+
+    ''' <summary>Ordering from the service tree (a screen in no part) adds lines: refused while the slip is edited, the orders reloaded after OK.</summary>
+    Private Sub btnNVCayDichVu_Click(sender As Object, e As EventArgs) Handles btnNVCayDichVu.Click, btnNVCayDichVu1.Click
+        If bThem_ OrElse bSua_ Then ThongBao.Hien(51042) : Return
+        If LrMaKcb = "" OrElse ucHC.DaChuyenKhoa(LrNoiTru, True) Then Exit Sub
+        Dim dlr As DialogResult = DialogResult.Cancel
+        OpenNewFormWBase(New WBase("frmCayDichVu", LrMaKcb, LrMaKhamBenh, LrMaDieuTri, iMaThanhToan_), , , True, Me, dlr)
+        If dlr = DialogResult.OK Then LayYLenh(True)
+    End Sub
+
+    ''' <summary>The lab and imaging results of the treatment: the treatment-sheet picker (009) in its results mode.</summary>
+    Private Sub btnNVKetQuaCLS_Click(sender As Object, e As EventArgs) Handles btnNVKetQuaCLS.Click
+        If LrMaKcb = "" Then Exit Sub
+        OpenNewFormWBase(New WBase("frmPhieuDieuTriChon", KieuChonPhieuDieuTri.KetQuaCLS, LrMaKcb, LrMaKhamBenh, LrMaDieuTri, txtNgay.Value), , , True, Me)
+    End Sub
+
+    ''' <summary>Moves the current line to another account (khoản), as the order information screen (019) does.</summary>
+    Private Sub btnNVChuyenKhoan_Click(sender As Object, e As EventArgs) Handles btnNVChuyenKhoan.Click
+        If bThem_ OrElse bSua_ Then ThongBao.Hien(51042) : Return
+        Dim oDr As DataRow = DongHienTai()
+        If oDr Is Nothing OrElse IsDBNull(oDr("mathanhtoanct")) Then Exit Sub
+        Dim sLoi As String = ""
+        Me.Cursor = Cursors.WaitCursor
+        Dim dtKhoan As DataTable = duLieuLamViec_.StoredToDatatable("getkhoantheohh", sLoi, "mathanhtoanct", SqlDbType.NVarChar, oDr("mathanhtoanct").ToString, "LayCa", SqlDbType.Bit, 1)
+        If dtKhoan Is Nothing OrElse sLoi <> "" Then
+            ThongBao.Hien(51002, sLoi)
+        Else
+            Dim frm As New frmNhapGiaTri("Chọn khoản cần chuyển", NhapGiaTri.MotBang, "Chọn khoản:", Nothing, dtKhoan, "makhoan,tenkhoan",
+                                         "makhoan|H=Mã|W=80|A=32;tenkhoan|H=Tên|W=FILL;", New Size(400, 250), False, True, Me.Name & "ChuyenKhoanThanhToan")
+            If frm.ShowDialog(Me) = DialogResult.OK Then
+                If ClsThanhToan.ChuyenKhoanTT(LrMaKcb, oDr("mathanhtoanct").ToString, frm.GiaTri("makhoan").ToString, ChuyenKhoanOptions.None, sLoi, 0) Then
+                    ThongBao.Hien(51003)
+                    LayYLenh(True)
+                Else
+                    ThongBao.Hien(55055, sLoi)
+                End If
+            End If
+        End If
+        Me.Cursor = Cursors.Default
+    End Sub
+
+    ''' <summary>
+    ''' The surcharge of the current line (thanhtoanct.tlcophuthu: có / không / theo danh mục), as the billing screen
+    ''' (011) sets it; the patient's money is recalculated.
+    ''' </summary>
+    Private Sub mnuTlPhuThu_Click(sender As Object, e As EventArgs) Handles mnuCoPhuThu.Click, mnuKhongCoPhuThu.Click, mnuPhuThuTheoDM.Click
+        Dim oDr As DataRow = DongHienTai()
+        If oDr Is Nothing OrElse IsDBNull(oDr("mathanhtoanct")) OrElse bThemCT_ OrElse bSuaCT_ Then Exit Sub
+        Dim sLoi As String = ""
+        Dim dt As DataTable = duLieuLamViec_.LayBangTheoTenThamSo("thanhtoanct", sLoi, "mathanhtoanct = @ma", "ma", SqlDbType.BigInt, CLng(oDr("mathanhtoanct")))
+        If dt IsNot Nothing AndAlso sLoi = "" AndAlso dt.Rows.Count > 0 Then
+            dt.Rows(0)("tlcophuthu") = If(sender Is mnuCoPhuThu, CObj(True), If(sender Is mnuKhongCoPhuThu, CObj(False), DBNull.Value))
+            duLieuLamViec_.CNDatatable(dt, "thanhtoanct", sLoi)
+            LuuVetNguoiDung(DuLieuLV.UPDATE, "{" & LrMaKcb & "} Sửa thiết lập tiền phụ thu trên chi phí [" & oDr("tenhh").ToString & "] thành [" & CType(sender, ToolStripItem).Text & "]" &
+                            If(sLoi = "", " thành công.", " thất bại. Lỗi: " & sLoi), Me.Name)
+            If sLoi = "" Then ClsThanhToan.TinhTienBN(LrMaKcb, TinhTienBNOptions.TinhLaiTien, sLoi)
+        End If
+        If sLoi <> "" Then ThongBao.Hien(51002, sLoi) : Exit Sub
+        For Each m In {mnuCoPhuThu, mnuKhongCoPhuThu, mnuPhuThuTheoDM}
+            m.Checked = m Is sender
+        Next
+        BGNapThanhToan(False)
+    End Sub
+
+    ''' <summary>
+    ''' Drugs and supplies ordered with the current line (in-hospital or outside): the sheet opened on that line, as
+    ''' the operating-room costs are (a nonzero detail id loads the lines ordered with it).
+    ''' </summary>
+    Private Sub mnuThuocKemTheo_Click(sender As Object, e As EventArgs) Handles mnuThuocKemTheoNoi.Click, mnuThuocKemTheoNgoai.Click
+        Dim oDr As DataRow = DongHienTai()
+        If oDr Is Nothing OrElse IsDBNull(oDr("mathanhtoanct")) OrElse bThem_ OrElse bSua_ Then Exit Sub
+        Dim bNoi As Boolean = sender Is mnuThuocKemTheoNoi
+        Dim Frm As New frmToDieuTri(LrMaKcb, LrMaKhamBenh, LrMaDieuTri, If(bNoi, iLoaiKhoXuat_, LoaiKhoXuat.DonThuocBHYT), bPhongMo_, oDr("mathanhtoanct"), True, LrNoiTru, iKieuKe_, 0, True, False)
+        Frm.Text = CType(sender, ToolStripItem).Text
+        Frm.Name = "frmToDieuTriKT" & If(bNoi, "N", "NG")
+        Dim dlr As DialogResult = DialogResult.Cancel
+        OpenNewForm(Frm, , True, Me, dlr)
+        If dlr = DialogResult.OK Then LayYLenh(True)
+    End Sub
+
+    ''' <summary>Routes the current service line again to where it is done (the icon shows only with routing on).</summary>
+    Private Sub ptbChuyenNoiLam_Click(sender As Object, e As EventArgs) Handles ptbChuyenNoiLam.Click
+        Dim oDr As DataRow = DongHienTai()
+        If oDr Is Nothing OrElse IsDBNull(oDr("mathanhtoanct")) OrElse bThemCT_ OrElse bSuaCT_ Then Exit Sub
+        Dim sLoi As String = ""
+        If PhanLuongDV(oDr("mathanhtoan"), oDr("mathanhtoanct"), sLoi) Then
+            LayChiTiet()
+        ElseIf sLoi <> "" Then
+            ThongBao.Hien(51002, sLoi)
+        End If
+    End Sub
+
+    ''' <summary>Makes the surcharge adjustment of the current line and shows its amount, as saving a line does.</summary>
+    Private Sub ptbDieuChinhPhuThu_Click(sender As Object, e As EventArgs) Handles ptbDieuChinhPhuThu.Click
+        Dim oDr As DataRow = DongHienTai()
+        If oDr Is Nothing OrElse IsDBNull(oDr("mathanhtoanct")) OrElse bThemCT_ OrElse bSuaCT_ Then Exit Sub
+        ModLinhHel.TuDongDieuChinh(oDr("mathanhtoanct"))
+        If oDr.Table.Columns.Contains("tiendcphuthu") Then
+            Dim dt As DataTable = duLieuLamViec_.LayBangTheoTenThamSo("dieuchinh", "", "mathanhtoanct = @ma AND maloaidc = 2", "ma", SqlDbType.BigInt, CLng(oDr("mathanhtoanct")))
+            If dt IsNot Nothing AndAlso dt.Rows.Count > 0 Then
+                bDangNap_ = True
+                oDr("tiendcphuthu") = dt.Compute("SUM(sotien)", "")
+                oDr.AcceptChanges()
+                bDangNap_ = False
+            End If
+        End If
+        BGNapThanhToan(False)
+    End Sub
+
+    ''' <summary>
+    ''' Undoes the transfer to the operating room of every procedure line of the slip: their surgery records, while
+    ''' the patient isn't returned nor the surgery completed (PTTrangThai), are deleted as the procedures worklist
+    ''' deletes one.
+    ''' </summary>
+    Private Sub ptbHuyChuyenMo_Click(sender As Object, e As EventArgs) Handles ptbHuyChuyenMo.Click
+        If iMaThanhToan_ = 0 OrElse bThemCT_ OrElse bSuaCT_ Then Exit Sub
+        Dim sLoi As String = ""
+        Dim dt As DataTable = duLieuLamViec_.LayBangTheoTenThamSo("phauthuat", sLoi, "makcb = @makcb AND mathanhtoan = @ma AND chuyenmo = 1",
+                                                                   "makcb", SqlDbType.NVarChar, LrMaKcb, "ma", SqlDbType.Int, iMaThanhToan_)
+        If dt Is Nothing OrElse sLoi <> "" Then ThongBao.Hien(51002, sLoi) : Exit Sub
+        If dt.Rows.Count = 0 Then Exit Sub
+        Dim sMaPhauThuat As String = String.Join(",", dt.Rows.Cast(Of DataRow).Select(Function(r) r("maphauthuat").ToString))
+        Dim dtCT As DataTable = oGridGrouper.DataSource
+        Dim sTen As String = If(dtCT Is Nothing, "", String.Concat(dtCT.Select("phauthuat = 1 AND chuyenmo = 1").Select(Function(r) vbCrLf & " - " & r("maview").ToString & "-" & r("tenhh").ToString)))
+        If Not PTTrangThai(LrMaKcb, sMaPhauThuat, "11") OrElse ThongBao.HienLap(52360, iSoLanHoiKhiXoa_, sTen) = MsgBoxResult.Cancel Then Exit Sub
+        Me.Cursor = Cursors.WaitCursor
+        Dim oKetQua = duLieuLamViec_.StoredExecReturn("spdelthuthuatlam", sLoi, New String() {"thongbao1", "8", "thongbao2", "4000"},
+                                                      New Object() {"makcb", SqlDbType.NVarChar, LrMaKcb, "maphauthuat", SqlDbType.NVarChar, sMaPhauThuat,
+                                                                    "thongbao1", SqlDbType.Int, 0, "thongbao2", SqlDbType.NVarChar, ""})
+        Me.Cursor = Cursors.Default
+        If sLoi <> "" Then
+            ThongBao.Hien(52361, sLoi)
+        ElseIf oKetQua(0) <> 0 Then
+            ThongBao.Hien(oKetQua(0), oKetQua(1))
+        Else
+            LuuVetNguoiDung(DuLieuLV.UPDATE, "Hủy chuyển mổ {makcb}={" & LrMaKcb & "};{maphauthuat}={" & sMaPhauThuat & "}", Me.Name)
+            bThayDoi_ = True
+            LayChiTiet()
+        End If
+    End Sub
+#End Region
+
 End Class

@@ -29,9 +29,11 @@ Public Class ToDieuTriTests
         pt.Columns.Add("hoantatmo", GetType(Boolean))
         pt.Columns.Add("datra", GetType(Boolean))
         pt.Columns.Add("duyetmo", GetType(Boolean))
+        pt.Columns.Add("mathanhtoan", GetType(Integer))
+        pt.Columns.Add("chuyenmo", GetType(Integer))
         pt.PrimaryKey = {pt.Columns("maphauthuat")}
-        pt.Rows.Add("BN1", "1", "11", "M1", "01/01/2024 08:00", "01/01/2024 10:00", "01/01/2024 10:30", False, False, False)
-        pt.Rows.Add("BN1", "2", "12", "M1", "01/01/2024 09:00", "01/01/2024 11:00", "01/01/2024 11:30", True, False, False)
+        pt.Rows.Add("BN1", "1", "11", "M1", "01/01/2024 08:00", "01/01/2024 10:00", "01/01/2024 10:30", False, False, False, 5, 1)
+        pt.Rows.Add("BN1", "2", "12", "M1", "01/01/2024 09:00", "01/01/2024 11:00", "01/01/2024 11:30", True, False, False, 6, 1)
         ds.WriteXml(tep, XmlWriteMode.WriteSchema)
         ModConnectData.duLieuLamViec_ = New ConnectData(Provider, "Data Source=" & tep, "standin")
         ModSystem.bTaiKhoanQuanTri_ = True
@@ -177,5 +179,22 @@ Public Class ToDieuTriTests
         Assert.True(LrHelperCore.ModPTHel.PTKiemTraTrungGio("BN1", 2))
         Assert.True(LrHelperCore.ModPTHel.PTKiemTraTrungMay("BN1", 2, New Date(2024, 1, 1, 9, 0, 0), New Date(2024, 1, 1, 11, 0, 0), Nothing, "M1", ""))
         Assert.False(LrHelperCore.ModPTHel.PTKiemTraTrungMay("BN1", 2, New Date(2024, 1, 2, 9, 0, 0), New Date(2024, 1, 2, 11, 0, 0), Nothing, "M1", ""))
+    End Sub
+
+    ''' <summary>Undoing the slip's transfers to the operating room: refused while a surgery is completed, else the
+    ''' surgery records go to the worklist's delete procedure (refused by the stand-in).</summary>
+    <Fact>
+    Public Sub HuyChuyenMo_PhauThuatDaHoanTat_KhongXoa_ConLaiDenThuTucXoa()
+        Using frm = MoToDieuTri()
+            Dim huy = frm.GetType().GetMethod("ptbHuyChuyenMo_Click", BindingFlags.Instance Or BindingFlags.NonPublic)
+            Dim ma = frm.GetType().GetField("iMaThanhToan_", BindingFlags.Instance Or BindingFlags.NonPublic)
+            ModMsgBox.ThongBaoCuoi = ""
+            ma.SetValue(frm, Convert.ChangeType(6, ma.FieldType))
+            huy.Invoke(frm, {Nothing, EventArgs.Empty})
+            Assert.Equal("", ModMsgBox.ThongBaoCuoi)
+            ma.SetValue(frm, Convert.ChangeType(5, ma.FieldType))
+            huy.Invoke(frm, {Nothing, EventArgs.Empty})
+            Assert.Contains("spdelthuthuatlam", ModMsgBox.ThongBaoCuoi)
+        End Using
     End Sub
 End Class
