@@ -146,8 +146,10 @@ Partial Public Class frmThanhToan
 #End Region
 
 #Region "Tính tiền, thanh toán"
-    ''' <summary>Runs one billing job of the library for the patient, shows its message and reloads.</summary>
-    Private Sub ChayTacVu(ByVal tacVu As Func(Of String, String, Boolean))
+    Private Delegate Function TacVu(ByVal ma As String, ByRef msg As String) As Boolean
+
+    ''' <summary>Runs one billing job of the library for the patient, shows its message (ByRef, so the job's message reaches it) and reloads.</summary>
+    Private Sub ChayTacVu(ByVal tacVu As TacVu)
         If IsNullOrEmpty(MaKCB) Then Exit Sub
         Dim msg As String = ""
         SetCursor(Cursors.WaitCursor)
@@ -158,15 +160,15 @@ Partial Public Class frmThanhToan
     End Sub
 
     Private Sub btnTinhLaiTien_Click(sender As Object, e As EventArgs) Handles btnTinhLaiTien.Click
-        ChayTacVu(Function(ma, msg) ClsThanhToan.TinhTienBN(ma, TinhTienBNOptions.TinhLaiTien, msg))
+        ChayTacVu(Function(ma As String, ByRef msg As String) ClsThanhToan.TinhTienBN(ma, TinhTienBNOptions.TinhLaiTien, msg))
     End Sub
 
     Private Sub btnTinhLaiChenh_Click(sender As Object, e As EventArgs) Handles btnTinhLaiChenh.Click
-        ChayTacVu(Function(ma, msg) ClsThanhToan.TinhTienBN(ma, TinhTienBNOptions.TinhLai_XoaThietLapChenh, msg))
+        ChayTacVu(Function(ma As String, ByRef msg As String) ClsThanhToan.TinhTienBN(ma, TinhTienBNOptions.TinhLai_XoaThietLapChenh, msg))
     End Sub
 
     Private Sub btnThanhToanLai_Click(sender As Object, e As EventArgs) Handles btnThanhToanLai.Click
-        ChayTacVu(Function(ma, msg) ClsThanhToan.ThanhToanBN(ma, btnThanhToan.NgayTT, btnThanhToan.NgayRV, ThanhToanCore.ThanhToanOptions.ThanhToanLai, msg))
+        ChayTacVu(Function(ma As String, ByRef msg As String) ClsThanhToan.ThanhToanBN(ma, btnThanhToan.NgayTT, btnThanhToan.NgayRV, ThanhToanCore.ThanhToanOptions.ThanhToanLai, msg))
     End Sub
 
     ''' <summary>A settlement (or its cancellation) made by the Pay button: the screen shows the new state.</summary>
@@ -197,7 +199,7 @@ Partial Public Class frmThanhToan
     ''' <summary>Cancels the "đã xuất XML" state of the patient (checks first).</summary>
     Private Sub btnXml_Click(sender As Object, e As EventArgs) Handles btnXml.Click
         If IsNullOrEmpty(MaKCB) OrElse Not StInfo.DaXuatXML Then Exit Sub
-        ChayTacVu(Function(ma, msg) ClsThanhToan.KiemTraTruocHuyXML(ma, msg) AndAlso ClsThanhToan.HuyXuatXML(ma, msg))
+        ChayTacVu(Function(ma As String, ByRef msg As String) ClsThanhToan.KiemTraTruocHuyXML(ma, msg) AndAlso ClsThanhToan.HuyXuatXML(ma, msg))
     End Sub
 
     ''' <summary>Price-difference settings of the patient's charges (017); with Shift held the settings are deleted and recalculated.</summary>
@@ -216,7 +218,7 @@ Partial Public Class frmThanhToan
     Private Sub btnDcTongCp_Click(sender As Object, e As EventArgs) Handles btnDcTongCp.Click
         If IsNullOrEmpty(MaKCB) Then Exit Sub
         If ModifierKeys = Keys.Shift Then
-            ChayTacVu(Function(ma, msg) DieuChinhTong.frmDieuChinhTong.DieuChinhVe0(ma, True, msg))
+            ChayTacVu(Function(ma As String, ByRef msg As String) DieuChinhTong.frmDieuChinhTong.DieuChinhVe0(ma, True, msg))
             Exit Sub
         End If
         ModSystem.sMakcbLink = MaKCB
@@ -367,6 +369,200 @@ Partial Public Class frmThanhToan
     Private Sub mnuXemGiaDV_Click(sender As Object, e As EventArgs) Handles mnuXemGiaDV.Click
         If _frmXemGia Is Nothing OrElse _frmXemGia.IsDisposed Then _frmXemGia = New XemGiaDichVu.frmXemGiaDichVu()
         If Not _frmXemGia.Visible Then _frmXemGia.Show(Me) Else _frmXemGia.Activate()
+    End Sub
+#End Region
+
+#Region "Xử trí"
+    ''' <summary>The charges ticked in the grid (the current one when none is), group headers left out.</summary>
+    Private Function ChiPhiDangChon() As List(Of DataRow)
+        Dim rows As IEnumerable(Of DataGridViewRow) = dtgChiPhi.SelectedRows.Cast(Of DataGridViewRow)()
+        If Not rows.Any() AndAlso dtgChiPhi.CurrentRow IsNot Nothing Then rows = {dtgChiPhi.CurrentRow}
+        Return rows.Where(Function(g) Not grgChiPhi.IsGroupHeader(g) AndAlso TypeOf g.DataBoundItem Is DataRowView).Select(Function(g) CType(g.DataBoundItem, DataRowView).Row).ToList()
+    End Function
+
+    ''' <summary>The charges of account kind BN100 among those chosen (all chosen where the list has no maloaik).</summary>
+    Private Function ThuocBN100DangChon() As List(Of DataRow)
+        Return ChiPhiDangChon().Where(Function(r) Not r.Table.Columns.Contains("maloaik") OrElse CInt(IsNull(r("maloaik"), 0)) = CInt(ThanhToanCore.MaLoaiKs.BN100)).ToList()
+    End Function
+
+    ''' <summary>
+    ''' A screen of the hospital program that stands in no part (frm + the name the status options LayTrangThaiBNOptions.Cs*
+    ''' give it, or the button's own name): it takes the patient from sMakcbLink like 017 and 020's screens; where its class
+    ''' is in no assembly here nothing opens.
+    ''' </summary>
+    Private Sub MoCuaSoBN(ByVal tenForm As String)
+        If IsNullOrEmpty(MaKCB) Then Exit Sub
+        ModSystem.sMakcbLink = MaKCB
+        Dim f As Form = New WBase(tenForm).TaoForm()
+        If f Is Nothing Then Exit Sub
+        Using f
+            If f.ShowDialog(Me) = DialogResult.Yes Then ReLoad()
+        End Using
+    End Sub
+
+    Private Sub btnCuaSoBN_Click(sender As Object, e As EventArgs) Handles btnBH100.Click, btnNgheo.Click, btnDanToc.Click, btnPhuNu.Click, btnDieuChinh.Click, btnXuTriDieuDinh.Click,
+            btnSuaThangQT.Click, btnXacNhanTronVien.Click, btnXacNhanTtGoi.Click, btnMuaDichVu.Click, btnXuTriMuaDichVu.Click, btnCheckCongBH.Click, btnChupAnhLuu.Click,
+            btnGiamDinh.Click, btnDonThuoc.Click, btnNgoaiDS.Click, btnQuyetToan.Click, btnSuaThe.Click, btnKtHangNgay.Click, btnChonXuatXml.Click
+        Select Case True
+            Case sender Is btnBH100 : MoCuaSoBN("frmXacNhanBH100")
+            Case sender Is btnNgheo, sender Is btnDanToc, sender Is btnPhuNu : MoCuaSoBN("frmXacNhanNgheoDt")
+            Case sender Is btnDieuChinh, sender Is btnXuTriDieuDinh : MoCuaSoBN("frmDieuChinh")
+            Case sender Is btnSuaThangQT : MoCuaSoBN("frmSuaThangQT")
+            Case sender Is btnXacNhanTronVien : MoCuaSoBN("frmXacNhanTronVien")
+            Case sender Is btnXacNhanTtGoi : MoCuaSoBN("frmGoiDichVuBN")
+            ' The service ordering screen (025 names it frmKeDichVu); KeDichVuYeuCau opens it through this button.
+            Case sender Is btnMuaDichVu, sender Is btnXuTriMuaDichVu : MoCuaSoBN("frmKeDichVu")
+            Case Else : MoCuaSoBN("frm" & CType(sender, Control).Name.Substring(3))
+        End Select
+    End Sub
+
+    ''' <summary>Manual Checkin XML 130 of a BHYT patient (spcheckinxml130, as 029 runs it); the code names no procedure that cancels a check-in.</summary>
+    Private Sub btnCheckin130_Click(sender As Object, e As EventArgs) Handles btnCheckin130.Click
+        If IsNullOrEmpty(MaKCB) OrElse Not StInfo.DoiTuongBHYT OrElse btnCheckin130.BackColor = _ColorActived Then Exit Sub
+        ChayTacVu(Function(ma As String, ByRef msg As String) DB.StoredExec("spcheckinxml130", msg, "makcb", SqlDbType.NVarChar, ma, "noicheckin", SqlDbType.Int, ModThietLap.noiCheckInXml130,
+                                                  "checkinthucong", SqlDbType.Bit, True, "checkinlai", SqlDbType.Bit, False))
+    End Sub
+
+    ''' <summary>Ends the visit (the discharge registration the library's host makes when it settles) at the discharge date shown.</summary>
+    Private Sub btnKetThuKham_Click(sender As Object, e As EventArgs) Handles btnKetThuKham.Click
+        ChayTacVu(Function(ma As String, ByRef msg As String) ThanhToanCore.ThanhToanConfigs.HisHelper.TuDongTaoKetThucKhamBenhDb(DB, ma, If(uctNgayRv.Value = Date.MinValue, DB.Now(), uctNgayRv.Value), msg))
+    End Sub
+
+    ''' <summary>Settles the paid patient again at the payment date typed (checked first), as btnThanhToanLai does at the kept one.</summary>
+    Private Sub btnSuaNgayTT_Click(sender As Object, e As EventArgs) Handles btnSuaNgayTT.Click
+        ChayTacVu(Function(ma As String, ByRef msg As String) ClsThanhToan.KiemTraNgayTT(ma, uctNgayTt.Value, ThanhToanCore.KiemTraNgayTTOptions.MacDinh, msg) AndAlso
+                      ClsThanhToan.ThanhToanBN(ma, uctNgayTt.Value, uctNgayRv.Value, ThanhToanCore.ThanhToanOptions.ThanhToanLai, msg))
+    End Sub
+
+    ''' <summary>Approves the patient's lab/imaging orders not yet done (spgetclschualam, DuyetLamTatCa), as 014 does per patient.</summary>
+    Private Sub btnDuyetLamCLS_Click(sender As Object, e As EventArgs) Handles btnDuyetLamCLS.Click
+        ChayTacVu(Function(ma As String, ByRef msg As String)
+                      Dim tb As DataTable = DB.StoredToDatatable("spgetclschualam", msg, "makcb", SqlDbType.NVarChar, ma)
+                      If Not IsNullOrEmpty(msg) Then Return False
+                      msg = If(tb.Rows.Count = 0, "Không có dịch vụ CLS nào chưa làm để duyệt làm.", ModCLS.DuyetLamTatCa(ma, ModSystem.iNguoiDungID_, ModSystem.iNguoiDungID_, DB.Now(), True))
+                      Return IsNullOrEmpty(msg)
+                  End Function)
+    End Sub
+
+    ''' <summary>Marks the chosen charges as debt (thanhtoanct.congno), or unmarks them when the first is marked.</summary>
+    Private Sub btnCongNo_Click(sender As Object, e As EventArgs) Handles btnCongNo.Click, btnXuTriCongNo.Click
+        Dim ds = ChiPhiDangChon()
+        If IsNullOrEmpty(MaKCB) OrElse ds.Count = 0 Then Exit Sub
+        Dim congNo As Boolean = Not CBool(IsNull(ds(0)("congno"), False))
+        ChayTacVu(Function(ma As String, ByRef msg As String) SuaChiPhi(ma, ds, "congno", congNo, msg))
+    End Sub
+
+    ''' <summary>Writes one column of the charges' thanhtoanct rows (spgetchiphibntinhtien, as the surcharge menu does); False with msg at the first failure.</summary>
+    Private Function SuaChiPhi(ByVal ma As String, ByVal ds As List(Of DataRow), ByVal cot As String, ByVal giaTri As Object, ByRef msg As String) As Boolean
+        For Each r In ds
+            Dim tb As DataTable = DB.StoredToDatatable("spgetchiphibntinhtien", msg, "makcb", SqlDbType.NVarChar, ma, "mathanhtoanct", SqlDbType.BigInt, r("mathanhtoanct"))
+            If Not IsNullOrEmpty(msg) Then Return False
+            If tb.Rows.Count = 0 Then Continue For
+            tb.Rows(0)(cot) = giaTri
+            DB.CNDatatable(tb, TbNames.ThanhToanCt, msg, True)
+            LuuVetNguoiDung(DuLieuLV.ChinhSua, "{" & ma & "} Sửa [" & cot & "] = [" & giaTri.ToString() & "] trên chi phí [" & r("tenhh").ToString() & "]" & If(IsNullOrEmpty(msg), " thành công.", " thất bại. Lỗi: " & msg), KeyLuuVet, 0, "")
+            If Not IsNullOrEmpty(msg) Then Return False
+        Next
+        Return True
+    End Function
+
+    ''' <summary>The quantity of the current BN100 drug, typed, and the bill recalculated.</summary>
+    Private Sub mnuSuaThuocBN100_Click(sender As Object, e As EventArgs) Handles mnuSuaThuocBN100.Click
+        Dim ds = ThuocBN100DangChon().Take(1).ToList()
+        If IsNullOrEmpty(MaKCB) OrElse ds.Count = 0 Then Exit Sub
+        Dim sl As Decimal
+        Using f As New frmNhapGiaTri(mnuSuaThuocBN100.Text, NhapGiaTri.So, ds(0)("tenhh").ToString(), ds(0)("soluong"))
+            If f.ShowDialog(Me) <> DialogResult.OK OrElse Not Decimal.TryParse(CStr(f.GiaTri), sl) Then Exit Sub
+        End Using
+        ChayTacVu(Function(ma As String, ByRef msg As String) SuaChiPhi(ma, ds, "soluong", sl, msg) AndAlso ClsThanhToan.TinhTienBN(ma, TinhTienBNOptions.TinhLaiTien, msg))
+    End Sub
+
+    ''' <summary>Deletes the chosen BN100 drugs (spxoachiphibn, as 014 deletes charges) and recalculates the bill.</summary>
+    Private Sub mnuXoaThuocBN100_Click(sender As Object, e As EventArgs) Handles mnuXoaThuocBN100.Click
+        Dim ds = ThuocBN100DangChon()
+        If IsNullOrEmpty(MaKCB) OrElse ds.Count = 0 Then Exit Sub
+        ChayTacVu(Function(ma As String, ByRef msg As String) DB.StoredExec("spxoachiphibn", msg, "mathanhtoancts", SqlDbType.NVarChar, String.Join(", ", ds.Select(Function(r) r("mathanhtoanct").ToString()))) AndAlso
+                      IsNullOrEmpty(msg) AndAlso ClsThanhToan.TinhTienBN(ma, TinhTienBNOptions.TinhLaiTien, msg))
+    End Sub
+
+    ''' <summary>Moves the chosen charges to an account picked from their allowed ones (getkhoantheohh), as 019's menu does.</summary>
+    Private Sub mnuKhoanDeChuyen_Click(sender As Object, e As EventArgs) Handles mnuKhoanDeChuyen.Click
+        Dim ds = ChiPhiDangChon()
+        If IsNullOrEmpty(MaKCB) OrElse ds.Count = 0 Then Exit Sub
+        Dim ma As String = String.Join(", ", ds.Select(Function(r) r("mathanhtoanct").ToString()))
+        Dim msg As String = ""
+        Dim dtKhoan As DataTable = DB.StoredToDatatable("getkhoantheohh", msg, "mathanhtoanct", SqlDbType.NVarChar, ma, "LayCa", SqlDbType.Bit, 1)
+        If dtKhoan Is Nothing OrElse Not IsNullOrEmpty(msg) Then
+            ThongBao.Hien(51002, msg)
+            Exit Sub
+        End If
+        Using f As New frmNhapGiaTri("Chọn khoản cần chuyển", NhapGiaTri.MotBang, "Chọn khoản:", Nothing, dtKhoan, "makhoan,tenkhoan",
+                                     "makhoan|H=Mã|W=80|A=32;tenkhoan|H=Tên|W=FILL;", New Size(400, 250), False, True, Me.Name & "ChuyenKhoanThanhToan")
+            If f.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+            If ClsThanhToan.ChuyenKhoanTT(MaKCB, ma, CInt(f.GiaTri("makhoan")), ThanhToanCore.ChuyenKhoanOptions.MacDinh, msg) Then ThongBao.Hien(51003) Else ThongBao.Hien(55055, msg)
+        End Using
+        ReLoad()
+    End Sub
+
+    ''' <summary>Who entered the current charge (its ailam).</summary>
+    Private Sub mnuAiKeChiPhi_Click(sender As Object, e As EventArgs) Handles mnuAiKeChiPhi.Click
+        Dim ds = ChiPhiDangChon()
+        If ds.Count > 0 AndAlso ds(0).Table.Columns.Contains("ailam") Then ShowAiLam(ds(0)("ailam").ToString())
+    End Sub
+
+    ''' <summary>Who made the slip of the current charge (the slip's ailam in the slip list).</summary>
+    Private Sub mnuAiLapPhieu_Click(sender As Object, e As EventArgs) Handles mnuAiLapPhieu.Click
+        Dim ds = ChiPhiDangChon()
+        If ds.Count = 0 OrElse _tbDsPhieu Is Nothing OrElse Not _tbDsPhieu.Columns.Contains("ailam") Then Exit Sub
+        Dim ph = _tbDsPhieu.AsEnumerable().FirstOrDefault(Function(r) r("mathanhtoan").ToString() = ds(0)("mathanhtoan").ToString())
+        If ph IsNot Nothing Then ShowAiLam(ph("ailam").ToString())
+    End Sub
+
+    ''' <summary>The store that issued the current charge (its tenkho).</summary>
+    Private Sub mnuKhoXuat_Click(sender As Object, e As EventArgs) Handles mnuKhoXuat.Click
+        Dim ds = ChiPhiDangChon()
+        If ds.Count > 0 AndAlso ds(0).Table.Columns.Contains("tenkho") Then ModMsgBox.MsgBox(ds(0)("tenkho").ToString())
+    End Sub
+
+    ''' <summary>The prices of the current charge's service for the patient's payer (036); the bill is recalculated after.</summary>
+    Private Sub mnuDoiGiaDichVu_Click(sender As Object, e As EventArgs) Handles mnuDoiGiaDichVu.Click
+        Dim ds = ChiPhiDangChon()
+        If IsNullOrEmpty(MaKCB) OrElse ds.Count = 0 OrElse Not ds(0).Table.Columns.Contains("mahh") Then Exit Sub
+        Using f As New XemGiaDichVu.frmXemGiaDichVu(CInt(ds(0)("mahh")), StInfo.MaDoiTuong)
+            f.ShowDialog(Me)
+        End Using
+        btnTinhLaiTien.PerformClick()
+    End Sub
+
+    ''' <summary>The accountant signs the statement (signing form KySoPhieu.ThanhToan, as 020 signs its slips); with Ctrl held, who signed.</summary>
+    Private Sub btnKySoNV_Click(sender As Object, e As EventArgs) Handles btnKySoNV.Click
+        If IsNullOrEmpty(MaKCB) Then Exit Sub
+        Dim cr As DataRow = ModWKySo.KySoMauPhieuTL(KySoPhieu.ThanhToan)
+        If cr Is Nothing Then
+            ErrorMessage("Không tìm thấy bản ghi thiết lập ký số.")
+            Exit Sub
+        End If
+        Dim key As New KySoKey(cr("spky").ToString(), New Object() {"makcb", SqlDbType.NVarChar, MaKCB})
+        Dim noiDung As String = "", sLoi As String = ""
+        If ModifierKeys = Keys.Control Then
+            ModWKySo.KySoAiLam(KySoPhieu.ThanhToan, key, noiDung)
+        ElseIf ModWKySo.KySoXML(KySoPhieu.ThanhToan, MaKCB, key, noiDung, False, sLoi) Then
+            ReLoad(Datas.TrangThaiBN)
+        ElseIf Not IsNullOrEmpty(sLoi) Then
+            ErrorMessage(sLoi)
+        End If
+    End Sub
+
+    ''' <summary>Who signed the discharge lock (spchkdakysokhoaravien); the signing forms (KySoPhieu) have none for it.</summary>
+    Private Sub btnKySoKhoaRV_Click(sender As Object, e As EventArgs) Handles btnKySoKhoaRV.Click
+        If IsNullOrEmpty(MaKCB) Then Exit Sub
+        Dim msg As String = ""
+        Dim tb As DataTable = DB.StoredToDatatable(ProcNames.spchkdakysokhoaravien, msg, "makcb", SqlDbType.NVarChar, MaKCB)
+        If Not IsNullOrEmpty(msg) Then
+            ErrorMessage(msg)
+        ElseIf tb.Rows.Count > 0 Then
+            ModWKySo.KySoAiLam(Nothing, Nothing, tb.Rows(0)("txtdaky").ToString())
+        End If
     End Sub
 #End Region
 

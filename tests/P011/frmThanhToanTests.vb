@@ -46,8 +46,26 @@ Public Class frmThanhToanTests
         Assert.False(Form011.Gio(t, n))
     End Sub
 
+    ''' <summary>Approving undone lab orders first lists them (spgetclschualam); the stand-in refuses it, and that is what the user sees.</summary>
+    <Fact>
+    Public Sub DuyetLamCLS_TruocHetLayCLSChuaLam_DenChoMayChuTuChoiThuTuc()
+        ThietLapChenhTests.KetNoi("p011")
+        ModSystem.sMakcbLink = "BN01"
+        Using frm As New Form011()
+            frm.Show()
+            Application.DoEvents()
+            frm.DatMaKCB("BN01")
+            ModMsgBox.ThongBaoCuoi = ""
+            GetType(ThanhToan.frmThanhToan).GetMethod("btnDuyetLamCLS_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {frm, EventArgs.Empty})
+            Assert.Contains("spgetclschualam", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
     Private Class Form011
         Inherits ThanhToan.frmThanhToan
+        Public Sub DatMaKCB(ma As String)
+            _MaKCB = ma
+        End Sub
         Public Shared Function Ngay(t As TextBox, ByRef n As Integer) As Boolean
             Return ChkNgay(t, n)
         End Function
