@@ -130,6 +130,17 @@ Partial Public Class frmThanhToanBHYTTuNhan
         Next
     End Sub
 
+    ''' <summary>The patient's insurance-card entry is a screen of the hospital program that is in no part: it is
+    ''' created by class name, and the charges reload when it answers Yes.</summary>
+    Private Sub btnNhapTheBH_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnNhapTheBH.Click
+        ModSystem.sMakcbLink = MaKCB
+        Dim f As Form = New WBase("frmNhapTheBH").TaoForm()
+        If f Is Nothing Then Exit Sub
+        Using f
+            If f.ShowDialog(Me) = DialogResult.Yes Then ReLoad()
+        End Using
+    End Sub
+
     ''' <summary>frmDCPhanTram: the percent of the patient's amount (or of the price difference only) the private insurer pays, on the chosen charges.</summary>
     Private Sub btnPhanTram_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnPhanTram.Click
         Dim rows = DongDangChon()
