@@ -19,9 +19,7 @@ Public Class FrameworkFixTests
                 t.Columns.Add(c, If(c.StartsWith("ngay"), GetType(Date), GetType(String)))
             Next
         Next
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "fix_" & Guid.NewGuid().ToString("N") & ".xml")
-        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
-        ModConnectData.duLieuLamViec_ = New ConnectData("SqlServerStandIn.StandInFactory, SqlServerStandIn", "Data Source=" & tep, "standin")
+        StandIn.MoDuLieu(ds, "fix")
         Return ModConnectData.duLieuLamViec_
     End Function
 

@@ -23,9 +23,7 @@ Public Class TruyenMauTests
         Dim mi = ds.Tables.Add("prtdmmauin")
         For Each c In {"keymauin", "tenmauinorg", "maloaimauin", "idmauin"} : mi.Columns.Add(c) : Next
         For Each t In bang : ds.Tables.Add(t) : Next
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p003_" & Guid.NewGuid().ToString("N") & ".xml")
-        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
-        ModConnectData.duLieuLamViec_ = New ConnectData("SqlServerStandIn.StandInFactory, SqlServerStandIn", "Data Source=" & tep, "standin")
+        StandIn.MoDuLieu(ds, "p003")
         ModMsgBox.ThongBaoCuoi = ""
     End Sub
 

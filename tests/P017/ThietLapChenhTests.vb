@@ -25,9 +25,7 @@ Public Class ThietLapChenhTests
         Next
         ds.Tables("dmkk").Columns.Add("maloaikk", GetType(Integer)) : ds.Tables("dmlydodc").Columns.Add("malydodc", GetType(Integer))
         ds.Tables("dangkyravien").Columns.Add("makcb", GetType(String)) : ds.Tables("dangkyravien").Columns.Add("lock", GetType(Boolean))
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), ten & "_" & Guid.NewGuid().ToString("N") & ".xml")
-        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
-        ModConnectData.duLieuLamViec_ = New ConnectData("SqlServerStandIn.StandInFactory, SqlServerStandIn", "Data Source=" & tep, "standin")
+        StandIn.MoDuLieu(ds, ten)
         ' As the start does: the billing library works through the program's host.
         ThanhToanCore.ThanhToanConfigs.DbHelper = ModConnectData.duLieuLamViec_
         ThanhToanCore.ThanhToanConfigs.HisHelper = New LrHelperCore.ThanhToanHisSupport()

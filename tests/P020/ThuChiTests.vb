@@ -5,7 +5,6 @@ Imports Xunit
 ''' e-invoice / cashless billing stand-ins (stubs/Hddt, stubs/ThanhToanKhongTienMat).</summary>
 <Collection("Controls")>
 Public Class ThuChiTests
-    Private Const Provider As String = "SqlServerStandIn.StandInFactory, SqlServerStandIn"
 
     Shared Sub New()
         ModMsgBox.KhongHienHopThoai = True
@@ -36,9 +35,7 @@ Public Class ThuChiTests
         Next
         s.Columns.Add("value", GetType(Long))
         s.PrimaryKey = {s.Columns("TableName"), s.Columns("ColumnName"), s.Columns("wh")}
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p020_" & Guid.NewGuid().ToString("N") & ".xml")
-        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
-        ModConnectData.duLieuLamViec_ = New ConnectData(Provider, "Data Source=" & tep, "standin")
+        StandIn.MoDuLieu(ds, "p020")
         ' The billing library reaches the database through its host, as the program's start sets it.
         ThanhToanCore.ThanhToanConfigs.DbHelper = ModConnectData.duLieuLamViec_
         ThanhToanCore.ThanhToanConfigs.HisHelper = New LrHelperCore.ThanhToanHisSupport()

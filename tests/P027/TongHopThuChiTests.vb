@@ -4,7 +4,6 @@ Imports Xunit
 ''' <summary>027: the receipts/payments summary and the cash-book closing records, run against the SQL Server stand-in.</summary>
 <Collection("Controls")>
 Public Class TongHopThuChiTests
-    Private Const Provider As String = "SqlServerStandIn.StandInFactory, SqlServerStandIn"
 
     Shared Sub New()
         ModMsgBox.KhongHienHopThoai = True
@@ -20,9 +19,7 @@ Public Class TongHopThuChiTests
         Next
         ds.Tables("dmkk").Columns.Add("maloaikk", GetType(Integer))
         ds.Tables("dmquyentc").Columns.Add("maloaitc", GetType(Integer))
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p027_" & Guid.NewGuid().ToString("N") & ".xml")
-        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
-        ModConnectData.duLieuLamViec_ = New ConnectData(Provider, "Data Source=" & tep, "standin")
+        StandIn.MoDuLieu(ds, "p027")
     End Sub
 
     <Fact>

@@ -4,7 +4,6 @@ Imports Xunit
 ''' <summary>028: the other receipts/payments summary, run against the SQL Server stand-in.</summary>
 <Collection("Controls")>
 Public Class TongHopThuChiKhacTests
-    Private Const Provider As String = "SqlServerStandIn.StandInFactory, SqlServerStandIn"
 
     Shared Sub New()
         ModMsgBox.KhongHienHopThoai = True
@@ -20,9 +19,7 @@ Public Class TongHopThuChiKhacTests
             Next
             t.PrimaryKey = {t.Columns(0)}
         Next
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p028_" & Guid.NewGuid().ToString("N") & ".xml")
-        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
-        ModConnectData.duLieuLamViec_ = New ConnectData(Provider, "Data Source=" & tep, "standin")
+        StandIn.MoDuLieu(ds, "p028")
     End Sub
 
     <Fact>

@@ -10,9 +10,7 @@ Public Class ToolThanhToanTests
 
     Private Shared Sub KetNoi()
         Dim ds As New DataSet("StandIn")
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p029_" & Guid.NewGuid().ToString("N") & ".xml")
-        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
-        ModConnectData.duLieuLamViec_ = New ConnectData("SqlServerStandIn.StandInFactory, SqlServerStandIn", "Data Source=" & tep, "standin")
+        StandIn.MoDuLieu(ds, "p029")
         ThanhToanCore.ThanhToanConfigs.DbHelper = ModConnectData.duLieuLamViec_
         ThanhToanCore.ThanhToanConfigs.HisHelper = New LrHelperCore.ThanhToanHisSupport()
         ModMsgBox.ThongBaoCuoi = ""

@@ -20,9 +20,7 @@ Public Class TraCuuBnTreoTests
 
     Private Shared Sub KetNoi()
         Dim ds As New DataSet("StandIn")
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p030_" & Guid.NewGuid().ToString("N") & ".xml")
-        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
-        ModConnectData.duLieuLamViec_ = New ConnectData("SqlServerStandIn.StandInFactory, SqlServerStandIn", "Data Source=" & tep, "standin")
+        StandIn.MoDuLieu(ds, "p030")
         ModMsgBox.ThongBaoCuoi = ""
     End Sub
 

@@ -5,7 +5,6 @@ Imports Xunit
 <Collection("Controls")>
 Public Class TraCuuTonTests
     Implements IDisposable
-    Private Const Provider As String = "SqlServerStandIn.StandInFactory, SqlServerStandIn"
     Private Const Rieng As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
 
     Shared Sub New()
@@ -14,9 +13,7 @@ Public Class TraCuuTonTests
 
     Private Shared Sub KetNoi()
         Dim ds As New DataSet("StandIn")
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p031_" & Guid.NewGuid().ToString("N") & ".xml")
-        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
-        ModConnectData.duLieuLamViec_ = New ConnectData(Provider, "Data Source=" & tep, "standin")
+        StandIn.MoDuLieu(ds, "p031")
         ModConnectData.duLieuBaoCao_ = ModConnectData.duLieuLamViec_.Clone()
         ModMsgBox.ThongBaoCuoi = ""
         ModSystem.bTaiKhoanQuanTri_ = True

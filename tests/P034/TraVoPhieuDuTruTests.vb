@@ -4,7 +4,6 @@ Imports Xunit
 ''' <summary>034 frmTraVoPhieuDuTru (empty containers against requisitions), run against the SQL Server stand-in.</summary>
 <Collection("Controls")>
 Public Class TraVoPhieuDuTruTests
-    Private Const Provider As String = "SqlServerStandIn.StandInFactory, SqlServerStandIn"
 
     Shared Sub New()
         ModMsgBox.KhongHienHopThoai = True
@@ -12,9 +11,7 @@ Public Class TraVoPhieuDuTruTests
 
     Private Shared Sub KetNoi()
         Dim ds As New DataSet("StandIn")
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p034_" & Guid.NewGuid().ToString("N") & ".xml")
-        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
-        ModConnectData.duLieuLamViec_ = New ConnectData(Provider, "Data Source=" & tep, "standin")
+        StandIn.MoDuLieu(ds, "p034")
         ModMsgBox.ThongBaoCuoi = ""
     End Sub
 

@@ -4,7 +4,6 @@ Imports Xunit
 ''' <summary>036: the service price view, run against the SQL Server stand-in (catalogue tables only).</summary>
 <Collection("Controls")>
 Public Class XemGiaDichVuTests
-    Private Const Provider As String = "SqlServerStandIn.StandInFactory, SqlServerStandIn"
 
     Shared Sub New()
         ModMsgBox.KhongHienHopThoai = True
@@ -21,9 +20,7 @@ Public Class XemGiaDichVuTests
         d.Columns.Add("mahh", GetType(Integer)) : d.Columns.Add("tendichvu", GetType(String)) : d.Columns.Add("maview", GetType(String))
         d.PrimaryKey = {d.Columns("mahh")}
         d.Rows.Add(5, "Siêu âm", "SA01")
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p036_" & Guid.NewGuid().ToString("N") & ".xml")
-        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
-        ModConnectData.duLieuLamViec_ = New ConnectData(Provider, "Data Source=" & tep, "standin")
+        StandIn.MoDuLieu(ds, "p036")
     End Sub
 
     Private Shared Function Tim(Of T As Control)(frm As Form, ten As String) As T

@@ -5,7 +5,6 @@ Imports Xunit
 ''' push notification, against the SQL Server stand-in and the notification stand-in (stubs/Notification).</summary>
 <Collection("Controls")>
 Public Class XetNghiemTests
-    Private Const Provider As String = "SqlServerStandIn.StandInFactory, SqlServerStandIn"
 
     Shared Sub New()
         ModMsgBox.KhongHienHopThoai = True
@@ -13,9 +12,7 @@ Public Class XetNghiemTests
 
     Private Shared Sub KetNoi(Optional ds As DataSet = Nothing)
         If ds Is Nothing Then ds = New DataSet("StandIn")
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p038_" & Guid.NewGuid().ToString("N") & ".xml")
-        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
-        ModConnectData.duLieuLamViec_ = New ConnectData(Provider, "Data Source=" & tep, "standin")
+        StandIn.MoDuLieu(ds, "p038")
         ModMsgBox.ThongBaoCuoi = ""
     End Sub
 

@@ -6,7 +6,6 @@ Imports Xunit
 ''' registration service stand-in (stubs/DangKyXml130, at the URL of 039's setting).</summary>
 <Collection("Controls")>
 Public Class DangKyXml130Tests
-    Private Const Provider As String = "SqlServerStandIn.StandInFactory, SqlServerStandIn"
 
     Shared Sub New()
         ModMsgBox.KhongHienHopThoai = True
@@ -26,9 +25,7 @@ Public Class DangKyXml130Tests
         For Each d In dongs
             t.Rows.Add(d)
         Next
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p039_" & Guid.NewGuid().ToString("N") & ".xml")
-        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
-        ModConnectData.duLieuLamViec_ = New ConnectData(Provider, "Data Source=" & tep, "standin")
+        StandIn.MoDuLieu(ds, "p039")
         ModThietLap.sMaCoSoKCB = maCs
         Return t
     End Function

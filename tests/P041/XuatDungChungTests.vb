@@ -4,7 +4,6 @@ Imports Xunit
 ''' <summary>041 frmXuatDungChung (monthly shared-use issue), run against the SQL Server stand-in.</summary>
 <Collection("Controls")>
 Public Class XuatDungChungTests
-    Private Const Provider As String = "SqlServerStandIn.StandInFactory, SqlServerStandIn"
 
     Shared Sub New()
         ModMsgBox.KhongHienHopThoai = True
@@ -12,9 +11,7 @@ Public Class XuatDungChungTests
 
     Private Shared Sub KetNoi()
         Dim ds As New DataSet("StandIn")
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p041_" & Guid.NewGuid().ToString("N") & ".xml")
-        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
-        ModConnectData.duLieuLamViec_ = New ConnectData(Provider, "Data Source=" & tep, "standin")
+        StandIn.MoDuLieu(ds, "p041")
         ModMsgBox.ThongBaoCuoi = ""
     End Sub
 

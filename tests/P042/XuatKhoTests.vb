@@ -5,7 +5,6 @@ Imports Xunit
 <Collection("Controls")>
 Public Class XuatKhoTests
     Implements IDisposable
-    Private Const Provider As String = "SqlServerStandIn.StandInFactory, SqlServerStandIn"
     Private Const Rieng As Reflection.BindingFlags = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
 
     Shared Sub New()
@@ -17,9 +16,7 @@ Public Class XuatKhoTests
         For Each t In bang
             ds.Tables.Add(t)
         Next
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "p042_" & Guid.NewGuid().ToString("N") & ".xml")
-        ds.WriteXml(tep, XmlWriteMode.WriteSchema)
-        ModConnectData.duLieuLamViec_ = New ConnectData(Provider, "Data Source=" & tep, "standin")
+        StandIn.MoDuLieu(ds, "p042")
         ModMsgBox.ThongBaoCuoi = ""
         ModSystem.bTaiKhoanQuanTri_ = True
     End Sub
