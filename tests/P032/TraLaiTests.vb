@@ -304,6 +304,18 @@ Public Class TraLaiTests
 
 #Region "frmTongHopTraLai, frmTongHopTraVo, frmTimKiemNangCao"
     <Fact>
+    Public Sub TongHopTraLai_MoTuChuongTrinh_LoadDenThuTucDanhMucKhoa()
+        KetNoi()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("vi-VN")
+        Try
+            LrSystem30.frmMainNew.MoManHinh("frmTongHopTraLai").Dispose()
+        Catch ex As ObjectDisposedException
+            ' loadForm False closes the screen (BeginInvoke Close), which Mono runs before Show returns.
+        End Try
+        Assert.Contains("spgetdmkk", ModMsgBox.ThongBaoCuoi)
+    End Sub
+
+    <Fact>
     Public Sub TongHopTraLai_KhongChonPhieu_90526_ChuaCoNguoiTongHop_90525()
         KetNoi()
         Using f As New frmTongHopTraLai()

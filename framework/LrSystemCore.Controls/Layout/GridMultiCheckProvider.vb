@@ -67,6 +67,7 @@ Namespace LrSystemCore
         End Sub
 
         Public Sub SetSelectAllEnabled(column As DataGridViewCheckBoxColumn, enabled As Boolean)
+            If column Is Nothing Then Return
             If _columns.ContainsKey(column) Then _columns(column) = enabled
             column.DataGridView?.InvalidateCell(column.Index, -1)
         End Sub
