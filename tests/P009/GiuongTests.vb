@@ -30,10 +30,19 @@ Public Class GiuongTests
         End Using
     End Sub
 
-    <Fact(Skip:="The screen clears the preset bed when its department/room/bed lookups find no rows, and the stand-in data holds no bed catalogue to look up.")>
+    <Fact>
     Public Sub ChiTietGiuong_NapLichSu_DenThuTuc()
         SuaXepPhongGiuongTests.KetNoi()
-        MoDenThuTuc(New frmChiTietGiuongBenh(1, 1, 1), "spgetchitietgiuong")
+        Using frm As New frmChiTietGiuongBenh(1, 1, 1)
+            frm.Show()
+            Application.DoEvents()
+            ' The department/room/bed lookups are procedures (spgetdmkksd, spgetdmphong, spgetdmgiuong) that the stand-in
+            ' refuses, so the screen has cleared the preset bed: the bed is given again, then reloaded.
+            CType(frm.Controls.Find("txtMaGiuong", True)(0), LrTextBox).LrGiaTri(False) = 1
+            ModMsgBox.ThongBaoCuoi = ""
+            CType(frm.Controls.Find("btnTaiLai", True)(0), Button).PerformClick()
+            Assert.Contains("spgetchitietgiuong", ModMsgBox.ThongBaoCuoi)
+        End Using
     End Sub
 
     <Fact>
