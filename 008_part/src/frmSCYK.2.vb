@@ -161,12 +161,7 @@ Partial Public Class frmSCYK
 
     ''' <summary>Cập nhật cấu trúc các bảng sự cố y khoa: runs the Schema_* steps of CreateSchema (each checks before it creates or alters).</summary>
     Private Sub CNSCYK()
-        Dim oSchema As New CreateSchema()
-        For Each m In GetType(CreateSchema).GetMethods().Where(Function(x) x.Name.StartsWith("Schema_"))
-            For Each s In JsonDeserializeObject(CStr(m.Invoke(oSchema, Nothing)))
-                Call duLieuLamViec_.ThucThiSQL(s("Content").ToString(), "")
-            Next
-        Next
+        ModChung.CapNhatCauTruc(New CreateSchema())
     End Sub
 
     Private Sub LoadDS()

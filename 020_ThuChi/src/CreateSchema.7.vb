@@ -478,6 +478,15 @@ Module ModStructure
             _FlgIgnoreUpdatePrirenor = value
         End Set
     End Property
+    ''' <summary>The name the other pieces of CreateSchema use for FlgIgnoreUpdatePrirenor (the same flag).</summary>
+    Public Property FlgIgnoreUpdateGiap As Boolean
+        Get
+            Return FlgIgnoreUpdatePrirenor
+        End Get
+        Set(value As Boolean)
+            FlgIgnoreUpdatePrirenor = value
+        End Set
+    End Property
 
     ''' <summary>
     ''' Returns the data text of the first object named objname under the version whose name

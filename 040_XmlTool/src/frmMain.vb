@@ -1,8 +1,8 @@
 Imports LrSystemCore
 
 ''' <summary>
-''' The program's main window: an MDI container that reads the settings file and the settings table before any screen
-''' opens (XmlTool.ini beside the program, section [Establish Connection]), then hosts the export screen frmXuatXML;
+''' The program's main window: an MDI container that reads the settings file, runs XmlData's structure steps and reads
+''' the settings table before any screen opens (XmlTool.ini beside the program, section [Establish Connection]), then hosts the export screen frmXuatXML;
 ''' its menu opens the export screen and the signing setup (frmThietLapKySo).
 ''' </summary>
 Public Class frmMain
@@ -15,6 +15,7 @@ Public Class frmMain
         Globalization.CultureInfo.DefaultThreadCurrentCulture = New Globalization.CultureInfo("vi-VN")
         Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.DefaultThreadCurrentCulture
         ModConnectData.KhoiTaoKetNoi(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "XmlTool.ini"))
+        ModChung.CapNhatCauTruc(New XmlData.CreateSchema())
         Dim msg As String = ""
         ModThietLap.NapThietLap(ModConnectData.duLieuLamViec_.LayBangTheoTen("thietlaphethong", msg))
         Text = "XmlTool"

@@ -9,6 +9,13 @@ Public Class StartTests
     End Sub
 
     <Fact>
+    Public Sub CapNhatCauTrucCacPhan_BuocCuaCreateSchemaDenStandIn()
+        StandIn.MoDuLieu(New DataSet("StandIn"), "start")
+        Dim loi = ModKhoiDong.CapNhatCauTrucCacPhan()
+        Assert.Contains("Schema_a_thanhtoanrv_add_daky_6_3_0_0: SQL Server stand-in can't run this statement", loi)
+    End Sub
+
+    <Fact>
     Public Sub TheTestRunShowsNoDialog()
         Assert.True(LrSystemCore.ModMsgBox.KhongHienHopThoai)
     End Sub

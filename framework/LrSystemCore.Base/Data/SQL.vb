@@ -18,6 +18,21 @@ Namespace LrSystemCore
         Public Function CreateProcedure(ByVal procName As String, ByVal stt As Integer) As SQL
             Return New SQL(procName, stt, String.Format("IF OBJECT_ID(N'{0}') IS NULL EXEC('CREATE PROCEDURE {0} AS SET NOCOUNT ON;')", procName))
         End Function
+
+        ''' <summary>
+        ''' Runs a part's structure steps: every Schema_* function of its CreateSchema gives a JSON list of SQL, and each
+        ''' Content runs on the working database (each step checks before it creates or alters). A failing step doesn't
+        ''' stop the others; msg gets the messages of those that failed.
+        ''' </summary>
+        Public Sub CapNhatCauTruc(ByVal oSchema As Object, Optional ByRef msg As String = "")
+            msg = ""
+            For Each m In oSchema.GetType().GetMethods().Where(Function(x) x.Name.StartsWith("Schema_"))
+                For Each s In ModSolvoNix.JsonDeserializeObject(CStr(m.Invoke(oSchema, Nothing)))
+                    Dim loi As String = ""
+                    If Not ModConnectData.duLieuLamViec_.ThucThiSQL(s("Content").ToString(), loi) Then msg &= m.Name & ": " & loi & vbCrLf
+                Next
+            Next
+        End Sub
     End Module
 
 End Namespace

@@ -68,9 +68,9 @@ Namespace My.Resources
                 Return CType(ResourceManager.GetObject("Refresh"), Global.System.Drawing.Bitmap)
             End Get
         End Property
-        Friend ReadOnly Property Schema As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property Schema As String
             Get
-                Return CType(ResourceManager.GetObject("Schema"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("Schema")
             End Get
         End Property
         Friend ReadOnly Property Sua As Global.System.Drawing.Bitmap
