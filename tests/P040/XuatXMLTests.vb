@@ -42,6 +42,13 @@ Public Class XuatXMLTests
 
 
     <Fact>
+    Public Sub Start_RunsTheXmlDataStructureSteps_AndOpens()
+        Using f As New frmMain()
+            Assert.True(f.IsMdiContainer)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub Screen_Opens_AndLoadsItsCatalogsUpToTheProcedure()
         KetNoi()
         Using f As New frmXuatXML()

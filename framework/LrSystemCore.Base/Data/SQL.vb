@@ -27,7 +27,8 @@ Namespace LrSystemCore
         Public Sub CapNhatCauTruc(ByVal oSchema As Object, Optional ByRef msg As String = "")
             msg = ""
             For Each m In oSchema.GetType().GetMethods().Where(Function(x) x.Name.StartsWith("Schema_"))
-                For Each s In ModSolvoNix.JsonDeserializeObject(CStr(m.Invoke(oSchema, Nothing)))
+                ' A step that gives "" (its own checks refused it) has nothing to run.
+                For Each s In If(ModSolvoNix.JsonDeserializeObject(CStr(m.Invoke(oSchema, Nothing))), New Object() {})
                     Dim loi As String = ""
                     If Not ModConnectData.duLieuLamViec_.ThucThiSQL(s("Content").ToString(), loi) Then msg &= m.Name & ": " & loi & vbCrLf
                 Next
