@@ -19,12 +19,16 @@ Public Module ModKhoiDong
         Return msg
     End Function
 
-    ''' <summary>The CreateSchema classes (type, assembly) of the parts the program loads.</summary>
+    ''' <summary>The structure classes (type, assembly) of the parts the program loads: each part's CreateSchema, then its CreateStore.</summary>
     Private ReadOnly CauTrucCacPhan As String() = {
-        "CreateSchema, Part001", "PrintSupport.CreateSchema, PrintSupport", "CreateSchema, Part008", "ThanhToan.CreateSchema, ThanhToan",
-        "ThuChi.CreateSchema, ThuChi", "ThuChiKhac.CreateSchema, ThuChiKhac", "CreateSchema, Part023", "LrSystemCore.CreateSchema, LrSystemCore",
-        "TongHopThuChi.CreateSchema, TongHopThuChi", "ToolThanhToan.CreateSchema, ToolThanhToan", "CreateSchema, Part031",
-        "CreateSchema, Part032", "CreateSchema, Part033", "CreateSchema, Part038", "CreateSchema, Part042"}
+        "CreateSchema, Part001", "CreateStore, Part001", "PrintSupport.CreateSchema, PrintSupport", "PrintSupport.CreateStore, PrintSupport",
+        "CreateSchema, Part008", "CreateStore, Part008", "ThanhToan.CreateSchema, ThanhToan", "ThanhToan.CreateStore, ThanhToan",
+        "ThuChi.CreateSchema, ThuChi", "ThuChi.CreateStore, ThuChi", "ThuChiKhac.CreateSchema, ThuChiKhac", "ThuChiKhac.CreateStore, ThuChiKhac",
+        "CreateSchema, Part023", "CreateStore, Part023", "LrSystemCore.CreateSchema, LrSystemCore", "LrSystemCore.CreateStore, LrSystemCore",
+        "TongHopThuChi.CreateSchema, TongHopThuChi", "TongHopThuChi.CreateStore, TongHopThuChi",
+        "ToolThanhToan.CreateSchema, ToolThanhToan", "ToolThanhToan.CreateStore, ToolThanhToan", "CreateSchema, Part031", "CreateStore, Part031",
+        "CreateSchema, Part032", "CreateStore, Part032", "CreateSchema, Part033", "CreateStore, Part033",
+        "CreateSchema, Part038", "CreateStore, Part038", "CreateSchema, Part042", "CreateStore, Part042"}
 
     ''' <summary>
     ''' Runs the structure steps of the parts the program loads on the working database (ModChung.CapNhatCauTruc). A

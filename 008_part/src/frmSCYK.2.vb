@@ -159,7 +159,7 @@ Partial Public Class frmSCYK
         Call duLieuLamViec_.ThucThiSQL(sSQL, "")
     End Sub
 
-    ''' <summary>Cập nhật cấu trúc các bảng sự cố y khoa: runs the Schema_* steps of CreateSchema (each checks before it creates or alters).</summary>
+    ''' <summary>Cập nhật cấu trúc các bảng sự cố y khoa: runs the steps of CreateSchema (each checks before it creates or alters).</summary>
     Private Sub CNSCYK()
         ModChung.CapNhatCauTruc(New CreateSchema())
     End Sub

@@ -1,5 +1,5 @@
 ''' <summary>
-''' The switch the schema steps read: while it is set they return no scripts.
+''' The switch the schema and procedure steps read: while it is set they return no scripts.
 ''' </summary>
 Module ModStructure
     Private _FlgIgnoreUpdatePrirenor As Boolean = False
@@ -11,4 +11,12 @@ Module ModStructure
             _FlgIgnoreUpdatePrirenor = value
         End Set
     End Property
+
+    ''' <summary>
+    ''' The steps of procedure objname: the step that creates it when it is missing. Its script (at version) is the
+    ''' hospital database's own and isn't here.
+    ''' </summary>
+    Public Function GetProcUpdateData(ByVal objname As String, ByVal version As String) As String
+        Return LrSystemCore.ModSolvoNix.JsonSerializeObject({LrSystemCore.ModChung.CreateProcedure(objname, 0)})
+    End Function
 End Module

@@ -1,7 +1,7 @@
 Imports LrSystemCore
 
 ''' <summary>
-''' The program's main window: an MDI container that reads the settings file, runs XmlData's structure steps and reads
+''' The program's main window: an MDI container that reads the settings file, runs XmlData's structure and procedure steps and reads
 ''' the settings table before any screen opens (XmlTool.ini beside the program, section [Establish Connection]), then hosts the export screen frmXuatXML;
 ''' its menu opens the export screen and the signing setup (frmThietLapKySo).
 ''' </summary>
@@ -16,6 +16,7 @@ Public Class frmMain
         Threading.Thread.CurrentThread.CurrentCulture = Globalization.CultureInfo.DefaultThreadCurrentCulture
         ModConnectData.KhoiTaoKetNoi(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "XmlTool.ini"))
         ModChung.CapNhatCauTruc(New XmlData.CreateSchema())
+        ModChung.CapNhatCauTruc(New XmlData.CreateStore())
         Dim msg As String = ""
         ModThietLap.NapThietLap(ModConnectData.duLieuLamViec_.LayBangTheoTen("thietlaphethong", msg))
         Text = "XmlTool"

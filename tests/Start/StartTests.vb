@@ -13,6 +13,19 @@ Public Class StartTests
         StandIn.MoDuLieu(New DataSet("StandIn"), "start")
         Dim loi = ModKhoiDong.CapNhatCauTrucCacPhan()
         Assert.Contains("Schema_a_thanhtoanrv_add_daky_6_3_0_0: SQL Server stand-in can't run this statement", loi)
+        Assert.Contains("Store_spchkkysotheodoicns: SQL Server stand-in can't run this statement", loi)
+        Assert.Contains("Schema01_dangkygoi: SQL Server stand-in can't run this statement", loi)
+    End Sub
+
+    <Fact>
+    Public Sub CapNhatCauTruc_BuocNemLoiVaKichBanRongKhongDungLanChay()
+        StandIn.MoDuLieu(New DataSet("StandIn"), "start")
+        Dim loi As String = ""
+        LrSystemCore.ModChung.CapNhatCauTruc(New BuocCauTrucMau(), loi)
+        Dim dong = loi.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)
+        Assert.Equal(2, dong.Length)
+        Assert.Equal("Schema_ThieuTaiNguyen: ResTan", dong(0))
+        Assert.StartsWith("Trg_Sau: SQL Server stand-in can't run this statement", dong(1))
     End Sub
 
     <Fact>
@@ -44,4 +57,17 @@ Public Class StartTests
         Next
         Assert.True(loi.Count = 0, String.Join(Environment.NewLine, loi))
     End Sub
+End Class
+
+''' <summary>A structure class whose steps fail in each way ModChung.CapNhatCauTruc must take in its stride.</summary>
+Public Class BuocCauTrucMau
+    Public Function Schema_ThieuTaiNguyen() As String
+        Throw New Resources.MissingManifestResourceException("ResTan")
+    End Function
+    Public Function Store_KichBanRong() As String
+        Return LrSystemCore.ModSolvoNix.JsonSerializeObject({New LrSystemCore.SQL("a", 1)})
+    End Function
+    Public Function Trg_Sau() As String
+        Return LrSystemCore.ModSolvoNix.JsonSerializeObject({New LrSystemCore.SQL("b", 1, "DROP TABLE khongco")})
+    End Function
 End Class

@@ -1,5 +1,5 @@
 Namespace My.Resources
-    ''' <summary>The project's resources; every image is the one blank placeholder of framework/Resources.</summary>
+    ''' <summary>The project's resources; every image is the one blank placeholder of framework/Resources, and the procedure texts CreateStore reads are empty.</summary>
     <Global.Microsoft.VisualBasic.HideModuleName()> Friend Module Resources
         Private resourceMan As Global.System.Resources.ResourceManager
         Friend ReadOnly Property ResourceManager As Global.System.Resources.ResourceManager
@@ -98,9 +98,9 @@ Namespace My.Resources
                 Return CType(ResourceManager.GetObject("Xoa"), Global.System.Drawing.Bitmap)
             End Get
         End Property
-        Friend ReadOnly Property getcnsthuongquytheodoi As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property getcnsthuongquytheodoi As String
             Get
-                Return CType(ResourceManager.GetObject("getcnsthuongquytheodoi"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("getcnsthuongquytheodoi")
             End Get
         End Property
         Friend ReadOnly Property magic As Global.System.Drawing.Bitmap
@@ -113,139 +113,139 @@ Namespace My.Resources
                 Return CType(ResourceManager.GetObject("magic1"), Global.System.Drawing.Bitmap)
             End Get
         End Property
-        Friend ReadOnly Property sgetcnschandoandieuduong As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property sgetcnschandoandieuduong As String
             Get
-                Return CType(ResourceManager.GetObject("sgetcnschandoandieuduong"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("sgetcnschandoandieuduong")
             End Get
         End Property
-        Friend ReadOnly Property sgetdmcnschamsoc As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property sgetdmcnschamsoc As String
             Get
-                Return CType(ResourceManager.GetObject("sgetdmcnschamsoc"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("sgetdmcnschamsoc")
             End Get
         End Property
-        Friend ReadOnly Property sgettheodoicnsquyuoc As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property sgettheodoicnsquyuoc As String
             Get
-                Return CType(ResourceManager.GetObject("sgettheodoicnsquyuoc"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("sgettheodoicnsquyuoc")
             End Get
         End Property
-        Friend ReadOnly Property spchkkysotheodoicns As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spchkkysotheodoicns As String
             Get
-                Return CType(ResourceManager.GetObject("spchkkysotheodoicns"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spchkkysotheodoicns")
             End Get
         End Property
-        Friend ReadOnly Property spdeltheodoicns As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spdeltheodoicns As String
             Get
-                Return CType(ResourceManager.GetObject("spdeltheodoicns"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spdeltheodoicns")
             End Get
         End Property
-        Friend ReadOnly Property spdeltheodoicnsghichu As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spdeltheodoicnsghichu As String
             Get
-                Return CType(ResourceManager.GetObject("spdeltheodoicnsghichu"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spdeltheodoicnsghichu")
             End Get
         End Property
-        Friend ReadOnly Property spdeltheodoicnshanhdong As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spdeltheodoicnshanhdong As String
             Get
-                Return CType(ResourceManager.GetObject("spdeltheodoicnshanhdong"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spdeltheodoicnshanhdong")
             End Get
         End Property
-        Friend ReadOnly Property spdeltheodoicnskhaibaohd As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spdeltheodoicnskhaibaohd As String
             Get
-                Return CType(ResourceManager.GetObject("spdeltheodoicnskhaibaohd"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spdeltheodoicnskhaibaohd")
             End Get
         End Property
-        Friend ReadOnly Property spdeltheodoicnstheodoi As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spdeltheodoicnstheodoi As String
             Get
-                Return CType(ResourceManager.GetObject("spdeltheodoicnstheodoi"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spdeltheodoicnstheodoi")
             End Get
         End Property
-        Friend ReadOnly Property spgettheodoicns As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spgettheodoicns As String
             Get
-                Return CType(ResourceManager.GetObject("spgettheodoicns"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spgettheodoicns")
             End Get
         End Property
-        Friend ReadOnly Property spgettheodoicnsghichu As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spgettheodoicnsghichu As String
             Get
-                Return CType(ResourceManager.GetObject("spgettheodoicnsghichu"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spgettheodoicnsghichu")
             End Get
         End Property
-        Friend ReadOnly Property spgettheodoicnshanhdong As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spgettheodoicnshanhdong As String
             Get
-                Return CType(ResourceManager.GetObject("spgettheodoicnshanhdong"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spgettheodoicnshanhdong")
             End Get
         End Property
-        Friend ReadOnly Property spgettheodoicnskhaibaohd As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spgettheodoicnskhaibaohd As String
             Get
-                Return CType(ResourceManager.GetObject("spgettheodoicnskhaibaohd"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spgettheodoicnskhaibaohd")
             End Get
         End Property
-        Friend ReadOnly Property spgettheodoicnstheodoi As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spgettheodoicnstheodoi As String
             Get
-                Return CType(ResourceManager.GetObject("spgettheodoicnstheodoi"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spgettheodoicnstheodoi")
             End Get
         End Property
-        Friend ReadOnly Property spgettienichquyuoccns As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spgettienichquyuoccns As String
             Get
-                Return CType(ResourceManager.GetObject("spgettienichquyuoccns"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spgettienichquyuoccns")
             End Get
         End Property
-        Friend ReadOnly Property spinstheodoicns As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spinstheodoicns As String
             Get
-                Return CType(ResourceManager.GetObject("spinstheodoicns"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spinstheodoicns")
             End Get
         End Property
-        Friend ReadOnly Property spinstheodoicnsghichu As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spinstheodoicnsghichu As String
             Get
-                Return CType(ResourceManager.GetObject("spinstheodoicnsghichu"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spinstheodoicnsghichu")
             End Get
         End Property
-        Friend ReadOnly Property spinstheodoicnshanhdong As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spinstheodoicnshanhdong As String
             Get
-                Return CType(ResourceManager.GetObject("spinstheodoicnshanhdong"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spinstheodoicnshanhdong")
             End Get
         End Property
-        Friend ReadOnly Property spinstheodoicnskhaibaohd As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spinstheodoicnskhaibaohd As String
             Get
-                Return CType(ResourceManager.GetObject("spinstheodoicnskhaibaohd"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spinstheodoicnskhaibaohd")
             End Get
         End Property
-        Friend ReadOnly Property spinstheodoicnstheodoi As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spinstheodoicnstheodoi As String
             Get
-                Return CType(ResourceManager.GetObject("spinstheodoicnstheodoi"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spinstheodoicnstheodoi")
             End Get
         End Property
-        Friend ReadOnly Property spsaocheptheodoicns As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spsaocheptheodoicns As String
             Get
-                Return CType(ResourceManager.GetObject("spsaocheptheodoicns"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spsaocheptheodoicns")
             End Get
         End Property
-        Friend ReadOnly Property spupdkysotheodoicns As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spupdkysotheodoicns As String
             Get
-                Return CType(ResourceManager.GetObject("spupdkysotheodoicns"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spupdkysotheodoicns")
             End Get
         End Property
-        Friend ReadOnly Property spupdtheodoicns As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spupdtheodoicns As String
             Get
-                Return CType(ResourceManager.GetObject("spupdtheodoicns"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spupdtheodoicns")
             End Get
         End Property
-        Friend ReadOnly Property spupdtheodoicnsghichu As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spupdtheodoicnsghichu As String
             Get
-                Return CType(ResourceManager.GetObject("spupdtheodoicnsghichu"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spupdtheodoicnsghichu")
             End Get
         End Property
-        Friend ReadOnly Property spupdtheodoicnshanhdong As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spupdtheodoicnshanhdong As String
             Get
-                Return CType(ResourceManager.GetObject("spupdtheodoicnshanhdong"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spupdtheodoicnshanhdong")
             End Get
         End Property
-        Friend ReadOnly Property spupdtheodoicnskhaibaohd As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spupdtheodoicnskhaibaohd As String
             Get
-                Return CType(ResourceManager.GetObject("spupdtheodoicnskhaibaohd"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spupdtheodoicnskhaibaohd")
             End Get
         End Property
-        Friend ReadOnly Property spupdtheodoicnstheodoi As Global.System.Drawing.Bitmap
+        Friend ReadOnly Property spupdtheodoicnstheodoi As String
             Get
-                Return CType(ResourceManager.GetObject("spupdtheodoicnstheodoi"), Global.System.Drawing.Bitmap)
+                Return ResourceManager.GetString("spupdtheodoicnstheodoi")
             End Get
         End Property
     End Module

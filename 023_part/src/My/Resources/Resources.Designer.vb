@@ -1,5 +1,5 @@
 Namespace My.Resources
-    ''' <summary>The project's resources; every image is the one blank placeholder of framework/Resources.</summary>
+    ''' <summary>The project's resources; every image is the one blank placeholder of framework/Resources, and the procedure texts CreateStore reads are empty.</summary>
     <Global.Microsoft.VisualBasic.HideModuleName()> Friend Module Resources
         Private resourceMan As Global.System.Resources.ResourceManager
         Friend ReadOnly Property ResourceManager As Global.System.Resources.ResourceManager
@@ -116,6 +116,31 @@ Namespace My.Resources
         Friend ReadOnly Property r7 As Global.System.Drawing.Bitmap
             Get
                 Return CType(ResourceManager.GetObject("r7"), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property spgetmaylampttt As String
+            Get
+                Return ResourceManager.GetString("spgetmaylampttt")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetphonglamthuthuat As String
+            Get
+                Return ResourceManager.GetString("spgetphonglamthuthuat")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetthuthuatlam As String
+            Get
+                Return ResourceManager.GetString("spgetthuthuatlam")
+            End Get
+        End Property
+        Friend ReadOnly Property spinsthuthuatlam As String
+            Get
+                Return ResourceManager.GetString("spinsthuthuatlam")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetphonglamthuthuattheoquyen As String
+            Get
+                Return ResourceManager.GetString("spgetphonglamthuthuattheoquyen")
             End Get
         End Property
     End Module

@@ -1,5 +1,5 @@
 Namespace My.Resources
-    ''' <summary>The project's resources; every image is the one blank placeholder of framework/Resources.</summary>
+    ''' <summary>The project's resources; every image is the one blank placeholder of framework/Resources, and the procedure texts CreateStore reads are empty.</summary>
     <Global.Microsoft.VisualBasic.HideModuleName()> Friend Module Resources
         Private resourceMan As Global.System.Resources.ResourceManager
         Friend ReadOnly Property ResourceManager As Global.System.Resources.ResourceManager
@@ -281,6 +281,246 @@ Namespace My.Resources
         Friend ReadOnly Property thongtinkhambenh As Global.System.Drawing.Bitmap
             Get
                 Return CType(ResourceManager.GetObject("thongtinkhambenh"), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
+        Friend ReadOnly Property spGet_NgayDangKy_CCHN As String
+            Get
+                Return ResourceManager.GetString("spGet_NgayDangKy_CCHN")
+            End Get
+        End Property
+        Friend ReadOnly Property fnchkegfr As String
+            Get
+                Return ResourceManager.GetString("fnchkegfr")
+            End Get
+        End Property
+        Friend ReadOnly Property spchkchuyenmonsaochep As String
+            Get
+                Return ResourceManager.GetString("spchkchuyenmonsaochep")
+            End Get
+        End Property
+        Friend ReadOnly Property spchkdahoichanylenh As String
+            Get
+                Return ResourceManager.GetString("spchkdahoichanylenh")
+            End Get
+        End Property
+        Friend ReadOnly Property spchkdakhoaylenh As String
+            Get
+                Return ResourceManager.GetString("spchkdakhoaylenh")
+            End Get
+        End Property
+        Friend ReadOnly Property spchkgiuongghep As String
+            Get
+                Return ResourceManager.GetString("spchkgiuongghep")
+            End Get
+        End Property
+        Friend ReadOnly Property spchkkedichvutrunggio As String
+            Get
+                Return ResourceManager.GetString("spchkkedichvutrunggio")
+            End Get
+        End Property
+        Friend ReadOnly Property spchkkethuoctrunggio As String
+            Get
+                Return ResourceManager.GetString("spchkkethuoctrunggio")
+            End Get
+        End Property
+        Friend ReadOnly Property spchkkysothanhtoan As String
+            Get
+                Return ResourceManager.GetString("spchkkysothanhtoan")
+            End Get
+        End Property
+        Friend ReadOnly Property spchksaocheptotrinh As String
+            Get
+                Return ResourceManager.GetString("spchksaocheptotrinh")
+            End Get
+        End Property
+        Friend ReadOnly Property spchkttchitiet As String
+            Get
+                Return ResourceManager.GetString("spchkttchitiet")
+            End Get
+        End Property
+        Friend ReadOnly Property spchkttcuongphieu As String
+            Get
+                Return ResourceManager.GetString("spchkttcuongphieu")
+            End Get
+        End Property
+        Friend ReadOnly Property spchktttonke As String
+            Get
+                Return ResourceManager.GetString("spchktttonke")
+            End Get
+        End Property
+        Friend ReadOnly Property spchktttrungdichvu As String
+            Get
+                Return ResourceManager.GetString("spchktttrungdichvu")
+            End Get
+        End Property
+        Friend ReadOnly Property spdelchitietlieudung As String
+            Get
+                Return ResourceManager.GetString("spdelchitietlieudung")
+            End Get
+        End Property
+        Friend ReadOnly Property spdelthanhtoan As String
+            Get
+                Return ResourceManager.GetString("spdelthanhtoan")
+            End Get
+        End Property
+        Friend ReadOnly Property spdelthanhtoanct As String
+            Get
+                Return ResourceManager.GetString("spdelthanhtoanct")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetchitietlieudung As String
+            Get
+                Return ResourceManager.GetString("spgetchitietlieudung")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetsogiuongdake As String
+            Get
+                Return ResourceManager.GetString("spgetsogiuongdake")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetthanhtoan As String
+            Get
+                Return ResourceManager.GetString("spgetthanhtoan")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetthanhtoanctdichvu As String
+            Get
+                Return ResourceManager.GetString("spgetthanhtoanctdichvu")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetthanhtoanctthuoc As String
+            Get
+                Return ResourceManager.GetString("spgetthanhtoanctthuoc")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetthuthuatsaochep As String
+            Get
+                Return ResourceManager.GetString("spgetthuthuatsaochep")
+            End Get
+        End Property
+        Friend ReadOnly Property spgettienichdichvu As String
+            Get
+                Return ResourceManager.GetString("spgettienichdichvu")
+            End Get
+        End Property
+        Friend ReadOnly Property spinschitietlieudung As String
+            Get
+                Return ResourceManager.GetString("spinschitietlieudung")
+            End Get
+        End Property
+        Friend ReadOnly Property spinsthanhtoan As String
+            Get
+                Return ResourceManager.GetString("spinsthanhtoan")
+            End Get
+        End Property
+        Friend ReadOnly Property spinsthanhtoanct As String
+            Get
+                Return ResourceManager.GetString("spinsthanhtoanct")
+            End Get
+        End Property
+        Friend ReadOnly Property spsaocheppttt As String
+            Get
+                Return ResourceManager.GetString("spsaocheppttt")
+            End Get
+        End Property
+        Friend ReadOnly Property spsaochepylenh As String
+            Get
+                Return ResourceManager.GetString("spsaochepylenh")
+            End Get
+        End Property
+        Friend ReadOnly Property spupdchitietbuoidung As String
+            Get
+                Return ResourceManager.GetString("spupdchitietbuoidung")
+            End Get
+        End Property
+        Friend ReadOnly Property spupdchitietlieudung As String
+            Get
+                Return ResourceManager.GetString("spupdchitietlieudung")
+            End Get
+        End Property
+        Friend ReadOnly Property spupdkhoamoylenh As String
+            Get
+                Return ResourceManager.GetString("spupdkhoamoylenh")
+            End Get
+        End Property
+        Friend ReadOnly Property spupdkysotodieutri As String
+            Get
+                Return ResourceManager.GetString("spupdkysotodieutri")
+            End Get
+        End Property
+        Friend ReadOnly Property spupdthanhtoan As String
+            Get
+                Return ResourceManager.GetString("spupdthanhtoan")
+            End Get
+        End Property
+        Friend ReadOnly Property spupdthanhtoanct As String
+            Get
+                Return ResourceManager.GetString("spupdthanhtoanct")
+            End Get
+        End Property
+        Friend ReadOnly Property spupdthanhtoanctcachdung As String
+            Get
+                Return ResourceManager.GetString("spupdthanhtoanctcachdung")
+            End Get
+        End Property
+        Friend ReadOnly Property spupdthanhtoanctghichu As String
+            Get
+                Return ResourceManager.GetString("spupdthanhtoanctghichu")
+            End Get
+        End Property
+        Friend ReadOnly Property spupdthanhtoanctlydokedon As String
+            Get
+                Return ResourceManager.GetString("spupdthanhtoanctlydokedon")
+            End Get
+        End Property
+        Friend ReadOnly Property spupdthanhtoanctmagop As String
+            Get
+                Return ResourceManager.GetString("spupdthanhtoanctmagop")
+            End Get
+        End Property
+        Friend ReadOnly Property spupdthanhtoanctstt As String
+            Get
+                Return ResourceManager.GetString("spupdthanhtoanctstt")
+            End Get
+        End Property
+        Friend ReadOnly Property spupdthanhtoanctthutuke As String
+            Get
+                Return ResourceManager.GetString("spupdthanhtoanctthutuke")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetylenhsauquarimex As String
+            Get
+                Return ResourceManager.GetString("spgetylenhsauquarimex")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetdm11 As String
+            Get
+                Return ResourceManager.GetString("spgetdm11")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetdm12 As String
+            Get
+                Return ResourceManager.GetString("spgetdm12")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetdm14 As String
+            Get
+                Return ResourceManager.GetString("spgetdm14")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetdm15 As String
+            Get
+                Return ResourceManager.GetString("spgetdm15")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetdmkhuvuccls As String
+            Get
+                Return ResourceManager.GetString("spgetdmkhuvuccls")
+            End Get
+        End Property
+        Friend ReadOnly Property spgetdsdvcb24hchualam As String
+            Get
+                Return ResourceManager.GetString("spgetdsdvcb24hchualam")
             End Get
         End Property
     End Module

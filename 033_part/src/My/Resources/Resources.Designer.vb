@@ -13,10 +13,5 @@ Namespace My.Resources
                 Return CType(ResourceManager.GetObject("Huyduyet"), Global.System.Drawing.Bitmap)
             End Get
         End Property
-        Friend ReadOnly Property ResTan As Global.System.Drawing.Bitmap
-            Get
-                Return CType(ResourceManager.GetObject("ResTan"), Global.System.Drawing.Bitmap)
-            End Get
-        End Property
     End Module
 End Namespace

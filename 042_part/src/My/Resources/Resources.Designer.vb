@@ -53,11 +53,6 @@ Namespace My.Resources
                 Return CType(ResourceManager.GetObject("Refresh"), Global.System.Drawing.Bitmap)
             End Get
         End Property
-        Friend ReadOnly Property ResTan As Global.System.Drawing.Bitmap
-            Get
-                Return CType(ResourceManager.GetObject("ResTan"), Global.System.Drawing.Bitmap)
-            End Get
-        End Property
         Friend ReadOnly Property Sua As Global.System.Drawing.Bitmap
             Get
                 Return CType(ResourceManager.GetObject("Sua"), Global.System.Drawing.Bitmap)
