@@ -19,27 +19,25 @@ Public Module ModKhoiDong
         Return msg
     End Function
 
-    ''' <summary>The structure classes (type, assembly) of the parts the program loads: each part's CreateSchema, then its CreateStore.</summary>
+    ''' <summary>The structure classes (type, assembly) of the parts the program loads; {0} is CreateSchema or CreateStore.</summary>
     Private ReadOnly CauTrucCacPhan As String() = {
-        "CreateSchema, Part001", "CreateStore, Part001", "PrintSupport.CreateSchema, PrintSupport", "PrintSupport.CreateStore, PrintSupport",
-        "CreateSchema, Part008", "CreateStore, Part008", "ThanhToan.CreateSchema, ThanhToan", "ThanhToan.CreateStore, ThanhToan",
-        "ThuChi.CreateSchema, ThuChi", "ThuChi.CreateStore, ThuChi", "ThuChiKhac.CreateSchema, ThuChiKhac", "ThuChiKhac.CreateStore, ThuChiKhac",
-        "CreateSchema, Part023", "CreateStore, Part023", "LrSystemCore.CreateSchema, LrSystemCore", "LrSystemCore.CreateStore, LrSystemCore",
-        "TongHopThuChi.CreateSchema, TongHopThuChi", "TongHopThuChi.CreateStore, TongHopThuChi",
-        "ToolThanhToan.CreateSchema, ToolThanhToan", "ToolThanhToan.CreateStore, ToolThanhToan", "CreateSchema, Part031", "CreateStore, Part031",
-        "CreateSchema, Part032", "CreateStore, Part032", "CreateSchema, Part033", "CreateStore, Part033",
-        "CreateSchema, Part038", "CreateStore, Part038", "CreateSchema, Part042", "CreateStore, Part042"}
+        "{0}, Part001", "PrintSupport.{0}, PrintSupport", "{0}, Part008", "ThanhToan.{0}, ThanhToan", "ThuChi.{0}, ThuChi",
+        "ThuChiKhac.{0}, ThuChiKhac", "{0}, Part023", "LrSystemCore.{0}, LrSystemCore", "TongHopThuChi.{0}, TongHopThuChi",
+        "ToolThanhToan.{0}, ToolThanhToan", "{0}, Part031", "{0}, Part032", "{0}, Part033", "{0}, Part038", "{0}, Part042"}
 
     ''' <summary>
-    ''' Runs the structure steps of the parts the program loads on the working database (ModChung.CapNhatCauTruc). A
-    ''' failing step doesn't stop the start; gives the messages of the steps that failed.
+    ''' Runs the structure steps of the parts the program loads on the working database (ModChung.CapNhatCauTruc): each
+    ''' part's CreateSchema, then its CreateStore. A failing step doesn't stop the start; gives the messages of the steps
+    ''' that failed.
     ''' </summary>
     Public Function CapNhatCauTrucCacPhan() As String
         Dim loi As String = ""
         For Each ten In CauTrucCacPhan
-            Dim msg As String = ""
-            ModChung.CapNhatCauTruc(Activator.CreateInstance(Type.GetType(ten, True)), msg)
-            loi &= msg
+            For Each lop In {"CreateSchema", "CreateStore"}
+                Dim msg As String = ""
+                ModChung.CapNhatCauTruc(Activator.CreateInstance(Type.GetType(String.Format(ten, lop), True)), msg)
+                loi &= msg
+            Next
         Next
         Return loi
     End Function
