@@ -22,12 +22,13 @@ Public Module ModKhoiDong
     ''' <summary>The structure classes (type, assembly) of the parts the program loads; {0} is CreateSchema or CreateStore.</summary>
     Private ReadOnly CauTrucCacPhan As String() = {
         "{0}, Part001", "PrintSupport.{0}, PrintSupport", "{0}, Part008", "ThanhToan.{0}, ThanhToan", "ThuChi.{0}, ThuChi",
-        "ThuChiKhac.{0}, ThuChiKhac", "{0}, Part023", "LrSystemCore.{0}, LrSystemCore", "TongHopThuChi.{0}, TongHopThuChi",
+        "ThuChiKhac.{0}, ThuChiKhac", "{0}, Part023", "TlTyLeThuocVtKhacDm.{0}, TlTyLeThuocVtKhacDm",
+        "LrSystemCore.{0}, LrSystemCore", "TongHopThuChi.{0}, TongHopThuChi",
         "ToolThanhToan.{0}, ToolThanhToan", "{0}, Part031", "{0}, Part032", "{0}, Part033", "{0}, Part038", "{0}, Part042"}
 
     ''' <summary>
     ''' Runs the structure steps of the parts the program loads on the working database (ModChung.CapNhatCauTruc): each
-    ''' part's CreateSchema, then its CreateStore. A failing step doesn't stop the start; gives the messages of the steps
+    ''' part's CreateSchema, then its CreateStore (a class the part lacks is passed over). A failing step doesn't stop the start; gives the messages of the steps
     ''' that failed.
     ''' </summary>
     Public Function CapNhatCauTrucCacPhan() As String
@@ -35,7 +36,9 @@ Public Module ModKhoiDong
         For Each ten In CauTrucCacPhan
             For Each lop In {"CreateSchema", "CreateStore"}
                 Dim msg As String = ""
-                ModChung.CapNhatCauTruc(Activator.CreateInstance(Type.GetType(String.Format(ten, lop), True)), msg)
+                Dim lopCauTruc = Type.GetType(String.Format(ten, lop))
+                If lopCauTruc Is Nothing Then Continue For
+                ModChung.CapNhatCauTruc(Activator.CreateInstance(lopCauTruc), msg)
                 loi &= msg
             Next
         Next

@@ -15,6 +15,7 @@ Public Class StartTests
         Assert.Contains("Schema_a_thanhtoanrv_add_daky_6_3_0_0: SQL Server stand-in can't run this statement", loi)
         Assert.Contains("Store_spchkkysotheodoicns: SQL Server stand-in can't run this statement", loi)
         Assert.Contains("Schema01_dangkygoi: SQL Server stand-in can't run this statement", loi)
+        Assert.Contains("Store_spgettltylethuocvtkhacdm_6_3_0_0: SQL Server stand-in can't run this statement", loi)
     End Sub
 
     <Fact>
