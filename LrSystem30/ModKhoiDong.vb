@@ -28,8 +28,8 @@ Public Module ModKhoiDong
 
     ''' <summary>
     ''' Runs the structure steps of the parts the program loads on the working database (ModChung.CapNhatCauTruc): each
-    ''' part's CreateSchema, then its CreateStore (a class the part lacks is passed over). A failing step doesn't stop the start; gives the messages of the steps
-    ''' that failed.
+    ''' part's CreateSchema, then its CreateStore (a class the part lacks is passed over). A failing step doesn't stop the
+    ''' start; gives the messages of the steps that failed.
     ''' </summary>
     Public Function CapNhatCauTrucCacPhan() As String
         Dim loi As String = ""
