@@ -232,7 +232,14 @@ namespace PrivoRio.Signatures
             Sign.Decode(input);
             try
             {
-                Sign.CheckSignature(new X509Certificate2Collection(Sign.Certificates), false);
+                Sign.CheckSignature(new X509Certificate2Collection(Sign.Certificates), true);
+                foreach (SignerInfo signer in Sign.SignerInfos)
+                {
+                    X509Chain chain = new X509Chain();
+                    chain.ChainPolicy.ExtraStore.AddRange(Sign.Certificates);
+                    chain.ChainPolicy.VerificationTime = validateTime;
+                    if (signer.Certificate == null || !chain.Build(signer.Certificate)) return false;
+                }
                 return true;
             }
             catch (System.Security.Cryptography.CryptographicException ex)
