@@ -43,7 +43,7 @@ namespace PrivoRio.Signatures
             //Get the data objects
             List<Uri> partsToSign = new List<Uri>();
             List<PackageRelationshipSelector> relsToSign = new List<PackageRelationshipSelector>();
-            foreach (PackageRelationship rel in package.GetRelationshipsByType("http://schemas.openxmlformats.org/package/2006/relationships/digital-signature/origin"))
+            foreach (PackageRelationship rel in package.GetRelationshipsByType("http://schemas.openxmlformats.org/officeDocument/2006/relationships/officeDocument"))
             {
                 LoadPackagePart(rel, partsToSign, relsToSign);
             }
@@ -262,6 +262,11 @@ namespace PrivoRio.Signatures
             VerifyResult result = dsm.VerifySignatures(false);
             if (result != VerifyResult.Success)
                 return false;
+            foreach (PackageDigitalSignature signature in dsm.Signatures)
+            {
+                if (PackageDigitalSignatureManager.VerifyCertificate(signature.Signer) != X509ChainStatusFlags.NoError)
+                    return false;
+            }
             return true;
         }
         [MethodImpl(MethodImplOptions.NoInlining)]
