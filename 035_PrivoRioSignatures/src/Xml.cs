@@ -52,7 +52,7 @@ namespace PrivoRio.Signatures {
 
                     CertificateHandle ch = new CertificateHandle();
                     X509Certificate2 x509 = ch.LoadCertificateFromWindowsStore();
-                    signedXml.SigningKey = (RSACryptoServiceProvider)x509.PrivateKey;
+                    signedXml.SigningKey = x509.GetRSAPrivateKey();
 
                     System.Security.Cryptography.Xml.Reference xmlReference = new System.Security.Cryptography.Xml.Reference();
                     xmlReference.Uri = "";
@@ -166,13 +166,13 @@ namespace PrivoRio.Signatures {
                 return 2;
             }
 
-            if (cert.PrivateKey == null)
+            if (!cert.HasPrivateKey)
             {
                 Common.Utils.LOG("Error", "Digital certificate is not found private key!");
                 return 4;
             }
 
-            signedXml.SigningKey = (RSACryptoServiceProvider)cert.PrivateKey;
+            signedXml.SigningKey = cert.GetRSAPrivateKey();
             if (xmlSigner != null && xmlSigner.SignatureMethod!=null) {
                 if (xmlSigner.SignatureMethod.ToLower().Equals("sha1")) {
                     signedXml.SignedInfo.SignatureMethod = SignedXml.XmlDsigRSASHA1Url;
@@ -334,7 +334,20 @@ namespace PrivoRio.Signatures {
             return false;
         }
         signedXml.LoadXml((XmlElement)signNode[0]);
-        return signedXml.CheckSignature();
+        return CheckWithCertificate(signedXml);
+    }
+
+    private static bool CheckWithCertificate(SignedXml signedXml) {
+        if (signedXml.KeyInfo == null) {
+            return false;
+        }
+        foreach (KeyInfoClause clause in signedXml.KeyInfo) {
+            KeyInfoX509Data x509Data = clause as KeyInfoX509Data;
+            if (x509Data != null && x509Data.Certificates != null && x509Data.Certificates.Count > 0) {
+                return signedXml.CheckSignature(new X509Certificate2((X509Certificate)x509Data.Certificates[0]), false);
+            }
+        }
+        return false;
     }
 
     /**
