@@ -104,15 +104,15 @@ namespace PrivoRio.Signatures
             {
                 return 2;
             }
-            if (cert.PrivateKey == null)
+            if (!cert.HasPrivateKey)
             {
                 return 4;
             }
 
             try
             {
-                RSACryptoServiceProvider rsa = (RSACryptoServiceProvider)cert.PrivateKey;
-                byte[] signed = rsa.SignHash(data, CryptoConfig.MapNameToOID("SHA256"));
+                RSA rsa = cert.GetRSAPrivateKey();
+                byte[] signed = rsa.SignHash(data, HashAlgorithmName.SHA256, RSASignaturePadding.Pkcs1);
                 output = signed;
                 return 0;
 
@@ -148,15 +148,15 @@ namespace PrivoRio.Signatures
             {
                 return 2;
             }
-            if (cert.PrivateKey == null)
+            if (!cert.HasPrivateKey)
             {
                 return 4;
             }
 
             try
             {
-                RSACryptoServiceProvider rsa = (RSACryptoServiceProvider)cert.PrivateKey;
-                byte[] signed = rsa.SignData(data, CryptoConfig.MapNameToOID("SHA256"));
+                RSA rsa = cert.GetRSAPrivateKey();
+                byte[] signed = rsa.SignData(data, HashAlgorithmName.SHA256, RSASignaturePadding.Pkcs1);
                 output = signed;
                 return 0;
 
@@ -189,7 +189,7 @@ namespace PrivoRio.Signatures
 
                 return 2;
             }
-            if (certificate.PrivateKey == null)
+            if (!certificate.HasPrivateKey)
             {
                 Utils.LOG("CertificateHandle", Properties.Resources.CERTIFICATE_PRIVATEKEY_FAB);
                 return 4;
