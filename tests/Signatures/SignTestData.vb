@@ -11,7 +11,8 @@ Imports Org.BouncyCastle.X509
 Namespace Signatures
     ''' <summary>Inputs the signing tests make: a self-signed certificate with its key, a one-page PDF.</summary>
     Friend Module SignTestData
-        Friend Function MakeCertificate(subject As String) As X509Certificate2
+        Friend Function MakeCertificate(subject As String, Optional notAfter As Date = Nothing) As X509Certificate2
+            If notAfter = Nothing Then notAfter = DateTime.UtcNow.AddDays(30)
             Dim generator As New RsaKeyPairGenerator()
             generator.Init(New KeyGenerationParameters(New SecureRandom(), 1024))
             Dim keys = generator.GenerateKeyPair()
@@ -20,8 +21,8 @@ Namespace Signatures
             builder.SetSerialNumber(Org.BouncyCastle.Math.BigInteger.ValueOf(DateTime.Now.Ticks))
             builder.SetIssuerDN(name)
             builder.SetSubjectDN(name)
-            builder.SetNotBefore(DateTime.UtcNow.AddDays(-1))
-            builder.SetNotAfter(DateTime.UtcNow.AddDays(30))
+            builder.SetNotBefore(notAfter.AddDays(-31))
+            builder.SetNotAfter(notAfter)
             builder.SetPublicKey(keys.Public)
             Dim certificate = builder.Generate(New Asn1SignatureFactory("SHA256WITHRSA", keys.Private))
             Dim store = New Pkcs12StoreBuilder().Build()
@@ -31,6 +32,19 @@ Namespace Signatures
                 Return New X509Certificate2(stream.ToArray(), "test", X509KeyStorageFlags.Exportable)
             End Using
         End Function
+
+        ''' <summary>Runs check while cert stands among the user's trusted roots.</summary>
+        Friend Sub WhileTrusted(cert As X509Certificate2, check As Action)
+            Dim store As New X509Store(StoreName.Root, StoreLocation.CurrentUser)
+            store.Open(OpenFlags.ReadWrite)
+            Try
+                store.Add(New X509Certificate2(cert.RawData))
+                check()
+            Finally
+                store.Remove(New X509Certificate2(cert.RawData))
+                store.Close()
+            End Try
+        End Sub
 
         Friend Function MakePdf() As Byte()
             Using stream As New MemoryStream()

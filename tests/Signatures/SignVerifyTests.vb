@@ -14,9 +14,7 @@ Namespace Signatures
         <Fact>
         Public Sub CmsVerifyChecksSignatureAndCertificate()
             Dim cert = MakeCertificate("CN=Bac Si A")
-            Dim cms As New SignedCms(New ContentInfo(Encoding.UTF8.GetBytes("ket qua xet nghiem")), False)
-            cms.ComputeSignature(New CmsSigner(SubjectIdentifierType.IssuerAndSerialNumber, cert))
-            Dim signed = cms.Encode()
+            Dim signed = CmsSigned(cert)
             Dim store As New X509Store(StoreName.Root, StoreLocation.CurrentUser)
             store.Open(OpenFlags.ReadWrite)
             Try
@@ -28,7 +26,19 @@ Namespace Signatures
                 store.Close()
             End Try
             Assert.Throws(Of ArgumentNullException)(Function() New Cms().Verify(Nothing, DateTime.Now))
+            Dim expired = MakeCertificate("CN=Bac Si B", DateTime.UtcNow.AddDays(-10))
+            Dim signedBefore = CmsSigned(expired)
+            WhileTrusted(expired, Sub()
+                                      Assert.True(New Cms().Verify(signedBefore, DateTime.Now.AddDays(-20)))
+                                      Assert.False(New Cms().Verify(signedBefore, DateTime.Now))
+                                  End Sub)
         End Sub
+
+        Private Shared Function CmsSigned(cert As X509Certificate2) As Byte()
+            Dim cms As New SignedCms(New ContentInfo(Encoding.UTF8.GetBytes("ket qua xet nghiem")), False)
+            cms.ComputeSignature(New CmsSigner(SubjectIdentifierType.IssuerAndSerialNumber, cert))
+            Return cms.Encode()
+        End Function
 
         Private Shared Function SignedXml(cert As X509Certificate2) As Byte()
             Dim doc As New XmlDocument()
@@ -49,11 +59,14 @@ Namespace Signatures
         Public Sub XmlVerifyTellsValidTamperedMissingAndNull()
             Dim cert = MakeCertificate("CN=Bac Si A")
             Dim signed = SignedXml(cert)
-            Assert.True(Xml.Verify(signed))
+            Dim tampered = Encoding.UTF8.GetBytes(Encoding.UTF8.GetString(signed).Replace("BN001", "BN002"))
+            Assert.False(Xml.Verify(signed))   ' the signer's certificate is not trusted
+            WhileTrusted(cert, Sub()
+                                   Assert.True(Xml.Verify(signed))
+                                   Assert.False(Xml.Verify(tampered))
+                               End Sub)
             Assert.Equal(0, Xml.VerifySignature(signed))
             Assert.Equal(0, New Xml(signed).Verify())
-            Dim tampered = Encoding.UTF8.GetBytes(Encoding.UTF8.GetString(signed).Replace("BN001", "BN002"))
-            Assert.False(Xml.Verify(tampered))
             Assert.Equal(1, Xml.VerifySignature(tampered))
             Assert.Equal(2, Xml.VerifySignature(Encoding.UTF8.GetBytes("<HoSo/>")))
             Assert.Equal(3, Xml.VerifySignature(Nothing))
