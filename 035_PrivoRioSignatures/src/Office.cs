@@ -258,7 +258,6 @@ namespace PrivoRio.Signatures
             if (!dsm.IsSigned)
                 return false;
 
-            string hashAlg = dsm.HashAlgorithm;
             VerifyResult result = dsm.VerifySignatures(false);
             if (result != VerifyResult.Success)
                 return false;

@@ -288,7 +288,7 @@ namespace PrivoRio.Signatures {
 
             KeyInfo keyInfo = new KeyInfo();
             keyInfo.AddClause(new RSAKeyValue((RSA)cert.PublicKey.Key));
-            keyInfo.AddClause(new KeyInfoX509Data((X509Certificate)cert));
+            keyInfo.AddClause(new KeyInfoX509Data(cert));
             signedXml.KeyInfo = keyInfo;
             signedXml.ComputeSignature();
             XmlElement xmlDigitalSignature = signedXml.GetXml();
