@@ -56,8 +56,8 @@ namespace PrivoRio.Signatures
 
             ContentInfo contentinfo = new ContentInfo(data);
             System.Security.Cryptography.Pkcs.SignedCms signedCms = new System.Security.Cryptography.Pkcs.SignedCms(contentinfo, false);
-            CmsSigner SigningCertificate = new System.Security.Cryptography.Pkcs.CmsSigner(SubjectIdentifierType.IssuerAndSerialNumber, signatureCertificate);
-            signedCms.ComputeSignature(SigningCertificate);
+            CmsSigner cmsSigner = new System.Security.Cryptography.Pkcs.CmsSigner(SubjectIdentifierType.IssuerAndSerialNumber, signatureCertificate);
+            signedCms.ComputeSignature(cmsSigner);
             return signedCms.Encode();
         }
         [MethodImpl(MethodImplOptions.NoInlining)]
@@ -112,8 +112,7 @@ namespace PrivoRio.Signatures
             try
             {
                 RSA rsa = cert.GetRSAPrivateKey();
-                byte[] signed = rsa.SignHash(data, HashAlgorithmName.SHA256, RSASignaturePadding.Pkcs1);
-                output = signed;
+                output = rsa.SignHash(data, HashAlgorithmName.SHA256, RSASignaturePadding.Pkcs1);
                 return 0;
 
 
@@ -156,8 +155,7 @@ namespace PrivoRio.Signatures
             try
             {
                 RSA rsa = cert.GetRSAPrivateKey();
-                byte[] signed = rsa.SignData(data, HashAlgorithmName.SHA256, RSASignaturePadding.Pkcs1);
-                output = signed;
+                output = rsa.SignData(data, HashAlgorithmName.SHA256, RSASignaturePadding.Pkcs1);
                 return 0;
 
 
@@ -199,11 +197,11 @@ namespace PrivoRio.Signatures
             try
             {
                 ContentInfo contentInfo = new ContentInfo(data);
-                SignedCms sign = new SignedCms(contentInfo, false);
-                CmsSigner SigningCertificate = new CmsSigner(SubjectIdentifierType.IssuerAndSerialNumber, certificate);
-                SigningCertificate.IncludeOption = X509IncludeOption.EndCertOnly;
-                sign.ComputeSignature(SigningCertificate, false);
-                output = sign.Encode();
+                SignedCms signedCms = new SignedCms(contentInfo, false);
+                CmsSigner cmsSigner = new CmsSigner(SubjectIdentifierType.IssuerAndSerialNumber, certificate);
+                cmsSigner.IncludeOption = X509IncludeOption.EndCertOnly;
+                signedCms.ComputeSignature(cmsSigner, false);
+                output = signedCms.Encode();
                 return 0;
             }
             catch (Exception ex)
@@ -228,15 +226,15 @@ namespace PrivoRio.Signatures
         {
             if (input == null) throw new ArgumentNullException(Properties.Resources.SIGNCONTENT_NULL_Content);
 
-            SignedCms Sign = new System.Security.Cryptography.Pkcs.SignedCms();
-            Sign.Decode(input);
+            SignedCms signedCms = new System.Security.Cryptography.Pkcs.SignedCms();
+            signedCms.Decode(input);
             try
             {
-                Sign.CheckSignature(new X509Certificate2Collection(Sign.Certificates), true);
-                foreach (SignerInfo signer in Sign.SignerInfos)
+                signedCms.CheckSignature(new X509Certificate2Collection(signedCms.Certificates), true);
+                foreach (SignerInfo signer in signedCms.SignerInfos)
                 {
                     X509Chain chain = new X509Chain();
-                    chain.ChainPolicy.ExtraStore.AddRange(Sign.Certificates);
+                    chain.ChainPolicy.ExtraStore.AddRange(signedCms.Certificates);
                     chain.ChainPolicy.VerificationTime = validateTime;
                     if (signer.Certificate == null || !chain.Build(signer.Certificate)) return false;
                 }
@@ -256,11 +254,11 @@ namespace PrivoRio.Signatures
             if (certificate == null) throw new ArgumentNullException(Properties.Resources.CERTIFICATE_REQUIREMENT_Content);
 
 
-            SignedCms Sign = new SignedCms();
-            Sign.Decode(input);
+            SignedCms signedCms = new SignedCms();
+            signedCms.Decode(input);
             try
             {
-                Sign.CheckSignature(new X509Certificate2Collection(certificate), false);
+                signedCms.CheckSignature(new X509Certificate2Collection(certificate), false);
                 return true;
             }
             catch (System.Security.Cryptography.CryptographicException)
