@@ -4,7 +4,7 @@ namespace PrivoRio.Signatures
     /// Options of Xml.Sign: which element is signed (TagSigning, under ParrentTagSigning; its Id,
     /// or NodeToSign / "data" when it has none), where the Signature goes (TagSaveResult, else the
     /// root), the algorithms ("sha1" / "sha256"), the signing time ("dd/MM/yyyy HH:mm:ss") and
-    /// whether an already valid signature stops signing (ValidateBefore).
+    /// whether a signature already in the data that doesn't hold stops signing (ValidateBefore).
     /// </summary>
     public class XmlSigner
     {
