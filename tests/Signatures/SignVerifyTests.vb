@@ -15,16 +15,8 @@ Namespace Signatures
         Public Sub CmsVerifyChecksSignatureAndCertificate()
             Dim cert = MakeCertificate("CN=Bac Si A")
             Dim signed = CmsSigned(cert)
-            Dim store As New X509Store(StoreName.Root, StoreLocation.CurrentUser)
-            store.Open(OpenFlags.ReadWrite)
-            Try
-                Assert.False(New Cms().Verify(signed, DateTime.Now))   ' self-signed, not trusted yet
-                store.Add(New X509Certificate2(cert.RawData))
-                Assert.True(New Cms().Verify(signed, DateTime.Now))
-            Finally
-                store.Remove(New X509Certificate2(cert.RawData))
-                store.Close()
-            End Try
+            Assert.False(New Cms().Verify(signed, DateTime.Now))   ' self-signed, not trusted yet
+            WhileTrusted(cert, Sub() Assert.True(New Cms().Verify(signed, DateTime.Now)))
             Assert.Throws(Of ArgumentNullException)(Function() New Cms().Verify(Nothing, DateTime.Now))
             Dim expired = MakeCertificate("CN=Bac Si B", DateTime.UtcNow.AddDays(-10))
             Dim signedBefore = CmsSigned(expired)
