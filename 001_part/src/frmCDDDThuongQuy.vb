@@ -105,11 +105,14 @@ Public Class frmCDDDThuongQuy
         If MsgBox("Bạn chắc chắn xóa thông tin chẩn đoán đang chọn ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Thông báo") = MsgBoxResult.Yes Then
 
             ' This deletes by machandoan_, the record last loaded by RowEnter, not by oRow.
-            duLieuLamViec_.ThucThiSQL("Delete cnschandoanthuongquy where machandoantq = " & machandoan_, "")
+            duLieuLamViec_.ThucThiSQL("Delete cnschandoanthuongquy where machandoantq = " & machandoan_, sError)
+            If sError <> "" Then
+                MsgBox(sError, _THONGBAO_, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Else
+                LuuVetNguoiDung(2, "Xóa thông tin chẩn đoán ĐD thường quy : " & machandoan_, " ", 0)
 
-            LuuVetNguoiDung(2, "Xóa thông tin chẩn đoán ĐD thường quy : " & machandoan_, " ", 0)
-
-            LoadDanhSach()
+                LoadDanhSach()
+            End If
         End If
         ' The mode is reset even when the user answers No.
         bThemSua = 0
@@ -128,7 +131,7 @@ Public Class frmCDDDThuongQuy
         ' discarded edits stay on screen.
         bThemSua = 0
         bDangNap = False
-        dtgDanhSach_RowEnter(dtgDanhSach, New DataGridViewCellEventArgs(0, 0))
+        dtgDanhSach_RowEnter(dtgDanhSach, New DataGridViewCellEventArgs(0, If(dtgDanhSach.CurrentRow Is Nothing, 0, dtgDanhSach.CurrentRow.Index)))
     End Sub
     Private Sub dtgDanhSach_RowEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtgDanhSach.RowEnter
         ' Grid moves are ignored during a reload and while adding or editing, so they never
@@ -192,7 +195,7 @@ Public Class frmCDDDThuongQuy
         If oRow_.Length > 0 Then
             Dim nViTri As Integer = oDtDs.Rows.IndexOf(oRow_(0))
             If nViTri > 0 Then
-                dtgDanhSach_RowEnter(dtgDanhSach, New DataGridViewCellEventArgs(0, dtgDanhSach.CurrentRow.Index))
+                dtgDanhSach_RowEnter(dtgDanhSach, New DataGridViewCellEventArgs(0, nViTri))
             Else
                 dtgDanhSach_RowEnter(dtgDanhSach, New DataGridViewCellEventArgs(0, 0))
             End If
@@ -260,7 +263,8 @@ Public Class frmCDDDThuongQuy
         If txttenmau.Text.Trim = "" Then MsgBox("Không được để trống Tên Mẫu", vbExclamation, "Thông báo") : Exit Sub
         If txttenchandoan.Text.Trim = "" Then MsgBox("Không được để trống " & LayNhan(lblChanDoan).ToUpper, vbExclamation, "Thông báo") : Exit Sub
         Dim sError As String = ""
-        Dim dt As DataTable = duLieuLamViec_.LayBangDL("Select * From cnschandoanthuongquy Where machandoantq = " & machandoan_, ""), sLuuVet As String
+        Dim dt As DataTable = duLieuLamViec_.LayBangDL("Select * From cnschandoanthuongquy Where machandoantq = " & machandoan_, sError), sLuuVet As String
+        If dt Is Nothing OrElse sError <> "" Then MsgBox(sError, _THONGBAO_, MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
         ' Creator and department are set only when inserting, so an edit never changes the
         ' template's owner or department.
         If dt.Rows.Count = 0 Then
