@@ -76,9 +76,9 @@ Partial Public Class frmChanDoanDieuDuong
     End Sub
     Private Sub btnSua_Click(sender As System.Object, e As System.EventArgs) Handles btnSua.Click
         If KiemTraDaSoatHSBA() Then Exit Sub
-        bThemSua = 2
         ' For an Integer, comparing with Nothing tests for 0, so this means no row is selected.
         If machandoan_ = Nothing Then Exit Sub
+        bThemSua = 2
         TrangThai(False)
         NutBam("22124")
     End Sub
@@ -88,10 +88,15 @@ Partial Public Class frmChanDoanDieuDuong
     Private Sub btnXoa_Click(sender As System.Object, e As System.EventArgs) Handles btnXoa.Click
         If KiemTraDaSoatHSBA() Then Exit Sub
         If MsgBox("Bạn chắc chắn xóa thông tin chẩn đoán đang chọn ?", MsgBoxStyle.Question + MsgBoxStyle.YesNo, "Thông báo") = MsgBoxResult.Yes Then
-            duLieuLamViec_.ThucThiSQL("Delete cnschandoandieuduong where machandoan = " & machandoan_)
-            '----
-            LuuVetNguoiDung(DuLieuLV.Them, "Xóa thông tin chẩn đoán ĐD : " & machandoan_ & " của bệnh nhân " & sMakcb)
-            LoadDanhSach()
+            Dim sLoi As String = ""
+            duLieuLamViec_.ThucThiSQL("Delete cnschandoandieuduong where machandoan = " & machandoan_, sLoi)
+            If sLoi <> "" Then
+                MsgBox(sLoi, _THONGBAO_, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+            Else
+                '----
+                LuuVetNguoiDung(DuLieuLV.Them, "Xóa thông tin chẩn đoán ĐD : " & machandoan_ & " của bệnh nhân " & sMakcb)
+                LoadDanhSach()
+            End If
         End If
         ' The mode resets whether or not the delete was confirmed.
         bThemSua = 0
@@ -105,8 +110,8 @@ Partial Public Class frmChanDoanDieuDuong
         bDangNap = True
         bThemSua = 0
         bDangNap = False
-        ' Cancelling reloads row 0 into the panel, which discards unsaved edits.
-        dtgDanhSach_RowEnter(dtgDanhSach, New DataGridViewCellEventArgs(0, 0))
+        ' Cancelling reloads the selected row into the panel, which discards unsaved edits.
+        dtgDanhSach_RowEnter(dtgDanhSach, New DataGridViewCellEventArgs(0, If(dtgDanhSach.CurrentRow Is Nothing, 0, dtgDanhSach.CurrentRow.Index)))
     End Sub
     Private Sub dtgDanhSach_RowEnter(sender As System.Object, e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtgDanhSach.RowEnter
         Dim orow As DataRow = Nothing
@@ -173,7 +178,7 @@ Partial Public Class frmChanDoanDieuDuong
         If oRows.Length > 0 Then
             Dim k As Integer = oDtDs.Rows.IndexOf(oRows(0))
             If k > 0 Then
-                dtgDanhSach_RowEnter(dtgDanhSach, New DataGridViewCellEventArgs(0, dtgDanhSach.CurrentRow.Index))
+                dtgDanhSach_RowEnter(dtgDanhSach, New DataGridViewCellEventArgs(0, k))
             Else
                 dtgDanhSach_RowEnter(dtgDanhSach, New DataGridViewCellEventArgs(0, 0))
             End If
@@ -258,6 +263,9 @@ Partial Public Class frmChanDoanDieuDuong
             ' sCMDieuDuong_ is a comma-separated list of machuyenmon codes placed into an IN
             ' clause. An empty list means no filter.
             txtMaNV.LrDieuKienLoc = "machuyenmon IN (" & sCMDieuDuong_ & ")"
+        Else
+            txtMaNV.LrKhoaBoSung = ""
+            txtMaNV.LrDieuKienLoc = ""
         End If
     End Sub
 
@@ -308,6 +316,7 @@ Partial Public Class frmChanDoanDieuDuong
     End Sub
     Private Sub btnSaoChep_Click(sender As Object, e As EventArgs) Handles btnSaoChep.Click
         If New TrangThaiBN(sMakcb).DangKyRaVien Then MsgBox("Bệnh nhân đã đăng ký ra viện !", _THONGBAO_, MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
+        If KiemTraDaSoatHSBA() Then Exit Sub
         If MessageBox.Show("Bạn có muốn sao chép chẩn đoán đang chọn ? ", "Sao chép phiếu", MessageBoxButtons.OKCancel) = DialogResult.Cancel Then Exit Sub
         ' The panel content stays as it is. Only the id, the time and the nurse are replaced, so
         ' LuuPhieu finds no row and inserts a copy.
@@ -327,7 +336,8 @@ Partial Public Class frmChanDoanDieuDuong
         If txtMaNV.Text.Trim = "" Then MsgBox("Không được để trống " & LayNhan(lblDieuDuong).ToUpper, MsgBoxStyle.Exclamation, "Thông báo") : Exit Sub
         If Not txtngay.HopLe(True) Then Exit Sub
         Dim oDt As DataTable, sSQLDataTable As String, sLoi As String = ""
-        oDt = duLieuLamViec_.LayBangDL("Select * From cnschandoandieuduong Where machandoan = " & machandoan_)
+        oDt = duLieuLamViec_.LayBangDL("Select * From cnschandoandieuduong Where machandoan = " & machandoan_, sLoi)
+        If oDt Is Nothing OrElse sLoi <> "" Then MsgBox(sLoi, _THONGBAO_, MessageBoxButtons.OK, MessageBoxIcon.Exclamation) : Exit Sub
         ' A missing row means a new entry. ailam is set only on insert, so editing keeps the
         ' original creator.
         If oDt.Rows.Count = 0 Then
