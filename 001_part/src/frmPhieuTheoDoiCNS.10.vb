@@ -113,7 +113,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                     oClass = GetType(ModNoiTruHel)
                     Dim oM As System.Reflection.MethodInfo = oClass.GetMethod("DaChamCong", System.Reflection.BindingFlags.Instance Or System.Reflection.BindingFlags.Static Or System.Reflection.BindingFlags.Public)
                     If oM IsNot Nothing Then
-                        If Not oM.Invoke(Nothing, {CInt(txtMaNV.Tag), txtNgay.Value}) Then Return False
+                        If Not oM.Invoke(Nothing, {CInt(txtMaNV.Tag), txtNgay.Value}) Then Cursor = Cursors.Default : Return False
                     End If
                 End If
 
@@ -241,11 +241,11 @@ Partial Public Class frmPhieuTheoDoiCNS
                 End If
 
                 ' If the edited column lies past the first page, drawing starts at the page that
-                ' holds it. With 7 columns per page and position 16, the start is 7 * (16 \ 7) =
-                ' 14.
+                ' holds it. The position counts from 1, so with 7 columns per page and position
+                ' 16, the start is 7 * ((16 - 1) \ 7) = 14, and position 14 still starts at 7.
                 iOldPage = GetSoCot(CInt(cboTLMauIn.SelectedValue))
                 If iViTriDangSua <> -1 AndAlso iViTriDangSua > iOldPage Then
-                    iBatDau_ = iOldPage * (iViTriDangSua \ iOldPage)
+                    iBatDau_ = iOldPage * ((iViTriDangSua - 1) \ iOldPage)
                     oBitmap_ = VeBieuDo(iBatDau_, oDtDS_, oDtTD_, True)
                 Else
                     oBitmap_ = VeBieuDo(0, oDtDS_, oDtTD_, True)
