@@ -161,17 +161,23 @@ Partial Public Class frmPhieuTheoDoiCNS
 
         '------------------------------------------------------------------------------------------
         Dim sTrueValue = "1,Mẫu 1,2,Mẫu 2,3,Mẫu 3,4,Mẫu 4,5,Mẫu CS1 TT32,6,Mẫu CS2-3 TT32,7,Mẫu CS1 TT32 (nhóm động),8,Mẫu CS2-3 TT32 (nhóm động)"
-        ' The text is pasted into a NOT IN filter, so it must be comma-separated numeric codes.
+        ' The numeric codes of the comma-separated text go into a NOT IN filter; other entries are skipped.
         ' For example "5,6" hides "Mẫu CS1 TT32" and "Mẫu CS2-3 TT32".
-        Dim sBoQua As String = txtTLAnMau.Text
+        Dim sBoQua As String = ""
+        For Each sMa As String In txtTLAnMau.Text.Split(","c)
+            Dim iMa As Integer
+            If Integer.TryParse(sMa, iMa) Then sBoQua &= If(sBoQua = "", "", ",") & iMa.ToString
+        Next
         ' An empty list would give "NOT IN ()", which the filter cannot parse. -1 matches no code,
         ' so all templates stay.
         If sBoQua.Trim = "" Then sBoQua = "-1"
         ' The members are set before DataSource, so the binding uses them from the start.
         cboTLMauIn.DisplayMember = "ten"
         cboTLMauIn.ValueMember = "ma"
-        ' CopyToDataTable throws when no rows remain, so hiding all eight codes fails here.
-        cboTLMauIn.DataSource = ModHieuSys.TaoBangNguon(sTrueValue, "chon,ma,ten", ",", False, False).Select("ma NOT IN (" & sBoQua & ")").CopyToDataTable
+        ' CopyToDataTable throws when no rows remain, so an empty copy of the table is used then.
+        Dim bMauIn = ModHieuSys.TaoBangNguon(sTrueValue, "chon,ma,ten", ",", False, False)
+        Dim vMauIn = bMauIn.Select("ma NOT IN (" & sBoQua & ")")
+        cboTLMauIn.DataSource = If(vMauIn.Length = 0, bMauIn.Clone(), vMauIn.CopyToDataTable)
         ' Only the unchecked case changes txtPhanCap. When the box is checked, txtPhanCap keeps
         ' its existing settings.
         If Not chkTLSDDMPhanCap.Checked Then
