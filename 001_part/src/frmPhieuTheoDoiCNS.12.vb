@@ -78,9 +78,10 @@ Partial Public Class frmPhieuTheoDoiCNS
             chkGiaoDuc.Checked = False
             txtGhiChu.Text = ""
             KySoTrangThai(ptbKySo, "")
-            ' "1 = 2" is never true, so the view shows no detail rows. The check for Nothing
+            ' "1 = 2" is never true, so the views show no detail rows. The check for Nothing
             ' covers the case where the table has not been loaded yet.
             If oDtTD_ IsNot Nothing Then oDtTD_.DefaultView.RowFilter = "1 = 2"
+            If oDtHD_ IsNot Nothing Then oDtHD_.DefaultView.RowFilter = "1 = 2"
             LoadQuyUocTheoPhieu(0)
 
             ' Each character of the string sets the state of one button. Clearing and showing a
@@ -195,9 +196,11 @@ Partial Public Class frmPhieuTheoDoiCNS
                 ' When no print template is selected, the filter uses template 1.
                 oDtSapXep.DefaultView.RowFilter = "mauin = " & If(cboTLMauIn.SelectedValue Is Nothing, 1, cboTLMauIn.SelectedValue)
                 oDtSapXep = oDtSapXep.DefaultView.ToTable
-                ' Counts the position from the oldest end. For example, 10 rows with the edited
-                ' row at index 2 gives 8.
-                iViTriDangSua = oDtSapXep.Rows.Count - iViTri
+                oDtSapXep.PrimaryKey = New DataColumn() {oDtSapXep.Columns("matheodoi")}
+                ' Counts the position from the oldest end among this template's rows. For example,
+                ' 10 rows with the edited row at index 2 gives 8.
+                oDr = oDtSapXep.Rows.Find(iMaTheoDoi)
+                If oDr IsNot Nothing Then iViTriDangSua = oDtSapXep.Rows.Count - oDtSapXep.Rows.IndexOf(oDr)
             Else
                 iViTriDangSua = oDtSapXep.Rows.Count - iViTri
             End If
@@ -322,7 +325,7 @@ Partial Public Class frmPhieuTheoDoiCNS
 
         ' The page count uses integer division. For example, 25 rows at 7 columns gives 3, and the
         ' label shows a total of 4.
-        iTrang_ = oDtDS.Rows.Count \ iSoCot
+        iTrang_ = (oDtDS.Rows.Count - 1) \ iSoCot
         ' The label uses the field iBatDau_, not the iBatDau parameter. For example, iBatDau_ = 14
         ' with 7 columns shows page 3.
         lblTrang.Text = (iBatDau_ \ iSoCot + 1).ToString & "/" & (iTrang_ + 1).ToString
