@@ -292,7 +292,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                         ReDim Preserve aTGNhietDo(-1)
                     End If
                 Else
-                    dbGia = LocBien(oRcTrenBenTrai("nhietdo").ToString, Kieu.EvrofenDuong, arrdbgia.Min, "", False)
+                    dbGia = LocBien(oRcTrenBenTrai("nhietdo").ToString, Kieu.EvrofenDuong, arrdbgia1.Min, "", False)
                     If dbGia < arrdbgia1.Min - (arrdbgia1.Max - arrdbgia1.Min) / (arrdbgia1.Length - 1) Then
                         dbGia = arrdbgia1.Min - (arrdbgia1.Max - arrdbgia1.Min) / (arrdbgia1.Length - 1)
                     End If
@@ -479,6 +479,10 @@ Partial Public Class frmPhieuTheoDoiCNS
             g.DrawLine(New Pen(Brushes.Black, 0), 0, pnHienThi.Height + nCaoDong * iTongSoHang, pnHienThi.Width, pnHienThi.Height + nCaoDong * iTongSoHang) 'Duong ke tren phan ghi chu
             g.DrawString(lblTLGhiChu.Text, Font1, Brushes.Black, New Rectangle(0, nYDauTrang + pnHienThi.Height + nCaoDong * iTongSoHang, pnHienThi.Width, nCaoDong), DinhDang)
         End If
+        PenCham.Dispose()
+        Font1.Dispose()
+        DinhDang.Dispose()
+        g.Dispose()
         bInNgang = False
         SetAnh(Anh)
         Return Anh
