@@ -200,7 +200,7 @@ Partial Class frmPhieuTheoDoiCNS
                     For k = 0 To Math.Min(iSoDongDV, dr.Length) - 1
                         '* tim dong con cua nhom
                         Dim dr1() As DataRow = dt.Select("maghichu = " & dr(k)("maghichu"))
-                        If dr1.Length <> 0 Then
+                        If dr1.Length <> 0 AndAlso CInt(dr1(0)("dong")) < iSoDongDV Then
                             oGra.DrawString(dr(k)("ghichu").ToString(), ftrinh, Brushes.Black, New Rectangle(CInt(iwCol1 + iwCol3 + iHCot * j), CInt(iKCachTrenDong + iKCoDong * (iOCotDien + dr1(0)("dong"))), CInt(iHCot), CInt(iKCoDong)), s7)
                         End If
                     Next
@@ -219,9 +219,8 @@ Partial Class frmPhieuTheoDoiCNS
                                 ' Words are added while the line stays narrower than the column,
                                 ' then the line is drawn. At most iSoDongC4C5 lines are drawn, and
                                 ' the rest of the text is dropped. A word wider than the column on
-                                ' its own is never added, so that word and every word after it are
-                                ' not drawn.
-                                If iperRowIndex < sTu.Length AndAlso TextRenderer.MeasureText((sNoiDung + " " + sTu(iperRowIndex)).Trim, ftrinh).Width < iHCot Then
+                                ' its own is put on a line by itself.
+                                If iperRowIndex < sTu.Length AndAlso (sNoiDung = "" OrElse TextRenderer.MeasureText((sNoiDung + " " + sTu(iperRowIndex)).Trim, ftrinh).Width < iHCot) Then
                                     sNoiDung = (sNoiDung + " " + sTu(iperRowIndex)).Trim
                                     iperRowIndex += 1
                                 Else
@@ -398,6 +397,9 @@ Partial Class frmPhieuTheoDoiCNS
         s7.Alignment = StringAlignment.Near
         oGra.DrawString(sTrong & lblTLDieuDuong2.Text, New Font(ftrinh.Name, ftrinh.Size, FontStyle.Bold), Brushes.Black, New Rectangle(0, CInt(iKCachTrenDong + iODongDien * iKCoDong), CInt(iwCol1 + iwCol3), CInt(iKCoDong)), s7)
 
+
+        oGra.Dispose()
+        ftrinh.Dispose()
 
         bInNgang = False
 
