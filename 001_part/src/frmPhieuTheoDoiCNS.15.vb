@@ -153,7 +153,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                     drTemp = tableGhichu.Select("maghichu = " & drow.Item("maghichu"))
                     If drTemp.Length = 0 Then tableGhichu.Rows.Add(New Object() {tableGhichu.Rows.Count, drow.Item("maghichu"), drow.Item("tenghichu")})
                 Next
-                ' Care-action codes get rows the same way; only rows 0 to soDongFooter - 5 are
+                ' Care-action codes get rows the same way; only rows 0 to soDongFooter - 6 are
                 ' drawn.
                 drKhaiBaoHD = oDtHD.Select("matheodoi = " & rowi.Item("matheodoi"))
                 For Each drow In drKhaiBaoHD
@@ -281,8 +281,8 @@ Partial Public Class frmPhieuTheoDoiCNS
                 buffDong += 1
 
                 Dim iSH As Integer = soDongFooter - 5
-                ' Inclusive bound: k runs from 0 to 15, sixteen action rows.
-                For k = 0 To iSH
+                ' Exclusive bound: k runs from 0 to 14, fifteen action rows.
+                For k = 0 To iSH - 1
                     graphics.DrawString("", fontBaoCao, Brushes.Black, New Rectangle(firstCellWith + (setXDem * i), setTop + (setWidth * (buffDong + k)), setXDem, setWidth), strFormat)
                     For m = 0 To drKhaiBaoHD.Count - 1
                         drTempKB = tableKhaiBao.Select("makhaibaohd = " & drKhaiBaoHD(m).Item("makhaibaohd") & " and dong = " & k)
@@ -426,7 +426,7 @@ Partial Public Class frmPhieuTheoDoiCNS
             ' Only the first iSD note codes get a label, matching the note rows drawn in each
             ' column.
             If k < tableGhichu.Rows.Count Then
-                graphics.DrawString(newLine & tableGhichu(k).Item("tenghichu").ToString, fontBaoCao, Brushes.Black, New Rectangle(xAlignment, setTop + ((j + k) * setWidth), wNgay, setWidth), strFormat)
+                graphics.DrawString(newLine & tableGhichu.Rows(k).Item("tenghichu").ToString, fontBaoCao, Brushes.Black, New Rectangle(xAlignment, setTop + ((j + k) * setWidth), wNgay, setWidth), strFormat)
                 graphics.DrawLine(New Pen(Brushes.Black, 0), xAlignment, (j + k) * setWidth, sc.Width, (j + k) * setWidth)
             Else
                 graphics.DrawLine(New Pen(Brushes.Black, 0), xAlignment, (j + k) * setWidth, sc.Width, (j + k) * setWidth)
@@ -464,11 +464,11 @@ Partial Public Class frmPhieuTheoDoiCNS
 
         graphics.DrawLine(New Pen(Brushes.Black, 0), xAlignment, jfx * setWidth, sc.Width, jfx * setWidth)
 
-        ' Same inclusive bound as the action rows: sixteen labels, k from 0 to 15.
+        ' Same exclusive bound as the action rows: fifteen labels, k from 0 to 14.
         ifx = soDongFooter - 5
-        For k = 0 To ifx
+        For k = 0 To ifx - 1
             If k < tableKhaiBao.Rows.Count Then
-                graphics.DrawString(newLine & tableKhaiBao(k).Item("tenkhaibaohd").ToString, fontBaoCao, Brushes.Black, New Rectangle(xAlignment, setTop + ((jfx + k) * setWidth), wNgay, setWidth), strFormat)
+                graphics.DrawString(newLine & tableKhaiBao.Rows(k).Item("tenkhaibaohd").ToString, fontBaoCao, Brushes.Black, New Rectangle(xAlignment, setTop + ((jfx + k) * setWidth), wNgay, setWidth), strFormat)
                 graphics.DrawLine(New Pen(Brushes.Black, 0), xAlignment, (jfx + k) * setWidth, sc.Width, (jfx + k) * setWidth)
             Else
                 graphics.DrawLine(New Pen(Brushes.Black, 0), xAlignment, (jfx + k) * setWidth, sc.Width, (jfx + k) * setWidth)
@@ -487,6 +487,7 @@ Partial Public Class frmPhieuTheoDoiCNS
         strFormat.Alignment = StringAlignment.Center
         graphics.DrawString(newLine & lblTLDieuDuong2.Text, New Font(fontBaoCao.Name, fontBaoCao.Size, FontStyle.Bold), Brushes.Black, New Rectangle(0, sc.Height - (setWidth), firstCellWith, setWidth), strFormat)
 
+        graphics.Dispose()
         bInNgang = False
 
         SetAnh(sc)
