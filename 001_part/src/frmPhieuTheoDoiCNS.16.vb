@@ -308,7 +308,7 @@ Partial Public Class frmPhieuTheoDoiCNS
         'Tieu de bang
         Dim drfont16 As New Font("BaoCao", CSng(ModLocBien.LocBien(txtTLCoChu.Text, Kieu.kSo, 20)))
 
-        grf.DrawString("THỰC HIỆN CHĂM SÓC VÀ ĐÁNH GIÁ", New Font(drfont10.Name, 16, FontStyle.Bold), Brushes.Black, New Rectangle(propwidthcot, proplefttrai, pnHienThi.Width - propwidthcot, propleft), stringFormat1)
+        grf.DrawString("THỰC HIỆN CHĂM SÓC VÀ ĐÁNH GIÁ", New Font(drfont10.Name, 16, FontStyle.Bold), Brushes.Black, New Rectangle(propwidthcot, proplefttrai, mpic.Width - propwidthcot, propleft), stringFormat1)
 
         grf.DrawLine(New Pen(Brushes.Black, 0), proWidthCotData + propwidthcot, iHang * propleft, mpic.Width, iHang * propleft)
         iHang += 1
@@ -460,6 +460,12 @@ Partial Public Class frmPhieuTheoDoiCNS
 
         stringFormat1.Alignment = StringAlignment.Center
         grf.DrawString(strKhoangTrangDauDong & lblTLDieuDuong2.Text, New Font(drfont10.Name, drfont10.Size, FontStyle.Bold), Brushes.Black, New Rectangle(0, mpic.Height - propleft, propwidthcot, propleft), stringFormat1)
+
+        pen1.Dispose()
+        drfont16.Dispose()
+        drfont10.Dispose()
+        stringFormat1.Dispose()
+        grf.Dispose()
 
         bInNgang = False
         Call SetAnh(mpic)
