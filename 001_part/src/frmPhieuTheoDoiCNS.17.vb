@@ -71,16 +71,17 @@ Partial Public Class frmPhieuTheoDoiCNS
         oMatrix.RotateAt(iGocQuay, New PointF(CSng(iX + CSng((iWidth - oSize.Width) / 2) + oSize.Width / 2), CSng(iY - CSng(oSize.Height - iHeight) + oSize.Height / 2)))
         oGraphics.Transform = oMatrix
         oGraphics.DrawString(sNoiDung, oFont, Brushes.Black, New RectangleF(CSng(iX), CSng(iY - CSng((oSize.Height - iHeight) / 2)), CSng(iWidth), CSng(iHeight)), oStringFormat)
+        oMatrix.Dispose()
         ' Resets to identity so later drawing is not rotated, which also drops any transform the
         ' caller had set.
-        oGraphics.Transform = New Matrix()
+        oGraphics.ResetTransform()
     End Sub
 
     Private Sub HienAnhChuKy(oGraphics As Graphics, oAnh As Image, iX As Single, iY As Single, iRong As Double, iDai As Double, Optional bXoay As Boolean = True)
         ' On any exception no signature is drawn and nothing reaches the caller.
         Try
             ' Works on a copy, so RotateFlip leaves the caller's image unchanged.
-            Dim oBmAnh As Bitmap = New Bitmap(oAnh)
+            Using oBmAnh As Bitmap = New Bitmap(oAnh)
             If bXoay Then
                 oBmAnh.RotateFlip(RotateFlipType.Rotate270FlipNone)
             End If
@@ -100,6 +101,7 @@ Partial Public Class frmPhieuTheoDoiCNS
             End If
 
             oGraphics.DrawImage(oBmAnh, iX, iY, CSng(CInt(iRongAfter)), CSng(CInt(iDaiAfter)))
+            End Using
         Catch ex As Exception
 
         End Try
