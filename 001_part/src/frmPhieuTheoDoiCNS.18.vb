@@ -356,6 +356,7 @@ Partial Public Class frmPhieuTheoDoiCNS
         oStr.Trimming = StringTrimming.Character
         oStr.Alignment = StringAlignment.Center
         oStr.LineAlignment = StringAlignment.Center
+        Dim oPenLuoi As New Pen(Color.FromArgb(150, 150, 150), 0)
         For iDo As Integer = 0 To iSoNgay - 1
             Dim bngat As Boolean = True
 
@@ -365,19 +366,21 @@ Partial Public Class frmPhieuTheoDoiCNS
             ' new span.
             If bngat = (iDo > 0 AndAlso oDtDS.Rows.Count > 0 AndAlso iDo + iBatDau < oDtDS.Rows.Count AndAlso iDo + iBatDau > 0 AndAlso
                         CDate(oDtDS.Rows(iDo + iBatDau)("ngay")).ToString("yyyyMMdd") = CDate(oDtDS.Rows(iDo + iBatDau - 1)("ngay")).ToString("yyyyMMdd")) Then
-                oG.DrawLine(New Pen(Color.FromArgb(150, 150, 150), 0), fNgangLin + fChieuRongMotO * iDo, fCaoDong, fNgangLin + fChieuRongMotO * iDo, iBmp.Height - heightGhiChu)
+                oG.DrawLine(oPenLuoi, fNgangLin + fChieuRongMotO * iDo, fCaoDong, fNgangLin + fChieuRongMotO * iDo, iBmp.Height - heightGhiChu)
                 iSuDung += 1
             Else
-                oG.DrawLine(New Pen(Color.FromArgb(150, 150, 150), 0), fNgangLin + fChieuRongMotO * iDo, 0, fNgangLin + fChieuRongMotO * iDo, iBmp.Height - heightGhiChu)
+                oG.DrawLine(oPenLuoi, fNgangLin + fChieuRongMotO * iDo, 0, fNgangLin + fChieuRongMotO * iDo, iBmp.Height - heightGhiChu)
             End If
 
-            oG.DrawLine(New Pen(Color.FromArgb(150, 150, 150), 0), fNgangLin + fChieuRongMotO * iSoNgay, 0, fNgangLin + fChieuRongMotO * iSoNgay, iBmp.Height)
+            oG.DrawLine(oPenLuoi, fNgangLin + fChieuRongMotO * iSoNgay, 0, fNgangLin + fChieuRongMotO * iSoNgay, iBmp.Height)
 
             ' Offset of the band lines from fCaoDong. With defaults, 58 − 40 = 18.
             Dim fHienThiKhong As Single = iChieuCaoMotO - fCaoDong
 
             If oDtDS.Rows.Count > 0 AndAlso iDo + iBatDau < oDtDS.Rows.Count Then
+                Dim oFontCu As Font = oFont
                 oFont = New Font(oFont.Name, oFont.Size, FontStyle.Regular)
+                oFontCu.Dispose()
                 Dim drTD = oDtDS.Rows(iDo + iBatDau)
 
                 ' The index lines up with oDtDS because oDtHA was filled with one slot per row.
@@ -422,7 +425,11 @@ Partial Public Class frmPhieuTheoDoiCNS
 
                     oG.Transform = m
 
-                    oG.DrawString(drTD("mach").ToString() & Space(5), New Font(oFont.Name, oFont.Size * 1.2), New SolidBrush(colorMach), drct, sf)
+                    Using oFontMach As New Font(oFont.Name, oFont.Size * 1.2), oBrushMach As New SolidBrush(colorMach)
+                        oG.DrawString(drTD("mach").ToString() & Space(5), oFontMach, oBrushMach, drct, sf)
+                    End Using
+                    m.Dispose()
+                    sf.Dispose()
 
                     ' The transform must be reset before any further drawing, or everything after
                     ' this would be rotated as well.
@@ -457,7 +464,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                     End If
 
                     Dim r1 = (From p In giaTriMach
-                              Where p > fGiaSo
+                              Where p >= fGiaSo
                               Order By p
                               Select p).FirstOrDefault()
                     If r1 <> 0 Then
@@ -473,7 +480,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                     ReDim Preserve pHuyetDongMach(UBound(pHuyetDongMach) + 1)
                     With pHuyetDongMach(UBound(pHuyetDongMach))
                         .X = CInt(fNgangLin + fChieuRongMotO * iDo + fChieuRongMotO / 2 + fLechNgang)
-                        ' Y is measured down from the line of the next-higher scale value by the
+                        ' Y is measured down from the line of the scale value at or above it by the
                         ' reading's share of the gap to the next-lower value. With defaults
                         ' (fCaoDong 40, iChieuCaoMotO 58), a pulse of 110 lies between 100 and 120
                         ' and gives 80 + (8 − 3) × 58 + (120 − 110) / (120 − 100) × 58 = 399. The
@@ -544,7 +551,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                     End If
 
                     Dim r1 = (From p In giaTriSPO2
-                              Where p > fGiaSo
+                              Where p >= fGiaSo
                               Order By p
                               Select p).FirstOrDefault()
                     If r1 <> 0 Then
@@ -592,7 +599,7 @@ Partial Public Class frmPhieuTheoDoiCNS
 
 
                         Dim r1 = (From p In giaTriHA
-                                  Where p > fGiaSo
+                                  Where p >= fGiaSo
                                   Order By p
                                   Select p).FirstOrDefault()
                         If r1 <> 0 Then
@@ -629,7 +636,7 @@ Partial Public Class frmPhieuTheoDoiCNS
 
 
                         r1 = (From p In giaTriHA
-                              Where p > fGiaSo
+                              Where p >= fGiaSo
                               Order By p
                               Select p).FirstOrDefault()
                         If r1 <> 0 Then
@@ -1055,6 +1062,8 @@ Partial Public Class frmPhieuTheoDoiCNS
             oG.DrawString(lblTLGhiChu.Text, oFont, Brushes.Black, New Rectangle(0, fCachTren + pnHienThi.Height + fCaoDong * iDong, pnHienThi.Width, fCaoDong), oStr)
         End If
 
+        oPenLuoi.Dispose()
+        oG.Dispose()
         bInNgang = True
 
         ' The same bitmap goes to SetAnh and back to the caller.
