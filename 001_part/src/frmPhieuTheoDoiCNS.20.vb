@@ -294,18 +294,18 @@ Partial Public Class frmPhieuTheoDoiCNS
                         ' FirstOrDefault on Single gives 0 when nothing matches, and Nothing
                         ' compares equal to 0, so these tests cannot tell "no match" from a scale
                         ' value of 0.
-                        Dim sngKQSo = (From p In arrMachMin Where p >= fp_ Order By p Descending Select p).FirstOrDefault
+                        Dim sngKQSo = (From p In arrMachMin Where p <= fp_ Order By p Descending Select p).FirstOrDefault
                         If sngKQSo <> Nothing Then
                             iJFPMin = Array.IndexOf(arrMachMin, sngKQSo)
                         Else
                             iJFPMin = 0
                             fp_ = arrMachMin(iJFPMin)
                         End If
-                        sngKQSo = (From p In arrMachMin Where p <= fp_ Order By p Select p).FirstOrDefault
+                        sngKQSo = (From p In arrMachMin Where p >= fp_ Order By p Select p).FirstOrDefault
                         If sngKQSo <> Nothing Then
                             iJFP = Array.IndexOf(arrMachMin, sngKQSo)
                         End If
-                        If sngKQSo = Nothing AndAlso sngKQSo > fp_ Then
+                        If sngKQSo = Nothing Then
                             iJFP = arrMachMin.Length - 1
                             fp_ = arrMachMin(iJFP)
                         End If
@@ -358,7 +358,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                         Dim iJFPMin = 0
                         Dim iJFP = 0
                         fp_ = LocBien(rTheoDoiAt("spo2").ToString, Kieu.SoThuc, arrSPO2.Min, "", False)
-                        Dim sngKQSo = (From p In arrSPO2 Where p >= fp_ Order By p Descending Select p).FirstOrDefault
+                        Dim sngKQSo = (From p In arrSPO2 Where p <= fp_ Order By p Descending Select p).FirstOrDefault
                         If sngKQSo <> Nothing Then
                             iJFPMin = Array.IndexOf(arrSPO2, sngKQSo)
                         Else
@@ -366,11 +366,11 @@ Partial Public Class frmPhieuTheoDoiCNS
                             fp_ = arrSPO2(iJFPMin)
                         End If
 
-                        sngKQSo = (From p In arrSPO2 Where p <= fp_ Order By p Select p).FirstOrDefault
+                        sngKQSo = (From p In arrSPO2 Where p >= fp_ Order By p Select p).FirstOrDefault
                         If sngKQSo <> Nothing Then
                             iJFP = Array.IndexOf(arrSPO2, sngKQSo)
                         End If
-                        If sngKQSo = Nothing AndAlso sngKQSo > fp_ Then
+                        If sngKQSo = Nothing Then
                             iJFP = arrSPO2.Length - 1
                             fp_ = arrSPO2(iJFP)
                         End If
@@ -397,18 +397,18 @@ Partial Public Class frmPhieuTheoDoiCNS
                             fp_ = LocBien(arrHTa(0).ToString, Kieu.SoThuc, arrNhipTho.Min, "", False)
                             ' arrNhipTho is the scale of the third key column, which is captioned
                             ' with lblTLHuyetApTD.
-                            Dim sngNhipThoTren1 = (From p In arrNhipTho Where p >= fp_ Order By p Descending Select p).FirstOrDefault
+                            Dim sngNhipThoTren1 = (From p In arrNhipTho Where p <= fp_ Order By p Descending Select p).FirstOrDefault
                             If sngNhipThoTren1 <> Nothing Then
                                 iJFPMin = Array.IndexOf(arrNhipTho, sngNhipThoTren1)
                             Else
                                 iJFPMin = 0
                                 fp_ = arrNhipTho(iJFPMin)
                             End If
-                            sngNhipThoTren1 = (From p In arrNhipTho Where p <= fp_ Order By p Select p).FirstOrDefault
+                            sngNhipThoTren1 = (From p In arrNhipTho Where p >= fp_ Order By p Select p).FirstOrDefault
                             If sngNhipThoTren1 <> Nothing Then
                                 ii = Array.IndexOf(arrNhipTho, sngNhipThoTren1)
                             End If
-                            If sngNhipThoTren1 = Nothing AndAlso sngNhipThoTren1 > fp_ Then
+                            If sngNhipThoTren1 = Nothing Then
                                 ii = arrNhipTho.Length - 1
                                 fp_ = arrNhipTho(ii)
                             End If
@@ -427,18 +427,18 @@ Partial Public Class frmPhieuTheoDoiCNS
 
                             'Huyết áp dưới 
                             fp_ = LocBien(arrHTa(1).ToString, Kieu.SoThuc, arrNhipTho.Min, "", False)
-                            sngNhipThoTren1 = (From p In arrNhipTho Where p >= fp_ Order By p Descending Select p).FirstOrDefault
+                            sngNhipThoTren1 = (From p In arrNhipTho Where p <= fp_ Order By p Descending Select p).FirstOrDefault
                             If sngNhipThoTren1 <> Nothing Then
                                 iJFPMin = Array.IndexOf(arrNhipTho, sngNhipThoTren1)
                             Else
                                 iJFPMin = 0
                                 fp_ = arrNhipTho(iJFPMin)
                             End If
-                            sngNhipThoTren1 = (From p In arrNhipTho Where p <= fp_ Order By p Select p).FirstOrDefault
+                            sngNhipThoTren1 = (From p In arrNhipTho Where p >= fp_ Order By p Select p).FirstOrDefault
                             If sngNhipThoTren1 <> Nothing Then
                                 ii = Array.IndexOf(arrNhipTho, sngNhipThoTren1)
                             End If
-                            If sngNhipThoTren1 = Nothing AndAlso sngNhipThoTren1 > fp_ Then
+                            If sngNhipThoTren1 = Nothing Then
                                 ii = arrNhipTho.Length - 1
                                 fp_ = arrNhipTho(ii)
                             End If
@@ -1071,6 +1071,8 @@ Partial Public Class frmPhieuTheoDoiCNS
             g.DrawString(lblTLGhiChu.Text, oHeader, Brushes.Black, New Rectangle(0, bCachTren + oImg.Height - iDongHienThiGC, oImg.Width, bChiuGoc), stFormat)
         End If
 
+        bMauChuTruong.Dispose()
+        g.Dispose()
         bInNgang = True
         SetAnh(oImg)
         Return oImg
