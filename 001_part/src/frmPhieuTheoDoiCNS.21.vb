@@ -169,9 +169,16 @@ Partial Public Class frmPhieuTheoDoiCNS
             If Not {1}.Contains(oDr("manhomtheodoi")) Then
                 If IsNullOrEmpty(oDr("maghichu")) Then
                     If {12, 13}.Contains(oDr("manhomtheodoi")) Then
-                        Dim dtN As DataTable = oDtGhiChu_.Clone
-                        dtN.Rows.Add(dtN.Rows.Count, oDr("maghichu"), oDr("tenghichu"))
-                        dictDS_.Add(oDr("manhomtheodoi"), dtN)
+                        If dictDS_.ContainsKey(oDr("manhomtheodoi")) Then
+                            Dim dtN = dictDS_(oDr("manhomtheodoi"))
+                            If dtN.Select("maghichu is null").Length = 0 Then
+                                dtN.Rows.Add(dtN.Rows.Count, oDr("maghichu"), oDr("tenghichu"))
+                            End If
+                        Else
+                            Dim dtN As DataTable = oDtGhiChu_.Clone
+                            dtN.Rows.Add(dtN.Rows.Count, oDr("maghichu"), oDr("tenghichu"))
+                            dictDS_.Add(oDr("manhomtheodoi"), dtN)
+                        End If
                     End If
                 Else
                     ' A code already listed for the group is not added again, so repeated notes
@@ -329,7 +336,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                         Dim vitriDiem As Int32 = 0
                         Dim vitridiem2 As Int32 = 0
                         n_Temp = LocBien(oDr("mach").ToString, Kieu.SoDuong, vbCV.Min, "", False)
-                        DiemdauTemp = (From p In vbCV Where p >= n_Temp).OrderByDescending(Function(p) p).Select(Function(p) p).FirstOrDefault
+                        DiemdauTemp = (From p In vbCV Where p <= n_Temp).OrderByDescending(Function(p) p).Select(Function(p) p).FirstOrDefault
                         If DiemdauTemp <> Nothing Then
                             vitriDiem = Array.IndexOf(vbCV, DiemdauTemp)
                         Else
@@ -337,12 +344,12 @@ Partial Public Class frmPhieuTheoDoiCNS
                             n_Temp = vbCV(vitriDiem)
                         End If
 
-                        DiemdauTemp = (From p In vbCV Where p <= n_Temp).OrderBy(Function(p) p).Select(Function(p) p).FirstOrDefault
+                        DiemdauTemp = (From p In vbCV Where p >= n_Temp).OrderBy(Function(p) p).Select(Function(p) p).FirstOrDefault
                         If DiemdauTemp <> Nothing Then
                             vitridiem2 = Array.IndexOf(vbCV, DiemdauTemp)
                         End If
 
-                        If DiemdauTemp = Nothing AndAlso DiemdauTemp > n_Temp Then
+                        If DiemdauTemp = Nothing Then
                             vitridiem2 = vbCV.Length - 1
                             n_Temp = vbCV(vitridiem2)
                         End If
@@ -410,7 +417,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                         Dim vitridiem2 As Int32 = 0
 
                         n_Temp = LocBien(oDr("spo2").ToString, Kieu.SoDuong, vHA.Min, "", False)
-                        DiemdauTemp = (From p In vHA Where p >= n_Temp).OrderByDescending(Function(p) p).Select(Function(p) p).FirstOrDefault
+                        DiemdauTemp = (From p In vHA Where p <= n_Temp).OrderByDescending(Function(p) p).Select(Function(p) p).FirstOrDefault
                         If DiemdauTemp <> Nothing Then
                             vitriDiem = Array.IndexOf(vHA, DiemdauTemp)
                         Else
@@ -418,12 +425,12 @@ Partial Public Class frmPhieuTheoDoiCNS
                             n_Temp = vHA(vitriDiem)
                         End If
 
-                        DiemdauTemp = (From p In vHA Where p <= n_Temp).OrderBy(Function(p) p).Select(Function(p) p).FirstOrDefault
+                        DiemdauTemp = (From p In vHA Where p >= n_Temp).OrderBy(Function(p) p).Select(Function(p) p).FirstOrDefault
                         If DiemdauTemp <> Nothing Then
                             vitridiem2 = Array.IndexOf(vHA, DiemdauTemp)
                         End If
 
-                        If DiemdauTemp = Nothing AndAlso DiemdauTemp > n_Temp Then
+                        If DiemdauTemp = Nothing Then
                             vitridiem2 = vHA.Length - 1
                             n_Temp = vHA(vitridiem2)
                         End If
@@ -448,7 +455,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                         If arrStrHuyetAp.Length = 2 AndAlso IsNumeric(arrStrHuyetAp(0).ToString) AndAlso IsNumeric(arrStrHuyetAp(1).ToString) Then
                             n_Temp = LocBien(arrStrHuyetAp(0).ToString, Kieu.SoDuong, vSPO2.Min, "", False)
                             Dim DiemdauTemp As Single
-                            DiemdauTemp = (From p In vSPO2 Where p >= n_Temp).OrderByDescending(Function(p) p).Select(Function(p) p).FirstOrDefault
+                            DiemdauTemp = (From p In vSPO2 Where p <= n_Temp).OrderByDescending(Function(p) p).Select(Function(p) p).FirstOrDefault
                             If DiemdauTemp <> Nothing Then
                                 vitriDiem = Array.IndexOf(vSPO2, DiemdauTemp)
                             Else
@@ -456,12 +463,12 @@ Partial Public Class frmPhieuTheoDoiCNS
                                 n_Temp = vSPO2(vitriDiem)
                             End If
 
-                            DiemdauTemp = (From p In vSPO2 Where p <= n_Temp).OrderBy(Function(p) p).Select(Function(p) p).FirstOrDefault
+                            DiemdauTemp = (From p In vSPO2 Where p >= n_Temp).OrderBy(Function(p) p).Select(Function(p) p).FirstOrDefault
                             If DiemdauTemp <> Nothing Then
                                 vitridiem2 = Array.IndexOf(vSPO2, DiemdauTemp)
                             End If
 
-                            If DiemdauTemp = Nothing AndAlso DiemdauTemp > n_Temp Then
+                            If DiemdauTemp = Nothing Then
                                 vitridiem2 = vSPO2.Length - 1
                                 n_Temp = vSPO2(vitridiem2)
                             End If
@@ -483,7 +490,7 @@ Partial Public Class frmPhieuTheoDoiCNS
 
                             n_Temp = LocBien(arrStrHuyetAp(1).ToString, Kieu.SoDuong, vSPO2.Min, "", False)
 
-                            DiemdauTemp = (From p In vSPO2 Where p >= n_Temp).OrderByDescending(Function(p) p).Select(Function(p) p).FirstOrDefault
+                            DiemdauTemp = (From p In vSPO2 Where p <= n_Temp).OrderByDescending(Function(p) p).Select(Function(p) p).FirstOrDefault
                             If DiemdauTemp <> Nothing Then
                                 vitriDiem = Array.IndexOf(vSPO2, DiemdauTemp)
                             Else
@@ -491,12 +498,12 @@ Partial Public Class frmPhieuTheoDoiCNS
                                 n_Temp = vSPO2(vitriDiem)
                             End If
 
-                            DiemdauTemp = (From p In vSPO2 Where p <= n_Temp).OrderBy(Function(p) p).Select(Function(p) p).FirstOrDefault
+                            DiemdauTemp = (From p In vSPO2 Where p >= n_Temp).OrderBy(Function(p) p).Select(Function(p) p).FirstOrDefault
                             If DiemdauTemp <> Nothing Then
                                 vitridiem2 = Array.IndexOf(vSPO2, DiemdauTemp)
                             End If
 
-                            If DiemdauTemp = Nothing AndAlso DiemdauTemp > n_Temp Then
+                            If DiemdauTemp = Nothing Then
                                 vitridiem2 = vSPO2.Length - 1
                                 n_Temp = vSPO2(vitridiem2)
                             End If
@@ -990,6 +997,10 @@ Partial Public Class frmPhieuTheoDoiCNS
             oGraphic.DrawLine(New Pen(Brushes.Black, 0), 0, (bmpChart.Height - n_ChieuCaoGhiChu), bmpChart.Width - vnDaiThaoBenPhai, (bmpChart.Height - n_ChieuCaoGhiChu))
             oGraphic.DrawString(lblTLGhiChu.Text, viCoChu, Brushes.Black, New Rectangle(0, (Tieuchuan_CachTren + bmpChart.Height - n_ChieuCaoGhiChu), (bmpChart.Width), (nGiaTriCaoDong_Mach)), fmString)
         End If
+
+        oGraphic.Dispose()
+        vkBut.Dispose()
+        fmString.Dispose()
 
         bInNgang = True
         SetAnh(bmpChart)
