@@ -226,6 +226,7 @@ Partial Public Class frmPhieuTheoDoiCNS
         ' Keeps the popup open while the confirmation box is shown.
         Me.btnDiUng.PopupAutoClose = False
         If ModMsgBox.MsgBox("Bạn muốn cập nhật lại thông tin quy ước ?", MsgBoxStyle.OkCancel + MsgBoxStyle.Question, "Thông báo", Nothing, 0) = MsgBoxResult.Cancel Then
+            Me.btnDiUng.PopupAutoClose = True
             Exit Sub
         End If
         Dim sloi As String = ""
