@@ -420,8 +420,9 @@ Partial Public Class frmPhieuTheoDoiCNS
         ' Items are colour names. An unknown name gives a colour with ARGB 0.
         Dim brush = New System.Drawing.SolidBrush(System.Drawing.Color.FromName(CType(sender, ComboBox).Items(e.Index)))
         ' A 30 px swatch is drawn, with the name starting at x 35.
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(brush, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brush.Dispose()
         e.Graphics.DrawString(CType(sender, ComboBox).Items(e.Index), CType(sender, ComboBox).Font, Brushes.Black, 35, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
     End Sub
