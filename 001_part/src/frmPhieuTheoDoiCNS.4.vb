@@ -51,7 +51,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                         Me.txtHuyetAp.ForeColor = Color.Black
                     ElseIf (sArr(0) >= 130 AndAlso sArr(0) <= 139) OrElse (sArr(1) >= 80 AndAlso sArr(1) <= 89) Then
                         Me.txtHuyetAp.ForeColor = Color.Red
-                    ElseIf sArr(0) >= 140 OrElse sArr(1) > 120 Then
+                    ElseIf sArr(0) >= 140 OrElse sArr(1) >= 90 Then
                         Me.txtHuyetAp.ForeColor = Color.Red
                     Else
                         Me.txtHuyetAp.ForeColor = Color.Black
@@ -97,7 +97,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                 ' and the label reads "3/5". A position not above iSoCot redraws from the start.
                 If iViTriDangSua <> -1 AndAlso iViTriDangSua > iSoCot Then
                     iTrang_ = (oDtDS_.Rows.Count \ iSoCot)
-                    iBatDau_ = iSoCot * (iViTriDangSua \ iSoCot)
+                    iBatDau_ = iSoCot * ((iViTriDangSua - 1) \ iSoCot)
 
                     oBitmap_ = VeBieuDo(iBatDau_, oDtDS_, oDtTD_, True)
 
@@ -258,7 +258,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                 ' Any answer other than Cancel goes on to delete.
                 If ThongBao.HienLap(53052, iSoLanHoiKhiXoa_, drGC.Item("maghichu").ToString & "-" & drGC.Item("tenghichu").ToString) <> MsgBoxResult.Cancel Then
                     Dim spCT As String = ""
-                    Dim oKQ2 As Object() = duLieuLamViec_.StoredExecReturn("spdeltheodoicnsghichu", spCT, {"thongbao1", 8, "thongbao2", 8},
+                    Dim oKQ2 As Object() = duLieuLamViec_.StoredExecReturn("spdeltheodoicnsghichu", spCT, {"thongbao1", 8, "thongbao2", 4000},
                                                                            "maghichu", SqlDbType.Int, ValNull(drGC.Item("maghichu")),
                                                                            "thongbao1", SqlDbType.Int, 0, "thongbao2", SqlDbType.NVarChar, "")
                     If spCT <> "" Then
@@ -351,7 +351,7 @@ Partial Public Class frmPhieuTheoDoiCNS
         End If
         If oDtDSTD.Select(FilterTimKiem).Length > 1 Then
             ThongBao.Hien(53054, oDrTD.Item("maghichu").ToString & "-" & oDrTD.Item("tenghichu").ToString)
-            dgvGC.CurrentCell = dgvGC.Item("dgvctenghichu", e.RowIndex)
+            dgvTD.CurrentCell = dgvTD.Item("dgvctenghichu", e.RowIndex)
             Exit Sub
         End If
 
