@@ -12,6 +12,7 @@ Partial Public Class frmPhieuTheoDoiCNS
     Private Sub dgvTD_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvTD.CellDoubleClick
         ' These handlers do nothing in design mode or while the form is loading data.
         If ModSystem.CheDoThietKe() OrElse bDangNap_ Then Exit Sub
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
         Dim oCell As DataGridViewCell = dgvTD(e.ColumnIndex, e.RowIndex)
 
         Select Case oCell.OwningColumn.Name
@@ -42,6 +43,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                         bSuaCT_ = True
                     End If
                 End If
+                ofrmNhapNoiDung.Dispose()
                 ' Commits the change so the cell shows the DataRow value written above.
                 dgvTD.CommitEdit(DataGridViewDataErrorContexts.Commit)
                 dgvTD.RefreshEdit()
@@ -205,7 +207,7 @@ BoQua:
         End If
 
         Dim sLoi As String = ""
-        Dim oRet As Object() = ModConnectData.duLieuLamViec_.StoredExecReturn("spdeltheodoicnskhaibaohd", sLoi, New String() {"thongbao1", "8", "thongbao2", "8"}, _
+        Dim oRet As Object() = ModConnectData.duLieuLamViec_.StoredExecReturn("spdeltheodoicnskhaibaohd", sLoi, New String() {"thongbao1", "8", "thongbao2", "4000"}, _
                                                                              "makhaibaohd", SqlDbType.Int, ModHieuSys.ValNull(drND("makhaibaohd")), _
                                                                              "thongbao1", SqlDbType.Int, 0, "thongbao2", SqlDbType.NVarChar, "")
         If sLoi <> "" Then
