@@ -35,9 +35,9 @@ Partial Public Class frmPhieuTheoDoiCNS
                                                     "matheodoi", SqlDbType.Int, iMaTheoDoi_,
                                                     "thongbao1", SqlDbType.Int, 0)
 
-            If sErr <> "" Then ThongBao.Hien(53095, sErr) : Exit Sub
+            If sErr <> "" Then ThongBao.Hien(53095, sErr) : GoTo out
 
-            If arrKQ(0) <> 0 Then ThongBao.Hien(arrKQ(0)) : Exit Sub
+            If arrKQ(0) <> 0 Then ThongBao.Hien(arrKQ(0)) : GoTo out
 
             arrKQ = duLieuLamViec_.StoredExecReturn("spdeltheodoicnshanhdong", sErr, {"thongbao1", "8", "thongbao2", "4000"},
                                                     "matheodoi", SqlDbType.Int, ValNull(dr("matheodoi")),
@@ -242,7 +242,7 @@ out:
 
         If Not Linh_ModPhanQuyen.CheckQuyen(LoaiQuyen.QuanLyNoiTru, sTenQuyen_, ChucNang.Them, "", True, sMaKK_, "", True) Then GoTo out
         If Not SuaToBenhAnSauRaVien(LrMaKcb, Date.MinValue, ValBoolean(ucHC.LrBN("daluutru")), Name, sMaKK_, {ChucNang.Them}) Then GoTo out
-        If ucHC.DaChuyenKhoa(True, True, , True) Then Exit Sub
+        If ucHC.DaChuyenKhoa(True, True, , True) Then GoTo out
 
         ' The routine-entry picker is cleared so it does not prefill the new record.
         cboThuongQuy.SelectedIndex(LrComboBoxChangedType.Code) = -1
@@ -283,7 +283,7 @@ out:
 
         If Not Linh_ModPhanQuyen.CheckQuyen(LoaiQuyen.QuanLyNoiTru, sTenQuyen_, ChucNang.Sua, "", True, sMaKK_, "", True) Then GoTo out
         If Not SuaToBenhAnSauRaVien(LrMaKcb, Date.MinValue, ValBoolean(ucHC.LrBN("daluutru")), Name, sMaKK_, {ChucNang.Sua}) Then GoTo out
-        If ucHC.DaChuyenKhoa(True, True, , True) Then Exit Sub
+        If ucHC.DaChuyenKhoa(True, True, , True) Then GoTo out
 
         bThem_ = False : bSua_ = True
         TrangThaiDieuKhien(False)
