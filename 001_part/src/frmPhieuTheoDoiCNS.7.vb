@@ -197,7 +197,8 @@ Partial Public Class frmPhieuTheoDoiCNS
         Dim dt = duLieuLamViec_.LayBangDL("Select * From cnskhaibaodiung Where makcb = '" & If(LrMaKcb, "").Replace("'", "''") & "'", "")
         ' The first save creates the single allergy row per encounter. The creator and creation
         ' time are set only then and are never overwritten.
-        If dt.Rows.Count = 0 Then
+        Dim bThemMoi As Boolean = dt.Rows.Count = 0
+        If bThemMoi Then
             dt.Rows.Add(dt.NewRow)
             dt.Rows(0)("ailam") = AiLam()
             dt.Rows(0)("ngay") = Now
@@ -214,7 +215,7 @@ Partial Public Class frmPhieuTheoDoiCNS
             Exit Sub
         End If
         MsgBox("Thực hiện thành công", _THONGBAO_, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
-        LuuVetNguoiDung(DuLieuLV.Xoa, sM, Me.Name)
+        LuuVetNguoiDung(If(bThemMoi, DuLieuLV.Them, DuLieuLV.Sua), sM, Me.Name)
         oBitmap_ = VeBieuDo(0, oDtDS_, oDtTD_)
         Me.Cursor = Cursors.Default
     End Sub
