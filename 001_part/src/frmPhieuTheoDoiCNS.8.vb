@@ -246,6 +246,13 @@ Partial Public Class frmPhieuTheoDoiCNS
     Private Sub txtTL1_Validated(sender As Object, e As EventArgs) Handles txtTLSoDongThem.Validated, txtTLCoChu.Validated, txtTLCaoDong.Validated _
     , txtTLCachTren.Validated, txtTLSoCot.Validated, txtTLGiaSo.Validated, txtTLTenThucHienTV.Validated, txtTLTenThucHienCD.Validated, txtTLTenThucHienCLS.Validated, txtTLTenThucHienCS.Validated, txtTLNhietDo.Validated _
     , txtTLMach.Validated, txtTLSoCotA3.Validated, txtTLSoCotMau23.Validated, txtTLRongCDDDCS23.Validated, txtTLRongGCCS23.Validated, txtTLCaoDongCD.Validated
+        If sender Is txtTLSoDongThem AndAlso Not Disposing Then
+            If txtTLSoDongThem.LrGiaTri < 2 Then
+                txtTLSoDongThem.LrGiaTri = 2
+            ElseIf txtTLSoDongThem.LrGiaTri > 16 Then
+                txtTLSoDongThem.LrGiaTri = 16
+            End If
+        End If
         ' The preview is redrawn only after loading ends and while the form is not closing.
         If Not bDangNap_ AndAlso Not Disposing AndAlso pnThietLap1.Enabled Then oBitmap_ = VeBieuDo(0, oDtDS_, oDtTD_, True)
     End Sub
