@@ -46,6 +46,7 @@ Partial Public Class frmPhieuTheoDoiLM
                     Dich(Me, "")
                     NutBam("1122223")
                 End If
+                p.Dispose()
                 Return True
 
             Case Keys.F12
@@ -318,6 +319,7 @@ Partial Public Class frmPhieuTheoDoiLM
                 SetRegedit("MaChuyenMon", "BacSyDT", sCMBacSy_)
                 XuLyDieuKienLoc()
             End If
+            frm.Dispose()
         End If
     End Sub
 
@@ -337,6 +339,7 @@ Partial Public Class frmPhieuTheoDoiLM
                 SetRegedit("MaChuyenMon", "DieuDuongLM", sCMDieuDuong_)
                 XuLyDieuKienLoc()
             End If
+            frm.Dispose()
         End If
     End Sub
 
@@ -346,8 +349,9 @@ Partial Public Class frmPhieuTheoDoiLM
         e.DrawBackground()
         ' Each item's text is a color name, used both for the swatch and as the label.
         Dim brMau As Brush = New SolidBrush(Color.FromName(DirectCast(cboTLMauMach.Items(e.Index), String)))
-        e.Graphics.DrawRectangle(New Pen(Brushes.Black), e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
+        e.Graphics.DrawRectangle(Pens.Black, e.Bounds.Left + 2, e.Bounds.Top + 2, 30, e.Bounds.Height - 5)
         e.Graphics.FillRectangle(brMau, e.Bounds.Left + 3, e.Bounds.Top + 3, 29, e.Bounds.Height - 6)
+        brMau.Dispose()
         ' The label is drawn at x = 35, just right of the 30-pixel swatch.
         e.Graphics.DrawString(DirectCast(cboTLMauMach.Items(e.Index), String), cboTLMauMach.Font, Brushes.Black, 35.0F, e.Bounds.Top + 2)
         e.DrawFocusRectangle()
