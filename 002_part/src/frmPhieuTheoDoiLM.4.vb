@@ -12,7 +12,7 @@ Partial Public Class frmPhieuTheoDoiLM
         ' This blocks changes to a record after discharge or archiving, based on the daluutru
         ' flag.
         If Not ModBAHel.SuaToBenhAnSauRaVien(LrMaKcb, Nothing, ModHieuSys.ValBoolean(ucHC.LrBN("daluutru")), Me.Name, sMaKK_, New ChucNang() {ChucNang.THEM}, Nothing, Nothing) Then GoTo exit_
-        If ucHC.DaChuyenKhoa(True, True, "", True) Then Exit Sub
+        If ucHC.DaChuyenKhoa(True, True, "", True) Then GoTo exit_
         ' While either flag is set, the exit button cancels the edit instead of closing the form.
         bThem_ = True
         bSua_ = False
@@ -67,7 +67,7 @@ exit_:
 
         If Not Linh_ModPhanQuyen.CheckQuyen(LoaiQuyen.BenhAn, sTenQuyen_, ChucNang.SUA, "", True, sMaKK_, "", True) Then GoTo exit_
         If Not ModBAHel.SuaToBenhAnSauRaVien(LrMaKcb, Nothing, ModHieuSys.ValBoolean(ucHC.LrBN("daluutru")), Me.Name, sMaKK_, New ChucNang() {ChucNang.SUA}, Nothing, Nothing) Then GoTo exit_
-        If ucHC.DaChuyenKhoa(True, True, "", True) Then Exit Sub
+        If ucHC.DaChuyenKhoa(True, True, "", True) Then GoTo exit_
         bThem_ = False
         bSua_ = True
         TrangThaiDieuKhien(False)
@@ -104,7 +104,7 @@ exit_:
 
         ' The confirmation is asked iSoLanHoiKhiXoa_ times and shows the entry's time.
         If ThongBao.HienLap(53186, iSoLanHoiKhiXoa_, CDate(oRow("ngay")).ToString("dd/MM/yyyy HH:mm")) = MsgBoxResult.Cancel Then GoTo exit_
-        If ucHC.DaChuyenKhoa(True, True, "", True) Then Exit Sub
+        If ucHC.DaChuyenKhoa(True, True, "", True) Then GoTo exit_
         Dim sErrMsg As String = ""
 
 
