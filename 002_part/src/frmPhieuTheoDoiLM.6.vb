@@ -110,12 +110,20 @@ Partial Public Class frmPhieuTheoDoiLM
         ' saving are skipped, but the form still leaves edit mode.
         Dim bCo As Boolean = (dr.RowState <> DataRowState.Unchanged)
         If bCo Then
+            Dim S As String = If(Not IsDBNull(cboMau.SelectedValue), cboMau.SelectedValue, "")
+            ' A template is required only when the box is shown and offers more than one
+            ' row. With one row or none, an empty choice is accepted.
+            If cboMau.Visible AndAlso S = "" AndAlso cboMau.DataSource IsNot Nothing AndAlso cboMau.DataSource.Rows.Count > 1 Then
+                If bThem_ Then bDangNap_ = True : oDtDS_.Rows.Remove(dr) : bDangNap_ = False
+                MsgBox("Chưa xác định được mẫu View bệnh án. Mời bạn vui lòng xác định mẫu View bệnh án trước khi thực hiện chức năng này.", MsgBoxStyle.Exclamation, "Thông báo", Nothing, 0) : Me.Cursor = Cursors.Default : cboMau.Focus() : Return False
+            End If
             dr("ailam") = ModJalnolioHel.AiLam()
             ' The trail data is taken before the store call, and it is logged only when the call
             ' succeeds.
             Dim dlieuluuvet = ModJalnolioSys.LayDuLieuLuuVet(dr, "theo dõi lọc máu", Nothing, "", True)
             Dim sTB As String = ""
             Dim dt As Object() = duLieuLamViec_.StoredCNDatarowWithOut(dr, If(bThem_, "spinstheodoilm", "spupdtheodoilm"), New String() {"thongbao1", "8", "thongbao2", "4000"}, sTB)
+            If bThem_ AndAlso (sTB <> "" OrElse dt(0) <> 0) Then bDangNap_ = True : oDtDS_.Rows.Remove(dr) : bDangNap_ = False
             Me.Cursor = Cursors.Default
             ' A text message reports 53183 on add and 53184 on edit. A nonzero dt(0) is an error
             ' code with its text in dt(1). Returning False keeps add or edit mode on so the user
@@ -125,11 +133,8 @@ Partial Public Class frmPhieuTheoDoiLM
             ElseIf dt(0) <> 0 Then
                 ThongBao.Hien(dt(0), dt(1)) : Return False
             Else
-                LuuVetNguoiDung(DuLieuLV.HeThong, dlieuluuvet, Me.Name, 0, "") : Dim S As String = If(Not IsDBNull(cboMau.SelectedValue), cboMau.SelectedValue, "")
+                LuuVetNguoiDung(DuLieuLV.HeThong, dlieuluuvet, Me.Name, 0, "")
                 If cboMau.Visible Then
-                    ' A template is required only when the box is shown and offers more than one
-                    ' row. With one row or none, an empty choice is accepted.
-                    If S = "" AndAlso cboMau.DataSource IsNot Nothing AndAlso cboMau.DataSource.Rows.Count > 1 Then MsgBox("Chưa xác định được mẫu View bệnh án. Mời bạn vui lòng xác định mẫu View bệnh án trước khi thực hiện chức năng này.", MsgBoxStyle.Exclamation, "Thông báo", Nothing, 0) : Me.Cursor = Cursors.Default : cboMau.Focus() : Return False
                     If S <> "" Then
                         Dim drCurr As DataRow = cboMau.SelectedRow()
                         ' There is one template row per visit code, reused when it already exists.
