@@ -166,9 +166,9 @@ Partial Public Class frmPhieuTheoDoiLM
             Dim fMach() As Single, fNhietDo() As Single, fHuyetAp() As Single
             ' Scales are space-separated numbers in ascending order; labels are read from the end,
             ' so the last value is the top band. CSng throws on an entry that is not a number.
-            fMach = LocBien(txtTLMach.Text, Kieu.Chuoi, "40 60 80 100 120 140 160 180").ToString.Trim.Replace("  ", " ").Split.Select(Function(s) CSng(s)).ToArray
-            fNhietDo = LocBien(txtTLNhietDo.Text, Kieu.Chuoi, "35 36 37 38 39 40 41 42").ToString.Trim.Replace("  ", " ").Split.Select(Function(s) CSng(s)).ToArray
-            fHuyetAp = LocBien(txtTLHuyetAp.Text, Kieu.Chuoi, "40 60 80 100 120 140 160 180").ToString.Trim.Replace("  ", " ").Split.Select(Function(s) CSng(s)).ToArray
+            fMach = LocBien(txtTLMach.Text, Kieu.Chuoi, "40 60 80 100 120 140 160 180").ToString.Trim.Replace("  ", " ").Split(CType(Nothing, Char()), StringSplitOptions.RemoveEmptyEntries).Select(Function(s) CSng(s)).ToArray
+            fNhietDo = LocBien(txtTLNhietDo.Text, Kieu.Chuoi, "35 36 37 38 39 40 41 42").ToString.Trim.Replace("  ", " ").Split(CType(Nothing, Char()), StringSplitOptions.RemoveEmptyEntries).Select(Function(s) CSng(s)).ToArray
+            fHuyetAp = LocBien(txtTLHuyetAp.Text, Kieu.Chuoi, "40 60 80 100 120 140 160 180").ToString.Trim.Replace("  ", " ").Split(CType(Nothing, Char()), StringSplitOptions.RemoveEmptyEntries).Select(Function(s) CSng(s)).ToArray
 
 
             Dim iSoCot As Integer = LocBien(txtTLSoCot.Text, Kieu.SoEvrofen, 8)
@@ -515,7 +515,7 @@ Partial Public Class frmPhieuTheoDoiLM
 
                             ' With no signature image, the name is printed only if
                             ' chkTLInTenDieuDuong is checked; otherwise the cell stays blank.
-                            If oDrKyPhieu IsNot Nothing AndAlso oDrKyPhieu("AnhChuKy") IsNot Nothing Then
+                            If oDrKyPhieu IsNot Nothing AndAlso Not IsDBNull(oDrKyPhieu("AnhChuKy")) Then
                                 HienAnhChuKy(g, oDrKyPhieu("AnhChuKy"), fChieuNgang + fChieuRong * i, fChieuCa + fChieuCoChu * iChuNho, fChieuCoChu * (1 + bIn), fChieuRong)
                             Else
                                 If chkTLInTenDieuDuong.Checked Then
@@ -539,7 +539,7 @@ Partial Public Class frmPhieuTheoDoiLM
                             oDrKyPhieu = oDtKyPhieu.Rows.Find(cauKy(0)("VaiKy").ToString)
                         End If
 
-                        If oDrKyPhieu IsNot Nothing AndAlso oDrKyPhieu("AnhChuKy") IsNot Nothing Then
+                        If oDrKyPhieu IsNot Nothing AndAlso Not IsDBNull(oDrKyPhieu("AnhChuKy")) Then
                             HienAnhChuKy(g, oDrKyPhieu("AnhChuKy"), fChieuNgang + fChieuRong * i, fChieuCa + fChieuCoChu * iChuNho, fChieuCoChu * (1 + bIn), fChieuRong)
                         Else
                             If chkTLInTenDieuDuong.Checked Then
@@ -554,24 +554,28 @@ Partial Public Class frmPhieuTheoDoiLM
 
                 End If
 
+                ' Top and bottom of the filter and dialysate rows; a row that is not printed has no height.
+                Dim fTrenML As Single = fChieuCa + fChieuCoChu * 2
+                Dim fDuoiML As Single = fTrenML + If(chkInMangLoc.Checked, fChieuCoChu, 0)
+                Dim fTrenDL As Single = fChieuCa + fChieuCoChu * (2 + If(chkInMangLoc.Checked, 1, 0) + If(chkInTocDo.Checked, 1, 0))
+                Dim fDuoiDL As Single = fTrenDL + If(chkInDichLoc.Checked, fChieuCoChu, 0)
                 If i = 0 Then
                     g.DrawLine(New Pen(Brushes.Black, 0), fChieuNgang + fChieuRong * i, 0, fChieuNgang + fChieuRong * i, b.Height)
                 Else
-                    ' The vertical border is broken at rows 2-3 and 4-5 under the chart so that
-                    ' merged cells are not cut. Those are the filter and dialysate rows when
-                    ' filter, speed and dialysate are all printed.
-                    g.DrawLine(New Pen(Brushes.Black, 0), fChieuNgang + fChieuRong * i, 0, fChieuNgang + fChieuRong * i, fChieuCa + fChieuCoChu * 2)
-                    g.DrawLine(New Pen(Brushes.Black, 0), fChieuNgang + fChieuRong * i, fChieuCa + fChieuCoChu * 3, fChieuNgang + fChieuRong * i, fChieuCa + fChieuCoChu * 4)
-                    g.DrawLine(New Pen(Brushes.Black, 0), fChieuNgang + fChieuRong * i, fChieuCa + fChieuCoChu * 5, fChieuNgang + fChieuRong * i, b.Height)
+                    ' The vertical border is broken at the filter and dialysate rows under the
+                    ' chart so that merged cells are not cut.
+                    g.DrawLine(New Pen(Brushes.Black, 0), fChieuNgang + fChieuRong * i, 0, fChieuNgang + fChieuRong * i, fTrenML)
+                    g.DrawLine(New Pen(Brushes.Black, 0), fChieuNgang + fChieuRong * i, fDuoiML, fChieuNgang + fChieuRong * i, fTrenDL)
+                    g.DrawLine(New Pen(Brushes.Black, 0), fChieuNgang + fChieuRong * i, fDuoiDL, fChieuNgang + fChieuRong * i, b.Height)
 
                 End If
                 ' Columns outside any run (0) still need their left border in the filter and
                 ' dialysate bands, which the lines above leave open.
                 If vtMangLoc(i) = 0 Then
-                    g.DrawLine(New Pen(Brushes.Black, 0), fChieuNgang + fChieuRong * i, fChieuCa + fChieuCoChu * 2, fChieuNgang + fChieuRong * i, fChieuCa + fChieuCoChu * 3)
+                    g.DrawLine(New Pen(Brushes.Black, 0), fChieuNgang + fChieuRong * i, fTrenML, fChieuNgang + fChieuRong * i, fDuoiML)
                 End If
                 If vtDichLoc(i) = 0 Then
-                    g.DrawLine(New Pen(Brushes.Black, 0), fChieuNgang + fChieuRong * i, fChieuCa + fChieuCoChu * 4, fChieuNgang + fChieuRong * i, fChieuCa + fChieuCoChu * 5)
+                    g.DrawLine(New Pen(Brushes.Black, 0), fChieuNgang + fChieuRong * i, fTrenDL, fChieuNgang + fChieuRong * i, fDuoiDL)
                 End If
 
 
@@ -781,6 +785,7 @@ Partial Public Class frmPhieuTheoDoiLM
             'Tu dong tao khung
             g.DrawRectangle(New Pen(Brushes.Black, 2), New Rectangle(1, 1, b.Width - 2, b.Height - 2))
             ViTriAnh()
+            g.Dispose()
 
             'Them anh vao pictureboxp
             pnBitmap.BackgroundImage = b
