@@ -87,7 +87,8 @@ Partial Public Class frmPhieuTheoDoiLM
         oGraphics.DrawString(sNoiDung, oFont, Brushes.Black, New RectangleF(CSng(iX), CSng(iY - (oSize.Height - iDaiNoiDung) / 2), CSng(iRongNoiDung), CSng(iDaiNoiDung)), oStringFormat)
         ' Resets to an identity matrix rather than restoring the previous one, so any transform
         ' the caller had set on oGraphics is lost.
-        oGraphics.Transform = New System.Drawing.Drawing2D.Matrix
+        oGraphics.ResetTransform()
+        oMatrix.Dispose()
     End Sub
     ''' <summary>
     ''' Fits the signature into a box iDai wide and iRong high, keeping the aspect ratio and
@@ -95,8 +96,10 @@ Partial Public Class frmPhieuTheoDoiLM
     ''' x 40, then is moved down 5. Any failure, including a Nothing image, draws nothing.
     ''' </summary>
     Private Sub HienAnhChuKy(ByVal oGraphics As Graphics, ByVal oAnh As Image, ByVal iX As Single, ByVal iY As Single, ByVal iRong As Double, ByVal iDai As Double)
+        Dim oBanSao As Image = Nothing
         Try
-            oAnh = DirectCast(oAnh.Clone, Image)
+            oBanSao = DirectCast(oAnh.Clone, Image)
+            oAnh = oBanSao
 
             Dim iRongChuKy As Double = oAnh.Width / oAnh.Height * iRong
             Dim iDaiChuKy As Double = iRong
@@ -112,6 +115,8 @@ Partial Public Class frmPhieuTheoDoiLM
             oGraphics.DrawImage(oAnh, iX, iY, CInt(iRongChuKy), CInt(iDaiChuKy))
         Catch ex As Exception
             'Khong in duoc cung dung thoi.
+        Finally
+            If oBanSao IsNot Nothing Then oBanSao.Dispose()
         End Try
     End Sub
 
@@ -304,7 +309,7 @@ CleanUp:
 
             ' A new Bitmap starts transparent, so the whole canvas is painted white first.
             oPen.Color = Color.White
-            oGraphics.FillRectangle(oPen.Brush,
+            oGraphics.FillRectangle(Brushes.White,
                                    New Rectangle(0, 0, oBitMapClone.Width, oBitMapClone.Height))
 
             oGraphics.DrawImage(oBitMapTmp, 0, iYBatDau, iWidthBieudo, iHeightBieudo)
@@ -323,30 +328,33 @@ CleanUp:
                 ' height. The title goes at y 40 and each step 30 below the previous one, so step
                 ' 8 sits at y 280.
                 oGraphics.DrawImage(My.Resources.Resources.LuocDo, iWidthBieudo, iHeightBieudo \ 2, iWidthDienGiai, 200)
-                oGraphics.DrawString(_BCTTHEODOI_, oFont, oPen.Brush, oRectangleF)
+                oGraphics.DrawString(_BCTTHEODOI_, oFont, Brushes.Black, oRectangleF)
                 oRectangleF = New Rectangle(90, 5, 800, iYBatDau)
+                oFont.Dispose()
                 oFont = New Font("baocao", CSng(fCoChu), FontStyle.Regular)
-                oGraphics.DrawString(If(chkTLInGhiChu.Checked, oDtDSTheoDoeInTK.Rows(iTrang * iSoCot)("ghichu").ToString, ""), oFont, oPen.Brush, oRectangleF)
+                oGraphics.DrawString(If(chkTLInGhiChu.Checked, oDtDSTheoDoeInTK.Rows(iTrang * iSoCot)("ghichu").ToString, ""), oFont, Brushes.Black, oRectangleF)
+                oFont.Dispose()
                 oFont = New Font("baocao", CSng(fCoChu), FontStyle.Bold)
                 oRectangleF = New Rectangle(iWidthBieudo + 20, 10 + iYBatDau, iDorongDGKT, iYBatDau)
-                oGraphics.DrawString(_BCTMOTA_, oFont, oPen.Brush, oRectangleF)
+                oGraphics.DrawString(_BCTMOTA_, oFont, Brushes.Black, oRectangleF)
+                oFont.Dispose()
                 oFont = New Font("baocao", CSng(fCoChu), FontStyle.Regular)
                 oRectangleF = New Rectangle(oRectangleF.X, oRectangleF.Y + iYBatDau, iDorongDGKT, iYBatDau)
-                oGraphics.DrawString(_BCTLMBUOC1_, oFont, oPen.Brush, oRectangleF)
+                oGraphics.DrawString(_BCTLMBUOC1_, oFont, Brushes.Black, oRectangleF)
                 oRectangleF = New Rectangle(oRectangleF.X, oRectangleF.Y + iYBatDau, iDorongDGKT, iYBatDau)
-                oGraphics.DrawString(_BCTLMBUOC2_, oFont, oPen.Brush, oRectangleF)
+                oGraphics.DrawString(_BCTLMBUOC2_, oFont, Brushes.Black, oRectangleF)
                 oRectangleF = New Rectangle(oRectangleF.X, oRectangleF.Y + iYBatDau, iDorongDGKT, iYBatDau)
-                oGraphics.DrawString(_BCTLMBUOC3_, oFont, oPen.Brush, oRectangleF)
+                oGraphics.DrawString(_BCTLMBUOC3_, oFont, Brushes.Black, oRectangleF)
                 oRectangleF = New Rectangle(oRectangleF.X, oRectangleF.Y + iYBatDau, iDorongDGKT, iYBatDau)
-                oGraphics.DrawString(_BCTLMBUOC4_, oFont, oPen.Brush, oRectangleF)
+                oGraphics.DrawString(_BCTLMBUOC4_, oFont, Brushes.Black, oRectangleF)
                 oRectangleF = New Rectangle(oRectangleF.X, oRectangleF.Y + iYBatDau, iDorongDGKT, iYBatDau)
-                oGraphics.DrawString(_BCTLMBUOC5_, oFont, oPen.Brush, oRectangleF)
+                oGraphics.DrawString(_BCTLMBUOC5_, oFont, Brushes.Black, oRectangleF)
                 oRectangleF = New Rectangle(oRectangleF.X, oRectangleF.Y + iYBatDau, iDorongDGKT, iYBatDau)
-                oGraphics.DrawString(_BCTLMBUOC6_, oFont, oPen.Brush, oRectangleF)
+                oGraphics.DrawString(_BCTLMBUOC6_, oFont, Brushes.Black, oRectangleF)
                 oRectangleF = New Rectangle(oRectangleF.X, oRectangleF.Y + iYBatDau, iDorongDGKT, iYBatDau)
-                oGraphics.DrawString(_BCTLMBUOC7_, oFont, oPen.Brush, oRectangleF)
+                oGraphics.DrawString(_BCTLMBUOC7_, oFont, Brushes.Black, oRectangleF)
                 oRectangleF = New Rectangle(oRectangleF.X, oRectangleF.Y + iYBatDau, iDorongDGKT, iYBatDau)
-                oGraphics.DrawString(_BCTLMBUOC8_, oFont, oPen.Brush, oRectangleF)
+                oGraphics.DrawString(_BCTLMBUOC8_, oFont, Brushes.Black, oRectangleF)
                 ' Kẻ line 
                 oGraphics.DrawLine(oPen, New Point(0, iYBatDau), New Point(iWidthBieudo + iWidthDienGiai, iYBatDau))
                 oGraphics.DrawLine(oPen, New Point(iWidthBieudo + iWidthDienGiai - 1, iYBatDau), New Point(iWidthBieudo + iWidthDienGiai - 1, iHeightBieudo + iYBatDau))
@@ -355,7 +363,10 @@ CleanUp:
             ' The footer is drawn on every page with whatever oFont was set last: Regular when the
             ' description panel was drawn, Bold otherwise.
             oRectangleF = New Rectangle(0, iHeightBieudo + iYBatDau + 5, 1000, iYBatDau)
-            oGraphics.DrawString(_BCTLMGHICHU_, oFont, oPen.Brush, oRectangleF)
+            oGraphics.DrawString(_BCTLMGHICHU_, oFont, Brushes.Black, oRectangleF)
+            oFont.Dispose()
+            oPen.Dispose()
+            oGraphics.Dispose()
             oDtBitMaps.Rows.Add(oBitMapClone)
 
             If Not chkIPInTatCaTrang.Checked Then Exit For
@@ -412,7 +423,9 @@ CleanUp:
             bytAnh = DirectCast(Anh.Rows(0)("anh"), Byte())
             If bytAnh IsNot Nothing Then
                 Using mStream As New System.IO.MemoryStream(bytAnh)
-                    img = System.Drawing.Image.FromStream(mStream)
+                    Using oAnhTam As Image = System.Drawing.Image.FromStream(mStream)
+                        img = New Bitmap(oAnhTam)
+                    End Using
                     mStream.Dispose()
                 End Using
             End If
