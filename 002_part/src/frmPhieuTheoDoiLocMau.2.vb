@@ -224,8 +224,6 @@ Partial Public Class frmPhieuTheoDoiLocMau
                     SetTrangThaiDieuKhien(True)
                 End If
 
-                ThemSuaXoa = 0
-
             End With
         End If
     End Sub
@@ -240,12 +238,16 @@ Partial Public Class frmPhieuTheoDoiLocMau
         If ModMsgBox.MsgBox("Bạn chắc chắn xóa thông tin lọc máu đang chọn ?", MsgBoxStyle.Question Or MsgBoxStyle.YesNo, "Thông báo") = MsgBoxResult.Yes Then
             duLieuLamViec_.ThucThiSQL("Delete theodoilocmau where malocmau = " & _iMaLocMau, "")
             LrHelperCore.ModQuavoVia.LuuVetNguoiDung(DuLieuLV.PhauThuat, "Xóa thông tin theo dõi lọc máu : " & _iMaLocMau, " ")
+            LoadDanhSach()
 
             If dgvDS.CurrentRow Is Nothing Then
+                _iMaLocMau = 0
                 modEvvaliaHel.sClearText(pnNoiDung)
+                LoadTheoDoi(_iMaLocMau)
+                NutBam("1122213")
             Else
                 dgvDS.CurrentRow.Selected = True
-                ' The list is not reloaded here. The form is refilled from the row still selected
+                ' The list is reloaded first. The form is refilled from the row now selected
                 ' in dgvDS.
                 dgvDS_RowEnter(dgvDS, New DataGridViewCellEventArgs(0, dgvDS.CurrentRow.Index))
             End If
