@@ -31,7 +31,8 @@ Partial Public Class frmPhieuTheoDoiLocMau
             If IsNullOrEmpty(ngay) = False AndAlso IsDate(ngay) = True AndAlso ngay.Length >= 12 Then
             Else
                 ModMsgBox.MsgBox("Chưa nhập đúng định dạng ngày!", MsgBoxStyle.Critical, "Thông báo", Nothing, 0)
-                dtgTheoDoi.CurrentCell = dtgTheoDoi.Rows(e.RowIndex).Cells("ngay")
+                Dim iDong As Integer = e.RowIndex
+                Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(Sub() dtgTheoDoi.CurrentCell = dtgTheoDoi.Rows(iDong).Cells("ngay")))
                 ' Cancelling keeps focus on this row, so RowValidated does not run and nothing is
                 ' saved.
                 e.Cancel = True
