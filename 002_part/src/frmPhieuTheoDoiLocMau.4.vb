@@ -21,7 +21,7 @@ Partial Public Class frmPhieuTheoDoiLocMau
                                                nhietdo,
                                                huyetap,
                                                nhiptho
-                                               FROM theodoilocmauct where malocmau = " & iMaLocMau
+                                               FROM theodoilocmauct where malocmau = " & iMaLocMau & " ORDER BY theodoilocmauct.ngay"
         Dim dbtbl_ As DataTable = duLieuLamViec_.LayBangDL(sAs, "", False)
         Dim yMin As Single = 40, y1 As Single = 40, yNh As Single = 0, xNh As Single = 0
         Dim colorDL As Color = Color.FromName("Red")
@@ -87,7 +87,7 @@ Partial Public Class frmPhieuTheoDoiLocMau
             End If
 
             g.DrawLine(New Pen(Color.FromArgb(150, 150, 150), 0), iPanelBieuDo_Left + xMeoDiem * iSoCotThoiGian, 0, iPanelBieuDo_Left + xMeoDiem * iSoCotThoiGian, bmp.Height)
-            ' Column c shows row c in the order the query returns rows, since it has no ORDER BY.
+            ' Column c shows row c in time order, as the query sorts rows by ngay.
             ' Rows past the seventh are not drawn.
             If dbtbl_.Rows.Count > 0 AndAlso c < dbtbl_.Rows.Count Then
                 Dim drr As DataRow = dbtbl_.Rows(c)
@@ -137,12 +137,12 @@ Partial Public Class frmPhieuTheoDoiLocMau
                         iListMach = 0
                     End If
                     ' Nearest mark at or above the reading. Above the top mark none exists, 0
-                    ' comes back and iMax stays 0.
+                    ' comes back and the check below pins the reading to the top mark.
                     Dim yMaxBe = yMax.Where(Function(p) p >= yMin).OrderBy(Function(p) p).Select(Function(p) p).FirstOrDefault()
                     If yMaxBe <> 0 Then
                         iMax = Array.IndexOf(yMax, yMaxBe)
                     End If
-                    If yMaxBe = 0 AndAlso yMaxBe > yMin Then
+                    If yMaxBe = 0 AndAlso yMin > yMaxBe Then
                         iMax = yMax.Count - 1
                         yMin = yMax(iMax)
                     End If
@@ -180,7 +180,7 @@ Partial Public Class frmPhieuTheoDoiLocMau
                     If yMaxBe <> 0 Then
                         iMax = Array.IndexOf(cMax, yMaxBe)
                     End If
-                    If yMaxBe = 0 AndAlso yMaxBe > yMin Then
+                    If yMaxBe = 0 AndAlso yMin > yMaxBe Then
                         iMax = cMax.Count - 1
                         yMin = cMax(iMax)
                     End If
@@ -217,7 +217,7 @@ Partial Public Class frmPhieuTheoDoiLocMau
                         If huyetApMaxBe <> 0 Then
                             huyetApMaxThap = Array.IndexOf(huyetApMax, huyetApMaxBe)
                         End If
-                        If huyetApMaxBe = 0 AndAlso huyetApMaxBe > yMin Then
+                        If huyetApMaxBe = 0 AndAlso yMin > huyetApMaxBe Then
                             huyetApMaxThap = huyetApMax.Count - 1
                             yMin = huyetApMax(huyetApMaxThap)
                         End If
@@ -244,7 +244,7 @@ Partial Public Class frmPhieuTheoDoiLocMau
                         If huyetApMaxBe1 <> 0 Then
                             huyetApMaxThap = Array.IndexOf(huyetApMax, huyetApMaxBe1)
                         End If
-                        If huyetApMaxBe1 = 0 AndAlso huyetApMaxBe1 > yMin Then
+                        If huyetApMaxBe1 = 0 AndAlso yMin > huyetApMaxBe1 Then
                             huyetApMaxThap = huyetApMax.Count - 1
                             yMin = huyetApMax(huyetApMaxThap)
                         End If
@@ -340,6 +340,10 @@ Partial Public Class frmPhieuTheoDoiLocMau
         g.DrawString("HA", New Font(f.Name, f.Size, FontStyle.Bold), Brushes.Black, New Rectangle(2 * iPanelBieuDo_Left / 3, yNh + y1 * 0, iPanelBieuDo_Left / 3, y1 * 3), b)
         g.DrawString("Thời gian", New Font(f.Name, f.Size, FontStyle.Bold), Brushes.Black, New Rectangle(iPanelBieuDo_Left, 0, xMeoDiem * iSoCotThoiGian, y1), b)
         g.DrawString("Nhịp thở (l/p)", New Font(f.Name, f.Size, FontStyle.Bold), Brushes.Black, New Rectangle(0, y1 * 3 + yGiuong * 9, iPanelBieuDo_Left, y1), b)
+        g.Dispose()
+        penVe.Dispose()
+        f.Dispose()
+        b.Dispose()
         pnl.BackgroundImage = bmp
         pnl.BackgroundImageLayout = ImageLayout.Zoom
         Return bmp
