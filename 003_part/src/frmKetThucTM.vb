@@ -70,6 +70,7 @@ Public Class frmKetThucTM
             Case Keys.F11 'Dịch
                 Dim oDich As New frmDichThuat(Me, "")
                 If oDich.ShowDialog(Me) = DialogResult.OK Then Dich(Me, "")
+                oDich.Dispose()
                 Return True
             Case Keys.Escape 'HỦY
                 btnHuy.PerformClick()
@@ -213,11 +214,11 @@ Public Class frmKetThucTM
             Exit Sub
         End If
         ' The quantity boxes start at "0", so 0 means not entered.
-        If CDbl(txtSoLuongYC.Text) = 0 Then
+        If txtSoLuongYC.Text.Trim = "" OrElse CDbl(txtSoLuongYC.Text) = 0 Then
             DuaRaThongBao(Me, txtSoLuongYC, ThongBao.NoiDung(51004, LayNhan(lblSoLuongYC)))
             Exit Sub
         End If
-        If CDbl(txtSoLuongTT.Text) = 0 Then
+        If txtSoLuongTT.Text.Trim = "" OrElse CDbl(txtSoLuongTT.Text) = 0 Then
             DuaRaThongBao(Me, txtSoLuongTT, ThongBao.NoiDung(51004, LayNhan(lblSoLuongTT)))
             Exit Sub
         End If
@@ -257,19 +258,27 @@ Public Class frmKetThucTM
                 Exit Sub
             End If
             sLoi = ""
-            If Not duLieuLamViec_.StoredExec("spupdketthugalbemexmau", sLoi, _
-                                           "madutru", SqlDbType.Int, LrBanGhi("madutru"), _
-                                           "iddonvimau", SqlDbType.Int, LrBanGhi("iddonvimau"), _
-                                           "ngaykt", SqlDbType.SmallDateTime, txtNgayKT.Value, _
-                                           "mabskt", SqlDbType.Int, txtMaBSKT.Tag, _
-                                           "maddkt", SqlDbType.Int, txtMaDDKT.Tag, _
-                                           "soluongyc", SqlDbType.Decimal, txtSoLuongYC.Text, _
-                                           "soluongtt", SqlDbType.Decimal, txtSoLuongTT.Text, _
-                                           "nhanxet", SqlDbType.NVarChar, txtNhanXet.Text) Then
+            Dim oKetQua As Object() = duLieuLamViec_.StoredExecReturn("spupdketthugalbemexmau", sLoi, _
+                                                          New String() {"thongbao1", "8", "thongbao2", "4000"}, _
+                                                          "madutru", SqlDbType.Int, LrBanGhi("madutru"), _
+                                                          "iddonvimau", SqlDbType.Int, LrBanGhi("iddonvimau"), _
+                                                          "ngaykt", SqlDbType.SmallDateTime, txtNgayKT.Value, _
+                                                          "mabskt", SqlDbType.Int, txtMaBSKT.Tag, _
+                                                          "maddkt", SqlDbType.Int, txtMaDDKT.Tag, _
+                                                          "soluongyc", SqlDbType.Decimal, txtSoLuongYC.Text, _
+                                                          "soluongtt", SqlDbType.Decimal, txtSoLuongTT.Text, _
+                                                          "nhanxet", SqlDbType.NVarChar, txtNhanXet.Text, _
+                                                          "thongbao1", SqlDbType.Int, 0, _
+                                                          "thongbao2", SqlDbType.NVarChar, "")
+            If sLoi <> "" Then
                 ThongBao.Hien(52548, sLoi)
                 Exit Sub
             End If
-            ' The row is updated only after StoredExec succeeds, and the caller sees
+            If oKetQua(0) <> 0 Then
+                ThongBao.Hien(oKetQua(0), oKetQua(1))
+                Exit Sub
+            End If
+            ' The row is updated only after the procedure returns code 0, and the caller sees
             ' DialogResult.OK.
             LrBanGhi("ngaykt") = txtNgayKT.Value
             LrBanGhi("mabskt") = txtMaBSKT.Tag
