@@ -70,6 +70,7 @@ Public Class frmPhieuTheoDoiTM
                     ' Resets the button bar to the idle layout, whatever mode the form was in.
                     Me.NutBam("1122223")
                 End If
+                frm.Dispose()
                 Return True
             Case Keys.F12
                 If Me.ActiveControl Is dgvDuTru Then
@@ -313,10 +314,15 @@ Public Class frmPhieuTheoDoiTM
             If chkTatCa.Checked Then
                 Dim oDrDT As DataRow = oDtDT_.Rows.Find(New Object() {Odr("madutru"), Odr("iddonvimau")})
                 If Not oDrDT Is Nothing Then
-                    ' Row index is taken from oDtDT_.Rows, which matches the grid only while
-                    ' dgvDuTru's view keeps table order. Setting CurrentCell raises
+                    ' The grid row is found by its bound row, so any sort order of dgvDuTru's
+                    ' view is respected. Setting CurrentCell raises
                     ' dgvDuTru_RowEnter, which returns early because chkTatCa is checked.
-                    dgvDuTru.CurrentCell = dgvDuTru(0, oDtDT_.Rows.IndexOf(oDrDT))
+                    For Each oRowDT As DataGridViewRow In dgvDuTru.Rows
+                        If oRowDT.DataBoundItem IsNot Nothing AndAlso CType(oRowDT.DataBoundItem, DataRowView).Row Is oDrDT Then
+                            dgvDuTru.CurrentCell = oRowDT.Cells(0)
+                            Exit For
+                        End If
+                    Next
                 End If
             End If
         End If
@@ -473,7 +479,7 @@ Public Class frmPhieuTheoDoiTM
             End If
 
             'Kiểm tra người xử lý cuối cùng là nếu bệnh nhân nội trú
-            If ",31031,38240,".Contains(String.Format(",{0},", sMaCoSoKCB)) Then
+            If ",31031,38240,".Contains(String.Format(",{0},", sMaCoSoKCB)) OrElse bKiemSoatDaChamCong Then
                 ' DaChamCong is looked up by reflection. If the method is not found, the check is
                 ' skipped. Nothing is passed as the target because the method is shared.
                 Dim t As Type = GetType(ModNoiTruHel)
@@ -512,10 +518,12 @@ Public Class frmPhieuTheoDoiTM
         bSua_ = False
 
 ' Both outcomes reach this label. After a save, AcceptChanges has already run, so RejectChanges
-' leaves the row as saved. Failure paths jump here with bThem_ and bSua_ still set, and
-' RejectChanges reverts the edit. A new row that was never accepted is removed from oDtDB_.
+' leaves the row as saved. On a failure path RejectChanges reverts the edit, and both flags are
+' cleared here as well. A new row that was never accepted is removed from oDtDB_.
 Ghim:
         oDr.RejectChanges()
+        bThem_ = False
+        bSua_ = False
         Me.Cursor = Cursors.Default
     End Sub
 
@@ -827,9 +835,10 @@ Ghim:
         Dim dtQuariMex As Date = Date.MinValue
         If oDtDB_.DefaultView.Count > 0 Then
             Dim dt As DataTable = oDtDB_.DefaultView.ToTable
-            ' The view follows chkTatCa. With all readings shown, the maximum spans every unit.
+            ' Only readings of the selected unit count, whatever chkTatCa shows.
             ' Date.MinValue is passed when there are no readings.
-            dtQuariMex = CDate(dt.Compute("MAX(ngay)", ""))
+            Dim oMaxNgay As Object = dt.Compute("MAX(ngay)", "madutru = " & odr("madutru") & " AND iddonvimau = " & odr("iddonvimau"))
+            If Not IsDBNull(oMaxNgay) Then dtQuariMex = CDate(oMaxNgay)
         End If
 
         Dim frm As New frmKetThucTM(odr, dtQuariMex)
