@@ -29,8 +29,8 @@ Public Class CreateSchema
            ' list and no batches.
            If FlgIgnoreUpdateGiap Then Return JsonSerializeObject(mySqls.ToArray)
 
-           ' On an existing column this ALTER makes it INT. After that, the change script's
-           ' COL_LENGTH check no longer sees one byte, and its value mapping is skipped. The
+           ' On an existing column that is not one byte wide this ALTER makes it INT. A one-byte
+           ' column is left to the change script, which converts it and maps its values. The
            ' description is dropped before it is added because sp_addextendedproperty raises an
            ' error when the property already exists. When the text already matches, the property
            ' is left alone.
@@ -38,7 +38,7 @@ Public Class CreateSchema
 -- Thêm cột sdcsxeminkhactl vào bảng thietlapbtnprint
 IF NOT EXISTS (SELECT 1 FROM INFORMATION_SCHEMA.COLUMNS WHERE LOWER(TABLE_NAME) = 'thietlapbtnprint' AND LOWER(COLUMN_NAME) = 'sdcsxeminkhactl')
 	ALTER TABLE thietlapbtnprint ADD [sdcsxeminkhactl] INT NULL
-ELSE
+ELSE IF COL_LENGTH('thietlapbtnprint', 'sdcsxeminkhactl') &lt;> 1
 BEGIN
 	ALTER TABLE thietlapbtnprint ALTER COLUMN [sdcsxeminkhactl] INT NULL
 END
@@ -439,7 +439,7 @@ END
 
            Dim myScriptSQL As String = ""
            Dim myscript As String() = Nothing
-           Dim table As String = "prtdmwrapsizemode"
+           Dim table As String = "prtdmwraptextmode"
 
            If FlgIgnoreUpdateGiap Then Return JsonSerializeObject(mySqls.ToArray)
 
