@@ -34,7 +34,7 @@ Public Class DynKyVanTayHelper
 #Region " Khai báo medthod "
 
     ''' <summary>
-    ''' This field is non-public and Shared, so a failed load also resets it to Nothing.
+    ''' This field is non-public and Shared; a failed load leaves it as assigned.
     ''' </summary>
     Protected Shared _DB As ConnectData = Nothing
 
@@ -139,8 +139,9 @@ Public Class DynKyVanTayHelper
         ' The lookup ignores case and returns Nothing instead of throwing.
         _typeVanTayHelper = _assInfo.GetType(If(IsNullOrEmpty(_assNamespace), "", _assNamespace & ".") & _typeName, False, True)
         If _typeVanTayHelper Is Nothing Then
+            Dim loadedAssName As String = _assInfo.GetName().Name
             ClearAssemblyInternal()
-            Throw New Exception("Không tìm thấy Type " & _typeName & " thuộc thuộc Assembly " & _assInfo.GetName().Name)
+            Throw New Exception("Không tìm thấy Type " & _typeName & " thuộc thuộc Assembly " & loadedAssName)
         End If
 
         Dim lstMeth = _typeVanTayHelper.GetMethods(BindingFlags.Public Or BindingFlags.Static Or BindingFlags.Instance)
@@ -152,9 +153,9 @@ Public Class DynKyVanTayHelper
     End Sub
 
     Private Sub ClearAssemblyInternal()
-        ' Resets every Shared non-constant field, including _DB. Nothing is the target, so each
+        ' Resets every Shared non-constant field except _DB. Nothing is the target, so each
         ' matched field must be Shared.
-        Dim lstFields = Me.GetType().GetFields(Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(info As FieldInfo) info.IsLiteral = False AndAlso info.IsInitOnly = False).ToArray()
+        Dim lstFields = Me.GetType().GetFields(Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Where(Function(info As FieldInfo) info.IsLiteral = False AndAlso info.IsInitOnly = False AndAlso info.Name <> "_DB").ToArray()
         lstFields.ToList().ForEach(Sub(info) info.SetValue(Nothing, Nothing))
     End Sub
 
