@@ -123,8 +123,9 @@ Public Class DynVelvaZaHelper
         ' case-insensitive.
         _typeInputHelper = _assInfo.GetType(If(IsNullOrEmpty(_assNamespace), "", _assNamespace & ".") & _typeName, False, True)
         If _typeInputHelper Is Nothing Then
+            Dim loadedAssName As String = _assInfo.GetName.Name
             ClearAssemblyInternal()
-            Throw New Exception("Không tìm thấy Type VelvaZaHelper thuộc thuộc Assembly " & _assInfo.GetName.Name)
+            Throw New Exception("Không tìm thấy Type VelvaZaHelper thuộc thuộc Assembly " & loadedAssName)
         End If
         ' Instance methods are collected too, but every call passes Nothing as the target.
         ' Only Shared methods in the DLL can actually be invoked.
@@ -248,8 +249,9 @@ Public Class DynKySoHelper
         ' _assNamespace is empty here, so the lookup is just "modKySo", case-insensitive.
         _typeModKySo = _assInfo.GetType(If(LrSystemCore.ModGiapSys.IsNullOrEmpty(_assNamespace), "", _assNamespace & ".") & _typeName, False, True)
         If _typeModKySo Is Nothing Then
+            Dim loadedAssName As String = _assInfo.GetName.Name
             ClearAssemblyInternal()
-            Throw New Exception("Không tìm thấy Type modKySo thuộc thuộc Assembly " & _assInfo.GetName.Name)
+            Throw New Exception("Không tìm thấy Type modKySo thuộc thuộc Assembly " & loadedAssName)
         End If
         Dim ms() As MethodInfo = _typeModKySo.GetMethods(BindingFlags.Public Or BindingFlags.Instance Or BindingFlags.Static)
         ' These are matched by name only. If there is more than one overload, the one
@@ -259,7 +261,7 @@ Public Class DynKySoHelper
     End Sub
     Private Sub ClearAssemblyInternal()
         Dim sts() As FieldInfo = Me.[GetType].GetFields(BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Static). _
-                                     Where(Function(info As FieldInfo) (Not info.IsLiteral AndAlso Not info.IsInitOnly)).ToArray
+                                     Where(Function(info As FieldInfo) (Not info.IsLiteral AndAlso Not info.IsInitOnly AndAlso info.Name <> "_DB")).ToArray
         sts.ToList.ForEach(Sub(info As FieldInfo) info.SetValue(Nothing, Nothing))
     End Sub
     Public Sub New()
