@@ -24,7 +24,7 @@ Module ModStructure
             Return _FlgIgnoreUpdatePrirenor
         End Get
         Set(ByVal value As Boolean)
-            _FlgIgnoreUpdatePrirenor = False
+            _FlgIgnoreUpdatePrirenor = value
         End Set
     End Property
 
