@@ -48,7 +48,7 @@ Public Class PhkFileHelper
 		End If
 
 		Dim tbFormCreate As DataTable = dsData.Tables(0)
-		Dim tbVitrictl As DataTable = dsData.Tables(1)
+		Dim tbVitrictl As DataTable = If(dsData.Tables.Count < 2, Nothing, dsData.Tables(1))
 		' The extra-condition and settings tables are optional in the file.
 		Dim tbDkThem As DataTable = If(dsData.Tables.Count < 3, Nothing, dsData.Tables(2))
 		Dim tbConfig As DataTable = If(dsData.Tables.Count < 4, Nothing, dsData.Tables(3))
