@@ -398,9 +398,10 @@ Partial Public Class PrtDocumentConverter
                     ' The canvas is transparent, but JPEG has no alpha channel, so it is filled
                     ' white first.
                     If imageFmt.Equals(ImageFormat.Jpeg) Then g.Clear(Color.White)
-                    Dim br = New TextureBrush(srcImage)
-                    br.WrapMode = WrapMode.Tile
-                    g.FillRectangle(br, 0, 0, result.Width, result.Height)
+                    Using br = New TextureBrush(srcImage)
+                        br.WrapMode = WrapMode.Tile
+                        g.FillRectangle(br, 0, 0, result.Width, result.Height)
+                    End Using
                 End Using
 
             Case ImageLayout.Center
@@ -468,12 +469,16 @@ Partial Public Class PrtDocumentConverter
         ' The final resize happens only when requested and the width differs. The height is not
         ' checked.
         If resizeImage AndAlso result.Width <> targetSize.Width Then
-            result = New Bitmap(result, CInt(targetSize.Width), CInt(targetSize.Height))
+            Dim resized As Image = New Bitmap(result, CInt(targetSize.Width), CInt(targetSize.Height))
+            result.Dispose()
+            result = resized
         End If
 
         ' The result is converted back to the source format unless the source was a bitmap.
         If Not imageFmt.Equals(ImageFormat.Bmp) Then
-            result = ImageUlt.ChangeImageFormat(result, imageFmt)
+            Dim converted As Image = ImageUlt.ChangeImageFormat(result, imageFmt)
+            If converted IsNot result Then result.Dispose()
+            result = converted
         End If
 
         Return result
