@@ -165,22 +165,23 @@ Partial Public Class PrtDocumentConverter
       If Not ModSystem.IsNullOrEmpty(docCell.Name) AndAlso _
          signList IsNot Nothing AndAlso signList.ContainsKey(docCell.Name) Then
          'lay ten hinh anh cua phan tu de lay ra tu signList
+         If cellImage IsNot Nothing Then cellImage.Dispose()
          cellImage = GetSignImageFromName(docCell)
       End If
 
       If cellImage IsNot Nothing Then
          ' Scaling to the cell size comes before opacity and rotation, so those steps work on the
          ' cell-sized image.
-         cellImage = GetScaledImageF(cellImage, New SizeF(docCell.Width, docCell.Height), docCell.ImageLayout, False)
+         cellImage = ReplaceOwnedImage(cellImage, GetScaledImageF(cellImage, New SizeF(docCell.Width, docCell.Height), docCell.ImageLayout, False))
       End If
 
       If cellImage IsNot Nothing AndAlso docCell.Opacity <> 100 Then
-         cellImage = ComUlt.SetImageOpacity(cellImage, docCell.Opacity / 100)
+         cellImage = ReplaceOwnedImage(cellImage, ComUlt.SetImageOpacity(cellImage, docCell.Opacity / 100))
       End If
 
       ' Mod keeps the sign, so 450 becomes 90, -90 stays -90, and 360 skips rotation.
       Dim angle As Single = docCell.RotateAngle Mod 360
-      If cellImage IsNot Nothing AndAlso angle <> 0 Then cellImage = RotateImage(cellImage, angle)
+      If cellImage IsNot Nothing AndAlso angle <> 0 Then cellImage = ReplaceOwnedImage(cellImage, RotateImage(cellImage, angle))
 
       With clsPage.P(0).A(clsPage.P(0).A.Length - 1)
          .X2 = docCell.Width
@@ -200,6 +201,13 @@ Partial Public Class PrtDocumentConverter
          clsCell.FC = Color.Red
       End If
    End Sub
+
+   ' The image cell owns every image it makes here, the signature clone included, so the one
+   ' replaced is disposed.
+   Private Shared Function ReplaceOwnedImage(previous As Image, result As Image) As Image
+      If previous IsNot Nothing AndAlso result IsNot previous Then previous.Dispose()
+      Return result
+   End Function
 
    Protected Overridable Sub SetDocCellDataToClsPrintCellBarcode(docCell As CommonPrint.PrtDocumentCell, _
                                                                  ByRef clsCell As clsPrint.Columns, _
@@ -342,7 +350,7 @@ Partial Public Class PrtDocumentConverter
          End If
 
          Dim smartInfo As SmartQRCodeCellInfo = Nothing
-         If Not ModSystem.IsNullOrEmpty(docCell.SmartCellConfig) Then
+         If Not ModSystem.IsNullOrEmpty(docCell.SmartCellExConfig) Then
             smartInfo = New SmartQRCodeCellInfo
             smartInfo.ValueFromString(docCell.SmartCellExConfig)
          End If
@@ -362,7 +370,7 @@ Partial Public Class PrtDocumentConverter
     "tagtype": "QRCodeInfo",
     "qrtext": "<%= JsonHelper.Escape(docCell.Text) %>",
     "isweburl": <%= If(smartInfo IsNot Nothing AndAlso smartInfo.WebUrl, "true", "false") %>,
-    "smartinfo": "<%= docCell.SmartCellExConfig %>"
+    "smartinfo": "<%= JsonHelper.Escape(docCell.SmartCellExConfig) %>"
 }</s>.Value.Trim(ControlChars.Lf, ControlChars.Cr)
          End With
 
