@@ -337,6 +337,7 @@ Partial Public Class PrtDocumentConverter
             newClsCell.FN = tmpFont.Name
             newClsCell.FS = tmpFont.Size
             newClsCell.FSt = tmpFont.Style
+            If signCellInfo.SignTitleFont Is Nothing Then tmpFont.Dispose()
             newClsCell.In = docCell.Visible
             newClsCell.Justify = docCell.Justify
             newClsCell.L = PrtAlignToClsPrintAlign(docCell.Alignment, docCell.RotateAngle)
@@ -383,6 +384,7 @@ Partial Public Class PrtDocumentConverter
             newClsCell.FN = tmpFont.Name
             newClsCell.FS = tmpFont.Size
             newClsCell.FSt = tmpFont.Style
+            If signCellInfo.SignSubtitleFont Is Nothing Then tmpFont.Dispose()
             newClsCell.In = docCell.Visible
             newClsCell.Justify = docCell.Justify
             newClsCell.L = PrtAlignToClsPrintAlign(docCell.Alignment, docCell.RotateAngle)
@@ -626,6 +628,8 @@ Partial Public Class PrtDocumentConverter
             End If
         End If
 
+        ' The mark is drawn only through its scaled copy, so the resource bitmap is always released.
+        If imgCell IsNot MarkImage Then MarkImage.Dispose()
 
     End Sub
 
