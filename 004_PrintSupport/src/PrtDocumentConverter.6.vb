@@ -34,10 +34,12 @@ Partial Public Class PrtDocumentConverter
         ' separate Graphics, so the millimetre bounds are converted first.
         If docCell.Overflow = False Then
             ' Cắt thành phần cuối cùng
-            Dim rtmpGraphics As Graphics = Graphics.FromImage(New Bitmap(1, 1))
+            Dim rtmpBitmap As Bitmap = New Bitmap(1, 1)
+            Dim rtmpGraphics As Graphics = Graphics.FromImage(rtmpBitmap)
             Dim rtmpBounds As RectangleF = New RectangleF(ContentUlt.MilimetToPixel(tmpBounds.X), ContentUlt.MilimetToPixel(tmpBounds.Y), ContentUlt.MilimetToPixel(tmpBounds.Width), ContentUlt.MilimetToPixel(tmpBounds.Height))
             tmpTextStyleBox = ContentUlt.GetTrimmedTextStyleBox(rtmpGraphics, tmpTextStyleBox, rtmpBounds, 1.0F)
             rtmpGraphics.Dispose()
+            rtmpBitmap.Dispose()
         End If
         ' Set after trimming so they apply to whichever box the trim returned.
         tmpTextStyleBox.Alignment = docCell.Alignment
@@ -250,6 +252,9 @@ Partial Public Class PrtDocumentConverter
                         tmpElementSize.Height = tmpElementSize.Height * 96 / tmpGraphics.DpiY
                         tmpJustifySpacing += tmpElementSize.Width
                     Next
+                    If tmpJustifyElement.Subscript OrElse tmpJustifyElement.Superscript Then
+                        tmpJustifyFont.Dispose()
+                    End If
 
                 Next
 
@@ -344,6 +349,7 @@ Partial Public Class PrtDocumentConverter
                             Dim tmpFontSetDefHeigh As SizeF = tmpGraphics.MeasureString("ghẨ Ạ", tmpJustifyElement.Font)
                             tmpCrRowX = tmpFontSetDefHeigh.Height
                             tmpCrRowX = tmpCrRowX * 96 / tmpGraphics.DpiY
+                            tmpJustifyFont.Dispose()
                             tmpJustifyFont = New Font(tmpJustifyElement.Font.Name, tmpJustifyElement.Font.Size * If(tmpJustifyElement.Subscript OrElse tmpJustifyElement.Superscript, ContentUlt.SubscriptSizeRatio, 1), tmpJustifyElement.Font.Style, tmpJustifyElement.Font.Unit, tmpJustifyElement.Font.GdiCharSet, tmpJustifyElement.Font.GdiVerticalFont)
                             tmpElementSize = ContentUlt.GraphicsMeasureString(tmpGraphics, tmpJustifyWord, tmpJustifyFont)
                             tmpElementSize.Width = tmpElementSize.Width * 96 / tmpGraphics.DpiX
@@ -361,6 +367,10 @@ Partial Public Class PrtDocumentConverter
                         crRows.C(crRows.C.Count - 1) = tmpCrCol
                         tmpCrNextX = CSng(tmpCrNextX + tmpCrCol.Rong)
                     Next
+
+                    If tmpJustifyElement.Subscript OrElse tmpJustifyElement.Superscript Then
+                        tmpJustifyFont.Dispose()
+                    End If
 
                     If tmpJustifyElemIdx < tmpStyleLine.ElementCount - 1 AndAlso tmpJustifyLineSplit.Count > 0 AndAlso tmpJustifyElement.Text.LastIndexOf(" "c) = tmpJustifyElement.Text.Length - 1 Then
                         tmpCrNextX = CSng(tmpCrNextX + tmpSpaceningWidth)
@@ -451,6 +461,7 @@ Partial Public Class PrtDocumentConverter
                             Dim tmpFontSetDefHeigh As SizeF = tmpGraphics.MeasureString("ghẨ Ạ", tmpCrElem.Font)
                             tmpCrRowX = tmpFontSetDefHeigh.Height
                             tmpCrRowX = tmpCrRowX * 96 / tmpGraphics.DpiY
+                            tmpCrWrdFont.Dispose()
                             tmpCrWrdFont = New Font(tmpCrElem.Font.Name, tmpCrElem.Font.Size * ContentUlt.SubscriptSizeRatio, tmpCrElem.Font.Style, tmpCrElem.Font.Unit, tmpCrElem.Font.GdiCharSet, tmpCrElem.Font.GdiVerticalFont)
                             Dim tmpCrWrdSize As SizeF = ContentUlt.GraphicsMeasureString(tmpGraphics, tmpCrWrd, tmpCrWrdFont)
                             tmpCrWrdSize.Width = tmpCrWrdSize.Width * 96 / tmpGraphics.DpiX
@@ -470,6 +481,9 @@ Partial Public Class PrtDocumentConverter
                         tmpCrWrdIdx = tmpCrElemIdx + 1
                         tmpElemCrWrdCount += 1
                     End While
+                    If tmpCrElem.Subscript OrElse tmpCrElem.Superscript Then
+                        tmpCrWrdFont.Dispose()
+                    End If
                 Next
             End If
 
