@@ -168,7 +168,7 @@ Public Class PrtReportHelper
         paperOutInfo.InnerWidth = clsprint.RongTrong
         paperOutInfo.InnerHeight = clsprint.CaoTrong
 
-        Dim prtDoc = PrintHelper.Print(idMauIn, dsTieuDeTren, Nothing, dsNoiDung, dsTieuDeDuoi, dicParams, dicImages, dicCharts, msg)
+        Dim prtDoc = PrintHelper.Print(idMauIn, dsTieuDeTren, dsTieuDeBang, dsNoiDung, dsTieuDeDuoi, dicParams, dicImages, dicCharts, msg)
         If Not LrSystemCore.ModPrirenorSys.IsNullOrEmpty(msg) Then Return Nothing
         PrtDocumentConverter.PrintDocumentToClsPrint(prtDoc, clsprint)
         Dim txtRp As String = rpInfo.Text.Trim
@@ -246,7 +246,7 @@ Public Class PrtReportHelper
 
         Dim i As Integer = 0
         For Each prtDoc In lsPrtDoc
-            If i = 0 Then prtDoc.PaperInfo = prtDoc.PaperInfo
+            If i = 0 Then docCombine.PaperInfo = prtDoc.PaperInfo
             ' Every cell of this document is tagged with its position among the non-Nothing
             ' inputs, not its index in the array. Example: for {A, Nothing, B}, A's cells get 0
             ' and B's cells get 1.
@@ -369,6 +369,7 @@ Public Class PrtReportHelper
                 Process.Start(defaultFileName)
             End If
         End If
+        f.Dispose()
 
         ' Also runs after a cancel, so the cursor is reset whether or not an export took place.
         LrSystemCore.ModPrirenorSys.SetCursor(Nothing)
@@ -547,6 +548,7 @@ Public Class PrtReportHelper
                 Process.Start(defaultFileName)
             End If
         End If
+        f.Dispose()
 
         LrSystemCore.ModPrirenorSys.SetCursor(Nothing)
     End Sub
@@ -718,13 +720,16 @@ END
         DboAgent.ExecuteQuery(sql, "")
 
 
-        ' This block also fills prtdmwraptextmode, but under the guard for prtdmwrapsizemode.
-        ' prtdmwraptextmode is therefore seeded only while prtdmwrapsizemode is empty.
+        ' This block also fills prtdmwraptextmode, under its own guard.
+        ' prtdmwraptextmode is therefore seeded whenever it is empty.
         sql = <s>
 IF NOT EXISTS(SELECT TOP 1 1 FROM prtdmwrapsizemode)
 BEGIN
     INSERT [dbo].[prtdmwrapsizemode] ([wrapsizemode], [tenkieusinhdong]) VALUES (1, N'Mặc định độ rộng của Cell  được sinh ra khi WrapText bằng với Cell ban đầu cộng với LeftIndet và RightIndent')
     INSERT [dbo].[prtdmwrapsizemode] ([wrapsizemode], [tenkieusinhdong]) VALUES (2, N'Mặc định độ rộng của Cell được sinh ra khi WrapText bằng với độ rộng trong của trang in')
+END
+IF NOT EXISTS(SELECT TOP 1 1 FROM prtdmwraptextmode)
+BEGIN
     INSERT [dbo].[prtdmwraptextmode] ([wraptextmode], [tenkieuwraptext]) VALUES (0, N'Không tự động xuống dòng')
     INSERT [dbo].[prtdmwraptextmode] ([wraptextmode], [tenkieuwraptext]) VALUES (1, N'Xuống dòng mà không đẩy các dòng nội dung phía dưới xuống')
     INSERT [dbo].[prtdmwraptextmode] ([wraptextmode], [tenkieuwraptext]) VALUES (2, N'Xuống dòng đồng thời đẩy các dòng phía dưới xuống')
