@@ -322,7 +322,7 @@ Public Class RptFileHelper
 
                 If dtNoiDung_Store.Columns.Contains("storedTieuDeTren") Then
 
-                    val = CStr(dtDMBaoCao.Rows(0)("storedtieudetren"))
+                    val = dtDMBaoCao.Rows(0)("storedtieudetren").ToString()
                     def = drQS("storedTieuDeTren").ToString()
 
                     Dim err As String = fuProcCreate.Invoke(val, def)
@@ -334,7 +334,7 @@ Public Class RptFileHelper
 
                 If dtNoiDung_Store.Columns.Contains("storedTieuDeDuoi") Then
 
-                    val = CStr(dtDMBaoCao.Rows(0)("storedtieudeduoi"))
+                    val = dtDMBaoCao.Rows(0)("storedtieudeduoi").ToString()
                     def = drQS("storedTieuDeDuoi").ToString()
 
                     Dim err As String = fuProcCreate.Invoke(val, def)
@@ -346,7 +346,7 @@ Public Class RptFileHelper
 
                 If dtNoiDung_Store.Columns.Contains("storedNoiDung") Then
 
-                    val = CStr(dtDMBaoCao.Rows(0)("storednoidung"))
+                    val = dtDMBaoCao.Rows(0)("storednoidung").ToString()
                     def = drQS("storedNoiDung").ToString()
 
                     Dim err As String = fuProcCreate.Invoke(val, def)
@@ -362,7 +362,7 @@ Public Class RptFileHelper
                 If qsColumns.Count > 0 Then
                     For Each cm As DataColumn In qsColumns
                         val = cm.ColumnName.Substring(3)
-                        def = CStr(drQS(cm.ColumnName))
+                        def = drQS(cm.ColumnName).ToString()
                         Dim err As String = fuProcCreate.Invoke(val, def)
                         If Not [Lib].IsNullOrEmpty(err) Then
                             msg &= (If([Lib].IsNullOrEmpty(msg), "", vbCrLf)) & err
