@@ -244,6 +244,7 @@ Public Class TORSATECFingerprintPredef
         Dim attField As FieldNameAttribute = Nothing
         Dim fname As String = ""
         For Each p As Reflection.PropertyInfo In lstObjSetProps
+            attField = p.GetCustomAttributes(GetType(FieldNameAttribute), True).FirstOrDefault
             fname = If(attField Is Nothing, p.Name, attField.FieldName)
             ' Dictionary.Add throws on a repeated key, so two writable properties whose names
             ' differ only in case stop the build.
