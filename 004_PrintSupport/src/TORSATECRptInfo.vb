@@ -11,7 +11,7 @@ Public Class TORSATECRptInfo
 
 #Region "Public Overloading Properties"
     ''' <summary>
-    ''' Unit-name printing flag; each constructor resets it to the system default through InitClass.
+    ''' Unit-name printing flag; each constructor resets it to the system default through InitClass, and the copy constructor then takes the source value.
     ''' </summary>
     Protected _InTenDonVi As Boolean = True
     <DisplayName("AutoNormalizeText")>
@@ -118,6 +118,7 @@ Public Class TORSATECRptInfo
     Public Sub New(obj As TORSATECRptInfo)
         MyBase.New(CType(obj, RptInfo))
         InitClass()
+        _InTenDonVi = obj.InTenDonVi
     End Sub
 
     Public Sub New()
