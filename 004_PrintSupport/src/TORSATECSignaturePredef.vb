@@ -291,6 +291,7 @@ Public Class TORSATECSignaturePredef
         ' give the same lower-cased name.
         For Each i In lstObjSetProps
             ' Without a FieldNameAttribute, the field name is the property name.
+            dcAttrFName = CType(i.GetCustomAttributes(GetType(FieldNameAttribute), True).FirstOrDefault, FieldNameAttribute)
             fName = If(dcAttrFName Is Nothing, i.Name, dcAttrFName.FieldName)
             dicNameVsProp.Add(i.Name.ToLower, i) : dicFieldNameVsProp.Add(fName.ToLower, i) : dicPropVsFieldName.Add(i, fName)
         Next
