@@ -10,6 +10,8 @@ Public Class frmViewSignInfo
     Protected _SignatureInfo As LrSystemCore.IBVSTSignatureData = Nothing
     Protected _MessageBoxTitle As String = "Thông tin ký"
 
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
     Public Property SignatureInfo As LrSystemCore.IBVSTSignatureData
         Get
             Return _SignatureInfo
@@ -114,7 +116,9 @@ Public Class frmViewSignInfo
         ' _flgIgnore stays True while the designer controls are being built.
         _flgIgnore = True
         InitializeComponent()
-        Me.Icon = System.Drawing.Icon.FromHandle(My.Resources.Resources.Sign.GetHicon)
+        Dim hIcon As IntPtr = My.Resources.Resources.Sign.GetHicon
+        Me.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone, System.Drawing.Icon)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
         _SignatureInfo = signInfo
         _flgIgnore = False
     End Sub
@@ -299,8 +303,9 @@ Public Class DynAiLamHelper
         ' of throwing when the type is absent.
         _typeModJalnolioHel = _assInfo.GetType(If(LrSystemCore.ModPrirenorSys.IsNullOrEmpty(_assNamespace), "", _assNamespace + ".") + _typeName, False, True)
         If _typeModJalnolioHel Is Nothing Then
+            Dim loadedAssName As String = _assInfo.GetName.Name
             ClearAssemblyInternal()
-            Throw New Exception("Không tìm thấy Type ModJalnolioHel thuộc thuộc Assembly " + _assInfo.GetName.Name)
+            Throw New Exception("Không tìm thấy Type ModJalnolioHel thuộc thuộc Assembly " + loadedAssName)
         End If
 
         Dim mInfoList As MethodInfo() = _typeModJalnolioHel.GetMethods(BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.Public)
