@@ -486,8 +486,9 @@ CREATE TABLE [dbo].[dmvitrisuco](
             ' database that lacks that column, and a rerun changes nothing. COL_LENGTH also
             ' returns NULL when the table itself is absent, so this script must run after
             ' dangky_sucoykhoa is created, or the ALTER fails. In sys.columns, max_length counts
-            ' bytes and nvarchar stores two bytes per character, so 100 means nvarchar(50). Each
-            ' ALTER COLUMN block runs whenever the stored width is not 100 bytes.
+            ' bytes and nvarchar stores two bytes per character, so 100 means nvarchar(50). The
+            ' sobenhan block runs whenever the stored width is not 100 bytes, and the mota block
+            ' runs whenever mota is not yet nvarchar(max), which max_length reports as -1.
             xmlSQL.Add("
     IF COL_LENGTH('dangky_sucoykhoa', 'nguoibckhac') IS NULL ALTER TABLE dangky_sucoykhoa ADD nguoibckhac Nvarchar(MAX);
     IF COL_LENGTH('dangky_sucoykhoa', 'makkbaocao') IS NULL ALTER TABLE dangky_sucoykhoa ADD makkbaocao int;
@@ -497,7 +498,7 @@ CREATE TABLE [dbo].[dmvitrisuco](
 	BEGIN 
 		ALTER TABLE dbo.dangky_sucoykhoa ALTER COLUMN sobenhan NVARCHAR(50)
 	END
-   	IF NOT EXISTS (SELECT TOP 1 1 FROM sys.columns b1 WHERE b1.name = 'mota' AND b1.object_id = OBJECT_ID('dangky_sucoykhoa')  AND b1.max_length =100)
+   	IF NOT EXISTS (SELECT TOP 1 1 FROM sys.columns b1 WHERE b1.name = 'mota' AND b1.object_id = OBJECT_ID('dangky_sucoykhoa')  AND b1.max_length =-1)
 	BEGIN 
 		ALTER TABLE dbo.dangky_sucoykhoa ALTER COLUMN mota NVARCHAR(max)
 	END
