@@ -103,7 +103,7 @@ Partial Public Class frmSCYK
                 If cNgay IsNot Nothing Then AddHandler cNgay.Validating, Sub(tb As Object, e As CancelEventArgs)
                                                                              Dim cTextBox As TextBox = tb
                                                                              ' Kiểm tra thêm ngày giờ tải viện
-                                                                             If Not Me._bFlgIgnore AndAlso cTextBox IsNot Nothing AndAlso cTextBox.Tag IsNot Nothing AndAlso cTextBox.Tag IsNot cTextBox.Text Then
+                                                                             If Not Me._bFlgIgnore AndAlso cTextBox IsNot Nothing AndAlso cTextBox.Tag IsNot Nothing AndAlso cTextBox.Tag <> cTextBox.Text Then
                                                                                  Dim bReTime As Boolean = cTextBox.Tag <> cTextBox.Text, bFlgIgnoreActive As Boolean = Me._bFlgIgnoreActive
                                                                                  ' While the modal prompt is open, _bFlgIgnoreActive
                                                                                  ' stays set so the Activated handler does not reload
@@ -129,7 +129,7 @@ Partial Public Class frmSCYK
                 If cGio IsNot Nothing Then AddHandler cGio.Validating, Sub(tb As Object, e As CancelEventArgs)
                                                                            ' Kiểm tra thêm ngày giờ tải viện
                                                                            Dim cTextBox As TextBox = tb
-                                                                           If Not Me._bFlgIgnore AndAlso cTextBox IsNot Nothing AndAlso cTextBox.Tag IsNot Nothing AndAlso cTextBox.Tag IsNot cTextBox.Text Then
+                                                                           If Not Me._bFlgIgnore AndAlso cTextBox IsNot Nothing AndAlso cTextBox.Tag IsNot Nothing AndAlso cTextBox.Tag <> cTextBox.Text Then
                                                                                Dim bReTime As Boolean = cTextBox.Tag <> cTextBox.Text, bFlgIgnoreActive As Boolean = Me._bFlgIgnoreActive
                                                                                Me._bFlgIgnoreActive = bReTime
                                                                                Select Case DangMess(ThuongYeu.Title, "Kiểm tra ngày giờ thanh toán", "Hành chính được tạo từ phần mềm TTTN đồng bộ sẽ bị xóa khỏi HIS do TTTN không cho phép thay đổi ngày giờ thanh toán." & System.Environment.NewLine & "Được phép thay đổi ngày giờ thanh toán ?", "So sánh ngày giờ thanh toán", MsgBoxStyle.YesNo Or MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.Question, "D", 1)
@@ -239,11 +239,12 @@ Partial Public Class frmSCYK
             Call Me.ReLoad()     ' Nạp lại dữ liệu của phiếu
             Return True
         ElseIf keyData = Keys.F11 Then
-            Dim frmDT As New frmDichThuat(Me, "")
+            Using frmDT As New frmDichThuat(Me, "")
 
-            If frmDT.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                Call CuaSo.Dich(Me, "")
-            End If
+                If frmDT.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                    Call CuaSo.Dich(Me, "")
+                End If
+            End Using
             Return True
         Else
             Dim bFlgCmdKey As Boolean = Me._bFlgCmdKey
