@@ -185,6 +185,7 @@ Partial Public Class frmSCYK
 
         txtvitri.ReadOnly = False
         txtngay.ReadOnly = False
+        txtngaysuco.ReadOnly = False
 
         txtloaisuco.ReadOnly = False
         txtnhomsuco.ReadOnly = False
