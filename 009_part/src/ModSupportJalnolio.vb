@@ -21,11 +21,15 @@ Public Module ModSupportJalnolio
 
         ' Cancelling or keeping the same reason returns False without calling the database.
         If frm.ShowDialog(owner) = Windows.Forms.DialogResult.Cancel OrElse _
-           iMaLyDo = frm.GiaTri("ma") Then Return False
+           iMaLyDo = frm.GiaTri("ma") Then
+            frm.Dispose()
+            Return False
+        End If
 
         Cursor.Current = Cursors.WaitCursor
         ' iMaLyDo is ByRef, so the caller sees the new reason even when the update below fails.
         iMaLyDo = frm.GiaTri("ma")
+        frm.Dispose()
         Dim _ret As String = ""
         Dim _ds As DataSet = duLieuLamViec_.StoredToDataset("spupdlydochuyenkhoa", _ret, _
                            "makcb", SqlDbType.NVarChar, sMaKcb, _
