@@ -138,6 +138,7 @@ Public Class frmChiSoSinhTonChon
                 If frm.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
                     CuaSo.Dich(Me, "")
                 End If
+                frm.Dispose()
                 Return True
             Case Keys.F12
                 ' The key Name_dgvDS must match the one LayDinhDangLuoi reads in Load, or the
