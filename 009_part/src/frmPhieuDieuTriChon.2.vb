@@ -106,11 +106,12 @@ Partial Public Class frmPhieuDieuTriChon
                 Return True
 
             Case Keys.F11
-                Dim oDichThuat_ = New LrSystemCore.frmDichThuat(Me, "")
-                If oDichThuat_.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                    LrSystemCore.CuaSo.Dich(Me, "")
-                    DatInMo()
-                End If
+                Using oDichThuat_ = New LrSystemCore.frmDichThuat(Me, "")
+                    If oDichThuat_.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                        LrSystemCore.CuaSo.Dich(Me, "")
+                        DatInMo()
+                    End If
+                End Using
                 Return True
 
             Case Keys.F12
