@@ -75,7 +75,7 @@ Partial Public Class frmPhieuDieuTriChon
             ' Types already picked for a group are removed from the list for the next dialog, so
             ' each service type lands in at most one group. For example, "3,7" gives "maloaidichvu
             ' NOT IN (3,7)".
-            If sDMTanDuoc_ <> "" Then oDtLoaiDV = oDtLoaiDV.Select("maloaidichvu NOT IN (" & sDMTanDuoc_ & ")").CopyToDataTable
+            If sDMTanDuoc_ <> "" Then oDtLoaiDV = New DataView(oDtLoaiDV, "maloaidichvu NOT IN (" & sDMTanDuoc_ & ")", "", DataViewRowState.CurrentRows).ToTable
         Else
             ' Cancelling stops the chain. Groups chosen in earlier dialogs stay saved.
             Exit Sub
@@ -85,7 +85,7 @@ Partial Public Class frmPhieuDieuTriChon
         If oTs.ShowDialog() = Windows.Forms.DialogResult.OK Then
             sDMThuocThang_ = oTs.GiaTri.ToString
             SetRegedit(Section, "DMThuocThang", sDMThuocThang_)
-            If sDMThuocThang_ <> "" Then oDtLoaiDV = oDtLoaiDV.Select("maloaidichvu NOT IN (" & sDMThuocThang_ & ")").CopyToDataTable
+            If sDMThuocThang_ <> "" Then oDtLoaiDV = New DataView(oDtLoaiDV, "maloaidichvu NOT IN (" & sDMThuocThang_ & ")", "", DataViewRowState.CurrentRows).ToTable
         Else
             Exit Sub
         End If
@@ -94,7 +94,7 @@ Partial Public Class frmPhieuDieuTriChon
         If oTs.ShowDialog() = Windows.Forms.DialogResult.OK Then
             sDMChePham_ = oTs.GiaTri.ToString
             SetRegedit(Section, "DMChePham", sDMChePham_)
-            If sDMChePham_ <> "" Then oDtLoaiDV = oDtLoaiDV.Select("maloaidichvu NOT IN (" & sDMChePham_ & ")").CopyToDataTable
+            If sDMChePham_ <> "" Then oDtLoaiDV = New DataView(oDtLoaiDV, "maloaidichvu NOT IN (" & sDMChePham_ & ")", "", DataViewRowState.CurrentRows).ToTable
         Else
             Exit Sub
         End If
@@ -103,7 +103,7 @@ Partial Public Class frmPhieuDieuTriChon
         If oTs.ShowDialog() = Windows.Forms.DialogResult.OK Then
             sDMThuThuat_ = oTs.GiaTri.ToString
             SetRegedit(Section, "DMThuThuat", sDMThuThuat_)
-            If sDMThuThuat_ <> "" Then oDtLoaiDV = oDtLoaiDV.Select("maloaidichvu NOT IN (" & sDMThuThuat_ & ")").CopyToDataTable
+            If sDMThuThuat_ <> "" Then oDtLoaiDV = New DataView(oDtLoaiDV, "maloaidichvu NOT IN (" & sDMThuThuat_ & ")", "", DataViewRowState.CurrentRows).ToTable
         Else
             Exit Sub
         End If
