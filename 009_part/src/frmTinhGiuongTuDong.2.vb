@@ -71,8 +71,8 @@ Partial Public Class frmTinhGiuongTuDong
                     ' later source edits stay ignored.
                     oGridGrouper.IgnoreSourceChanging = True
 
-                    Dim sFilter_CP As String = "mathanhtoan = {0} AND thutumakhoan = {1} AND " & ColGrNames.IsGroupHeader & " = 0 AND ngay = '{2}'"
-                    Dim sFilterGroup2_CP As String = "mathanhtoan = {0} AND " & ColGrNames.IsGroupHeader & " = 0 AND ngay = '{1}'"
+                    Dim sFilter_CP As String = "mathanhtoan = {0} AND thutumakhoan = {1} AND " & ColGrNames.IsGroupHeader & " = 0 AND " & If(chkKhongThemChiPhi.Checked, "'{2}' = '{2}'", "ngay = '{2}'")
+                    Dim sFilterGroup2_CP As String = "mathanhtoan = {0} AND " & ColGrNames.IsGroupHeader & " = 0 AND " & If(chkKhongThemChiPhi.Checked, "'{1}' = '{1}'", "ngay = '{1}'")
 
                     ' Only the header of the deleted line's group is recomputed. Compute skips
                     ' deleted rows, so the new total leaves that line out.
@@ -96,6 +96,7 @@ Partial Public Class frmTinhGiuongTuDong
                 If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     CuaSo.Dich(Me)
                 End If
+                frm.Dispose()
 
                 Return True
             Case Keys.F12
@@ -246,7 +247,7 @@ Partial Public Class frmTinhGiuongTuDong
     Private Sub dgvXP_CellDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvXP.CellDoubleClick
         ' A header double-click sets every row, filtered-out ones too, to the opposite of the
         ' first visible row. An empty view makes every row False.
-        If dgvXP.Columns(e.ColumnIndex).Name = "dgvcchon" AndAlso e.RowIndex = -1 Then
+        If e.ColumnIndex <> -1 AndAlso dgvXP.Columns(e.ColumnIndex).Name = "dgvcchon" AndAlso e.RowIndex = -1 Then
 
             Dim bChon_ As Boolean = False
 
@@ -261,7 +262,7 @@ Partial Public Class frmTinhGiuongTuDong
     End Sub
 
     Private Sub dgvXP_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles dgvXP.CellClick
-        If dgvXP.Columns(e.ColumnIndex).Name = "dgvcchon" AndAlso e.RowIndex <> -1 Then
+        If e.ColumnIndex <> -1 AndAlso dgvXP.Columns(e.ColumnIndex).Name = "dgvcchon" AndAlso e.RowIndex <> -1 Then
             Dim drDong As DataRow = CType(dgvXP.CurrentRow.DataBoundItem, DataRowView).Row
             drDong("chon") = Not drDong("chon")
         End If
@@ -359,7 +360,7 @@ Partial Public Class frmTinhGiuongTuDong
         cboNgayLapPhieu.ValueMember = "ngay"
         cboNgayLapPhieu.DataSource = dt
 
-        cboNgayLapPhieu.SelectedIndex = 0
+        If dt.Rows.Count <> 0 Then cboNgayLapPhieu.SelectedIndex = 0
 
         bDangNap_ = False
         Me.Cursor = Cursors.Default
