@@ -12,13 +12,23 @@ Partial Public Class frmTinhGiuongTuDong
     Inherits System.Windows.Forms.Form
 
 #Region "Global"
+    Private oFontGoc_ As Font
+    Private oFontDam_ As Font
+    Private oFontThuong_ As Font
 #End Region
 
     Private Sub dgvKhoa_CellFormatting(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dgvKhoa.CellFormatting
+        If oFontGoc_ Is Nothing OrElse Not oFontGoc_.Equals(e.CellStyle.Font) Then
+            If oFontDam_ IsNot Nothing Then oFontDam_.Dispose()
+            If oFontThuong_ IsNot Nothing Then oFontThuong_.Dispose()
+            oFontGoc_ = e.CellStyle.Font
+            oFontDam_ = New Font(oFontGoc_, FontStyle.Bold)
+            oFontThuong_ = New Font(oFontGoc_, FontStyle.Regular)
+        End If
         If dgvKhoa.CurrentCell Is dgvKhoa.Item(e.ColumnIndex, e.RowIndex) Then
-            e.CellStyle.Font = New Font(e.CellStyle.Font, FontStyle.Bold)
+            e.CellStyle.Font = oFontDam_
         Else
-            e.CellStyle.Font = New Font(e.CellStyle.Font, FontStyle.Regular)
+            e.CellStyle.Font = oFontThuong_
         End If
     End Sub
     Private Sub dgvKhoa_CellMouseEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvKhoa.CellMouseEnter
@@ -104,7 +114,7 @@ Partial Public Class frmTinhGiuongTuDong
         End If
     End Sub
     Private Sub dgvCP_CellClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvCP.CellClick
-        If CheDoThietKe() OrElse e.RowIndex = -1 Then Exit Sub
+        If CheDoThietKe() OrElse e.RowIndex = -1 OrElse e.ColumnIndex = -1 Then Exit Sub
         If oGridGrouper.IsGroupHeader(e.RowIndex) OrElse oGridGrouper.IsNewRow(e.RowIndex) Then Exit Sub
 
         If dgvCP.Columns(e.ColumnIndex).Name = "dgvcphuthu" Then
