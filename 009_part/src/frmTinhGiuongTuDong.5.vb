@@ -67,6 +67,7 @@ Partial Public Class frmTinhGiuongTuDong
             If Not ValBoolean(oDR("benhnhan")) Then Continue For
             TaoChiPhi(oDR)
         Next
+        oFontCoSo.Dispose()
 
         hsKhoa.Minimum = 0
         hsKhoa.Maximum = dgvKhoa.Columns.Count - 1
@@ -186,8 +187,10 @@ Partial Public Class frmTinhGiuongTuDong
         Next
 
         ' Companion and extra charges are added only when this stay's treatment is the one with
-        ' the latest ngayvk across oDtXP_, whether or not that row is selected.
-        If oDrTL1_ IsNot Nothing AndAlso oDrs.Length AndAlso oDrs(0)("madieutri") = iMaDieuTri Then
+        ' the latest ngayvk across oDtXP_, whether or not that row is selected. They are added
+        ' once, from the latest selected patient stay of that treatment.
+        Dim oDrsCuoi As DataRow() = oDtXP_.Select("chon = 1 AND benhnhan <> 0 AND madieutri = " & iMaDieuTri, "ngayvk DESC")
+        If oDrTL1_ IsNot Nothing AndAlso oDrs.Length AndAlso oDrs(0)("madieutri") = iMaDieuTri AndAlso (oDrsCuoi.Length = 0 OrElse oDrsCuoi(0)("id").ToString = oDr("id").ToString) Then
             Dim dNgay As Date = oDrs(0)("denngay")
             ' Runs after the bed rows above are added, so the charge date becomes the latest
             ' generated bed-row date for that treatment. It falls back to denngay when no such row
