@@ -262,6 +262,7 @@ Public Class frmTinhGiuongTuDongMoi
         If rKy.Length = 0 Then rKy = tblKY.Select("maloaik=2")
         If rKy.Length = 0 Then rKy = tblKY.Select("maloaik=1")
         If rKy.Length = 0 Then rKy = tblKY.Select("maloaik=4")
+        If rKy.Length = 0 Then MsgBox("Chưa thiết lập khoản thanh toán cho dịch vụ tiền giường!", MsgBoxStyle.Exclamation, "Thông báo") : GoTo L2
         '
         Dim iSoLuongCuaNgay As Integer = iSoNgayConKe, oNgayCuaNgay As Object
         Dim rNP, rNPCT As DataRow, tblTEMP As DataTable
@@ -320,7 +321,7 @@ Public Class frmTinhGiuongTuDongMoi
             Else
                 rNPCT.Item("soluong") = Decimal.Round(CDec(1 / TinhTheoKhoa(tblDieuTri, CDate(oNgayCuaNgay).ToString("dd/MM/yyyy"))), 2)
                 rNPCT.Item("dongia") = FormatNumber(rXP.Item("dongia"), iDinhDangGia_, 0)
-                rNPCT.Item("thanhtien") = FormatNumber(rXP.Item("dongia"), iDinhDangThanhTien_, 0)
+                rNPCT.Item("thanhtien") = FormatNumber(CDec(rNPCT.Item("soluong")) * LocBien(rXP.Item("dongia"), Kieu.So), iDinhDangThanhTien_, 0)
             End If
             rNPCT.Item("makhoan") = rKy(0).Item("makhoan")
             rNPCT.Item("tyle") = 100
@@ -470,7 +471,7 @@ L2:     Cursor = Cursors.Default
             rCP.Item("ngaythyl").ToString <> rCP.Item("ngaythyl", DataRowVersion.Original).ToString OrElse rCP.Item("tennv").ToString <> rCP.Item("tennv", DataRowVersion.Original).ToString Then
             Dim sERR As String = ""
             If Not duLieuLamViec_.ThucThiSQL("Set Dateformat dmy Update thanhtoan Set manv=N'" & rCP.Item("manv").ToString & "',ngay=N'" & CDate(rCP.Item("ngay")).ToString("dd/MM/yyyy HH:mm") & "',ngaythyl=N'" & CDate(rCP.Item("ngaythyl")).ToString("dd/MM/yyyy HH:mm") _
-                                           & "' Where mathanhtoan=" & rCP.Item("mathanhtoan").ToString, sERR) Then rCP.RejectChanges() : Exit Sub
+                                           & "' Where mathanhtoan=" & rCP.Item("mathanhtoan").ToString, sERR) Then Hien(51002, sERR) : rCP.RejectChanges() : Exit Sub
         End If
         If rCP.Item("maview").ToString <> rCP.Item("maview", DataRowVersion.Original).ToString OrElse rCP.Item("tenhh").ToString <> rCP.Item("tenhh", DataRowVersion.Original).ToString _
         OrElse rCP.Item("tenkhoan").ToString <> rCP.Item("tenkhoan", DataRowVersion.Original).ToString _
@@ -484,6 +485,9 @@ L2:     Cursor = Cursors.Default
                       & ",dongia=" & rCP.Item("dongia").ToString.Replace(".", "").Replace(",", ".") _
                       & ",thanhtien=Convert(Decimal(18," & iDinhDangThanhTien_ & ")," & rCP.Item("dongia").ToString.Replace(".", "").Replace(",", ".") & "*" & rCP.Item("soluong").ToString.Replace(".", "").Replace(",", ".") & ") Where mathanhtoanct=" & rCP.Item("mathanhtoanct").ToString, sERR) Then
                 TinhTienBN(rBN("makcb"), OptThanhToanCT)
+            Else
+                Hien(51002, sERR)
+                rCP.RejectChanges()
             End If
         End If
     End Sub
