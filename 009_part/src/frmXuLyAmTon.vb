@@ -33,12 +33,13 @@ Public Class frmXuLyAmTon
                 Case System.Windows.Forms.Keys.F3 : btnTinhToan.PerformClick() : Return True
                 Case System.Windows.Forms.Keys.F5 : btnTaiLai.PerformClick() : Return True
                 Case System.Windows.Forms.Keys.F11
-                    Dim [oF] As New LrSystemCore.frmDichThuat(Me, "")
-                    If [oF].ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                        LrSystemCore.CuaSo.Dich(Me, "")
-                        ' The buttons are placed again after CuaSo.Dich, the same as in Load.
-                        NutBam("1113")
-                    End If
+                    Using [oF] As New LrSystemCore.frmDichThuat(Me, "")
+                        If [oF].ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                            LrSystemCore.CuaSo.Dich(Me, "")
+                            ' The buttons are placed again after CuaSo.Dich, the same as in Load.
+                            NutBam("1113")
+                        End If
+                    End Using
                     Return True
                 Case System.Windows.Forms.Keys.F12
                     ' Ctrl+F12 saves the column layout of the grid that has focus. If focus is on
@@ -294,7 +295,7 @@ Label1:
                         soluongAm_ -= soluongNhap_
                         ' The negative quantity is covered, so go on to the next negative row.
                         If soluongAm_ <= 0 Then GoTo Label6
-                        If drX("soluong") = drX("soluongc") Then bVong = 0
+                        If drX("soluong") = drX("soluongc") Then bVong = 0 : Exit For
                     End If
                     If bVong Then GoTo Label1
                 Next
@@ -325,6 +326,7 @@ Label8:
                                                                                                          "manxctden", SqlDbType.BigInt, dr("manxctden"), _
                                                                                                          "loai", SqlDbType.Int, dr("loai")})
             If sLoi <> "" OrElse dt Is Nothing Then ThongBao.Hien(51002, sLoi) : Exit For
+            oDtChuyen_.Rows.Remove(dr)
             ' Each call is expected to return one row with ma. Codes are kept only once, so the IN
             ' list below has no duplicates.
             If ma_t.Select("ma = " & dt.Rows(0)("ma")).Length = 0 Then ma_t.Rows.Add(dt.Rows(0)("ma"))
