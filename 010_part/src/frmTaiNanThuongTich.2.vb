@@ -22,6 +22,7 @@ Partial Public Class frmTaiNanThuongTich
             Dim dt1 As DataTable = duLieuLamViec_.LayBangTheoTen("dangky", err1, "makcb='" & Replace(makcb, "'", "''") & "'", False, True, "socmnd,ngaycapcmnd,noicapcmnd,makcb", "")
             txtTaiNan.Text = ""
             txtHoChieu.Text = ""
+            txtNgayCap.Text = ""
             txtNoiCap.Text = ""
             txtDiaDiemTaiNan.Text = ""
             txtDieuTriBanDau.Text = ""
