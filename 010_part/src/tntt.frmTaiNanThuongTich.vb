@@ -80,10 +80,11 @@ Partial Public Class frmTaiNanThuongTich
             Case Keys.F9
             Case Keys.F10
             Case Keys.F11
-                Dim ogioitinh As New LrSystemCore.frmDichThuat(Me, "")
-                ' The form is re-translated only when the translation dialog returns OK. F11 is
-                ' always consumed.
-                If ogioitinh.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then CuaSo.Dich(Me, "")
+                Using ogioitinh As New LrSystemCore.frmDichThuat(Me, "")
+                    ' The form is re-translated only when the translation dialog returns OK. F11 is
+                    ' always consumed.
+                    If ogioitinh.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then CuaSo.Dich(Me, "")
+                End Using
                 Return True
             Case Keys.F12
             Case Else
@@ -204,6 +205,7 @@ Partial Public Class frmTaiNanThuongTich
                                                                  obj.Text = fDlg.TextView
                                                              End If
                                                          End If
+                                                         fDlg.Dispose()
                                                          Cursor = Cursors.Default
                                                      End Sub
 
@@ -219,8 +221,8 @@ Partial Public Class frmTaiNanThuongTich
         Dim dNow As DateTime = Now
         ' The filter runs from midnight yesterday to one second before midnight tonight. At 15/03
         ' 14:20 that is 14/03 00:00:00 to 15/03 23:59:59.
-        txtTuNgay.Value = CDate(dNow.ToString("dd/MM/yyyy")).AddDays(-1)
-        txtDenNgay.Value = CDate(dNow.ToString("dd/MM/yyyy")).AddDays(+1).AddSeconds(-1)
+        txtTuNgay.Value = dNow.Date.AddDays(-1)
+        txtDenNgay.Value = dNow.Date.AddDays(+1).AddSeconds(-1)
         ' The row with code 0 stands for all departments. Only departments with maloaikk = 2 are
         ' listed.
         LoadCombobox("makk", "tenkk", "select 0 makk, N'Tất cả' tenkk union all select makk,tenkk from dmkk where maloaikk =2", cbxKhoa)
