@@ -298,7 +298,7 @@ BEGIN
 	)
 	VALUES
 	(
-		263,
+		363,
 		'KhoaRaVien',
 		N'Khóa ra viện',
 		1,
