@@ -136,8 +136,9 @@ Public Class DynGoiBenhNhanHelper
         Dim isWait = CommonComponents.ModSystem.IsWaitCursor()
         ' Only restores the cursor if this call set it, so an outer wait cursor is left alone.
         If Not isWait Then SetCursor(System.Windows.Forms.Cursors.WaitCursor)
-        InitAssembly()
         Dim errDlce As String = ""
+        Try
+        InitAssembly()
         If _mInfoGoiVaHienThiSoRieng Is Nothing Then Throw New Exception("Không tìm thấy Method " & CommonComponents.ModSystem.GetCurrentMethodName() & " thuộc Type " & _typeModDorrolioHel.Name)
         ' Single quotes are doubled and a null code becomes an empty string before it is
         ' embedded in the filter.
@@ -154,7 +155,9 @@ Public Class DynGoiBenhNhanHelper
             ' row is used.
             _mInfoGoiVaHienThiSoRieng.Invoke(Nothing, {drv("hoten").ToString(), drv("tuoi").ToString(), 5, "", makcb})
         End If
+        Finally
         If Not isWait Then SetCursor(System.Windows.Forms.Cursors.Default)
+        End Try
         If Not CommonComponents.ModSystem.IsNullOrEmpty(errDlce) Then System.Windows.Forms.MessageBox.Show(errDlce, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
     End Sub
