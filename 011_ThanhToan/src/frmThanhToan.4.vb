@@ -173,10 +173,10 @@ Partial Public Class frmThanhToan
                     End If
                 End If
 
-                Dim maVt = MaKCB
+                Dim maVt = maKCBNap
 
                 ' The fingerprint state is checked only when a patient code is loaded.
-                If IsNullOrEmpty(maKCBNap) OrElse Not DaKyVanTay(CStr(77), maVt, MaKCB) Then
+                If IsNullOrEmpty(maKCBNap) OrElse Not DaKyVanTay(CStr(77), maVt, maKCBNap) Then
                     btnKyVanTayBN.BackColor = SystemColors.Control
                     btnKyVanTayBN.Image = My.Resources.Fingerprint
                 Else
@@ -208,8 +208,11 @@ Partial Public Class frmThanhToan
         End If
         If (data And Datas.ThongTinHC) <> 0 Then
             If uctHanhChinh.Visible Then
-                ' A failed load ends the method with msg still empty.
-                If Not uctHanhChinh.NapBenhNhan(maKCBNap) Then GoTo KetThuc
+                ' A failed load of a patient code ends the method with msg set.
+                If Not uctHanhChinh.NapBenhNhan(maKCBNap) Then
+                    If Not IsNullOrEmpty(maKCBNap) Then msg = "Lỗi khi nạp thông tin hành chính của bệnh nhân"
+                    GoTo KetThuc
+                End If
             End If
             If uctHanhChinhkp.Visible Then
                 Try
