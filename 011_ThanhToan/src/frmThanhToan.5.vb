@@ -263,7 +263,7 @@ Partial Public Class frmThanhToan
         ' from params(1) and not from msg.
         Dim result As Boolean = CType(_mInfoTuDongDangKyNhapVien.Invoke(Nothing, params), Boolean)
         If result Then
-            makcbNew = msg
+            makcbNew = CStr(params(1))
             msg = ""
         Else
             msg = CStr(params(1))
