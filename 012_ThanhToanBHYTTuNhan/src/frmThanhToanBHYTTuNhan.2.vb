@@ -143,6 +143,7 @@ Partial Public Class frmThanhToanBHYTTuNhan
         Dim b As Boolean = ModPrirenorSys.IsWaitCursor()
         If Not b Then ModPrirenorSys.SetCursor(Cursors.WaitCursor)
         If Not Me.ReLoad(frmThanhToanBHYTTuNhan.Datas.TrangThaiBN) Then
+            msg = "Không tải được trạng thái bệnh nhân."
         Else
             Call _
                     CheckTrangThaiBN( _
@@ -157,7 +158,7 @@ Partial Public Class frmThanhToanBHYTTuNhan
             Dim Rows() As DataRow = (From rw In SrcChiPhi
                                      Where rw.RowState <> DataRowState.Deleted _
                                         AndAlso rw.RowState <> DataRowState.Detached _
-                                        AndAlso Not IsDBNull(rw.Item(0)) Or Me.SrcChiPhi.Rows.Count > 1).ToArray
+                                        AndAlso (Not IsDBNull(rw.Item(0)) OrElse Me.SrcChiPhi.Rows.Count > 1)).ToArray
 
             ' CopyToDataTable throws on an empty sequence, so an empty clone stands in when no
             ' rows qualify; it keeps the column schema for the checks that follow.
