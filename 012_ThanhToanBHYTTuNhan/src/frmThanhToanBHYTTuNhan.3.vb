@@ -112,7 +112,10 @@ Partial Public Class frmThanhToanBHYTTuNhan
 
         'Nạp thông tin hành chính
         If data And Datas.ThongTinHC Then
-            If Not uctHanhChinh.NapBenhNhan(sMaKCB) Then GoTo ExitSub
+            If Not uctHanhChinh.NapBenhNhan(sMaKCB) Then
+                If Not IsNullOrEmpty(sMaKCB) Then msg = "Lỗi khi nạp thông tin hành chính của bệnh nhân"
+                GoTo ExitSub
+            End If
         End If
 
         'Nạp dữ liệu tiền đối với BHYT tư nhân
@@ -234,15 +237,15 @@ Partial Public Class frmThanhToanBHYTTuNhan
                 Dim txtSoPhieucolumn As New DataColumn("txtsophieu", GetType(String))
                 _tbDsPhieu.Columns.Add(txtSoPhieucolumn)
                 _tbDsPhieu.Rows.Cast(Of DataRow).ToList.ForEach(Sub(row) row("txtsophieu") = row("sophieu"))
-            End If
 
-            ' The mathanhtoan 0 row at index 0 is the "Xem tất cả" entry. It is also the value
-            ' that selection falls back to.
-            Dim tmpRow As DataRow = _tbDsPhieu.NewRow()
-            tmpRow("mathanhtoan") = 0
-            tmpRow("sophieu") = "Xem tất cả"
-            tmpRow("txtsophieu") = "Xem tất cả"
-            _tbDsPhieu.Rows.InsertAt(tmpRow, 0)
+                ' The mathanhtoan 0 row at index 0 is the "Xem tất cả" entry. It is also the value
+                ' that selection falls back to.
+                Dim tmpRow As DataRow = _tbDsPhieu.NewRow()
+                tmpRow("mathanhtoan") = 0
+                tmpRow("sophieu") = "Xem tất cả"
+                tmpRow("txtsophieu") = "Xem tất cả"
+                _tbDsPhieu.Rows.InsertAt(tmpRow, 0)
+            End If
 
             txtSoPhieu.DataSource = _tbDsPhieu
             txtSoPhieu.SelectedValue = sophieu
@@ -286,6 +289,10 @@ ExitSub:
         _tbDuLieuDc = DB.StoredToDatatable("spgetdulieudc", msg, _
                                                "makcb", SqlDbType.NVarChar, MaKCB, _
                                                "dctong", SqlDbType.Bit, False)
+        If Not IsNullOrEmpty(msg) OrElse _tbDuLieuDc Is Nothing Then
+            msg = "Lỗi khi nạp dữ liệu điều chỉnh: " & IsNullOrEmpty(msg, "Dữ liệu Nothing")
+            Return False
+        End If
         Dim s As String = ""
         ' Each change matches at most one existing row, the first found. The match is on ma1hs
         ' (null treated as ""), mathanhtoan, mathanhtoanct and the BHYTTuNhanTra type.
