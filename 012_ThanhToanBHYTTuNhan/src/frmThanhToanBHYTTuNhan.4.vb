@@ -76,7 +76,8 @@ Partial Public Class frmThanhToanBHYTTuNhan
 
             Dim aryMatv As DataRow()
             aryMatv = (From r As DataRow In _tbChange.Rows
-                      Where Not CheckRowModified(DirectCast(r, DataRow), False)).ToArray
+                      Where _tbTrThaiDaThu IsNot Nothing AndAlso _tbTrThaiDaThu.AsEnumerable().Any(
+                          Function(t As DataRow) t("mathanhtoanct").Equals(r("mathanhtoanct")) AndAlso IsDBNull(t("dathu"), False))).ToArray
             If aryMatv.Count > 0 Then
                 msg = "Các chi phí sau đã phát sinh tiền thu: "
                 msg &= StrJoin((From r As DataRow In aryMatv
@@ -277,8 +278,8 @@ Partial Public Class frmThanhToanBHYTTuNhan
         msg = ""
         DoGetData(Me.MaKCB, data, True, msg)
         If Not flg Then _flgIgnore = False
-        ' ErrorMessage clears _flgIgnore here even when it was already set on entry.
-        If Not IsNullOrEmpty(msg) Then ErrorMessage(msg, "", True, True)
+        ' ErrorMessage clears _flgIgnore here only when it was clear on entry.
+        If Not IsNullOrEmpty(msg) Then ErrorMessage(msg, "", Not flg, True)
         InitInterface()
         Return IsNullOrEmpty(msg)
     End Function
