@@ -104,7 +104,7 @@ Partial Public Class frmThanhToanBHYTTuNhan
                 End If
 
                 Dim strSQL As String = ""
-                Dim strContent As String = "{" & MaKCB & "} Sửa thiết lập tiền phụ thu trên chi phí [" & drData("tenhh") & "] (mahh: " & drData("mahh") & "; maview: " & drData("maview") & "; mathanhtoanct: " & drData("mathanhtoan") & "; mathanhtoanct: " & drData("mathanhtoan") & ") thành [" & sender.Text & "]"
+                Dim strContent As String = "{" & MaKCB & "} Sửa thiết lập tiền phụ thu trên chi phí [" & drData("tenhh") & "] (mahh: " & drData("mahh") & "; maview: " & drData("maview") & "; mathanhtoan: " & drData("mathanhtoan") & "; mathanhtoanct: " & drData("mathanhtoanct") & ") thành [" & sender.Text & "]"
                 ' strSQL is the error output of the save here, not a query.
                 DB.CNDatatable(dtbChiTiet, TbNames.thanhtoanct, strSQL, True)
 
@@ -308,6 +308,7 @@ Partial Public Class frmThanhToanBHYTTuNhan
 
         SetCursor(Cursors.WaitCursor)
         dlgLuuVet.ShowDialog(Me)
+        dlgLuuVet.Dispose()
     End Sub
 
     Private Sub txtSoPhieu_SelectedValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtSoPhieu.SelectedValueChanged
@@ -383,8 +384,8 @@ Partial Public Class frmThanhToanBHYTTuNhan
                                 Else
                                     Dim drDieuChinh As DataRow = Nothing
                                     ' A new row is built only when the patient has no total row
-                                    ' yet. If one already exists, the table is saved back as it
-                                    ' was loaded.
+                                    ' yet. If one already exists, its amount is replaced with
+                                    ' the entered one.
                                     If dtbDieuChinhTong.Rows.Count = 0 Then
                                         drDieuChinh = dtbDieuChinhTong.NewRow()
                                         drDieuChinh("madieuchinh") = fSinhMa(TbNames.dieuchinh, "madieuchinh", "", "", "", False, False, strErr, "")
@@ -405,6 +406,9 @@ Partial Public Class frmThanhToanBHYTTuNhan
                                         drDieuChinh("sotien") = -1 * decTien
 
                                         dtbDieuChinhTong.Rows.Add(drDieuChinh)
+                                    Else
+                                        drDieuChinh = dtbDieuChinhTong.Rows(0)
+                                        drDieuChinh("sotien") = -1 * decTien
                                     End If
 
                                     DB.CNDatatable(dtbDieuChinhTong, TbNames.dieuchinh, strErr, True)
