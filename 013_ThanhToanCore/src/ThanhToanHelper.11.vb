@@ -150,6 +150,9 @@ Partial Public Class ThanhToanHelper
                 msg, _
                 "madoituong", SqlDbType.Int, maDoiTuongDich _
             )
+        If Not msg.IsNullOrEmpty Then
+            GoTo CoLoi
+        End If
         ' These two flags exclude each other. When both sides are BHYT, or both are not, neither
         ' flag is set, and only the allow-list branch in the loop can move a charge.
         Dim bChuyenSangQuanThuong = bLaBhytTruoc AndAlso _
@@ -162,16 +165,25 @@ Partial Public Class ThanhToanHelper
                                 msg, _
                                 "stuff", SqlDbType.Bit, True _
                             )
+        If Not msg.IsNullOrEmpty Then
+            GoTo CoLoi
+        End If
         Dim tbDmKhoanSd As DataTable = db.GetTableByProc( _
                                 ProcNames.spgetdmkhoansd, _
                                 msg, _
                                 "stuff", SqlDbType.Bit, True _
                             )
+        If Not msg.IsNullOrEmpty Then
+            GoTo CoLoi
+        End If
         Dim tbThietLapDoiTuong As DataTable = db.GetTableByProc( _
                                 ProcNames.spgetthietlapdoituong, _
                                 msg, _
                                 "stuff", SqlDbType.Bit, True _
                             )
+        If Not msg.IsNullOrEmpty Then
+            GoTo CoLoi
+        End If
         ' This is Nothing when tbDmKhoanSd has no row for the target category. It is used only in
         ' messages.
         Dim sTenDoiTuongDich As String = tbDmKhoanSd _
@@ -342,6 +354,7 @@ Partial Public Class ThanhToanHelper
         db.UpdateTable(tbCddt, TbNames.chuyendoituong, msg)
         If Not msg.IsNullOrEmpty Then
             msg = "Lỗi khi lưu cuống phiếu chuyển đối tượng lần 1: " & msg
+            GoTo CoLoi
         End If
         maChuyenDT = rCddt("machuyendt")
         '----------
@@ -591,7 +604,7 @@ Partial Public Class ThanhToanHelper
                                         .FirstOrDefault()
 
             If (iMaKhoanMoi <> rCp("makhoan")) AndAlso
-                    Not sMaDieuKhoanCu.Contains("(" & rCp("maloaidichvu") & ")") Then
+                    Not If(sMaDieuKhoanCu, "").Contains("(" & rCp("maloaidichvu") & ")") Then
                 ' Khong nhan dang duoc ma dieu khoan cua nhom dich vu thay doi.
 
                 Dim sTenKhoanDangChon As String = tbDmKhoanNhom.Rows.Cast(Of DataRow) _
@@ -657,7 +670,7 @@ Partial Public Class ThanhToanHelper
             If Not msgli.IsNullOrEmpty Then
                 msgli = "Lỗi khi lưu dữ liệu chuyendoitong: " & msgli
                 If ThanhToanConfigs.UsageMode = ThanhToanConfigs.UsageModes.UI Then
-                    HisHelper.MsgBox(msg, "", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Nothing, 0)
+                    HisHelper.MsgBox(msgli, "", MessageBoxButtons.OK, MessageBoxIcon.Error, MessageBoxDefaultButton.Button1, Nothing, 0)
                 End If
             End If
             GoTo CoLoi
@@ -737,6 +750,9 @@ Partial Public Class ThanhToanHelper
 ' the steps above this label.
 CoLoi:
         Dim msgCoTrangThai = ""
+        If formChonKhoan IsNot Nothing Then
+            formChonKhoan.Dispose()
+        End If
         ' The flag is cleared for this machine whenever the check is enabled. That includes exits
         ' that happen before DatCoTrangThaiDb ran.
         If bCoCoCheKiemTraTrangThai Then
