@@ -124,9 +124,10 @@ Partial Public Class ThanhToanHelper
             ' A DBNull madieutri is reported as outpatient ("Ngoại trú"), anything else as
             ' inpatient.
             If Not rKhoanSD.Item("khoansd").ToString().Contains("(" & maKhoanDich & ")") Then Return "Khoản chuyển sang " & fb(maKhoanDich) & " trên chi phí " & GetTenChiPhi(rChiPhi, False, False) & " không được thiết lập cho đối tượng [" & fa(ff) & "] ở dạng điều trị [" & If(ModSystem.IsDBNull(rChiPhi.Item("madieutri")), "Ngoại trú", "Nội trú") & "]."
-            ' This tests the source category maLoaiKsNguon, not the target. Category BH100 or
+            ' This tests the target category maLoaiKsDichChuyen, not the source. Category BH100 or
             ' CungChiTra counts only when fd is set.
-            If CBool(rChiPhi.Item("chibn100")) AndAlso (maLoaiKsNguon = IntVal(MaLoaiKs.MienPhi) OrElse (fd AndAlso (maLoaiKsNguon = IntVal(MaLoaiKs.BH100) OrElse maLoaiKsNguon = IntVal(MaLoaiKs.CungChiTra)))) Then
+            Dim maLoaiKsDichChuyen As Integer = CInt(fp.AsEnumerable().Where(Function(r) r.Item("makhoan") = maKhoanDich).FirstOrDefault().Item("maloaik"))
+            If CBool(rChiPhi.Item("chibn100")) AndAlso (maLoaiKsDichChuyen = IntVal(MaLoaiKs.MienPhi) OrElse (fd AndAlso (maLoaiKsDichChuyen = IntVal(MaLoaiKs.BH100) OrElse maLoaiKsDichChuyen = IntVal(MaLoaiKs.CungChiTra)))) Then
                 Return "Chi phí " & GetTenChiPhi(rChiPhi, False, False) & " được thiết lập chỉ cho phép kê trên khoản BN100%."
             End If
             ' Runs only for non-service items that change account. Setting 2 applies to every
