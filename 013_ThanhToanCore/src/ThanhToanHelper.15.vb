@@ -75,7 +75,10 @@ Partial Public Class ThanhToanHelper
                     rAddNew("dongia") = Round(giaDichVu, ex)
                     ' A non-empty maChiPhiMoi after this call is treated as the error text.
                     rAddNew("mathanhtoanct") = HisHelper.fSinhMaDb(eu, TbNames.thanhtoanct, "mathanhtoanct", "", "", "", False, False, maChiPhiMoi, "")
-                    If Not IsNullOrEmpty(maChiPhiMoi) Then Return "Lỗi khi sinh mã trên cột mathanhtoanct: " & maChiPhiMoi
+                    If Not IsNullOrEmpty(maChiPhiMoi) Then
+                        Me.fl.Rows.Remove(rAddNew)
+                        Return "Lỗi khi sinh mã trên cột mathanhtoanct: " & maChiPhiMoi
+                    End If
                     rAddNew("ailam") = HisHelper.AiLam() & "#Tự sinh khi chuyển khoản thanh toán."
                     rAddNew("trangthai") = IntVal(DataRowState.Added)
 
