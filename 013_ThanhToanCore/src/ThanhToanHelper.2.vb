@@ -272,7 +272,7 @@ Partial Public Class ThanhToanHelper
         Dim rNguonChiTraKhac As System.Data.DataRow = _
             tbNguonChiTraKhac.AsEnumerable.ToList.Where( _
                 Function(r As System.Data.DataRow) _
-                (IIf(Not IsDBNull(r("autoid")) AndAlso r("autoid") = rChiPhi("plusbyknbenhnhan_id"), True, False))).OrderByDescending( _
+                (IIf(Not IsDBNull(r("autoid")) AndAlso Not IsDBNull(rChiPhi("plusbyknbenhnhan_id")) AndAlso r("autoid") = rChiPhi("plusbyknbenhnhan_id"), True, False))).OrderByDescending( _
                 Function(r1 As System.Data.DataRow) _
                 IIf(Not IsDBNull(r1("ngayct")), r1("ngayct"), #1/1/1900#)).ThenByDescending( _
                     Function(r1 As System.Data.DataRow) _
