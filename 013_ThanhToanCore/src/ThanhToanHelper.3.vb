@@ -94,6 +94,7 @@ Partial Public Class ThanhToanHelper
 
         'Hàm tính tiền BHYT, BN cùng chi trả cho trường hợp thông thường
         Dim hamCaseThuongTuyen As Action(Of DataRow, DataRow) = Sub(ridtl As DataRow, riTyLe As DataRow)
+                                                                    If riTyLe Is Nothing Then riTyLe = ridtl
                                                                     Dim iTyleCtHuongpt = CBool(ModSystem.IsDBNull(ridtl("theoptthe"), CInt(1)))
                                                                     Dim tlCtBh As Decimal = 0
                                                                     Dim tlCtBhnn As Decimal = 0
@@ -280,7 +281,9 @@ Partial Public Class ThanhToanHelper
                         ' share, so rounding leftovers land on it and the group adds up to the kit
                         ' price. Example: kit 1,000,000, items 300,000 and 700,000 each quantity
                         ' 1: the first gets 300,000, the last (1,000,000 − 300,000) / 1 = 700,000.
-                        If ixItem = bndcsIdls.Count - 1 Then
+                        If CDec(bndcDr("soluongst")) = 0 Then
+                            tienbhNow = 0
+                        ElseIf ixItem = bndcsIdls.Count - 1 Then
                             tienbhNow = ModSystem.Round(CDec((dgBhytCt - tienCpBhNhomCp) / bndcDr("soluongst")), HisHelper.iDinhDangGia_)
                         Else
                             ' Share of the kit price in proportion to the item's thanhtienst,
