@@ -6,7 +6,7 @@ Partial Public Class ThanhToanHelper
     ''' <summary>
     ''' Rebuilds tbChenh surcharge rows from tbChiPhi and updates each cost line's tienchenhdm and
     ''' cotienchenh. Removed rows are only marked Deleted. Returns an empty string unless some
-    ''' mathanhtoan ends up with more than one live surcharge row.
+    ''' cost line ends up with more than one live surcharge row of one kind.
     ''' </summary>
     Protected Friend Shared Function TinhTienChenh(ByVal db As IDatabaseAccess, ByVal maKCB As String, _
                                     ByRef tbChiPhi As DataTable, ByRef tbChenh As DataTable, _
@@ -24,7 +24,7 @@ Partial Public Class ThanhToanHelper
             ' Existing surcharge rows are cleared first so the amounts below start from zero. Rows
             ' already collected (dathu) stay unless tlCpDaThuTien is set. Rows whose cost line
             ' falls under the kept option also stay.
-            For Each drChenh As DataRow In tbChenh.Rows
+            For Each drChenh As DataRow In tbChenh.Rows.Cast(Of DataRow).Where(Function(x) x.RowState <> DataRowState.Deleted).ToArray
                 Dim drCP As DataRow = tbChiPhi.AsEnumerable.Where(Function(r) r("mathanhtoanct") = drChenh("mathanhtoanct")).FirstOrDefault
                 'Nếu là thông tin chiết khấu thêm ở cấp độ dịch vụ
                 If drCP IsNot Nothing AndAlso tlChenhDaCo = TlChenhOptions.KhongTinhLaiChenhDichVu AndAlso drCP("ladichvu") Then Continue For
@@ -60,6 +60,7 @@ Partial Public Class ThanhToanHelper
                     ' A surcharge row left by the first loop means this line's surcharge is kept
                     ' as is, so the line is not recalculated.
                     If tlChenhDaCo = TlChenhOptions.KhongTinhLaiChenh Then Continue For
+                    If tlChenhDaCo = TlChenhOptions.MacDinh Then Continue For
                     If tlChenhDaCo = TlChenhOptions.KhongTinhLaiChenhDichVu AndAlso drCP("ladichvu") Then Continue For
                     If tlChenhDaCo = TlChenhOptions.KhongTinhLaiChenhThuoc AndAlso Not CBool(drCP("ladichvu")) Then Continue For
                 End If
@@ -72,8 +73,8 @@ Partial Public Class ThanhToanHelper
                 If drMucHuong IsNot Nothing AndAlso Not drCP("luoncochenh") AndAlso drMucHuong("khongcochenh") Then GoTo XONGTINHCHENH
                 'chenh trong dinh muc
                 If (IsDBNull(drCP("tlcochenh")) OrElse drCP("tlcochenh")) AndAlso drCP("tienchdm") > 0 AndAlso Not CBool(drCP("dangdtkhongcochenhdv")) _
-                    AndAlso (drMucHuong Is Nothing OrElse IsDBNull(drCP("dmkhoanthekhchenhdm")) OrElse Not (drCP("dmkhoanthekhchenhdm").ToString.ToLower.Contains(String.Concat("{", drMucHuong("mathe").ToString.ToLower, "}")) OrElse drCP("dmkhoanthekhchenhdm").ToString.ToLower.Contains(String.Concat("{", drMucHuong("mathe").ToString.ToLower, drMucHuong("maql").ToString, "}")))) _
-                    AndAlso (drMucHuong Is Nothing OrElse IsDBNull(drCP("dmloaidvthekhchenhdm")) OrElse Not (drCP("dmloaidvthekhchenhdm").ToString.ToLower.Contains(String.Concat("{", drMucHuong("mathe").ToString.ToLower, "}")) OrElse drCP("dmloaidvthekhchenhdm").ToString.ToLower.Contains(String.Concat("{", drMucHuong("mathe").ToString.ToLower, drMucHuong("maql").ToString, "}")))) Then
+                    AndAlso (drMucHuong Is Nothing OrElse IsDBNull(drCP("dmkhoanthekhchenhdm")) OrElse Not (drCP("dmkhoanthekhchenhdm").ToString.ToLower.Contains(String.Concat("{", drMucHuong("mathe").ToString.ToLower, "}")) OrElse drCP("dmkhoanthekhchenhdm").ToString.ToLower.Contains(String.Concat("{", drMucHuong("mathe").ToString.ToLower, drMucHuong("maql").ToString.ToLower, "}")))) _
+                    AndAlso (drMucHuong Is Nothing OrElse IsDBNull(drCP("dmloaidvthekhchenhdm")) OrElse Not (drCP("dmloaidvthekhchenhdm").ToString.ToLower.Contains(String.Concat("{", drMucHuong("mathe").ToString.ToLower, "}")) OrElse drCP("dmloaidvthekhchenhdm").ToString.ToLower.Contains(String.Concat("{", drMucHuong("mathe").ToString.ToLower, drMucHuong("maql").ToString.ToLower, "}")))) Then
                     ' Reached only when neither exemption list holds "{mathe}" or "{mathe +
                     ' maql}", compared in lowercase. Each cost line has at most one row per kind,
                     ' flagged by exactly one of chenhdm, chenhtyle and chenhgia.
@@ -156,9 +157,9 @@ XONGTINHCHENH:
             End If
         Next
 
-        ' Any mathanhtoan with more than one live surcharge row is reported.
+        ' Any cost line with more than one live surcharge row of the same kind is reported.
         Dim mecm As IGrouping(Of String, DataRow)() = tbChenh.AsEnumerable.Where(Function(r) r.RowState <> DataRowState.Deleted AndAlso r("mathanhtoan") IsNot DBNull.Value) _
-                                            .GroupBy(Function(k) k("mathanhtoan").ToString) _
+                                            .GroupBy(Function(k) String.Concat(k("mathanhtoanct").ToString, " (", k("chenhdm").ToString, "/", k("chenhtyle").ToString, "/", k("chenhgia").ToString, ")")) _
                                             .Where(Function(g) g.Count > 1).ToArray
         If mecm.Count > 0 Then
             Dim dsDong As String = StrJoin(mecm.Select(Function(g) g.Key).ToArray, vbCrLf & " + ", "", "")
