@@ -207,12 +207,17 @@ Partial Public Class ThanhToanHelper
                         End If
 
                         tylekhamLancp = r("lantienkham")
-                        ' Only a row with lantienkham = -1 is looked up first. If none exists and
+                        ' A row matching the visit number is looked up first, then a row with
+                        ' lantienkham = -1. If none exists and
                         ' the visit number exceeds the highest configured one, the row with
                         ' tylegoc 100 is used. In every other case drVp stays Nothing and the rate
                         ' is 100.
                         drVp = tltyletienkham.AsEnumerable().Where(Function(rr) Not rr.IsNull("lantienkham") AndAlso _
+                                                                     tylekhamLancp = CInt(rr("lantienkham"))).FirstOrDefault()
+                        If drVp Is Nothing Then
+                            drVp = tltyletienkham.AsEnumerable().Where(Function(rr) Not rr.IsNull("lantienkham") AndAlso _
                                                                      -1 = CInt(rr("lantienkham"))).FirstOrDefault()
+                        End If
                         If drVp Is Nothing AndAlso tylekhamLancp > tylekhamLan Then
 
                             drVp = tltyletienkham.AsEnumerable().Where(Function(rr) Not rr.IsNull("tylegoc") AndAlso _
