@@ -112,6 +112,7 @@ Partial Public Class ThanhToanHelper
                 'check đủ chữ kí chưa
                 If Not trangThai.DangKyRaVien AndAlso Not HisHelper.DaKyTheoBenhNhan(maKCB) Then
                     'chưa đảm bảo đủ chữ kí
+                    msg = "Bệnh nhân chưa kí số đủ theo yêu cầu."
                     Return False
                 End If
             Catch ex As Exception
@@ -145,7 +146,11 @@ Partial Public Class ThanhToanHelper
         If HisHelper.sMaCoSoKCB = "10062" Then
             '///////////////////////////////Kiem tra ki vân tay trên bảng kê
             Dim tbKyso As DataTable = db.GetTableByProc(ProcNames.spipgetthongtinkyso, msg, _
-                                            "msg", SqlDbType.NVarChar, maKCB)
+                                            "makcb", SqlDbType.NVarChar, maKCB)
+            If Not IsNullOrEmpty(msg) Then
+                msg = "Lỗi khi kiểm tra kí vân tay: " & msg
+                Return False
+            End If
 
             ' Without a signing row nothing is checked. Only a row whose vantaybn is null blocks
             ' settlement.
@@ -209,7 +214,7 @@ Partial Public Class ThanhToanHelper
 
         msg = IsDBNull(tbTmp.Rows(0)("msg"), "")
 
-        If HisHelper.sMaCoSoKCB = "64287" Then
+        If HisHelper.sMaCoSoKCB = "64287" AndAlso IsNullOrEmpty(msg) Then
             ' Only this facility limits cancelling a settlement made on an earlier day.
             If Not KiemTraHuyTTKhacNgayDb(db, maKCB, msg) Then
                 Return False
