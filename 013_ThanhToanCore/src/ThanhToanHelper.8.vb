@@ -19,6 +19,10 @@ Partial Public Class ThanhToanHelper
         End If
         ' Cập nhật dữ liệu (tiền) chi phí vào bảng thanhtoanrv
         Dim tb As DataTable = db.GetTableByName(TbNames.thanhtoanrv, String.Format("makcb='{0}'", makcb.Replace("'", "''")), msg) ' Bảng thanhtoanrv mới nhất
+        If Not IsNullOrEmpty(msg) Then
+            msg = String.Format("Lỗi khi nạp dữ liệu [{0}]: {1}", TbNames.thanhtoanrv, msg)
+            Return Nothing
+        End If
         Dim r1 As DataRow = Nothing ' Dòng sẽ được cập nhật trong tb
         ' With no thanhtoanrv row yet, a new row is added, so UpdateTable inserts instead of
         ' updates.
@@ -221,6 +225,11 @@ Partial Public Class ThanhToanHelper
         Dim ds As DataSet = db.GetDataSetByProc(ProcNames.spchkchitietdathuchi, msg, "mathanhtoanct", SqlDbType.NVarChar, maThanhToanCt)
         If Not IsNullOrEmpty(msg) Then
             msg = String.Format("Lỗi khi kiểm tra chi tiết đã thu chi: {0}", msg)
+            Return False
+        End If
+        If ds Is Nothing OrElse ds.Tables.Count < 2 OrElse ds.Tables(0).Rows.Count = 0 Then
+            msg = String.Format("Lỗi khi kiểm tra chi tiết đã thu chi: không có dữ liệu trả về.")
+            Return False
         End If
         ' The procedure must return two result sets: the first holds the dathuchi flag and the
         ' second holds the detail rows passed back to the caller.
@@ -234,8 +243,16 @@ Partial Public Class ThanhToanHelper
 
     Public Shared Function LuuTienSauCkDb(ByVal db As IDatabaseAccess, ByVal maKCB As String, ByVal maChuyenKhoan As Integer, Optional ByRef msg As String = "") As Boolean
         Dim tb As DataTable = db.GetTableByProc(ProcNames.spgetchiphibntinhtien, msg, "makcb", SqlDbType.NVarChar, maKCB)
+        If Not IsNullOrEmpty(msg) Then
+            msg = String.Format("Lỗi khi nạp dữ liệu chi phí bệnh nhân: {0}", msg)
+            Return False
+        End If
         ' Only the detail rows of this transfer are loaded and updated.
         Dim tbChuyenKhoanCt As DataTable = db.GetTableByName(TbNames.chuyenkhoanct, String.Format("machuyenkhoan = {0}", maChuyenKhoan), msg)
+        If Not IsNullOrEmpty(msg) Then
+            msg = String.Format("Lỗi khi nạp dữ liệu [{0}]: {1}", TbNames.chuyenkhoanct, msg)
+            Return False
+        End If
         For Each r As DataRow In tbChuyenKhoanCt.Rows
             Dim r2 As DataRow = Nothing
             If Not IsDBNull(r("mathanhtoanct")) Then
