@@ -487,7 +487,7 @@ Partial Public Class ThanhToanHelper
 
             'Lay ra danh muc khoan, doi tuong lay gia cua khoan
             dtlg1 = (From r As DataRow In dmdoituonggia.Rows Where maDoiTuongDich = r("madoituong") AndAlso info.MaKhoanDich = r("makhoan")).FirstOrDefault()
-            dtlg2 = (From r As DataRow In dmdoituonggia.Rows Where maDoiTuongDich = r("madoituong") AndAlso info.MaKhoanDich = -1).FirstOrDefault()
+            dtlg2 = If(dtlg1, (From r As DataRow In dmdoituonggia.Rows Where maDoiTuongDich = r("madoituong") AndAlso r("makhoan") = -1).FirstOrDefault())
             If dtlg2 Is Nothing Then
                 If (options And ChuyenKhoanOptions.BoQuaCacChiTienLoi) Then Continue For
                 msg = "Không tìm thấy đối tượng lấy giá cho khoản [" & info.MaKhoanDich & "] của đối tượng [" & tenDoiTuongLayGia(maDoiTuongDich) & "]."
