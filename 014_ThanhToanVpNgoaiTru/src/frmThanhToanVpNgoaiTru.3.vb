@@ -114,9 +114,10 @@ Partial Public Class frmThanhToanVpNgoaiTru
 
 #Region " chuc nang phu tro "
     Private Sub lblAiLam_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles lblAiLam.LinkClicked
-        Dim fr As New frmLuuVetNguoiDung()
-        fr.TenMenu_ = KeyLuuVet
-        fr.ShowDialog(Me)
+        Using fr As New frmLuuVetNguoiDung()
+            fr.TenMenu_ = KeyLuuVet
+            fr.ShowDialog(Me)
+        End Using
     End Sub
 
 #Region " controls state changes "
@@ -141,7 +142,7 @@ Partial Public Class frmThanhToanVpNgoaiTru
         uctNgayTt.Enabled = pnlSuaNgayTt.Enabled AndAlso rbbNgayTtNhap.Checked
     End Sub
 
-    Private Sub rbbNgayRvNgayDk_CheckedChanged(sender As Object, e As EventArgs) Handles rbbNgayRvNgayDk.CheckedChanged
+    Private Sub rbbNgayRvNgayDk_CheckedChanged(sender As Object, e As EventArgs) Handles rbbNgayRvNgayDk.CheckedChanged, pnlKetThucKb.EnabledChanged
         uctNgayDkGioRv.Enabled = pnlKetThucKb.Enabled AndAlso rbbNgayRvNgayDk.Checked
     End Sub
 
