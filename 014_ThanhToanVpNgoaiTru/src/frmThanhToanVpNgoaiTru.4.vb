@@ -167,7 +167,7 @@ Partial Public Class frmThanhToanVpNgoaiTru
                                 Dim strThongBaoLuuVet As String = "{makcb} Chạy " & TenThaoTac & " cho bệnh nhân {makcb} " & If(IsNullOrEmpty(StrErr), ", các dịch vụ:" & vbCrLf & "{dichvucls}" & vbCrLf & "thành công.", "thất bại. Lỗi: " & StrErr)
                                 strThongBaoLuuVet = strThongBaoLuuVet.Replace("{makcb}", "{" & DrBn("makcb") & "}")
                                 If IsNullOrEmpty(StrErr) Then _
-                                    strThongBaoLuuVet = strThongBaoLuuVet.Replace("{dichvucls}", "")
+                                    strThongBaoLuuVet = strThongBaoLuuVet.Replace("{dichvucls}", StrJoin(dtDvCH.AsEnumerable.Select(Function(r) r("mathanhtoancts")).ToArray, ", ", "", ""))
 
                                 ' Lưu vết
                                 LuuVetNguoiDungDb(db, DuLieuLV.KhamChuaBenh, "", BtnThanhToan.GetKeyLuuVet(DrBn("makcb")), , strThongBaoLuuVet)
@@ -207,14 +207,14 @@ Partial Public Class frmThanhToanVpNgoaiTru
                                 Dim strThongBaoLuuVet As String = "{makcb} Chạy " & TenThaoTac & " cho bệnh nhân {makcb} " & If(IsNullOrEmpty(StrErr), ", các dịch vụ:" & vbCrLf & "{dichvucls}" & vbCrLf & "thành công.", "thất bại. Lỗi: " & StrErr)
                                 strThongBaoLuuVet = strThongBaoLuuVet.Replace("{makcb}", "{" & DrBn("makcb") & "}")
                                 If IsNullOrEmpty(StrErr) Then _
-                                    strThongBaoLuuVet = strThongBaoLuuVet.Replace("{dichvucls}", "")
+                                    strThongBaoLuuVet = strThongBaoLuuVet.Replace("{dichvucls}", StrJoin(dtDvCH.AsEnumerable.Select(Function(r) r("mathanhtoancts")).ToArray, ", ", "", ""))
 
                                 ' Lưu vết
                                 LuuVetNguoiDungDb(db, DuLieuLV.KhamChuaBenh, "", BtnThanhToan.GetKeyLuuVet(DrBn("makcb")), , strThongBaoLuuVet)
                             End If
 
                             If IsNullOrEmpty(StrErr) AndAlso dtDvCH.Rows.Count = 0 Then
-                                StrErr = "Không có dịch vụ CLS nào chưa làm để duyệt làm."
+                                StrErr = "Không có dịch vụ CLS nào chưa làm để xóa."
                             End If
 
                             If Not IsNullOrEmpty(StrErr) Then _
@@ -284,8 +284,8 @@ FinalAction:
                 ' After the loop finishes normally, CurrentIdx equals DsBn.Count, so Math.Min
                 ' caps the shown count. For example, 10 rows show 10/10 and not 11/10. An
                 ' empty list shows 0/0.
-                Frm.lblHoanThanh.Text = Math.Min(CurrentIdx + 1, DsBn.Count) & "/" & DsBn.Count & " - " & SoThanhCong & "/" & SoLoi & " - " & Round(CDec(tongMs / (CurrentIdx + 1)), 1) & "ms/bn"
-                Frm.ToolTip.SetToolTip(Frm.lblHoanThanh, "Đã xong: " & CurrentIdx & "/Tổng số: " & DsBn.Count & " - Thành công: " & SoThanhCong & "/Thất bại: " & SoLoi & " - Tốc độ trung bình: " & Round(CDec(tongMs / (CurrentIdx + 1)), 1) & "ms/bn")
+                Frm.lblHoanThanh.Text = Math.Min(CurrentIdx + 1, DsBn.Count) & "/" & DsBn.Count & " - " & SoThanhCong & "/" & SoLoi & " - " & Round(CDec(tongMs / Math.Max(Math.Min(CurrentIdx + 1, DsBn.Count), 1)), 1) & "ms/bn"
+                Frm.ToolTip.SetToolTip(Frm.lblHoanThanh, "Đã xong: " & CurrentIdx & "/Tổng số: " & DsBn.Count & " - Thành công: " & SoThanhCong & "/Thất bại: " & SoLoi & " - Tốc độ trung bình: " & Round(CDec(tongMs / Math.Max(Math.Min(CurrentIdx + 1, DsBn.Count), 1)), 1) & "ms/bn")
 
                 Frm.SetAccessFlag(AccessFlags.Enabled)
                 If Not GiuConTro Then SetCursor(Nothing)
@@ -295,7 +295,7 @@ FinalAction:
         End Sub
 
         ''' <summary>
-        ''' Cross-thread checks are switched off so this thread can write to the labels. The
+        ''' Cross-thread checks are switched off while this loop runs; the labels are written on the UI thread. The
         ''' previous setting is restored when the loop ends.
         ''' </summary>
         Public Sub HienThiTienDo(obj As Object, ee As DoWorkEventArgs)
@@ -312,18 +312,20 @@ FinalAction:
                 Dim thoiGian As TimeSpan = Date.Now - TgBatDau
                 Dim tongMs As Integer = CInt(thoiGian.TotalMilliseconds)
 
-                Frm.lblHoanThanh.Text = (CurrentIdx + 1) & "/" & DsBn.Count & " - " & SoThanhCong & "/" & SoLoi & " - " & Round(CDec(tongMs / (CurrentIdx + 1)), 1) & "ms/bn"
-                Frm.ToolTip.SetToolTip(Frm.lblHoanThanh, "Đã xong: " & CurrentIdx & "/Tổng số: " & DsBn.Count & " - Thành công: " & SoThanhCong & "/Thất bại: " & SoLoi & " - Tốc độ trung bình: " & Round(CDec(tongMs / (CurrentIdx + 1)), 1) & "ms/bn")
+                Frm.Invoke(New MethodInvoker(Sub()
+                    Frm.lblHoanThanh.Text = (CurrentIdx + 1) & "/" & DsBn.Count & " - " & SoThanhCong & "/" & SoLoi & " - " & Round(CDec(tongMs / (CurrentIdx + 1)), 1) & "ms/bn"
+                    Frm.ToolTip.SetToolTip(Frm.lblHoanThanh, "Đã xong: " & CurrentIdx & "/Tổng số: " & DsBn.Count & " - Thành công: " & SoThanhCong & "/Thất bại: " & SoLoi & " - Tốc độ trung bình: " & Round(CDec(tongMs / (CurrentIdx + 1)), 1) & "ms/bn")
 
-                ' This splits elapsed milliseconds into hh:mm:ss. For example, 3,725,000 ms
-                ' gives 01:02:05.
-                Frm.lblDaQua.Text = String.Format("→ {0} ←", (tongMs \ 3600000).ToString.PadLeft(2, "0"c) & ":" & (tongMs Mod 3600000 \ 60000).ToString.PadLeft(2, "0"c) & ":" & (tongMs Mod 60000 \ 1000).ToString.PadLeft(2, "0"c))
-                ' The finish time is the average time per row multiplied by the rows left. For
-                ' example, 20,000 ms at CurrentIdx 4 of 10 rows gives 4,000 ms × 5 rows, so
-                ' now plus 20 s.
-                Frm.lblDuKien.Text = "Dự kiến: " & Date.Now.AddMilliseconds(tongMs / (CurrentIdx + 1) * (DsBn.Count - CurrentIdx - 1)).ToString("HH:mm:ss")
+                    ' This splits elapsed milliseconds into hh:mm:ss. For example, 3,725,000 ms
+                    ' gives 01:02:05.
+                    Frm.lblDaQua.Text = String.Format("→ {0} ←", (tongMs \ 3600000).ToString.PadLeft(2, "0"c) & ":" & ((tongMs Mod 3600000) \ 60000).ToString.PadLeft(2, "0"c) & ":" & ((tongMs Mod 60000) \ 1000).ToString.PadLeft(2, "0"c))
+                    ' The finish time is the average time per row multiplied by the rows left. For
+                    ' example, 20,000 ms at CurrentIdx 4 of 10 rows gives 4,000 ms × 5 rows, so
+                    ' now plus 20 s.
+                    Frm.lblDuKien.Text = "Dự kiến: " & Date.Now.AddMilliseconds(tongMs / (CurrentIdx + 1) * (DsBn.Count - CurrentIdx - 1)).ToString("HH:mm:ss")
 
-                Application.DoEvents()
+                    Application.DoEvents()
+                End Sub))
                 ' The labels refresh about once a second.
                 Thread.Sleep(1000)
             Loop
