@@ -268,9 +268,9 @@ Partial Public Class frmThanhToanVpNoiTru
                                 Dim _ketqua = $"{{makcb}} Chạy {TenTacVu} cho bệnh nhân {{makcb}} {If(IsNullOrEmpty(ThongBaoLoi), ", các dịch vụ:" & vbCrLf & "{dichvucls}" & vbCrLf & "thành công.", "thất bại. Lỗi: " & ThongBaoLoi)}"
                                 _ketqua = _ketqua.Replace("{makcb}", "{" & DongHienTai("makcb") & "}")
 
-                                ' On success the placeholder is removed, so the service list is
-                                ' not written into the log text.
-                                If IsNullOrEmpty(ThongBaoLoi) Then _ketqua = _ketqua.Replace("{dichvucls}", "")
+                                ' On success the placeholder is filled with the pending service
+                                ' codes, so the service list is written into the log text.
+                                If IsNullOrEmpty(ThongBaoLoi) Then _ketqua = _ketqua.Replace("{dichvucls}", StrJoin(dtClschualam.AsEnumerable.Select(Function(o) o.Item("mathanhtoancts")).ToArray, ", ", "", ""))
 
                                 'Lưu vết
                                 LrHelperCore.ModQuavoVia.LuuVetNguoiDungDb(db, LrSystemCore.DuLieuLV.ThanhToanVpngt, "", BtnThanhToan.GetKeyLuuVet(DongHienTai.Item("makcb")), 0, _ketqua)
@@ -308,13 +308,13 @@ Partial Public Class frmThanhToanVpNoiTru
                                 Dim _ketqua = $"{{makcb}} Chạy {TenTacVu} cho bệnh nhân {{makcb}} {If(IsNullOrEmpty(ThongBaoLoi), ", các dịch vụ:" & vbCrLf & "{dichvucls}" & vbCrLf & "thành công.", "thất bại. Lỗi: " & ThongBaoLoi)}"
                                 _ketqua = _ketqua.Replace("{makcb}", "{" & DongHienTai("makcb") & "}")
 
-                                If IsNullOrEmpty(ThongBaoLoi) Then _ketqua = _ketqua.Replace("{dichvucls}", "")
+                                If IsNullOrEmpty(ThongBaoLoi) Then _ketqua = _ketqua.Replace("{dichvucls}", StrJoin(dtClschualam.AsEnumerable.Select(Function(o) o.Item("mathanhtoancts")).ToArray, ", ", "", ""))
 
                                 'Lưu vết
                                 LrHelperCore.ModQuavoVia.LuuVetNguoiDungDb(db, LrSystemCore.DuLieuLV.ThanhToanVpngt, "", BtnThanhToan.GetKeyLuuVet(DongHienTai.Item("makcb")), 0, _ketqua)
                             End If
 
-                            If IsNullOrEmpty(ThongBaoLoi) AndAlso dtClschualam.Rows.Count = 0 Then ThongBaoLoi = "Không có dịch vụ CLS nào chưa làm để duyệt làm."
+                            If IsNullOrEmpty(ThongBaoLoi) AndAlso dtClschualam.Rows.Count = 0 Then ThongBaoLoi = "Không có dịch vụ CLS nào chưa làm để xóa."
 
                             'Nếu là xóa bệnh nhân treo viện phí ngoại trú
                         ElseIf HanhDong = Actions.XoaBenhNhan Then
@@ -381,8 +381,8 @@ Partial Public Class frmThanhToanVpNoiTru
                 ' When the loop finishes normally, ChiSo ends one past the last index, so Math.Min
                 ' caps the count. For 10 rows, ChiSo is 10 and the label shows 10/10. After a
                 ' cancel at index 3, ChiSo is 3, and 2000 ms gives 2000 / 4 = 500 ms/bn.
-                frm.lblHoanThanh.Text = Math.Min(ChiSo + 1, DanhSachDong.Count) & "/" & DanhSachDong.Count & " - " & SoThanhCong & "/" & SoLoi & " - " & Round(CDec(_daQuaMs / (ChiSo + 1)), 1) & "ms/bn"
-                frm.ToolTip.SetToolTip(frm.lblHoanThanh, "Đã xong: " & ChiSo & "/Tổng số: " & DanhSachDong.Count & " - Thành công: " & SoThanhCong & "/Thất bại: " & SoLoi & " - Tốc độ trung bình: " & Round(CDec(_daQuaMs / (ChiSo + 1)), 1) & "ms/bn")
+                frm.lblHoanThanh.Text = Math.Min(ChiSo + 1, DanhSachDong.Count) & "/" & DanhSachDong.Count & " - " & SoThanhCong & "/" & SoLoi & " - " & Round(CDec(_daQuaMs / Math.Max(1, Math.Min(ChiSo + 1, DanhSachDong.Count))), 1) & "ms/bn"
+                frm.ToolTip.SetToolTip(frm.lblHoanThanh, "Đã xong: " & ChiSo & "/Tổng số: " & DanhSachDong.Count & " - Thành công: " & SoThanhCong & "/Thất bại: " & SoLoi & " - Tốc độ trung bình: " & Round(CDec(_daQuaMs / Math.Max(1, Math.Min(ChiSo + 1, DanhSachDong.Count))), 1) & "ms/bn")
                 ' Flag1 also ends the refresh loop in _bgProgressChanged, which tests AccessFlag
                 ' on each pass.
                 frm.SetAccessFlag(AccessFlags.Flag1)
@@ -399,8 +399,8 @@ Partial Public Class frmThanhToanVpNoiTru
         ''' </summary>
         ''' <remarks></remarks>
         Public Sub _bgProgressChanged(ByVal obj As Object, ByVal ee As System.ComponentModel.DoWorkEventArgs)
-            ' Cross-thread checks are switched off for the label updates in this loop and restored
-            ' on exit.
+            ' Cross-thread checks are switched off while this loop runs and restored on exit; the
+            ' labels are written on the UI thread.
             Dim _stopThread = Control.CheckForIllegalCrossThreadCalls
             Control.CheckForIllegalCrossThreadCalls = False
 
@@ -417,19 +417,21 @@ Partial Public Class frmThanhToanVpNoiTru
                 Dim _duKienMs As Integer = CInt(_duKien.TotalMilliseconds)
 
                 'Cập nhật mỗi giây
-                frm.lblHoanThanh.Text = (ChiSo + 1) & "/" & DanhSachDong.Count & " - " & SoThanhCong & "/" & SoLoi & " - " & Round(CDec(_duKienMs / (ChiSo + 1)), 1) & "ms/bn"
-                frm.ToolTip.SetToolTip(frm.lblHoanThanh, "Đã xong: " & ChiSo & "/Tổng số: " & DanhSachDong.Count & " - Thành công: " & SoThanhCong & "/Thất bại: " & SoLoi & " - Tốc độ trung bình: " & Round(CDec(_duKienMs / (ChiSo + 1)), 1) & "ms/bn")
-                ' Elapsed time is split into hours, minutes and seconds. For example, 3,723,000 ms
-                ' shows as "→ 01:02:03 ←".
-                frm.lblDaQua.Text = String.Format("→ {0} ←", (_duKienMs \ 3600000).ToString.PadLeft(2, "0"c) & ":" &
-                                                              ((_duKienMs Mod 3600000) \ 60000).ToString.PadLeft(2, "0"c) & ":" &
-                                                              ((_duKienMs Mod 60000) \ 1000).ToString.PadLeft(2, "0"c))
-                ' Finish time is the average per row times the rows left, counting the current row
-                ' as done. For example, 20,000 ms at ChiSo 3 of 10 rows gives 5,000 ms × 6, so now
-                ' + 30 s.
-                frm.lblDuKien.Text = "Dự kiến: " & DateTime.Now.AddMilliseconds(_duKienMs / (ChiSo + 1) * (DanhSachDong.Count - ChiSo - 1)).ToString("HH:mm:ss")
+                frm.Invoke(New MethodInvoker(Sub()
+                    frm.lblHoanThanh.Text = (ChiSo + 1) & "/" & DanhSachDong.Count & " - " & SoThanhCong & "/" & SoLoi & " - " & Round(CDec(_duKienMs / (ChiSo + 1)), 1) & "ms/bn"
+                    frm.ToolTip.SetToolTip(frm.lblHoanThanh, "Đã xong: " & ChiSo & "/Tổng số: " & DanhSachDong.Count & " - Thành công: " & SoThanhCong & "/Thất bại: " & SoLoi & " - Tốc độ trung bình: " & Round(CDec(_duKienMs / (ChiSo + 1)), 1) & "ms/bn")
+                    ' Elapsed time is split into hours, minutes and seconds. For example, 3,723,000 ms
+                    ' shows as "→ 01:02:03 ←".
+                    frm.lblDaQua.Text = String.Format("→ {0} ←", (_duKienMs \ 3600000).ToString.PadLeft(2, "0"c) & ":" &
+                                                                  ((_duKienMs Mod 3600000) \ 60000).ToString.PadLeft(2, "0"c) & ":" &
+                                                                  ((_duKienMs Mod 60000) \ 1000).ToString.PadLeft(2, "0"c))
+                    ' Finish time is the average per row times the rows left, counting the current row
+                    ' as done. For example, 20,000 ms at ChiSo 3 of 10 rows gives 5,000 ms × 6, so now
+                    ' + 30 s.
+                    frm.lblDuKien.Text = "Dự kiến: " & DateTime.Now.AddMilliseconds(_duKienMs / (ChiSo + 1) * (DanhSachDong.Count - ChiSo - 1)).ToString("HH:mm:ss")
 
-                System.Windows.Forms.Application.DoEvents()
+                    System.Windows.Forms.Application.DoEvents()
+                End Sub))
                 System.Threading.Thread.Sleep(1000)
             Loop
 
