@@ -37,6 +37,8 @@ Public Class frmThietLapKhungGio
     Protected Friend _dialogResult As DialogResult = DialogResult.None
     Protected Friend _txtEditing As TextBox = Nothing
 
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
 #End Region
 
 #Region "IDisposable Support"
@@ -226,7 +228,9 @@ Public Class frmThietLapKhungGio
         'This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
-        Me.Icon = Drawing.Icon.FromHandle(My.Resources.Options.GetHicon())
+        Dim hIcon As IntPtr = My.Resources.Options.GetHicon()
+        Me.Icon = CType(Drawing.Icon.FromHandle(hIcon).Clone(), Drawing.Icon)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
 
         '//////////////////////////////////////////////////////////////
         DongBoLuoi(dtgKhungGio)
@@ -290,6 +294,7 @@ Public Class frmThietLapKhungGio
                                                                       CInt(rRemove.Y + rRemove.Height / 2 - 7), _
                                                                       14, 14)
                 e.Graphics.DrawImage(imgRemove, rectRemove)
+                imgRemove.Dispose()
             End If
             ' Default painting is skipped on every data row of this column, so the new row shows
             ' only its background.
@@ -360,7 +365,10 @@ Public Class frmThietLapKhungGio
                 tgio = CType(Nothing, TimeSpan)
                 ' Text that does not parse is cleared, so the cell ends up empty and ValidateData
                 ' reports it on OK. Hours above 23, such as "25:00", fail to parse.
-                If Not TimeSpan.TryParse(_txtEditing.Text, tgio) Then
+                Dim sGio As String = _txtEditing.Text
+                Dim iGio As Integer
+                If Integer.TryParse(sGio, Globalization.NumberStyles.None, Nothing, iGio) Then sGio &= ":00"
+                If Not TimeSpan.TryParse(sGio, tgio) Then
                     _txtEditing.Text = ""
                 Else
                     ' Seconds are dropped. For example, "7:5" becomes "07:05" and "07:05:30"
