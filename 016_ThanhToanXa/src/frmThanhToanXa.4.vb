@@ -25,6 +25,10 @@ Partial Public Class frmThanhToanXa
                                                           "tungay", SqlDbType.DateTime, If(ModPrirenorSys.IsNullOrEmpty(uctTuNgay.Value), DBNull.Value, ModPrirenorSys.BeginOfDay(uctTuNgay.Value)), _
                                                           "denngay", SqlDbType.DateTime, If(ModPrirenorSys.IsNullOrEmpty(uctDenNgay.Value), DBNull.Value, ModPrirenorSys.EndOfDay(uctDenNgay.Value)), _
                                                           "manoidangky", SqlDbType.Int, DBNull.Value)
+            If Not ModPrirenorSys.IsNullOrEmpty(msg) OrElse tb Is Nothing Then
+                msg = "Lỗi khi nạp danh sách phiếu: " & ModPrirenorSys.IsNullOrEmpty(msg, "Dữ liệu Nothing.")
+                GoTo DO_EXIT
+            End If
 
 
             ' Integer.MinValue means no slip was asked for, so the last slip returned by the list
@@ -107,6 +111,10 @@ Partial Public Class frmThanhToanXa
         'Nạp dữ liệu chi tiết phiếu
         If ModEnumUlt.IsSetBitOf(Datas.ChiTietPhieu, data) Then
             _tbChiTiet = duLieuLamViec_.StoredToDatatable("spgetctthanhtoanxa", msg, "mathanhtoanxa", SqlDbType.Int, maThanhToanXa)
+            If Not ModPrirenorSys.IsNullOrEmpty(msg) OrElse _tbChiTiet Is Nothing Then
+                msg = "Lỗi khi nạp chi tiết phiếu: " & ModPrirenorSys.IsNullOrEmpty(msg, "Dữ liệu Nothing.")
+                GoTo DO_EXIT
+            End If
             If show Then SrcChiTiet = _tbChiTiet
         End If
 
@@ -117,7 +125,7 @@ Partial Public Class frmThanhToanXa
             Dim tb As DataTable = _
                 duLieuLamViec_.StoredToDatatable("spgettienichxa", msg, _
                                              "madoituong", SqlDbType.Int, ModPrirenorSys.IsNullOrEmpty(txtDoiTuong.SelectedValue, Integer.MinValue), _
-                                             "noitru", SqlDbType.Bit, (txtDangDieuTri.SelectedValue Is Nothing OrElse DBNull.Value.Equals(txtDangDieuTri.SelectedValue) OrElse txtDangDieuTri.SelectedValue = IntVal(DangDieuTri.NoiTru) OrElse txtDangDieuTri.SelectedValue = IntVal(DangDieuTri.NgoaiTru)), _
+                                             "noitru", SqlDbType.Bit, (txtDangDieuTri.SelectedValue Is Nothing OrElse DBNull.Value.Equals(txtDangDieuTri.SelectedValue) OrElse txtDangDieuTri.SelectedValue = IntVal(DangDieuTri.NoiTru)), _
                                              "makhoan", SqlDbType.Int, _maKhoanHT, _
                                              "makk", SqlDbType.Int, _rDortalorPhieu("matuyenduoi"), _
                                              "ngayke", SqlDbType.DateTime, _rDortalorPhieu("ngay"))
@@ -229,7 +237,7 @@ DO_EXIT:
 
         ' The ReadOnly setting for txtNguoiThanhToan and uctNgayTT here is overwritten further
         ' down.
-        ModPrirenorSys.SetPropertySameValue("ReadOnly", IsViewMode, txtNguoiThanhToan, txtDoiTuong, txtDangDieuTri, txtNhomThe, txtMaThe, txtMaQuyenLoi, txtNoiCap, txtNoiDangKy, txtNguoiThanhToan, uctNgayTT)
+        ModPrirenorSys.SetPropertySameValue("ReadOnly", IsViewMode, txtTuyenDangKy, txtDoiTuong, txtDangDieuTri, txtNhomThe, txtMaThe, txtMaQuyenLoi, txtNoiCap, txtNoiDangKy, txtNguoiThanhToan, uctNgayTT)
         ModPrirenorSys.SetPropertySameValue("ShowDropDownButtonVisible", Not IsViewMode, txtDoiTuong, txtDangDieuTri, txtNhomThe, txtMaThe, txtMaQuyenLoi, txtNoiCap, txtNoiDangKy, txtTuyenDangKy)
         ' The payer and payment date stay editable for a new or unpaid slip, even in view mode.
         ' Once the slip is paid they are locked, so paying is undone only through the
