@@ -38,7 +38,8 @@ Partial Public Class frmThanhToanXa
             End If
             ' The edited detail row is rolled back so no detail is kept without a valid header
             ' date and referral level.
-            Dim rowCt As DataRow = Me.DefaultViewCt(dtgChiTiet.CurrentRow.Index).Row
+            Dim rowCt As DataRow = Nothing
+            If dtgChiTiet.CurrentRow IsNot Nothing AndAlso Not dtgChiTiet.CurrentRow.IsNewRow Then rowCt = Me.DefaultViewCt(dtgChiTiet.CurrentRow.Index).Row
             If rowCt IsNot Nothing Then rowCt.RejectChanges()
             If Not _flgIgnore Then _bFlgIgnore = False
             Return False
@@ -101,11 +102,12 @@ Partial Public Class frmThanhToanXa
         If Not IsNullOrEmpty(msg) Then
             msg = "Lỗi khi lưu dữ liệu cuống phiếu: " & msg : Return False
         End If
+        _MaThanhToanXa = r!mathanhtoanxa
         If Not chiThanhToan Then
             duLieuLamViec_.StoredExec("spupdatetienthanhtoanxa", msg, _
                                      "mathanhtoanxa", SqlDbType.Int, MaThanhToanXa)
+            If Not IsNullOrEmpty(msg) Then msg = "Lỗi khi tính tiền: " & msg
         End If
-        _MaThanhToanXa = r!mathanhtoanxa
         If doReload Then ReLoad(Datas.DortalorPhieu, True)
 
         ' The settings cache is written only when the save, total update and reload left no error.
