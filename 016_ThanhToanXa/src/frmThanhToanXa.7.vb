@@ -156,6 +156,7 @@ If(rChiPhi.RowState = DataRowState.Added, "", "Thành tiền cũ: " & FormatNumb
       End If
 
       LuuDortalorPhieu(chiThanhToan, False, msg)
+      If Not IsNullOrEmpty(msg) Then GoTo Thoat
 
       ' Recalculates the slip totals in the database, including the detail lines.
       duLieuLamViec_.StoredExec("spupdatetienthanhtoanxa", msg, "mathanhtoanxa", SqlDbType.Int, MaThanhToanXa, "updatechitiet", SqlDbType.Bit, True)
