@@ -319,13 +319,13 @@ Partial Public Class frmThanhToanXa
             Close()
         Else
             Dim msg As String = ""
-            SetAccessFlag(AccessFlags.View)
             If (AccessFlag = AccessFlags.Add AndAlso MaThanhToanXa <> Integer.MinValue) Then
                 duLieuLamViec_.StoredExec("spdelthanhtoanxa", msg,
                                 "mathanhtoanxa", SqlDbType.Int, MaThanhToanXa)
                 ' A failed delete is reported, but the form still reloads.
                 If (Not ModPrirenorSys.IsNullOrEmpty(msg)) Then ErrorMessage("Lỗi khi xóa phiếu thanh toán xã tạm: " & msg)
             End If
+            SetAccessFlag(AccessFlags.View)
             ReLoad()
         End If
     End Sub
