@@ -18,11 +18,13 @@ Partial Public Class frmThietLapChenh
             GoTo OutFunc
         End If
 
-        ' Only rows whose stcochenh is non-null and True are written. With no such rows nothing is
-        ' saved, yet the method still returns True and marks the dialog result Yes.
+        ' Only rows whose choice differs from the loaded tlcochenh are written (the load marks every
+        ' row Modified, so RowState cannot tell). With no such rows nothing is saved, yet the method
+        ' still returns True and marks the dialog result Yes.
         Dim rows = (From r As DataRow In SrcChiPhi.Rows _
                     Where r.RowState <> DataRowState.Deleted AndAlso
-                                 Not IsDBNull(r("stcochenh")) AndAlso r("stcochenh")).ToArray()
+                                 (IsDBNull(r("tlcochenh")) <> CBool(r("stchenhtheodm")) OrElse
+                                  (Not IsDBNull(r("tlcochenh")) AndAlso CBool(r("tlcochenh")) <> CBool(r("stcochenh"))))).ToArray()
 
         If rows.Count > 0 Then
             ' Every selected charge must still exist by mathanhtoan in the reloaded table.
