@@ -201,9 +201,10 @@ Xuat:
             Return True
         End If
         If keyData = Keys.F11 Then
-            Dim ft As New LrSystemCore.frmDichThuat(Me, "")
+            Using ft As New LrSystemCore.frmDichThuat(Me, "")
 
-            If ft.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then LrSystemCore.CuaSo.Dich(Me, "")
+                If ft.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then LrSystemCore.CuaSo.Dich(Me, "")
+            End Using
             Return True
         End If
 
