@@ -1190,7 +1190,7 @@ Partial Class frmThietLapPhuThu
         Me.dtcCoPhuThu.FillWeight = 75.0!
         Me.dtcCoPhuThu.HeaderText = "Có"
         Me.dtcCoPhuThu.Name = "dtcCoPhuThu"
-        Me.dtcCoPhuThu.ReadOnly = True
+        Me.dtcCoPhuThu.ReadOnly = False
         Me.dtcCoPhuThu.Resizable = System.Windows.Forms.DataGridViewTriState.[False]
         Me.dtcCoPhuThu.ToolTipText = "Đánh dấu có tiền chênh"
         Me.dtcCoPhuThu.Width = 75
