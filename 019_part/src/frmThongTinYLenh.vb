@@ -200,6 +200,7 @@ Public Class frmThongTinYLenh
           CuaSo.Dich(Me)
           NutBam()
         End If
+        frm.Dispose()
         Return True
       Case Keys.F12
         Dim sDinhDang_() As String
@@ -341,7 +342,10 @@ Public Class frmThongTinYLenh
                                    ByVal e As System.EventArgs) Handles txtDenNgay.ValueChanged, _
                                                                         txtTuNgay.ValueChanged
     If bDangNap_ Then Exit Sub
+    bDangNap_ = True
     NapDuLieu()
+    bDangNap_ = False
+    LocDuLieu()
   End Sub
 
   Private Sub cboQuariMex_ValueChanged(sender As Object, e As LrSystemCore.LrComboBoxValueChangedEventArgs) Handles cboQuariMex.ValueChanged
@@ -439,6 +443,7 @@ Public Class frmThongTinYLenh
   Private Sub dgvDS_RowEnter(ByVal sender As System.Object, _
                              ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgvDS.RowEnter
     If CheDoThietKe() = False AndAlso e.RowIndex >= 0 AndAlso e.ColumnIndex >= 0 Then
+      If oGridGrouper.IsGroupHeader(e.RowIndex) Then Exit Sub
       Dim row As DataRow = DirectCast(dgvDS.Rows.Item(e.RowIndex).DataBoundItem, DataRowView).Row
       ' Only these slip prefixes update the electronic-order control. Other rows leave its
       ' previous slip number in place.
@@ -568,6 +573,9 @@ Public Class frmThongTinYLenh
         If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
           If ClsThanhToan.ChuyenKhoanTT(sMaKcb_, iMaThanhToan, frm.GiaTri("makhoan").ToString, ChuyenKhoanOptions.None, sCauTruyVan, 0) Then
             ThongBao.Hien(51003)
+            NapThanhToan(True)
+            NapDuLieu(True)
+            LocDuLieu()
           Else
             ThongBao.Hien(55055, sCauTruyVan)
           End If
