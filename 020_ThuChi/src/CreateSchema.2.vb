@@ -19,7 +19,8 @@ Partial Public Class CreateSchema
 		Else
 			Dim xe = New XElement("s")
 			' LOWER on both names makes the existence test independent of the database collation.
-			' An existing column is reset to INT NULL, which fails if stored values can't convert.
+			' An existing column without the foreign key is reset to INT NULL, which fails if
+			' stored values can't convert.
 			' The foreign key is added only when no object with its name exists. WITH CHECK
 			' validates existing rows, so any maythuchien value with no matching maythuchien.id
 			' makes the step fail. The description is dropped and re-added only when it is missing
@@ -34,7 +35,8 @@ IF NOT EXISTS (SELECT 1 FROM INFORMATION_SCHEMA.COLUMNS WHERE LOWER(TABLE_NAME) 
 ELSE
 BEGIN
 	
-	ALTER TABLE thuchi ALTER COLUMN [maythuchien] INT NULL
+	IF OBJECT_ID('[FK_thuchi_maythuchien]') IS NULL
+		ALTER TABLE thuchi ALTER COLUMN [maythuchien] INT NULL
 END
 
 IF OBJECT_ID('[FK_thuchi_maythuchien]') IS NULL
@@ -478,7 +480,7 @@ END
 			Dim xe = New XElement("s")
 			' Adding the column as NOT NULL DEFAULT((0)) fills every existing row with 0. If the
 			' column already exists, a default constraint whose text is not exactly '((0))' is
-			' dropped, NULL rows are set to 0, and DF_thuchi_thusangtamthu is added. The final
+			' dropped and DF_thuchi_thusangtamthu is added, and NULL rows are set to 0. The final
 			' ALTER COLUMN to NOT NULL fails while any row still holds NULL.
 			xe.Add("
 DECLARE @cmdcol NVARCHAR(MAX), @defval NVARCHAR(MAX)
@@ -499,10 +501,10 @@ BEGIN
 	BEGIN
 		SET @cmdcol = 'ALTER TABLE thuchi DROP CONSTRAINT ' + @cmdcol
 		EXEC (@cmdcol)
-		SET @cmdcol = 'UPDATE thuchi SET thusangtamthu = ''0'' WHERE thusangtamthu IS NULL'
-		EXEC (@cmdcol)
 		ALTER TABLE thuchi ADD CONSTRAINT DF_thuchi_thusangtamthu DEFAULT ((0)) FOR [thusangtamthu]
 	END
+	SET @cmdcol = 'UPDATE thuchi SET thusangtamthu = ''0'' WHERE thusangtamthu IS NULL'
+	EXEC (@cmdcol)
 	ALTER TABLE thuchi ALTER COLUMN [thusangtamthu] BIT NOT NULL
 END
 
