@@ -33,7 +33,7 @@ Partial Public Class CreateSchema
         ' the BIT column only when it is missing. Otherwise it replaces a default whose stored
         ' definition is not ((0)), fills NULLs with 0, and then forces NOT NULL. ALTER COLUMN to
         ' NOT NULL fails while any row holds NULL. A column with no default constraint at all
-        ' skips the inner block and gets only the ALTER COLUMN.
+        ' also enters the inner block, so its NULLs are filled and the default is added.
         Dim x As XElement = <s>
 DECLARE @cmdcol NVARCHAR(MAX), @defval NVARCHAR(MAX)
 DECLARE @colid INT = NULL
@@ -50,7 +50,7 @@ BEGIN
 	FROM sys.columns AS c
 		JOIN sys.default_constraints AS d ON d.parent_object_id = c.[object_id] AND d.parent_column_id = c.column_id
 	WHERE c.name = 'sdnguontien' AND c.[object_id] = OBJECT_ID('dmhinhthuctt')
-	IF @cmdcol IS NOT NULL AND ISNULL(@defval, '') &lt;&gt; '((0))'
+	IF ISNULL(@defval, '') &lt;&gt; '((0))'
 	BEGIN
 		IF ISNULL(@cmdcol, '') &lt;&gt; ''
 		BEGIN
@@ -124,7 +124,7 @@ BEGIN
 	FROM sys.columns AS c
 		JOIN sys.default_constraints AS d ON d.parent_object_id = c.[object_id] AND d.parent_column_id = c.column_id
 	WHERE c.name = 'khongxuathddt' AND c.[object_id] = OBJECT_ID('dmquyentc')
-	IF @cmdcol IS NOT NULL AND ISNULL(@defval, '') &lt;&gt; '((0))'
+	IF ISNULL(@defval, '') &lt;&gt; '((0))'
 	BEGIN
 		IF ISNULL(@cmdcol, '') &lt;&gt; ''
 		BEGIN
