@@ -304,6 +304,7 @@ BEGIN
 		EXEC (@cmdcol)
 		ALTER TABLE thuchi ADD CONSTRAINT DF_thuchi_hotrongheo DEFAULT ((0)) FOR [hotrongheo]
 	END
+	EXEC ('UPDATE thuchi SET hotrongheo = 0 WHERE hotrongheo IS NULL')
 	ALTER TABLE thuchi ALTER COLUMN [hotrongheo] BIT NOT NULL
 END
 		]]>.Value)
@@ -362,6 +363,7 @@ BEGIN
 		EXEC (@cmdcol)
 		ALTER TABLE thuchi ADD CONSTRAINT DF_thuchi_chihoanung DEFAULT ((0)) FOR [chihoanung]
 	END
+	EXEC ('UPDATE thuchi SET chihoanung = 0 WHERE chihoanung IS NULL')
 	ALTER TABLE thuchi ALTER COLUMN [chihoanung] BIT NOT NULL
 END
 
