@@ -241,8 +241,8 @@ END
 
     ''' <summary>
     ''' Adds tienmat as BIT NOT NULL DEFAULT 0 when the column is missing. When the column exists
-    ''' with a default other than ((0)), the default is replaced by DF_dmnguontien_tienmat. Inside
-    ''' that branch, NULLs are set to 0 before ALTER COLUMN ... NOT NULL, because that statement
+    ''' with a default other than ((0)), the default is replaced by DF_dmnguontien_tienmat. In
+    ''' either case, NULLs are set to 0 before ALTER COLUMN ... NOT NULL, because that statement
     ''' fails while any NULL remains. The column description is dropped and re-added only when it
     ''' differs from the expected text.
     ''' </summary>
@@ -252,7 +252,7 @@ END
         Const CREATE_TABLE = _
             "
 -- Thêm cột tienmat vào bảng dmnguontien
-DECLARE @cmdcol NVARCHAR(MAX) = '', @colid INT = NULL, @defval NVARCHAR(MAX) = NULL
+DECLARE @cmdcol NVARCHAR(MAX) = NULL, @colid INT = NULL, @defval NVARCHAR(MAX) = NULL
 IF NOT EXISTS (SELECT 1 FROM INFORMATION_SCHEMA.COLUMNS WHERE LOWER(TABLE_NAME) = 'dmnguontien' AND LOWER(COLUMN_NAME) = 'tienmat')
 	ALTER TABLE dmnguontien ADD [tienmat] BIT NOT NULL DEFAULT((0))
 ELSE
@@ -268,10 +268,10 @@ BEGIN
 	BEGIN
 		SET @cmdcol = 'ALTER TABLE dmnguontien DROP CONSTRAINT ' + @cmdcol
 		EXEC (@cmdcol)
-		SET @cmdcol = 'UPDATE dmnguontien SET tienmat = ''0'' WHERE tienmat IS NULL'
-		EXEC (@cmdcol)
 		ALTER TABLE dmnguontien ADD CONSTRAINT DF_dmnguontien_tienmat DEFAULT ((0)) FOR [tienmat]
 	END
+	SET @cmdcol = 'UPDATE dmnguontien SET tienmat = ''0'' WHERE tienmat IS NULL'
+	EXEC (@cmdcol)
 	ALTER TABLE dmnguontien ALTER COLUMN [tienmat] BIT NOT NULL
 END
 
@@ -309,8 +309,8 @@ END
 
     ''' <summary>
     ''' The existence check only decides whether the UPDATE runs. Once any row matches, RTRIM is
-    ''' applied to every row of dmnoidungtc. In SQL Server, LEN ignores trailing spaces, so a row
-    ''' matches only with 500 characters before its trailing blanks.
+    ''' applied to every row of dmnoidungtc. DATALENGTH counts trailing spaces, so a row
+    ''' matches when it ends in trailing blanks.
     ''' </summary>
     Public Function Schema_z_dmnoidungtc_trim_nchar_6_3_0_0() As String
         Dim lst As New List(Of SQL), newSql As SQL = Nothing
@@ -318,7 +318,7 @@ END
         Const CREATE_TABLE = _
             "
 -- Trim các kí tự trắng ở cuối của dmnoidungtc
-IF EXISTS(SELECT TOP 1 1 FROM dmnoidungtc WHERE LEN(noidungtc) = 500)
+IF EXISTS(SELECT TOP 1 1 FROM dmnoidungtc WHERE DATALENGTH(noidungtc) > DATALENGTH(RTRIM(noidungtc)))
 BEGIN
     UPDATE b1
     SET b1.noidungtc = RTRIM(b1.noidungtc)
@@ -349,9 +349,9 @@ END
 
     ''' <summary>
     ''' Each default source from -1 to -11 is inserted only when its manguontien is missing, so
-    ''' existing rows keep their names and flags. Each trailing UPDATE sets sapxep to 999 whenever
-    ''' the value differs from the one named in that UPDATE. For example, a fresh -4 (2) and -5 (1)
-    ''' keep their order, while a fresh -2 (7) and -9 (5) end at 999. Row -1 always ends at 999, and
+    ''' existing rows keep their names and flags. Each trailing UPDATE sets sapxep to the value
+    ''' named in that UPDATE whenever it differs. For example, a fresh -4 (2) and -5 (1)
+    ''' keep their order, while a fresh -2 (7) and -9 (5) end at 5 and 3. Row -1 always ends at 999, and
     ''' -10 and -11 have no UPDATE, so they keep 13 and 14.
     ''' </summary>
     Public Function Schema_z_dmnguontien_initdata_6_3_0_0() As String
@@ -427,14 +427,14 @@ BEGIN
 END
 
 UPDATE dmnguontien SET sapxep = 999 WHERE manguontien = -1 AND sapxep <> 999
-UPDATE dmnguontien SET sapxep = 999 WHERE manguontien = -2 AND sapxep <> 5
-UPDATE dmnguontien SET sapxep = 999 WHERE manguontien = -3 AND sapxep <> 4
-UPDATE dmnguontien SET sapxep = 999 WHERE manguontien = -4 AND sapxep <> 2
-UPDATE dmnguontien SET sapxep = 999 WHERE manguontien = -5 AND sapxep <> 1
-UPDATE dmnguontien SET sapxep = 999 WHERE manguontien = -6 AND sapxep <> 11
-UPDATE dmnguontien SET sapxep = 999 WHERE manguontien = -7 AND sapxep <> 12
-UPDATE dmnguontien SET sapxep = 999 WHERE manguontien = -8 AND sapxep <> 10
-UPDATE dmnguontien SET sapxep = 999 WHERE manguontien = -9 AND sapxep <> 3
+UPDATE dmnguontien SET sapxep = 5 WHERE manguontien = -2 AND sapxep <> 5
+UPDATE dmnguontien SET sapxep = 4 WHERE manguontien = -3 AND sapxep <> 4
+UPDATE dmnguontien SET sapxep = 2 WHERE manguontien = -4 AND sapxep <> 2
+UPDATE dmnguontien SET sapxep = 1 WHERE manguontien = -5 AND sapxep <> 1
+UPDATE dmnguontien SET sapxep = 11 WHERE manguontien = -6 AND sapxep <> 11
+UPDATE dmnguontien SET sapxep = 12 WHERE manguontien = -7 AND sapxep <> 12
+UPDATE dmnguontien SET sapxep = 10 WHERE manguontien = -8 AND sapxep <> 10
+UPDATE dmnguontien SET sapxep = 3 WHERE manguontien = -9 AND sapxep <> 3
 "
         If FlgIgnoreUpdatePrirenor Then
             Return JsonSerializeObject(lst.ToArray())
