@@ -20,6 +20,7 @@ Partial Public Class frmChonGoiDeThu
     Protected Friend _tbDsGoi As DataTable = Nothing
     Protected Friend _tbDsThanhToanCt As DataTable = Nothing
     Protected Friend _MaKCB As String = "" ' Xem mô tả của member tương ứng của class Property trên
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
     Protected Friend Property SrcContent() As DataTable
         Get
             Return CType(dtgContent.DataSource, DataTable)
@@ -148,7 +149,7 @@ _exit:
         Dim msg As String = ""
         DoGetData(Me.MaKCB, data, True, msg)
         If Not isSysEvent Then _bFlgIgnore = False
-        If Not msg.IsNullOrEmpty Then Call ErrorMessage(msg)
+        If Not msg.IsNullOrEmpty Then Call ErrorMessage(msg, , Not isSysEvent)
         '
         InitInterface()
         '
@@ -169,7 +170,9 @@ _exit:
         '
         ' Add any Friend Protected Form initialization after the InitializeComponent() call.
         '
-        Me.Icon = Icon.FromHandle(My.Resources.Group.GetHicon())
+        Dim hIcon As IntPtr = My.Resources.Group.GetHicon()
+        Me.Icon = CType(Icon.FromHandle(hIcon).Clone(), Icon)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
         '
         Call DongBoLuoi(dtgContent)
         dtgContent.BorderStyle = BorderStyle.None
@@ -207,20 +210,20 @@ _exit:
     Private Sub btnChon_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnChon.Click
         Dim msg As String = ""
 
-        Dim gois = SrcContent.AsEnumerable.Where(Function(r) CBool(r("chon"))).ToArray()
+        Dim gois = If(SrcContent Is Nothing, New DataRow() {}, SrcContent.AsEnumerable.Where(Function(r) CBool(r("chon"))).ToArray())
 
         ' With nothing ticked, no event is raised and the user gets a message.
         If gois.Count() = 0 Then
             msg = "Không có gói chi phí nào được tích chọn."
         Else
             Dim listKeyDistinct As New HashSet(Of Long)
-            ' Packs each package into one Long key, mathanhtoan shifted 16 bits left then OR'd
+            ' Packs each package into one Long key, mathanhtoan shifted 32 bits left then OR'd
             ' with magoi, so detail rows can be matched with a single HashSet lookup. Example:
-            ' mathanhtoan 3, magoi 5 gives 196608 Or 5 = 196613.
-            gois.Select(Function(r) (CLng(r("mathanhtoan")) << 16) Or CLng(r("magoi"))).Distinct().ToList().ForEach(Sub(rw) listKeyDistinct.Add(rw))
+            ' mathanhtoan 3, magoi 5 gives 12884901888 Or 5 = 12884901893.
+            gois.Select(Function(r) (CLng(r("mathanhtoan")) << 32) Or CLng(r("magoi"))).Distinct().ToList().ForEach(Sub(rw) listKeyDistinct.Add(rw))
             ' The detail rows are matched with the same key expression, so the two formulas must
             ' stay identical.
-            Dim spctChon = _tbDsThanhToanCt.AsEnumerable.Where(Function(r) listKeyDistinct.Contains(CLng(r("mathanhtoan")) << 16 Or CLng(r("magoi")))).ToArray()
+            Dim spctChon = _tbDsThanhToanCt.AsEnumerable.Where(Function(r) listKeyDistinct.Contains(CLng(r("mathanhtoan")) << 32 Or CLng(r("magoi")))).ToArray()
 
             Dim args = New ChonGoiChiPhiEventArgs(gois, spctChon)
 
@@ -229,8 +232,9 @@ _exit:
         If Not msg.IsNullOrEmpty Then Call ErrorMessage(msg)
     End Sub
     Private Sub dtgContent_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dtgContent.CellMouseDoubleClick
-        ' A double click anywhere on a row acts like its Thu button. Header rows are filtered out
-        ' by the RowIndex check.
+        ' A double click anywhere on a row acts like its Thu button, except on the button itself,
+        ' whose click already raised the event. Header rows are filtered out by the RowIndex check.
+        If e.RowIndex >= 0 AndAlso e.ColumnIndex = dtcButton.Index AndAlso dtgContent(e.ColumnIndex, e.RowIndex).ContentBounds.Contains(e.Location) Then Return
         dtgContent_CellContentClick(sender, New DataGridViewCellEventArgs(dtcButton.Index, e.RowIndex))
     End Sub
     Private Sub dtgContent_CellContentClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtgContent.CellContentClick
