@@ -118,7 +118,7 @@ Thoat:
         'Nội trú
         If Me.Width > 350 AndAlso Not Me.dtcNoiTru.Visible Then
             Me.dtcNoiTru.Visible = True
-        ElseIf Me.Width < 350 AndAlso Me.dtcNgayDK.Visible Then
+        ElseIf Me.Width < 350 AndAlso Me.dtcNoiTru.Visible Then
             Me.dtcNoiTru.Visible = False
         End If
         If Me.Width < 400 AndAlso Me.lblTongSo.Visible Then
@@ -402,10 +402,11 @@ Thoat:
             Me.ReLoad()
             Return True
         ElseIf keyData = Keys.F11 Then
-            Dim frm As New frmDichThuat(Me, "")
-            If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                CuaSo.Dich(Me, "")
-            End If
+            Using frm As New frmDichThuat(Me, "")
+                If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                    CuaSo.Dich(Me, "")
+                End If
+            End Using
             Return True
         ElseIf ctl Is Me.grsTimChiTiet Then
             'Chặn phía trên và phía dưới chạy vào grid
