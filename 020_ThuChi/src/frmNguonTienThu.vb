@@ -600,7 +600,7 @@ Public Class frmNguonTienThu
 
                 ' The log entry is written whether the save succeeded or not, with the outcome
                 ' appended.
-                chitiet &= vbNewLine & If(ModPrirenorSys.IsNullOrEmpty(msg), "thành công.", "thất bại. Lỗi: " & vbNewLine)
+                chitiet &= vbNewLine & If(ModPrirenorSys.IsNullOrEmpty(msg), "thành công.", "thất bại. Lỗi: " & vbNewLine & msg)
                 LrHelperCore.ModQuavoVia.LuuVetNguoiDung(LrSystemCore.DuLieuLV.Sua, chitiet, Me.KeyLuuVet, 0, "")
 
                 If Not ModPrirenorSys.IsNullOrEmpty(msg) Then
@@ -624,7 +624,7 @@ Public Class frmNguonTienThu
 
                         chitiet = "{" & r.Item("makcb").ToString & "} Cập nhật lại tiền trên phiếu thu [" & r.Item("sophieu").ToString & "]" & " từ " & ModJalnolioSys.FormatNumber(sotien, ModThietLap.iDinhDangTienThu, 0, False) & " thành " & ModJalnolioSys.FormatNumber(Me.TienPhieu, ModThietLap.iDinhDangTienThu, 0, False) & " theo dữ liệu nguồn tiền."
                         ' This entry goes under the receipt's own log key, not KeyLuuVet.
-                        LrHelperCore.ModQuavoVia.LuuVetNguoiDung(LrSystemCore.DuLieuLV.Sua, chitiet, frmThuChi.LayKeyLuuVetTc(Me.MaThuChi, r.Item("makcb").ToString, Me.MaLoaiTC), 0, "")
+                        If ModPrirenorSys.IsNullOrEmpty(msg) Then LrHelperCore.ModQuavoVia.LuuVetNguoiDung(LrSystemCore.DuLieuLV.Sua, chitiet, frmThuChi.LayKeyLuuVetTc(Me.MaThuChi, r.Item("makcb").ToString, Me.MaLoaiTC), 0, "")
                         If Not ModPrirenorSys.IsNullOrEmpty(msg) Then
                             ' Any failure in this block returns before the reload, so DataChanged
                             ' is raised only when every step succeeded.
@@ -950,6 +950,7 @@ Public Class frmNguonTienThu
     End Function
 #End Region
 #Region "Constructor"
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
     Public Sub New(ByVal maLoaiTC As LrHelperCore.MaLoaiTCs, ByVal mathuchi As Integer, ByVal soPhieu As String,
                    ByVal maKCB As String, ByVal keyLuuVet As String)
         ' Set during construction so grid events raised while controls are built skip the
@@ -958,7 +959,9 @@ Public Class frmNguonTienThu
 
         InitializeComponent()
 
-        Me.Icon = Icon.FromHandle(My.Resources.NguonTien.GetHicon())
+        Dim hIcon As IntPtr = My.Resources.NguonTien.GetHicon()
+        Me.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
 
         Call ModDongBoLuoi.DongBoLuoi(dtgNguonTien)
         LrSystemCore.clsUltPrirenor.SuaLoiDongBoLuoi(dtgNguonTien)
@@ -994,6 +997,7 @@ Public Class frmNguonTienThu
         With ctrl : .Parent = Me : .BringToFront() : End With
 
         _MaLoaiTC = maLoaiTC
+        InitFormHeight()
         _MaThuChi = mathuchi
         _SoPhieu = soPhieu
 
@@ -1084,7 +1088,7 @@ Public Class frmNguonTienThu
     Private Sub dtgNguonTien_CellFormatting(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dtgNguonTien.CellFormatting
         ' Styles are assigned only when they differ, to avoid repeated style changes while
         ' painting. Read-only rows are grey and editable amount cells green.
-        If e.RowIndex < Me.DefaultView.Count Then
+        If Me.DefaultView IsNot Nothing AndAlso e.RowIndex >= 0 AndAlso e.RowIndex < Me.DefaultView.Count Then
             Dim row As DataRow = Me.DefaultView.Item(e.RowIndex).Row
             Dim fEnable As Boolean = ChkNgTienCoTheThaoTac(row)
             If Not fEnable AndAlso dtgNguonTien.Rows(e.RowIndex).DefaultCellStyle.BackColor <> _GrReadOnlyBkColor Then
@@ -1146,11 +1150,11 @@ Public Class frmNguonTienThu
         If e.ColumnIndex <> Me.dtcSoTien.Index OrElse e.RowIndex < 0 OrElse Me.MaThuChi = Int32.MinValue Then Exit Sub
 
         Dim row As DataRow = CType(dtgNguonTien.Rows(e.RowIndex).DataBoundItem, DataRowView).Row
-        ' Double-clicking an editable source above 1 gives it what the sources above 1 leave of
-        ' the receipt and zeroes the default. Example: with a receipt of 1,000,000, voucher
-        ' 300,000 and the gift card empty, double-clicking the gift card sets it to 700,000.
+        ' Double-clicking an editable source above 1 gives it what the other sources above 1
+        ' leave of the receipt and zeroes the default. Example: with a receipt of 1,000,000,
+        ' voucher 300,000 and the gift card empty, double-clicking the gift card sets it to 700,000.
         If grgNguonTien.IsContentRow(row) AndAlso ChkNgTienCoTheThaoTac(row) AndAlso row.Item("manguontien") > 1 Then
-            Dim sotien As Decimal = SrcContent.AsEnumerable().Where(Function(r) grgNguonTien.IsContentRow(r) AndAlso r.Item("manguontien") > 1).Sum(Function(r) CDec(ModPrirenorSys.IsDBNull(r.Item("sotien"), 0)))
+            Dim sotien As Decimal = SrcContent.AsEnumerable().Where(Function(r) grgNguonTien.IsContentRow(r) AndAlso r IsNot row AndAlso r.Item("manguontien") > 1).Sum(Function(r) CDec(ModPrirenorSys.IsDBNull(r.Item("sotien"), 0)))
             row.Item("sotien") = Me.TienPhieu - sotien
             Me._rTienDef.Item("sotien") = 0
         End If
