@@ -159,23 +159,27 @@ Partial Public Class frmThuChi
                 Else
                     txtTongChiPhi.Text = If(_rTienBN Is Nothing, "", ModHieuSys.FormatNumber(_rTienBN("tongchiphi"), iDinhDangThanhTien_, 0, iAnSo0VoNghiaTienTrenCacCs = 0))
                 End If
-                ToolTip.SetToolTip(txtTongChiPhi, ModDocSo.DocSo(_tbTienBN.Rows(0).Item("tongchiphi"), False))
-                txtTongPhaiNop.Text = ModHieuSys.FormatNumber(_tbTienBN.Rows(0).Item("tongpnop"), iDinhDangThanhTien_, 0, iAnSo0VoNghiaTienTrenCacCs = 0)
-                ToolTip.SetToolTip(txtTongPhaiNop, ModDocSo.DocSo(_tbTienBN.Rows(0).Item("tongpnop"), False))
-                ' tongclpnop is signed: zero or more means the patient still owes, negative means
-                ' a refund. The box shows the absolute value, and the label and colour carry the
-                ' sign. Example: -50,000 shows 50,000 in blue under "Được T.Lại".
-                txtTienPhaiNop.Text = ModHieuSys.FormatNumber(Math.Abs(_tbTienBN.Rows(0).Item("tongclpnop")), iDinhDangThanhTien_, 0, iAnSo0VoNghiaTienTrenCacCs = 0)
-                ToolTip.SetToolTip(txtTienPhaiNop, ModDocSo.DocSo(Math.Abs(_tbTienBN.Rows(0).Item("tongclpnop")), False))
-                txtTienDaNop.Text = ModHieuSys.FormatNumber(_tbTienBN.Rows(0).Item("tongdnop"), iDinhDangThanhTien_, 0, iAnSo0VoNghiaTienTrenCacCs = 0)
-                ToolTip.SetToolTip(txtTienDaNop, ModDocSo.DocSo(_tbTienBN.Rows(0).Item("tongdnop"), False))
-                If _tbTienBN.Rows(0).Item("tongclpnop") >= 0 Then
-                    lbPhaiNopThem.Text = "Còn P.Nộp"
+                If _rTienBN Is Nothing Then
+                    ModGiapSys.WipeText(True, False, txtTongPhaiNop, txtTienPhaiNop, txtTienDaNop)
                 Else
-                    lbPhaiNopThem.Text = "Được T.Lại"
+                    ToolTip.SetToolTip(txtTongChiPhi, ModDocSo.DocSo(_tbTienBN.Rows(0).Item("tongchiphi"), False))
+                    txtTongPhaiNop.Text = ModHieuSys.FormatNumber(_tbTienBN.Rows(0).Item("tongpnop"), iDinhDangThanhTien_, 0, iAnSo0VoNghiaTienTrenCacCs = 0)
+                    ToolTip.SetToolTip(txtTongPhaiNop, ModDocSo.DocSo(_tbTienBN.Rows(0).Item("tongpnop"), False))
+                    ' tongclpnop is signed: zero or more means the patient still owes, negative means
+                    ' a refund. The box shows the absolute value, and the label and colour carry the
+                    ' sign. Example: -50,000 shows 50,000 in blue under "Được T.Lại".
+                    txtTienPhaiNop.Text = ModHieuSys.FormatNumber(Math.Abs(_tbTienBN.Rows(0).Item("tongclpnop")), iDinhDangThanhTien_, 0, iAnSo0VoNghiaTienTrenCacCs = 0)
+                    ToolTip.SetToolTip(txtTienPhaiNop, ModDocSo.DocSo(Math.Abs(_tbTienBN.Rows(0).Item("tongclpnop")), False))
+                    txtTienDaNop.Text = ModHieuSys.FormatNumber(_tbTienBN.Rows(0).Item("tongdnop"), iDinhDangThanhTien_, 0, iAnSo0VoNghiaTienTrenCacCs = 0)
+                    ToolTip.SetToolTip(txtTienDaNop, ModDocSo.DocSo(_tbTienBN.Rows(0).Item("tongdnop"), False))
+                    If _tbTienBN.Rows(0).Item("tongclpnop") >= 0 Then
+                        lbPhaiNopThem.Text = "Còn P.Nộp"
+                    Else
+                        lbPhaiNopThem.Text = "Được T.Lại"
+                    End If
+                    ToolTip.SetToolTip(lbPhaiNopThem, If(_tbTienBN.Rows(0).Item("tongclpnop") >= 0, "Tổng tiền bệnh nhân còn phải nộp.", "Tổng tiền bệnh nhân được trả lại."))
+                    txtTienPhaiNop.ForeColor = If(_tbTienBN.Rows(0).Item("tongclpnop") >= 0, Color.Red, Color.Blue)
                 End If
-                ToolTip.SetToolTip(lbPhaiNopThem, If(_tbTienBN.Rows(0).Item("tongclpnop") >= 0, "Tổng tiền bệnh nhân còn phải nộp.", "Tổng tiền bệnh nhân được trả lại."))
-                txtTienPhaiNop.ForeColor = If(_tbTienBN.Rows(0).Item("tongclpnop") >= 0, Color.Red, Color.Blue)
             End If
 
             '----------------------------------------------------------------------------------------------------
@@ -665,7 +669,7 @@ Partial Public Class frmThuChi
                 ' jump leaves _MaKCB and _MaThuChi unchanged.
                 If MaLoaiTc = LrHelperCore.MaLoaiTCs.Thu_ _
                     AndAlso AccessFlag = AccessFlags.Insert _
-                    AndAlso _tbChiTiet.Rows.Count = 0 _
+                    AndAlso _tbChiTiet IsNot Nothing AndAlso _tbChiTiet.Rows.Count = 0 _
                     AndAlso Not (cpLapPhieuThuKhongChiTiet <> 0 _
                         AndAlso (cpLapPhieuThuKhongChiTiet <> 2 OrElse StInfo.DaThanhToan)) Then
                     txtTienBangSo.Text = ""
@@ -728,10 +732,9 @@ Partial Public Class frmThuChi
             _rDortalorPhieu("dakhoaso") = dakhoaso
             _rDortalorPhieu("dakhoaca") = dakhoaca
             _rDortalorPhieu("dakhoa") = (dakhoaso OrElse dakhoaca)
-            _rDortalorPhieu("tienmat") = (dakhoaso OrElse dakhoaca)
             ' Same condition as the query above, so the approval fields come from the first
             ' returned row.
-            If sdChucNangDuyetHuyThuChi = 2 OrElse (sdChucNangDuyetHuyThuChi = 1 AndAlso MaLoaiTc = LrHelperCore.MaLoaiTCs.Thu_) Then
+            If (sdChucNangDuyetHuyThuChi = 2 OrElse (sdChucNangDuyetHuyThuChi = 1 AndAlso MaLoaiTc = LrHelperCore.MaLoaiTCs.Thu_)) AndAlso tbHuyDuyet IsNot Nothing AndAlso tbHuyDuyet.Rows.Count > 0 Then
                 Dim r As DataRow = tbHuyDuyet.Rows(0)
                 _rDortalorPhieu("daguiduyethuy") = r("daguiduyethuy")
                 _rDortalorPhieu("manvguiduyethuy") = r("manvguiduyethuy")
