@@ -19,7 +19,6 @@ Partial Public Class frmThuChi
     Protected Friend Function ReLoad(data As Datas, show As Boolean) As Boolean
         Dim msg As String = ""
         ReLoad(data, show, msg)
-        If Not IsNullOrEmpty(msg) Then ErrorMessage(msg.Replace("$$$$", ""), "", True, True)
         Return IsNullOrEmpty(msg)
     End Function
 
