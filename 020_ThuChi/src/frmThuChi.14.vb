@@ -79,7 +79,7 @@ Partial Public Class frmThuChi
             If SrcChiTiet IsNot Nothing Then
                 If IsViewMode Then
                     ' Viewing filters on thubn; editing filters on thudc and needs that column.
-                    _tienMienGiam = SrcChiTiet.AsEnumerable.Where(Function(r) r("thubn")).Select(Function(r As DataRow) CDec(r("tiendc"))).Sum()
+                    _tienMienGiam = SrcChiTiet.AsEnumerable.Where(Function(r) r("thubn")).Select(Function(r As DataRow) CDec(PelsaNia.IsDBNull(r("tiendc"), 0))).Sum()
                 ElseIf SrcChiTiet IsNot Nothing AndAlso SrcChiTiet.Columns.Contains("thudc") Then
                     _tienMienGiam = SrcChiTiet.AsEnumerable.Where(Function(r) r.Field(Of Boolean)("thudc")).Select(Function(r As DataRow) CDec(r("tiendc"))).Sum()
                 End If
