@@ -118,7 +118,10 @@ Partial Public Class frmThuChi
             If Not ModPrirenorSys.IsNullOrEmpty(dRow("alert")) Then
                 Dim thongBao As String = dRow("alert").ToString
                 If MsgBox(thongBao, "", MessageBoxButtons.YesNo, MessageBoxIcon.Question,
-                          MessageBoxDefaultButton.Button1, Nothing, 0) <> DialogResult.Yes Then GoTo PhanKetThuc
+                          MessageBoxDefaultButton.Button1, Nothing, 0) <> DialogResult.Yes Then
+                    flgHuy = True
+                    GoTo PhanKetThuc
+                End If
             End If
         End If
         If iTdTachPhieuThuTienBN = 2 OrElse chkTdTachPhieu.Checked OrElse bCpNapCpThuTheoTlTach Then
@@ -307,7 +310,7 @@ PhanNapTienDouble:
                 If Not macDinhNoiDung Then txtNoiDung.Text = _tbMacDinhTc.Rows(0)("noidungtc").ToString
                 If Not macDinhTkNo Then txtTkNo.Text = _tbMacDinhTc.Rows(0)("tkno").ToString
                 If Not macDinhTkCo Then txtTkCo.Text = _tbMacDinhTc.Rows(0)("tkco").ToString
-                If Not macDinhTien AndAlso MaLoaiTc = MaLoaiTCs.MaLoaiTCTamThu OrElse MaLoaiTc = MaLoaiTCs.MaLoaiTCChi Then
+                If Not macDinhTien AndAlso (MaLoaiTc = MaLoaiTCs.MaLoaiTCTamThu OrElse MaLoaiTc = MaLoaiTCs.MaLoaiTCChi) Then
                     TienPhieu = ModPrirenorSys.IsDBNull(_tbMacDinhTc.Rows(0)("sotien"), 0) : SetTienBangSo(TienPhieu)
                 End If
             End If
