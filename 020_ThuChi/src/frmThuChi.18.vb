@@ -98,7 +98,10 @@ Partial Public Class frmThuChi
         ' anything is written.
         If ModThietLap.bbNhapNoiDungThuChi = 2 AndAlso ModPrirenorSys.IsNullOrEmpty(_rDortalorPhieu("noidungtc")) Then
             Dim ns As String = "Bạn chưa nhập nội dung thu chi." & vbCrLf & "Bạn có chắc chắn muốn để trống nội dung thu chi?"
-            If ModMsgBox.MsgBox(ns, Me.Text, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, Nothing, 0) <> DialogResult.OK Then GoTo Kethuc
+            If ModMsgBox.MsgBox(ns, Me.Text, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, Nothing, 0) <> DialogResult.OK Then
+                cancel = True
+                GoTo Kethuc
+            End If
         End If
 
         WriteLineConsole($"{Date.Now.ToString("dd/MM/yyyy HH:mm")}: Step 1 - 4", True)
@@ -225,7 +228,7 @@ Partial Public Class frmThuChi
             ' leaves with msg set and nothing written. The chosen rows are copied first because
             ' SrcChiTiet is replaced.
             If Not ModPrirenorSys.IsNullOrEmpty(msg) Then
-                Dim tb2 = DaChon.CopyToDataTable()
+                Dim tb2 = If(DaChon.Length > 0, DaChon.CopyToDataTable(), SrcChiTiet.Clone())
                 _flgKhongCNTien = True
                 SrcChiTiet = _tbChiTiet
                 For Each rowCu As DataRow In tb2.Rows
@@ -1112,7 +1115,7 @@ Dữ liệu:
                     logString = sxml.Value
 
                     DB.CNDatatable(tbNguonTienLuu, TbNames.thuchinguontien, thongBao, True)
-                    logString &= vbCrLf & If(ModPrirenorSys.IsNullOrEmpty(thongBao), "thành công.", "thất bại. Lỗi: " & vbCrLf)
+                    logString &= vbCrLf & If(ModPrirenorSys.IsNullOrEmpty(thongBao), "thành công.", "thất bại. Lỗi: " & vbCrLf & thongBao)
                     ' Lưu vết người dùng
                     ModQuavoVia.LuuVetNguoiDung(DuLieuLV.ToanVien, logString, KeyLuuVet, 0, "")
                     If Not ModPrirenorSys.IsNullOrEmpty(thongBao) Then
@@ -1375,11 +1378,11 @@ Dữ liệu:
         End If
 
         WriteLineConsole($"{Date.Now.ToString("dd/MM/yyyy HH:mm")}: Step 1 - 19", True)
-' On failure during an insert, every voucher already written by this call is deleted through
-' spdelthuchi, so a split save is all or nothing. On failure during an update, nothing written so
-' far is undone.
+' On failure or cancel during an insert, every voucher already written by this call is deleted
+' through spdelthuchi, so a split save is all or nothing. On failure during an update, nothing
+' written so far is undone.
 Kethuc:
-        If Not ModPrirenorSys.IsNullOrEmpty(msg) Then
+        If Not ModPrirenorSys.IsNullOrEmpty(msg) OrElse cancel Then
             If AccessFlag = AccessFlags.Insert Then ' chỉ hủy các phiếu đã lưu khi thêm mới
                 _rDortalorPhieu = dt.Rows(0) ' trả lại cuống phiếu ban đầu
                 thongBao = ""
