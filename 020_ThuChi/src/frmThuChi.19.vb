@@ -355,11 +355,11 @@ Partial Public Class frmThuChi
         ' row or the defaults, then the first item in the list. The room follows the same order.
         txtKhoa.SelectedValue = _rDeNghiTamUng!makk
         If txtKhoa.SelectedRow Is Nothing Then _
-            txtKhoa.SelectedValue = IsDBNull(rKhoaSP!makk, rValsDef!makk)
+            txtKhoa.SelectedValue = If(rKhoaSP Is Nothing, rValsDef!makk, IsDBNull(rKhoaSP!makk, rValsDef!makk))
         If txtKhoa.SelectedRow Is Nothing Then txtKhoa.SelectFirstValue()
         txtPhong.SelectedValue = _rDeNghiTamUng!maphong
         If txtPhong.SelectedRow Is Nothing Then _
-            txtPhong.SelectedValue = IsDBNull(rKhoaSP!maphong, rValsDef!maphong)
+            txtPhong.SelectedValue = If(rKhoaSP Is Nothing, rValsDef!maphong, IsDBNull(rKhoaSP!maphong, rValsDef!maphong))
         If txtPhong.SelectedRow Is Nothing Then txtPhong.SelectFirstValue()
 
         TienPhieu = _rDeNghiTamUng!sotiendenghi
