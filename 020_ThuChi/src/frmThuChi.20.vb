@@ -456,8 +456,11 @@ nextkey:
     ''' </summary>
     Protected Sub XuatHoaDonPK()
         frmSplash.ShowSplashForm("Đang xuất hóa đơn...", "Working", Nothing)
-        frmXuatHoaDon.XuatHoaDonPK(MaKCB, MaThuChi)
-        frmSplash.CloseSplashForm()
+        Try
+            frmXuatHoaDon.XuatHoaDonPK(MaKCB, MaThuChi)
+        Finally
+            frmSplash.CloseSplashForm()
+        End Try
     End Sub
 
 #Region "Constructors"
