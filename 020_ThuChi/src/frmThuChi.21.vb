@@ -216,7 +216,7 @@ Partial Public Class frmThuChi
     End Sub
 
     Private Sub frmThuChi_Load(sender As Object, e As EventArgs) Handles Me.Load
-        _tTm1Time = _tStTime
+        _tTm1Time = Date.Now
         WriteLineConsole(_tTm1Time.ToString() & ": Bắt đầu hàm Load")
 
         ' For this facility a separate administrative panel is docked at the top with a one-pixel
@@ -249,7 +249,7 @@ Partial Public Class frmThuChi
         ' update label
         Refresh()
 
-        _tTm1Time = _tStTime
+        _tTm1Time = Date.Now
         WriteLineConsole(_tTm1Time.ToString() & ": Bắt đầu hàm Shown")
 
         Dim s As String = ""
