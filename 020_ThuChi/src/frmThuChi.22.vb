@@ -98,10 +98,9 @@ Partial Public Class frmThuChi
                 ' With a debugger attached the issue runs without the Try, so exceptions stop in
                 ' the debugger instead of being shown as a message.
                 If System.Diagnostics.Debugger.IsAttached Then
-                    ' Precedence reads as (chkQuyen with setting 0) OrElse Not(...), so with the
-                    ' setting at 1 the invoice is still issued unless all four patient conditions
-                    ' hold.
-                    If chkQuyen AndAlso iKhongTuDongXuatHoaDonThue = 0 OrElse Not (iKhongTuDongXuatHoaDonThue = 1 AndAlso StInfo.DoiTuongBHYT AndAlso StInfo.DangDieuTri = 0 AndAlso Not StInfo.DungTuyen) Then
+                    ' The right is needed in every case. With the setting at 1 the invoice is still
+                    ' issued unless all four patient conditions hold.
+                    If chkQuyen AndAlso (iKhongTuDongXuatHoaDonThue = 0 OrElse Not (iKhongTuDongXuatHoaDonThue = 1 AndAlso StInfo.DoiTuongBHYT AndAlso StInfo.DangDieuTri = 0 AndAlso Not StInfo.DungTuyen)) Then
                         Dim stpw = New Stopwatch
                         stpw.Start()
                         Dim f = New frmXuatHoaDon(True)
@@ -115,7 +114,7 @@ Partial Public Class frmThuChi
                     End If
                 Else
                     Try
-                        If chkQuyen AndAlso iKhongTuDongXuatHoaDonThue = 0 OrElse Not (iKhongTuDongXuatHoaDonThue = 1 AndAlso StInfo.DoiTuongBHYT AndAlso StInfo.DangDieuTri = 0 AndAlso Not StInfo.DungTuyen) Then
+                        If chkQuyen AndAlso (iKhongTuDongXuatHoaDonThue = 0 OrElse Not (iKhongTuDongXuatHoaDonThue = 1 AndAlso StInfo.DoiTuongBHYT AndAlso StInfo.DangDieuTri = 0 AndAlso Not StInfo.DungTuyen)) Then
                             Dim stpw = New Stopwatch
                             stpw.Start()
                             Dim f = New frmXuatHoaDon(True)
