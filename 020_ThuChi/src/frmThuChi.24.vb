@@ -256,6 +256,7 @@ EndProc:
         Else
             MsgBox("Vân tay không đúng!", Text, MessageBoxButtons.OK, MessageBoxIcon.Error)
         End If
+        f.Dispose()
 
         If Not IsNullOrEmpty(s) Then ErrorMessage(s)
     End Sub
@@ -300,10 +301,6 @@ EndProc:
         ' The old name and id are captured before the stub is overwritten, for the audit text.
         Dim sTenNvCu As String = _rDortalorPhieu("tennv").ToString
         Dim oMaNvCu As Object = _rDortalorPhieu("manv")
-        ' Outside Add or Edit, only the in-memory stub changes and nothing is saved.
-        _rDortalorPhieu("manv") = f.ExTextComboBox.SelectedRow("manv")
-        _rDortalorPhieu("tennv") = f.ExTextComboBox.SelectedRow("tennv")
-
         If AccessFlag = AccessFlags.Add OrElse AccessFlag = AccessFlags.Edit Then
             Dim dt2 As DataTable = DB.LayBangTheoTen("thuchi", s, "mathuchi = " & CStr(MaThuChi))
             If Not IsNullOrEmpty(s) Then
@@ -319,7 +316,7 @@ EndProc:
             dt2.Rows(0).Item("manv") = f.ExTextComboBox.SelectedRow("manv")
             DB.CNDatatable(dt2, "thuchi", s)
 
-            Dim s2 As String = "{" & MaKCB & "} đổi nhân viên thu chi từ " & sTenNvCu & " (" & oMaNvCu & ") thành " & f.ExTextComboBox.SelectedRow("tennv").ToString & " (" & f.ExTextComboBox.SelectedRow("manv").ToString & ")"
+            Dim s2 As String = "{" & MaKCB & "} đổi nhân viên thu chi từ " & sTenNvCu & " (" & oMaNvCu & ") thành " & f.ExTextComboBox.SelectedRow("tennv").ToString & " (" & f.ExTextComboBox.SelectedRow("manv").ToString & ")" & If(IsNullOrEmpty(s), "", " thất bại. Lỗi: " & s)
             ' The audit entry is written before the save error is checked.
             ModQuavoVia.LuuVetNguoiDungDb(DB, DuLieuLV.Tiepnhan, s2, KeyLuuVet)
             If Not IsNullOrEmpty(s) Then
@@ -330,7 +327,12 @@ EndProc:
             MessageBox.Show("Đổi nhân viên thành công!", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
 
+        ' The in-memory stub takes the new cashier; outside Add or Edit nothing is saved.
+        _rDortalorPhieu("manv") = f.ExTextComboBox.SelectedRow("manv")
+        _rDortalorPhieu("tennv") = f.ExTextComboBox.SelectedRow("tennv")
+
 EndProc:
+        If f IsNot Nothing Then f.Dispose()
         If Not IsNullOrEmpty(s) Then ErrorMessage(s)
     End Sub
 
