@@ -114,8 +114,8 @@ Exit_Sub:
 			' button.
 			frm.AcceptButton = Nothing
 			d = frm.ShowDialog(Me)
-			' Cancel leaves temp empty, so closing the dialog without OK clears the voucher
-			' already entered.
+			If d <> Windows.Forms.DialogResult.OK Then GoTo Exit_Sub
+			' Cancel keeps the voucher already entered. OK with an empty code clears it.
 			temp = ""
 			If d = Windows.Forms.DialogResult.OK Then
 				temp = frm.ExTextComboBox.Text
@@ -163,8 +163,8 @@ Exit_Sub:
 			frm.ExTextComboBox.Text = txtGiftCard.Text
 			frm.AcceptButton = Nothing
 			d = frm.ShowDialog(Me)
-			' Cancel leaves temp empty, so closing without OK clears the gift card already
-			' entered.
+			If d <> Windows.Forms.DialogResult.OK Then GoTo Exit_Sub
+			' Cancel keeps the gift card already entered. OK with an empty code clears it.
 			temp = ""
 			If d = Windows.Forms.DialogResult.OK Then
 				temp = frm.ExTextComboBox.Text
@@ -255,6 +255,8 @@ Exit_Sub:
 					_frmNguonTien.UpdateTienThucThu()
 				End If
 			End If
+			RemoveHandler frm.FormClosing, AddressOf frm_Closing
+			frm.Dispose()
 
 Exit_Sub:
 			If IsNullOrEmpty(strErr) = False Then ErrorMessage(strErr, "", True, True)
