@@ -44,7 +44,7 @@ Partial Public Class frmThuChi
     End Sub
 
     Private Sub dtgDsPhieu_CellMouseDoubleClick(ByVal sender As Object, ByVal e As DataGridViewCellMouseEventArgs) Handles dtgDsPhieu.CellMouseDoubleClick
-        If Control.ModifierKeys = Keys.Control Then
+        If Control.ModifierKeys = Keys.Control AndAlso e.RowIndex >= 0 Then
             ' Ctrl+double-click copies the slip row's values to the clipboard.
             Dim rCp = SrcDsPhieu?.DefaultView.Item(e.RowIndex).Row
             If rCp IsNot Nothing Then
@@ -393,6 +393,7 @@ Partial Public Class frmThuChi
         ' loads its data.
         SetCursor(Cursors.WaitCursor)
         frLuuVet.ShowDialog(Me)
+        frLuuVet.Dispose()
     End Sub
 
     Private Sub mnuSuaHinhThucTT_Click(sender As Object, e As EventArgs) Handles mnuSuaHinhThucTT.Click
@@ -411,6 +412,7 @@ Partial Public Class frmThuChi
         End If
 
         Dim dtHt = DB.StoredToDatatable(ProcNames.spgetdmhinhthuctt, errMsg, "khonglayksd", SqlDbType.Bit, True)
+        If Not IsNullOrEmpty(errMsg) Then GoTo Done
         Dim frInput As New frmInputExTextComboBox
 
         frInput.Prompt = "Chọn hình thức thanh toán mới"
