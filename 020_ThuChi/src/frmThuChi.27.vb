@@ -150,7 +150,7 @@ Partial Public Class frmThuChi
         e.Params.TrySetValue("txtvietqr", vietQR, True)
         If LrSystemCore.ModThietLap.inThuChiSinhQRTtKhongTm = 1 AndAlso
                 (MaLoaiTc = MaLoaiTCs.PhieuThu OrElse MaLoaiTc = MaLoaiTCs.PhieuThuCh) AndAlso
-                (_rDortalorPhieu IsNot Nothing AndAlso Not CBool(LrSystemCore.ModGiapSys.IsDBNull(_rDortalorPhieu("tienmat"), False))) Then
+                (r IsNot Nothing AndAlso Not CBool(LrSystemCore.ModGiapSys.IsDBNull(r("tienmat"), False))) Then
             Dim errMsg As String = ""
             Dim imgQr As Image = Nothing
             Try
@@ -162,7 +162,7 @@ Partial Public Class frmThuChi
                         g.Clear(Color.White)
                     End Using
                 Else
-                    imgQr = DynQRPayHelper.GetQRNamA(Me.SoPhieu, errMsg, LrSystemCore.ModThietLap.maNganHangSinhQRTtKhongTm)
+                    imgQr = DynQRPayHelper.GetQRNamA(r("sophieu").ToString(), errMsg, LrSystemCore.ModThietLap.maNganHangSinhQRTtKhongTm)
                 End If
             Catch ex As Exception
                 errMsg = ex.ToString
@@ -236,7 +236,8 @@ Partial Public Class frmThuChi
         End If
         e.Params.TrySetValue("txtvietqr", vietQR, True)
         If LrSystemCore.ModThietLap.inThuChiSinhQRTtKhongTm = 1 AndAlso
-               (MaLoaiTc = MaLoaiTCs.PhieuThu OrElse MaLoaiTc = MaLoaiTCs.PhieuThuCh) Then
+               (MaLoaiTc = MaLoaiTCs.PhieuThu OrElse MaLoaiTc = MaLoaiTCs.PhieuThuCh) AndAlso
+               (r IsNot Nothing AndAlso Not CBool(LrSystemCore.ModGiapSys.IsDBNull(r("tienmat"), False))) Then
             Dim errMsg As String = ""
             Dim imgQr As Image = Nothing
             Try
@@ -246,7 +247,7 @@ Partial Public Class frmThuChi
                         g.Clear(Color.White)
                     End Using
                 Else
-                    imgQr = DynQRPayHelper.GetQRNamA(Me.SoPhieu, errMsg, LrSystemCore.ModThietLap.maNganHangSinhQRTtKhongTm)
+                    imgQr = DynQRPayHelper.GetQRNamA(r("sophieu").ToString(), errMsg, LrSystemCore.ModThietLap.maNganHangSinhQRTtKhongTm)
                 End If
             Catch ex As Exception
                 errMsg = ex.ToString
