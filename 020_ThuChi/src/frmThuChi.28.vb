@@ -333,7 +333,7 @@ Partial Public Class frmThuChi
                 ' unpaid-charges grid.
                 If Not (Not (LrSystemCore.ModThietLap.iCpThuChiPhi0Dong = 0 OrElse _
                              LrSystemCore.ModThietLap.iCpThuChiPhi0Dong <> 1 AndAlso Not chkSauThanhToan.Checked OrElse _
-                             CType(e.DataRow("dathubn"), Boolean)) _
+                             CType(IsDBNull(e.DataRow("dathubn"), False), Boolean)) _
                         OrElse IsDBNull(e.DataRow(dtcTienBnCTh.DataPropertyName), 0) <> 0) Then
                     e.Actived = False
                 End If
