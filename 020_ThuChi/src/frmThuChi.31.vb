@@ -233,9 +233,9 @@ Partial Public Class frmThuChi
             End If
         End If
         If blLuuLuon = frmThuChi.LuuLuons.Co AndAlso AccessFlag = AccessFlags.AddSubDetail Then
-            ' strMsg here holds only what ThemPhieu returned. The result of the save click is not
-            ' read.
-            If IsNullOrEmpty(strMsg) Then
+            ' strMsg here holds only what ThemPhieu returned. The save click counts as done only
+            ' when it left the form in view mode.
+            If IsNullOrEmpty(strMsg) AndAlso IsViewMode Then
                 ' hideForm keeps the instance alive for the caller instead of disposing it.
                 If hideForm Then Me.Hide() Else Me.Close()
             Else
@@ -244,7 +244,7 @@ Partial Public Class frmThuChi
                 End If
                 Me.CenterToScreen()
                 Me.Opacity = 1
-                ModMsgBox.MsgBox(strMsg, "Tự động chi trả lại", MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, Nothing, 0)
+                If Not IsNullOrEmpty(strMsg) Then ModMsgBox.MsgBox(strMsg, "Tự động chi trả lại", MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, Nothing, 0)
             End If
         Else
             If Not (Me.Owner Is Nothing) Then
