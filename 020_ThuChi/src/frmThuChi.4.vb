@@ -28,6 +28,24 @@ Partial Public Class frmThuChi
 
 #Region "Methods"
 
+    <System.Runtime.InteropServices.DllImport("user32.dll", EntryPoint:="DestroyIcon")>
+    Private Shared Function HuyIconHandle(hIcon As IntPtr) As Boolean
+    End Function
+
+    ''' <summary>
+    ''' Builds the money icon as an icon that owns its own handle, and frees the temporary handle.
+    ''' </summary>
+    Private Shared Function TaoIconTien() As System.Drawing.Icon
+        Dim hIcon As IntPtr = My.Resources.money.GetHicon
+        Try
+            Using tmp = System.Drawing.Icon.FromHandle(hIcon)
+                Return CType(tmp.Clone(), System.Drawing.Icon)
+            End Using
+        Finally
+            If Environment.OSVersion.Platform = PlatformID.Win32NT Then HuyIconHandle(hIcon)
+        End Try
+    End Function
+
 #Region "Tự động tạm ứng"
     ''' <summary>
     ''' Packs the save mode, hide flag and permission flag into dicParams, then passes everything to
@@ -153,8 +171,9 @@ Partial Public Class frmThuChi
             ' _noiDungTuDong is set only on a newly created form. A reused form keeps its earlier
             ' value.
             frm._noiDungTuDong = noiDungTuDong
-            frm.Icon = System.Drawing.Icon.FromHandle(My.Resources.money.GetHicon)
+            frm.Icon = TaoIconTien()
             frm.DB = (db)
+            frmAct = frm
         End If
 
         ' Opacity, permission flag and staff code are set on every call, including for a form
@@ -166,7 +185,7 @@ Partial Public Class frmThuChi
         ' The receipt is built in the Shown handler, after the dialog has loaded and is on screen.
         ' The lambda captures res, msgTmp and the arguments. Their results are read only after
         ' ShowDialog returns.
-        AddHandler frm.Shown, Sub(sender As Object, e As EventArgs)
+        Dim onShown As EventHandler = Sub(sender As Object, e As EventArgs)
                                   frm._lydoTUDONG = CType(lydo, String)
 
                                   'Chọn bệnh nhân khi đã hiển thị lên
@@ -193,10 +212,12 @@ Partial Public Class frmThuChi
                                                      False, msgTmp, maNVLapPhieu:=maNV)
                                   frm.flgCloseFromLuu = True
                               End Sub
+        AddHandler frm.Shown, onShown
 
         ' ShowDialog blocks until the form closes, so msgTmp already holds whatever the Shown
         ' handler left in it when it is copied to msg.
         frm.ShowDialog(owner)
+        RemoveHandler frm.Shown, onShown
         msg = msgTmp
 
         If Not wait Then SetCursor(Nothing)
@@ -277,7 +298,7 @@ Partial Public Class frmThuChi
             ByRef msg As String,
             ByRef frmAct As Form) As Boolean
         Dim flgTdThu As Boolean
-        Dim wait As Boolean
+        Dim wait As Boolean = IsWaitCursor()
         Dim noiDungTuDong As String
 
         ' When this setting is on, no form is opened. flgTdThu keeps its default of False, so the
@@ -337,7 +358,7 @@ Partial Public Class frmThuChi
                         ._flgIgnoreActive = True
                     }
                     frm._noiDungTuDong = noiDungTuDong
-                    frm.Icon = System.Drawing.Icon.FromHandle(My.Resources.money.GetHicon)
+                    frm.Icon = TaoIconTien()
                     frm.DB = db
                     ' Hands the new form back through frmAct so the caller can pass it in again
                     ' and reuse it.
@@ -354,17 +375,20 @@ Partial Public Class frmThuChi
                     ' IsDBNull(..., 0) treats a null tienchihu as 0. flgTdThu is still True at
                     ' this point, so this returns False when there is nothing to refund.
                     If frm._tbTienMacDinh Is Nothing OrElse frm._tbTienMacDinh.Rows.Count = 0 OrElse Not (ModGiapSys.IsDBNull(frm._tbTienMacDinh.Rows(0)("tienchihu"), 0) > 0) Then
+                        If Not wait Then SetCursor(Nothing)
                         Return Not flgTdThu
                     End If
 
                     Dim msgTmp As String = ""
-                    AddHandler frm.Shown, Sub(sender As Object, e As EventArgs)
+                    Dim onShown As EventHandler = Sub(sender As Object, e As EventArgs)
                                               frm._lydoTUDONG = CType(lydo, String)
                                               frm.TaoPhieuTuDong(db, ProcNames.chihoanungkh, LoaiChiPhis.DoiTuong, maKCB, ngay, ProcNames.loaichihoanung, lydo, luuLuon, flgHide, False, msgTmp, maNVLapPhieu:=maNV)
                                               frm.flgCloseFromLuu = True
                                           End Sub
+                    AddHandler frm.Shown, onShown
 
                     frm.ShowDialog(owner)
+                    RemoveHandler frm.Shown, onShown
                     msg = msgTmp
                 End If
             End If
@@ -503,7 +527,7 @@ Partial Public Class frmThuChi
                 ._flgIgnoreActive = True
                 }
             frm._noiDungTuDong = noiDungTuDong
-            frm.Icon = System.Drawing.Icon.FromHandle(My.Resources.money.GetHicon)
+            frm.Icon = TaoIconTien()
             frm.DB = db
             frmAct = frm
         End If
@@ -519,12 +543,14 @@ Partial Public Class frmThuChi
             Dim msgTmp As String = ""
             ' On this path the Shown handler only passes the reason and tinhLaiTien to the form.
             ' This method makes no receipt call of its own.
-            AddHandler frm.Shown, Sub(sender As Object, e As EventArgs)
+            Dim onShown As EventHandler = Sub(sender As Object, e As EventArgs)
                                       frm._lydoTUDONG = CType(lydo, String)
                                       frm._tinhLaiTien = tinhLaiTien
                                   End Sub
+            AddHandler frm.Shown, onShown
 
             frm.ShowDialog(owner)
+            RemoveHandler frm.Shown, onShown
             msg = msgTmp
         End If
 
