@@ -75,9 +75,11 @@ Public Class frmChiTietChiPhi
         Select Case keyCode
             ''Phím F11 dùng cho việc dịch nhanh
             Case Keys.F11
-                If New frmDichThuat(Me, "").ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                    CuaSo.Dich(Me, "")
-                End If
+                Using oFrm As New frmDichThuat(Me, "")
+                    If oFrm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                        CuaSo.Dich(Me, "")
+                    End If
+                End Using
                 Return True
             Case Keys.F12
                 ' Only Ctrl alone saves, but F12 is swallowed with any modifiers.

@@ -38,6 +38,7 @@ Public Class frmChiTietGiuongBenh
                 If oFrm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     Dich(Me, "")
                 End If
+                oFrm.Dispose()
                 Return True
             Case F12  'SẮP XẾP
                 ' This key must match the one Load passes to LayDinhDangLuoi, or the saved column
