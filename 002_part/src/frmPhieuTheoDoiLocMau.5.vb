@@ -62,6 +62,7 @@ Handles btnInPhieu.PrintParamNeeded
                 SetRegedit(Name, "NoiThucHien", sNoiThucHien)
                 DatDieuKienLoc()
             End If
+            InsRef.Dispose()
         End If
     End Sub
 
