@@ -71,6 +71,33 @@ Public Class LocMauTests
         End Try
     End Sub
 
+    ''' <summary>Deleting the record shown when the list then holds none: the form no longer points at the
+    ''' deleted code, so a save afterwards writes nothing back.</summary>
+    <Fact>
+    Public Sub LocMau_Xoa_KhongConTroBanGhiDaXoa()
+        Dim t As New DataTable("theodoilocmau")
+        t.Columns.Add("malocmau", GetType(Integer)) : t.Columns.Add("makcb") : t.Columns.Add("makhambenh", GetType(Long))
+        t.Columns.Add("madieutri", GetType(Long)) : t.Columns.Add("makk", GetType(Integer)) : t.Columns.Add("ailam") : t.Columns.Add("ngay")
+        t.Rows.Add(7, "BN01", DBNull.Value, 10L, 1, "", "")
+        TruyenMauTests.KetNoi(t)
+        ModSystem.bTaiKhoanQuanTri_ = True
+        Try
+            Using frm As New frmPhieuTheoDoiLocMau("BN01")
+                TruyenMauTests.Mo(frm)
+                CType(frm.Controls.Find("ucHC", True)(0), LrHelperCore.uc_HanhChinh).NapBenhNhan("BN01")
+                TruyenMauTests.DatTruong(frm, "_iMaLocMau", 7)
+                TruyenMauTests.Nut(frm, "btnXoa").PerformClick()
+                Assert.Equal(0, CInt(TruyenMauTests.Truong(frm, "_iMaLocMau")))
+                frm.Controls.Find("txtmanv", True)(0).Text = "NV1"
+                ModMsgBox.ThongBaoCuoi = ""
+                TruyenMauTests.Nut(frm, "btnLuu").PerformClick()
+                Assert.Equal("", ModMsgBox.ThongBaoCuoi)
+            End Using
+        Finally
+            ModSystem.bTaiKhoanQuanTri_ = False
+        End Try
+    End Sub
+
     ''' <summary>The sheet list loads when the header loads a patient (its patient/department events).</summary>
     <Fact>
     Public Sub LocMau_NapBenhNhan_NapDanhSachDenChoMayChuTuChoiThuTuc()

@@ -124,6 +124,15 @@ Public Class TruyenMauTests
             Nut(frm, "btnLuu").PerformClick()
             Assert.StartsWith("51004", ModMsgBox.ThongBaoCuoi)
             Assert.DoesNotContain("Bác sỹ", ModMsgBox.ThongBaoCuoi)
+            ' A box the user empties (select all, delete) counts as not entered (51004), as a 0 does.
+            For Each ten In {"txtSoLuongYC", "txtSoLuongTT"}
+                Dim sl = CType(frm.Controls.Find(ten, True)(0), TextBox)
+                sl.SelectAll() : sl.SelectedText = ""
+                ModMsgBox.ThongBaoCuoi = ""
+                Nut(frm, "btnLuu").PerformClick()
+                Assert.StartsWith("51004", ModMsgBox.ThongBaoCuoi)
+                sl.Text = "250"
+            Next
             frm.Controls.Find("txtSoLuongYC", True)(0).Text = "250"
             frm.Controls.Find("txtSoLuongTT", True)(0).Text = "250"
             ' An end before the start of the transfusion: 53097.

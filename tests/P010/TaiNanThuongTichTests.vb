@@ -19,6 +19,23 @@ Public Class TaiNanThuongTichTests
         ModConnectData.duLieuLamViec_.CNDatatable(tb, "chanbenh")
     End Sub
 
+    ''' <summary>The date filter opens on yesterday to today whatever order the machine's culture gives day and month.</summary>
+    <Fact>
+    Public Sub Mo_LocTuHomQuaDenHomNay_MoiVanHoa()
+        KetNoi()
+        Dim vanHoa = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            Using frm As New frmTaiNanThuongTich()
+                Assert.Empty(TruyenMauTests.Mo(frm))
+                Assert.Equal(Today.AddDays(-1), CType(frm.Controls.Find("txtTuNgay", True)(0), uc_NgayGio).Value.Date)
+                Assert.Equal(Today, CType(frm.Controls.Find("txtDenNgay", True)(0), uc_NgayGio).Value.Date)
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = vanHoa
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Luu_KiemTraTungTruongTheoThuTu()
         KetNoi()
