@@ -29,6 +29,30 @@ Public Class ThanhToanBHYTTuNhanTests
         End Using
     End Sub
 
+    ''' <summary>Reloads one section of the screen for a visit code.</summary>
+    Private Class Form012
+        Inherits frmThanhToanBHYTTuNhan
+        Public Function NapHanhChinh(ma As String) As Boolean
+            _MaKCB = ma
+            Return ReLoad(Datas.ThongTinHC)
+        End Function
+    End Class
+
+    <Fact>
+    Public Sub NapHanhChinh_MaKhongNapDuoc_BaoLoi()
+        P017Ket()
+        Using frm As New Form012()
+            ModMsgBox.ThongBaoCuoi = ""
+            ' The stand-in has no registration for BN09: the header cannot load and that is reported.
+            Assert.False(frm.NapHanhChinh("BN09"))
+            Assert.Equal("Lỗi khi nạp thông tin hành chính của bệnh nhân", ModMsgBox.ThongBaoCuoi)
+            ' No patient code: nothing to load and nothing to report.
+            ModMsgBox.ThongBaoCuoi = ""
+            Assert.True(frm.NapHanhChinh(""))
+            Assert.Equal("", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
     Private Shared Sub P017Ket()
         ThietLapChenhTests.KetNoi("p012")
     End Sub

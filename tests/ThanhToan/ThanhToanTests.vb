@@ -64,6 +64,9 @@ Public Class ThanhToanTests
         Shared Function TinhChenh(cp As DataTable, chenh As DataTable, mh As DataTable) As String
             Return TinhTienChenh(Nothing, "BN1", cp, chenh, mh, Nothing)
         End Function
+        Shared Function NguonKhac(cp As DataRow, nk As DataTable) As DataRow
+            Return LayTlNguonChiTraKhac(cp, nk)
+        End Function
     End Class
 
     Private ReadOnly His As New HisThu
@@ -205,11 +208,53 @@ Public Class ThanhToanTests
     End Sub
 
     <Fact>
-    Public Sub TinhTienChenh_HaiDongChenhTrenMotPhieu_BaoLoi()
+    Public Sub TinhTienChenh_HaiDongChenhCungLoaiTrenMotChiPhi_BaoLoi()
         Dim cp = ChiPhiChenh(), ch = Chenh()
+        ' Two detail lines of one receipt each get their own price surcharge row: no error.
         Dong(cp, "mathanhtoan", 1, "mathanhtoanct", 11, "soluongst", 1D, "dongia", 120000D, "dongiabhyt", 100000D)
         Dong(cp, "mathanhtoan", 1, "mathanhtoanct", 12, "soluongst", 1D, "dongia", 120000D, "dongiabhyt", 100000D)
+        Assert.Equal("", Probe.TinhChenh(cp, ch, MucHuongChenh()))
+        ' Two collected price surcharge rows on one cost line are reported.
+        cp = ChiPhiChenh() : ch = Chenh()
+        Dong(cp, "mathanhtoan", 1, "mathanhtoanct", 11, "soluongst", 1D, "dongia", 120000D, "dongiabhyt", 100000D)
+        Dong(ch, "mathanhtoan", 1, "mathanhtoanct", 11, "sotien", 20000D, "chenhgia", True, "dathu", True)
+        Dong(ch, "mathanhtoan", 1, "mathanhtoanct", 11, "sotien", 20000D, "chenhgia", True, "dathu", True)
+        ch.AcceptChanges()
         Assert.StartsWith("Các dòng chi phí sau có nhiều hơn 1 dòng tiền chênh trên một loại chênh:", Probe.TinhChenh(cp, ch, MucHuongChenh()))
+    End Sub
+
+    <Fact>
+    Public Sub TinhTienChenh_TinhLai_DongChenhDaThuKhongNhanDoi_MienTheoMaQL()
+        Dim cp = ChiPhiChenh(), ch = Chenh(), mh = MucHuongChenh()
+        Dong(mh, "makcb", "BN1", "mathe", "DN", "maql", "ABC")
+        Dong(cp, "mathanhtoan", 1, "mathanhtoanct", 11, "soluongst", 1D, "dongia", 120000D, "dongiabhyt", 100000D)
+        Dim dm = Dong(cp, "mathanhtoan", 2, "mathanhtoanct", 21, "soluongst", 2D, "dongia", 50000D, "tienchdm", 15000D, "dmkhoanthekhchenhdm", "{dnabc}")
+        ' Line 11's price surcharge was already collected; line 21 has a row added earlier in this session.
+        Dim daThu = Dong(ch, "mathanhtoan", 1, "mathanhtoanct", 11, "sotien", 20000D, "chenhgia", True, "dathu", True)
+        ch.AcceptChanges()
+        Dong(ch, "mathanhtoan", 2, "mathanhtoanct", 21, "sotien", 30000D, "chenhdm", True)
+        Assert.Equal("", Probe.TinhChenh(cp, ch, mh))
+        Assert.Equal(20000D, CDec(daThu("sotien")))
+        ' The card "DN" + management code "ABC" is on the line's exemption list: no norm surcharge.
+        Assert.False(ch.AsEnumerable().Any(Function(r) r.RowState <> DataRowState.Deleted AndAlso CInt(r("mathanhtoanct")) = 21))
+        Assert.True(IsDBNull(dm("tienchenhdm")))
+        ' Run again before the changes are accepted.
+        Assert.Equal("", Probe.TinhChenh(cp, ch, mh))
+        Assert.Equal(20000D, CDec(daThu("sotien")))
+    End Sub
+
+    <Fact>
+    Public Sub TinhTienBH_KhongCoDongMucHuong_VaNguonKhacKhongGan_KhongLoi()
+        Dim cp = ChiPhi(), mh = MucHuong()
+        Dong(mh)
+        ' No benefit-rate row for idm 5: the line keeps its own rate.
+        Dong(cp, "idm", 5, "dongia", 100000D)
+        Assert.Equal("", Probe.TinhBH(cp, mh, GopNhom(), MucStent()))
+        ' A charge with no other funding source id matches no other-source row.
+        Dim nk = Bang("autoid", 7, "ngayct", GetType(Date), "ngayhethan", GetType(Date))
+        Dong(nk)
+        Dim cpNk = Bang("plusbyknbenhnhan_id", GetType(Integer))
+        Assert.Null(Probe.NguonKhac(Dong(cpNk), nk))
     End Sub
 
     <Fact>
