@@ -27,10 +27,11 @@ Partial Public Class frmThanhToanXa
             ReLoad()
             Return True
         ElseIf keyData = Keys.F11 Then
-            Dim frm As New frmDichThuat(Me, "")
-            If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                CuaSo.Dich(Me, "")
-            End If
+            Using frm As New frmDichThuat(Me, "")
+                If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                    CuaSo.Dich(Me, "")
+                End If
+            End Using
             Return True
         End If
 

@@ -162,10 +162,11 @@ Partial Public Class frmThietLapChenh
             Return True
 
         ElseIf keyData = Keys.F11 Then
-            Dim fDt As New frmDichThuat(Me, "")
-            If fDt.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                CuaSo.Dich(Me, "")
-            End If
+            Using fDt As New frmDichThuat(Me, "")
+                If fDt.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                    CuaSo.Dich(Me, "")
+                End If
+            End Using
             Return True
 
         Else
