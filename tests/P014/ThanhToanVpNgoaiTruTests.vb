@@ -118,4 +118,21 @@ Public Class ThanhToanVpNgoaiTruTests
             Assert.Equal(thongBao, If(ModMsgBox.ThongBaoCuoi, ""))
         End Using
     End Sub
+
+    <Fact>
+    Public Sub KhungGio_GioNhapTay_ChuanHoaHHmm()
+        Dim tb As New DataTable()
+        tb.Columns.Add("tugio", GetType(TimeSpan)) : tb.Columns.Add("dengio", GetType(TimeSpan))
+        Using f As New FormKhungGio(tb)
+            Dim kieu = GetType(ThanhToanVpNgoaiTru.frmThietLapKhungGio)
+            Dim txt As New TextBox()
+            kieu.GetField("_txtEditing", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, txt)
+            Dim kiemTra = kieu.GetMethod("dtgKhungGio_CellValidating", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            For Each d In {New String() {"8", "08:00"}, New String() {"7:5", "07:05"}, New String() {"07:05:30", "07:05"}, New String() {"25:00", ""}}
+                txt.Text = d(0)
+                kiemTra.Invoke(f, {Nothing, Nothing})
+                Assert.Equal(d(1), txt.Text)
+            Next
+        End Using
+    End Sub
 End Class

@@ -111,6 +111,50 @@ Public Class ThanhToanXaTests
         End Using
     End Sub
 
+    ''' <summary>A new slip's totals are computed for the key just generated, not for the unsaved one.</summary>
+    <Fact>
+    Public Sub LuuPhieu_PhieuMoi_TinhTienTheoMaVuaSinh()
+        Dim ds As New DataSet()
+        ds.ReadXml(KetNoi(), XmlReadMode.ReadSchema)
+        Dim sm = ds.Tables.Add("SinhMaTM")
+        For Each c In {"TableName", "ColumnName", "wh"}
+            sm.Columns.Add(c, GetType(String))
+        Next
+        sm.Columns.Add("value", GetType(Long))
+        StandIn.MoDuLieu(ds, "p016")
+        Using f As New Form016()
+            Dim cuong = ChiTiet().Clone()
+            cuong.Columns.Add("ngay", GetType(Date)) : cuong.Columns.Add("matuyenduoi", GetType(Integer)) : cuong.Columns.Add("datt", GetType(Boolean))
+            Dim r = cuong.Rows.Add()
+            r("ngay") = #1/2/2024# : r("matuyenduoi") = 3 : r("datt") = False
+            CType(f.O("uctNgayLap"), uc_NgayGio).Value = #1/3/2024#
+            Dim msg As String = ""
+            Assert.False(f.Luu(r, msg))
+            Dim luu = ModConnectData.duLieuLamViec_.LayBangTheoTen("thanhtoanxa")
+            Assert.Equal(1, luu.Rows.Count)
+            Assert.Equal(CInt(luu.Rows(0)("mathanhtoanxa")), f.MaThanhToanXa)
+            Assert.StartsWith("Lỗi khi tính tiền: ", msg)
+            Assert.Contains("spupdatetienthanhtoanxa with @mathanhtoanxa (Int32) = " & f.MaThanhToanXa, msg)
+        End Using
+    End Sub
+
+    ''' <summary>Leaving add mode deletes the temporary slip before the form turns to view mode.</summary>
+    <Fact>
+    Public Sub Thoat_KhiDangThem_XoaPhieuTam()
+        KetNoi()
+        Using f As New Form016()
+            f.SetMa(5)
+            Dim truong = Function(ten As String) GetType(ThanhToanXa.frmThanhToanXa).GetField(ten, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            truong("_AccessFlag").SetValue(f, LrHelperCore.AccessFlags.Add)
+            ' No view chosen: the reload after the delete loads nothing, so its message stays last.
+            truong("_eFlgViewMode").SetValue(f, [Enum].ToObject(truong("_eFlgViewMode").FieldType, 0))
+            ModMsgBox.ThongBaoCuoi = ""
+            f.GetType().BaseType.GetMethod("btnThoat_Click", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {Nothing, EventArgs.Empty})
+            Assert.StartsWith("Lỗi khi xóa phiếu thanh toán xã tạm: ", ModMsgBox.ThongBaoCuoi)
+            Assert.Contains("spdelthanhtoanxa with @mathanhtoanxa (Int32) = 5", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
     ''' <summary>Delete and mark-paid reload the slip's stub first: both stop at its procedure.</summary>
     <Theory>
     <InlineData("btnXoa_Click", False)>
