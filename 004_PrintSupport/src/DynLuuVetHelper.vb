@@ -112,8 +112,9 @@ Public Class DynLuuVetHelper
 
         _typeModQuavoVia = _assInfo.GetType(If(IsNullOrEmpty(_assNamespace), "", _assNamespace & ".") & _typeName, False, True)
         If _typeModQuavoVia Is Nothing Then
+            Dim loadedAssName As String = _assInfo.GetName().Name
             ClearAssemblyInternal()
-            Throw New Exception("Không tìm thấy Type " & _typeName & " thuộc thuộc Assembly " & _assInfo.GetName().Name)
+            Throw New Exception("Không tìm thấy Type " & _typeName & " thuộc thuộc Assembly " & loadedAssName)
         End If
 
         Dim lstMeth = _typeModQuavoVia.GetMethods(BindingFlags.Public Or BindingFlags.Static Or BindingFlags.Instance)

@@ -315,8 +315,9 @@ Public Class DynPrtFileHelper
             ' lookup ignores case and returns Nothing instead of throwing.
             _typePrtFileHelper = _assInfo.GetType((If(ModSystem.IsNullOrEmpty(_assNamespace), "", _assNamespace & ".") & _typeName), False, True)
             If _typePrtFileHelper Is Nothing Then
+                Dim loadedAssName As String = _assInfo.GetName.Name
                 ClearAssemblyInternal()
-                Throw New Exception("Không tìm thấy Type " & _typeName & " thuộc thuộc Assembly " & _assInfo.GetName.Name)
+                Throw New Exception("Không tìm thấy Type " & _typeName & " thuộc thuộc Assembly " & loadedAssName)
             End If
 
             ' Every call below passes Nothing as the target of Invoke, so only Shared methods of
