@@ -99,6 +99,34 @@ Public Class PrintDocumentTests
     End Sub
 
     <Fact>
+    Public Sub PrtReportHelperPrint_FillsTableHeaderFromItsDataSet()
+        Dim db As New BangNho
+        Dim m = db.Ds.Tables.Add("prtdmmauin")
+        m.Columns.Add("idmauin", GetType(Integer)) : m.Columns.Add("tenmauin", GetType(String))
+        m.Rows.Add(5, "Phiếu khoa")
+        Dim c = db.Ds.Tables.Add("prtthietlapcell")
+        For Each col In {"idmauin", "vungin", "rowindex", "colindex"} : c.Columns.Add(col, GetType(Integer)) : Next
+        c.Columns.Add("text", GetType(String)) : c.Columns.Add("width", GetType(Single)) : c.Columns.Add("height", GetType(Single))
+        c.Rows.Add(5, CInt(ContentAreas.AreaB), 0, 0, "Khoa: {tenkhoa}", 100.0F, 6.0F)
+        c.Rows.Add(5, CInt(ContentAreas.AreaC), 0, 0, "{ten}", 100.0F, 6.0F)
+        Dim bang As New DataSet
+        bang.Tables.Add().Columns.Add("tenkhoa", GetType(String))
+        bang.Tables(0).Rows.Add("Nội")
+        Dim cu = PrintConfigs.DbHelper
+        PrintConfigs.DbHelper = db
+        Try
+            Dim msg = ""
+            Dim rpt = PrintSupport.PrtReportHelper.Print(5, Nothing, bang, NoiDung(1), Nothing, Nothing, Nothing, Nothing, msg)
+            Assert.Equal("", msg)
+            Dim texts = PrintSupport.PrtReportHelper.ClsPrintToPrtDocument(rpt).GetAllCells().Select(Function(x) x.Text).ToArray()
+            Assert.Contains("Khoa: Nội", texts)
+            Assert.Contains("Thuốc 1", texts)
+        Finally
+            PrintConfigs.DbHelper = cu
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub Fill_UnknownFieldStays()
         Dim doc = PrintHelper.Fill(MauIn(), Nothing, Nothing, Nothing, NoiDung(1), Nothing, Nothing, Nothing, Nothing)
         Assert.Equal("{tieude}", doc.Page(0).Rows(0)(0).Text)

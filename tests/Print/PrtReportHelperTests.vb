@@ -39,6 +39,18 @@ Public Class PrtReportHelperTests
     End Sub
 
     <Fact>
+    Public Sub ClsPrintToPrtDocument_MergedDocumentTakesFirstReportsPaper()
+        Dim ngang As New clsPrint("BaoCaoNgang", Nothing, "Báo cáo ngang")
+        ngang.NapTrangIn(1, 1, 2, 0, 2, Printing.PaperKind.A5, True, 15, 10, 10, 10, 6, 0)
+        Dim w = {100D, 90D}
+        ngang.NapCotIn(0, 0, clsPrint.IsND.TieuDeTrang, 2, ngang.LeTrai, 1, ngang.LeTren, "Times New Roman", 12, FontStyle.Bold, ContentAlignment.MiddleCenter, False, w)
+        ngang.P(0).P(0).TDT(0).C(0).ND = "NGANG"
+        Dim doc = PrtReportHelper.ClsPrintToPrtDocument({ngang, TaoClsPrint()})
+        Assert.Equal(Printing.PaperKind.A5, doc.PaperInfo.PaperKind)
+        Assert.True(doc.PaperInfo.Landscape)
+    End Sub
+
+    <Fact>
     Public Sub PrtDocumentToClsPrint_PutsRowsInTheirRegions()
         Dim doc As New PrtDocument With {.Name = "Thu", .Text = "Thử"}
         doc.PaperInfo.CalculateData()
