@@ -56,8 +56,8 @@ Partial Public Class CreateSchema
             ' The literal is XML, so the SQL not-equal is written as &lt;&gt;; a bare < would not
             ' parse. Adding the column as BIT NOT NULL DEFAULT((0)) fills existing rows with 0,
             ' and SQL Server names that default itself. For an existing column, a default other
-            ' than ((0)) is dropped, NULL rows are set to 0, and DF_huythuchi_thusangtamthu is
-            ' added. The column is then made BIT NOT NULL, which needs no NULL rows left. The
+            ' than ((0)) is dropped and DF_huythuchi_thusangtamthu is added, and NULL rows are
+            ' set to 0. The column is then made BIT NOT NULL, which needs no NULL rows left. The
             ' UPDATE goes through EXEC so the batch still compiles when the column does not exist
             ' yet.
             Dim x As XElement = <s>
@@ -79,10 +79,10 @@ BEGIN
 	BEGIN
 		SET @cmdcol = 'ALTER TABLE huythuchi DROP CONSTRAINT ' + @cmdcol
 		EXEC (@cmdcol)
-		SET @cmdcol = 'UPDATE huythuchi SET thusangtamthu = ''0'' WHERE thusangtamthu IS NULL'
-		EXEC (@cmdcol)
 		ALTER TABLE huythuchi ADD CONSTRAINT DF_huythuchi_thusangtamthu DEFAULT ((0)) FOR [thusangtamthu]
 	END
+	SET @cmdcol = 'UPDATE huythuchi SET thusangtamthu = ''0'' WHERE thusangtamthu IS NULL'
+	EXEC (@cmdcol)
 	ALTER TABLE huythuchi ALTER COLUMN [thusangtamthu] BIT NOT NULL
 END
 

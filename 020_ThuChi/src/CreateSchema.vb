@@ -351,7 +351,8 @@ IF NOT EXISTS (SELECT 1 FROM INFORMATION_SCHEMA.COLUMNS WHERE UPPER(TABLE_NAME) 
 ELSE
 BEGIN
 	
-	ALTER TABLE thuchi ALTER COLUMN [manganhang] INT NULL
+	IF OBJECT_ID('[FK_thuchi_dmnganhang]') IS NULL
+		ALTER TABLE thuchi ALTER COLUMN [manganhang] INT NULL
 END
 		</s>
         sql_s = elem.Value
