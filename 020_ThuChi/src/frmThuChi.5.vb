@@ -103,7 +103,7 @@ Partial Public Class frmThuChi
                 frm._flgTuDong = True
                 frm._flgIgnoreActive = True
                 frm._noiDungTuDong = noiDungTuDong
-                frm.Icon = Icon.FromHandle(My.Resources.money.GetHicon)
+                frm.Icon = TaoIconTien()
                 frm.DB = db
                 frmAct = frm
             End If
@@ -243,7 +243,7 @@ Partial Public Class frmThuChi
             frm._flgTuDong = True
             frm._flgIgnoreActive = True
             frm.Opacity = 0.01
-            frm.Icon = Icon.FromHandle(My.Resources.money.GetHicon)
+            frm.Icon = TaoIconTien()
             frm.DB = db
             If Not frm.NapBenhNhan(maKCB) Then
                 flgTr = False
@@ -300,7 +300,7 @@ Partial Public Class frmThuChi
             frm._flgTuDong = True
             frm._flgIgnoreActive = True
             frm.Opacity = 0.01
-            frm.Icon = Icon.FromHandle(My.Resources.money.GetHicon)
+            frm.Icon = TaoIconTien()
             frm.DB = db
             If Not frm.NapBenhNhan(maKCB) Then
                 flgTr = False
@@ -369,7 +369,7 @@ Partial Public Class frmThuChi
                     frm._flgTuDong = True
                     frm._flgIgnoreActive = True
                     frm.Opacity = 0.01
-                    frm.Icon = Icon.FromHandle(My.Resources.money.GetHicon)
+                    frm.Icon = TaoIconTien()
                     frm.DB = db
                     If Not frm.NapBenhNhan(maKCB) Then
                         ' Returns False with msg still empty, as cleared on entry.

@@ -224,7 +224,7 @@ EXIT_SUB:
             End With
 
             frm = frmNew
-            frm.Icon = Icon.FromHandle(My.Resources.money.GetHicon)
+            frm.Icon = TaoIconTien()
 
             hasNew = True
 

@@ -100,7 +100,7 @@ Inherits System.Windows.Forms.Form
         .StartPosition = FormStartPosition.Manual,
         ._flgTuDong = True,
         ._flgIgnoreActive = True}
-      frm.Icon = Icon.FromHandle(My.Resources.money.GetHicon)
+      frm.Icon = TaoIconTien()
       frmAct = frm
       flgLoad = True
     End If
