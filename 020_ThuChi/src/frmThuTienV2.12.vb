@@ -62,8 +62,7 @@ Partial Public Class frmThuTienV2
             Dim alt As String = tbCheck.Rows(0)("alt").ToString()
             If Not (ModGiapSys.IsNullOrEmpty(alt) OrElse ModMsgBox.MsgBox(alt, "", MessageBoxButtons.YesNo, MessageBoxIcon.Exclamation,
                                                                      MessageBoxDefaultButton.Button1) = Windows.Forms.DialogResult.Yes) Then
-                ' No sets cancel with msg empty, so nothing is rolled back and False is
-                ' returned.
+                ' No sets cancel before anything is written, and False is returned.
                 cancel = True
                 GoTo KetThuc
             End If
@@ -71,7 +70,10 @@ Partial Public Class frmThuTienV2
         If ModThietLap.bbNhapNoiDungThuChi = 2 AndAlso ModGiapSys.IsNullOrEmpty(_rDortalorPhieu("noidungtc")) Then
             Const msgstr As String = "Bạn chưa nhập nội dung thu chi." & vbNewLine &
                                      "Bạn có chắc chắn muốn để trống nội dung thu chi?"
-            If ModMsgBox.MsgBox(msgstr, Text, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) <> Windows.Forms.DialogResult.OK Then GoTo KetThuc
+            If ModMsgBox.MsgBox(msgstr, Text, MessageBoxButtons.OKCancel, MessageBoxIcon.Exclamation) <> Windows.Forms.DialogResult.OK Then
+                cancel = True
+                GoTo KetThuc
+            End If
         End If
 
         WriteLineConsole(Now.ToString("dd/MM/yyyy HH:mm") & ": Step 1 - 4")
@@ -760,7 +762,7 @@ Partial Public Class frmThuTienV2
         <%= infoBanDau %></s>.Value()
 
                     DB.CNDatatable(tbTCNguonTien, TbNames.thuchinguontien, s, True)
-                    infoBanDau = infoBanDau & vbCrLf & If(ModGiapSys.IsNullOrEmpty(s), "thành công.", "thất bại. Lỗi: " & vbCrLf)
+                    infoBanDau = infoBanDau & vbCrLf & If(ModGiapSys.IsNullOrEmpty(s), "thành công.", "thất bại. Lỗi: " & vbCrLf & s)
                     ModQuavoVia.LuuVetNguoiDung(DuLieuLV.KeKhaiLapNhat, infoBanDau, KeyLuuVet)
                     If Not ModGiapSys.IsNullOrEmpty(s) Then
                         s = "Lỗi khi lưu dữ liệu nguồn tiền: " + s
@@ -911,11 +913,11 @@ Partial Public Class frmThuTienV2
         End If
         WriteLineConsole(Now.ToString("dd/MM/yyyy HH:mm") & ": Step 1 - 19")
 
-' On failure of a new record, _rDortalorPhieu goes back to the template row. Every voucher already
-' written in this call is then deleted, each success or failure being logged. Edited vouchers are
-' not rolled back. When msg is empty, no deletion runs, even if cancel is set.
+' On failure or cancel of a new record, _rDortalorPhieu goes back to the template row. Every voucher
+' already written in this call is then deleted, each success or failure being logged. Edited
+' vouchers are not rolled back.
 KetThuc:
-        If Not ModGiapSys.IsNullOrEmpty(msg) Then
+        If Not ModGiapSys.IsNullOrEmpty(msg) OrElse cancel Then
             If AccessFlag = AccessFlags.NewRecord Then
                 _rDortalorPhieu = tbMaThuChi.Rows(0)
                 s = ""

@@ -55,7 +55,7 @@ Partial Public Class frmThuTienV2
         'PRO-1534: Tạo QR thanh toán không tiền mặt trên báo cáo CP
         If ModThietLap.inThuChiSinhQRTtKhongTm = 1 AndAlso
            (MaLoaiTc = MaLoaiTCs.ThanhToan OrElse MaLoaiTc = MaLoaiTCs.ThanhToanTamUng) AndAlso
-           _rDortalorPhieu IsNot Nothing AndAlso Not CBool(IsDBNull(_rDortalorPhieu("tienmat"), False)) Then
+           row IsNot Nothing AndAlso Not CBool(IsDBNull(row("tienmat"), False)) Then
 
             Dim transNo As String = ""
 
@@ -73,7 +73,7 @@ Partial Public Class frmThuTienV2
                         g.Clear(Color.White)
                     End Using
                 Else
-                    qrImage = DynQRPayHelper.GetQRNamA(SoPhieu, transNo, ModThietLap.maNganHangSinhQRTtKhongTm)
+                    qrImage = DynQRPayHelper.GetQRNamA(row("sophieu").ToString(), transNo, ModThietLap.maNganHangSinhQRTtKhongTm)
                 End If
 
             Catch ex As Exception
@@ -178,9 +178,9 @@ Partial Public Class frmThuTienV2
         'PRO-437 — Bổ sung thạm số in ma QR tạm ứng để in
         e.Params.TrySetValue("txtvietqr", txtVietQR, True)
 
-        ' Unlike the receipt button, this does not check _rDortalorPhieu or its tienmat flag before
-        ' generating the cashless QR.
-        If ModThietLap.inThuChiSinhQRTtKhongTm = 1 AndAlso (MaLoaiTc = MaLoaiTCs.ThanhToan OrElse MaLoaiTc = MaLoaiTCs.ThanhToanTamUng) Then
+        ' As on the receipt button, a cash slip gets no cashless QR.
+        If ModThietLap.inThuChiSinhQRTtKhongTm = 1 AndAlso (MaLoaiTc = MaLoaiTCs.ThanhToan OrElse MaLoaiTc = MaLoaiTCs.ThanhToanTamUng) AndAlso
+           row IsNot Nothing AndAlso Not CBool(IsDBNull(row("tienmat"), False)) Then
 
             Dim transNo As String = ""
 
@@ -193,7 +193,7 @@ Partial Public Class frmThuTienV2
                         g.Clear(Color.White)
                     End Using
                 Else
-                    qrImage = DynQRPayHelper.GetQRNamA(SoPhieu, transNo, ModThietLap.maNganHangSinhQRTtKhongTm)
+                    qrImage = DynQRPayHelper.GetQRNamA(row("sophieu").ToString(), transNo, ModThietLap.maNganHangSinhQRTtKhongTm)
                 End If
 
             Catch ex As Exception

@@ -151,26 +151,30 @@ Partial Public Class frmThuTienV2
                 txtTongChiPhi.Text = _
                     If(_rTienBN Is Nothing, "", FormatNumber(_rTienBN!tongchiphi - _rTienBN!tongtientru, iDinhDangThanhTien_, 0, iAnSo0VoNghiaTienTrenCacCs = 0)) _
                 Else txtTongChiPhi.Text = If(_rTienBN Is Nothing, "", FormatNumber(_rTienBN!tongchiphi, iDinhDangThanhTien_, 0, iAnSo0VoNghiaTienTrenCacCs = 0))
-                ToolTip.SetToolTip(txtTongChiPhi, DocSo(_tbTienBN.Rows(0).Item("tongchiphi"), False))
+                If _rTienBN Is Nothing Then
+                    WipeText(True, False, txtTongPhaiNop, txtTienPhaiNop, txtTienDaNop)
+                Else
+                    ToolTip.SetToolTip(txtTongChiPhi, DocSo(_tbTienBN.Rows(0).Item("tongchiphi"), False))
 
-                txtTongPhaiNop.Text = FormatNumber(_tbTienBN.Rows(0).Item("tongpnop"), iDinhDangThanhTien_, 0, iAnSo0VoNghiaTienTrenCacCs = 0)
-                ToolTip.SetToolTip(txtTongPhaiNop, DocSo(_tbTienBN.Rows(0).Item("tongpnop"), False))
+                    txtTongPhaiNop.Text = FormatNumber(_tbTienBN.Rows(0).Item("tongpnop"), iDinhDangThanhTien_, 0, iAnSo0VoNghiaTienTrenCacCs = 0)
+                    ToolTip.SetToolTip(txtTongPhaiNop, DocSo(_tbTienBN.Rows(0).Item("tongpnop"), False))
 
-                ' The sign of tongclpnop lives in the label and the colour; the box shows only its
-                ' size. For example, -50,000 shows 50,000 in blue as an amount to return, while 0
-                ' or more shows in red as still owed.
-                txtTienPhaiNop.Text = FormatNumber(Math.Abs(_tbTienBN.Rows(0)!tongclpnop), iDinhDangThanhTien_, 0, iAnSo0VoNghiaTienTrenCacCs = 0)
-                ToolTip.SetToolTip(txtTienPhaiNop, DocSo(Math.Abs(_tbTienBN.Rows(0)!tongclpnop), False))
+                    ' The sign of tongclpnop lives in the label and the colour; the box shows only its
+                    ' size. For example, -50,000 shows 50,000 in blue as an amount to return, while 0
+                    ' or more shows in red as still owed.
+                    txtTienPhaiNop.Text = FormatNumber(Math.Abs(_tbTienBN.Rows(0)!tongclpnop), iDinhDangThanhTien_, 0, iAnSo0VoNghiaTienTrenCacCs = 0)
+                    ToolTip.SetToolTip(txtTienPhaiNop, DocSo(Math.Abs(_tbTienBN.Rows(0)!tongclpnop), False))
 
-                txtTienDaNop.Text = FormatNumber(_tbTienBN.Rows(0).Item("tongdnop"), iDinhDangThanhTien_, 0, iAnSo0VoNghiaTienTrenCacCs = 0)
-                ToolTip.SetToolTip(txtTienDaNop, DocSo(_tbTienBN.Rows(0).Item("tongdnop"), False))
+                    txtTienDaNop.Text = FormatNumber(_tbTienBN.Rows(0).Item("tongdnop"), iDinhDangThanhTien_, 0, iAnSo0VoNghiaTienTrenCacCs = 0)
+                    ToolTip.SetToolTip(txtTienDaNop, DocSo(_tbTienBN.Rows(0).Item("tongdnop"), False))
 
-                If _tbTienBN.Rows(0).Item("tongclpnop") >= 0 Then _
-                lbPhaiNopThem.Text = "Còn P.Nộp" _
-                Else lbPhaiNopThem.Text = "Được T.Lại"
-                ToolTip.SetToolTip(lbPhaiNopThem, If(_tbTienBN.Rows(0).Item("tongclpnop") >= 0, "Tổng tiền bệnh nhân còn phải nộp.", "Tổng tiền bệnh nhân được trả lại."))
+                    If _tbTienBN.Rows(0).Item("tongclpnop") >= 0 Then _
+                    lbPhaiNopThem.Text = "Còn P.Nộp" _
+                    Else lbPhaiNopThem.Text = "Được T.Lại"
+                    ToolTip.SetToolTip(lbPhaiNopThem, If(_tbTienBN.Rows(0).Item("tongclpnop") >= 0, "Tổng tiền bệnh nhân còn phải nộp.", "Tổng tiền bệnh nhân được trả lại."))
 
-                txtTienPhaiNop.ForeColor = If(_tbTienBN.Rows(0)!tongclpnop >= 0, Color.Red, Color.Blue)
+                    txtTienPhaiNop.ForeColor = If(_tbTienBN.Rows(0)!tongclpnop >= 0, Color.Red, Color.Blue)
+                End If
             End If
         End If
 
