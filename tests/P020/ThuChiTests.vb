@@ -97,6 +97,33 @@ Public Class ThuChiTests
         Next
     End Sub
 
+    ''' <summary>The package picker: choosing with nothing loaded only says so; a ticked package hands on only its own
+    ''' detail rows, also beside a package of the same payment whose id passes 65535.</summary>
+    <Fact>
+    Public Sub ChonGoi_ChiDuaChiTietCuaGoiDaTich()
+        KetNoi()
+        Using frm As New ThuChi.frmChonGoiDeThu()
+            frm.Show()
+            Application.DoEvents()
+            ModMsgBox.ThongBaoCuoi = ""
+            TruyenMauTests.Nut(frm, "btnChon").PerformClick()
+            Assert.Equal("Không có gói chi phí nào được tích chọn.", ModMsgBox.ThongBaoCuoi)
+            Dim goi As New DataTable()
+            goi.Columns.Add("chon", GetType(Boolean)) : goi.Columns.Add("mathanhtoan", GetType(Integer)) : goi.Columns.Add("magoi", GetType(Integer))
+            goi.Rows.Add(False, 1, 7) : goi.Rows.Add(False, 1, 65543)
+            Dim ct As New DataTable()
+            ct.Columns.Add("mathanhtoan", GetType(Integer)) : ct.Columns.Add("magoi", GetType(Integer))
+            ct.Rows.Add(1, 7) : ct.Rows.Add(1, 65543)
+            TruyenMauTests.DatTruong(frm, "_tbDsThanhToanCt", ct)
+            frm.GetType().GetProperty("SrcContent", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frm, goi)
+            goi.Rows(0)("chon") = True
+            Dim chon As ThuChi.frmChonGoiDeThu.ChonGoiChiPhiEventArgs = Nothing
+            AddHandler frm.ChonGoiChiPhi, Sub(s, e) chon = e
+            TruyenMauTests.Nut(frm, "btnChon").PerformClick()
+            Assert.Equal(7, CInt(Assert.Single(chon.DanhSachThanhToanCt)("magoi")))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub ThuTienV2_CuaSoCu_MoVaNapDanhMuc_DenChoMayChu()
         KetNoi()
