@@ -492,6 +492,7 @@ StringFormatFlags)) With {.Trimming = StringTrimming.None, .Alignment = StringAl
             ' Note text is drawn in the row reserved at the bottom by iThemDongGhiChu.
             grO.DrawString(lblTLGhiChu.Text, xFont, Brushes.Black, New Rectangle(0, iLBCao + bmO.Height - iThemDongGhiChu, bmO.Width, xmau), oFormat)
         End If
+        grO.Dispose()
         bInNgang = False
         SetAnh(bmO)
 
