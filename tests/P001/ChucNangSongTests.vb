@@ -107,7 +107,52 @@ Public Class ChucNangSongTests
             TruyenMauTests.DatTruong(frm, "machandoan_", 5)
             frm.LuuPhieu()
             Assert.Equal("Không được để trống Tên Mẫu", ModMsgBox.ThongBaoCuoi)
+            ' The stand-in has no such table: the read error is reported, not a crash on a missing table.
+            TruyenMauTests.DieuKhien(frm, "txttenmau").Text = "Mẫu 1"
+            TruyenMauTests.DieuKhien(frm, "txttenchandoan").Text = "Đau"
+            frm.LuuPhieu()
+            Assert.Contains("cnschandoanthuongquy", ModMsgBox.ThongBaoCuoi)
         End Using
+    End Sub
+
+    ''' <summary>Cancelling an edit keeps the selected record, so a delete then asks for that record, not the first
+    ''' row's; a refused delete is reported.</summary>
+    <Fact>
+    Public Sub ChanDoan_HuyRoiXoa_GiuDongDangChon()
+        Dim ds As New DataTable
+        For Each c In {"makk", "tenchandoan", "tennv"} : ds.Columns.Add(c) : Next
+        ds.Columns.Add("ngay", GetType(Date)) : ds.Columns.Add("machandoantq", GetType(Integer)) : ds.Columns.Add("machandoan", GetType(Integer)) : ds.Columns.Add("manv", GetType(Integer))
+        ds.Rows.Add("1", "A", "NV1", #12/1/2026#, 11, 11, 1) : ds.Rows.Add("1", "B", "NV1", #12/2/2026#, 22, 22, 1)
+        Dim quanTri = ModSystem.bTaiKhoanQuanTri_
+        Dim tq As New DataTable("cnschandoanthuongquy")
+        tq.Columns.Add("machandoantq", GetType(Integer))
+        TruyenMauTests.KetNoi(tq)
+        Try
+            ModSystem.bTaiKhoanQuanTri_ = True
+            Using frm As New frmCDDDThuongQuy()
+                TruyenMauTests.Mo(frm)
+                Dim luoi = CType(TruyenMauTests.DieuKhien(frm, "dtgDanhSach"), DataGridView)
+                luoi.DataSource = ds.Copy()
+                luoi.CurrentCell = luoi.Rows(1).Cells.Cast(Of DataGridViewCell).First(Function(o) o.Visible)
+                TruyenMauTests.DatTruong(frm, "bThemSua", 2)
+                frm.Huy()
+                ModMsgBox.ThongBaoCuoi = ""
+                TruyenMauTests.Nut(frm, "btnXoa").PerformClick()
+                ' The stand-in runs no DELETE text; its refusal is reported and names the record asked for.
+                Assert.Contains("where machandoantq = 22.", ModMsgBox.ThongBaoCuoi)
+            End Using
+            Using frm As New frmChanDoanDieuDuong() With {.sMakcb = "BN01"}
+                TruyenMauTests.Mo(frm)
+                Dim luoi = CType(TruyenMauTests.DieuKhien(frm, "dtgDanhSach"), DataGridView)
+                luoi.DataSource = ds.Copy()
+                luoi.CurrentCell = luoi.Rows(1).Cells.Cast(Of DataGridViewCell).First(Function(o) o.Visible)
+                TruyenMauTests.DatTruong(frm, "bThemSua", 2)
+                frm.Huy()
+                Assert.Equal(22, CInt(TruyenMauTests.Truong(frm, "machandoan_")))
+            End Using
+        Finally
+            ModSystem.bTaiKhoanQuanTri_ = quanTri
+        End Try
     End Sub
 
     <Fact>
