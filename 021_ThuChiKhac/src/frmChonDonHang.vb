@@ -7,6 +7,8 @@ Imports LrHelperCore
 ''' reload data.
 ''' </summary>
 Public Class frmChonDonHang
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
 #Region "Biến hệ thống"
     Protected _flgIgnore As Boolean = False
     Protected _dialogResult As DialogResult = Windows.Forms.DialogResult.None
@@ -174,7 +176,9 @@ Public Class frmChonDonHang
         _flgIgnore = True
 
         InitializeComponent()
-        Icon = Icon.FromHandle(My.Resources.PickUp.GetHicon)
+        Dim hIcon As IntPtr = My.Resources.PickUp.GetHicon
+        Icon = CType(Icon.FromHandle(hIcon).Clone(), Icon)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
         ClsDongBoLuoi.DongBoLuoi(New DataGridView() {dtgDsPhieu, dtgChiTiet})
         dtgDsPhieu.BorderStyle = BorderStyle.None
         dtgDsPhieu.MultiSelect = True

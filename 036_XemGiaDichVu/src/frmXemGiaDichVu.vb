@@ -10,6 +10,8 @@ Imports LrSystemCore.ModMsgBox
 Imports LrSystemCore.ModDiChuyenConTro
 
 Public Class frmXemGiaDichVu
+    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
 #Region " fields "
     Protected Friend _bFlgIgnore As Boolean = False
     Protected Friend _maDoiTuongDef As Integer = Integer.MinValue
@@ -41,7 +43,9 @@ Public Class frmXemGiaDichVu
         SuaLoiDongBoLuoi(dtgGiaDichVu)
         DongBoTextBox(Me)
         dtgGiaDichVu.BorderStyle = BorderStyle.None
-        Me.Icon = Icon.FromHandle(My.Resources.money.GetHicon)
+        Dim hIcon As IntPtr = My.Resources.money.GetHicon
+        Me.Icon = CType(Icon.FromHandle(hIcon).Clone(), Icon)
+        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
         ' The grid's own border is off, so 1-pixel silver strips docked inside it draw the left,
         ' right and bottom edges.
         Dim v As Control = New Control() With {.Width = 1, .BackColor = Color.Silver, .Dock = DockStyle.Left}
