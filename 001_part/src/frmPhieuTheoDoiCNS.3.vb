@@ -44,6 +44,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                     CuaSo.Dich(Me, "")
                     NutBam("1122223")
                 End If
+                go.Dispose()
                 Return True
             Case Keys.F12
                 ' Without Ctrl, F12 is not consumed. It falls through to the Alt and no-modifier

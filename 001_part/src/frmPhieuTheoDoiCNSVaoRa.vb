@@ -37,6 +37,7 @@ Public Class frmPhieuTheoDoiCNSVaoRa
                 If frmDich.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     CuaSo.Dich(Me, "")
                 End If
+                frmDich.Dispose()
             Case Keys.Escape  'Thoat
                 DialogResult = Windows.Forms.DialogResult.Cancel
                 Me.Close()

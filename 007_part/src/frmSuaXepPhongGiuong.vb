@@ -45,6 +45,7 @@ Public Class frmSuaXepPhongGiuong
                 If f.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     CuaSo.Dich(Me)
                 End If
+                f.Dispose()
                 Return True
         End Select
         If DiChuyenConTro(keyData, oldControl, False, , , dtgXepPhongGiuong) Then

@@ -194,6 +194,7 @@ abort:
         ElseIf keyData = Keys.F11 Then
             Dim oFrm As New LrSystemCore.frmDichThuat(Me, "")
             If oFrm.ShowDialog(Me) = DialogResult.OK Then Call LrSystemCore.CuaSo.Dich(Me, "")
+            oFrm.Dispose()
             Return True
         End If
 

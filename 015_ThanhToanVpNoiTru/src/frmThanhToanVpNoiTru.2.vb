@@ -140,6 +140,7 @@ Partial Public Class frmThanhToanVpNoiTru
             If dlg.ShowDialog(Me) = DialogResult.OK Then
                 CuaSo.Dich(Me, "")
             End If
+            dlg.Dispose()
             Return True
         ElseIf keyData = Keys.Escape Then
             btnThoat.PerformClick()

@@ -751,6 +751,7 @@ Public Class frmNguonTienThu
         If keyData = Keys.F11 Then
             Dim frm As New LrSystemCore.frmDichThuat(Me, "")
             If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then LrSystemCore.CuaSo.Dich(Me, "")
+            frm.Dispose()
             Return True
         Else
             Select Case keyData

@@ -42,6 +42,7 @@ Partial Public Class frmThuThuatLam
             Case Keys.F11 ''Dịch ngôn ngữ
                 Dim frmDichThuat1 = New frmDichThuat(Me)
                 If frmDichThuat1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then CuaSo.Dich(Me)
+                frmDichThuat1.Dispose()
                 Return True
             Case Keys.F12
                 ' Any control outside the four named grids updates the layout of dgvTT.

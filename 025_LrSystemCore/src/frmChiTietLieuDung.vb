@@ -91,6 +91,7 @@ Public Class frmChiTietLieuDung
 
                 End If
 
+                oDichThuat.Dispose()
                 Return True
 
                 '- F12: Thiết lập định dạng lưới

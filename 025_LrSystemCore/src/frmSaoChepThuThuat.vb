@@ -42,6 +42,7 @@ Public Class frmSaoChepThuThuat
                     Call CuaSo.Dich(Me, "")
                 End If
 
+                frm.Dispose()
                 Return True
 
             Case Keys.F12

@@ -126,6 +126,7 @@ Partial Public Class frmToDieuTri
                     CuaSo.Dich(Me, "")
                     NutBam("122211113")
                 End If
+                f.Dispose()
                 Return True
 
             Case Keys.F12

@@ -40,6 +40,7 @@ Partial Public Class frmTongHopBanLe
                     CuaSo.Dich(Me, "")
                 End If
 
+                _f.Dispose()
                 Return True
             Case Keys.F12 Or Keys.Control
                 ' Only admins can save grid layouts. For other users the key is swallowed.

@@ -24,6 +24,7 @@ Partial Public Class frmTraCuuTon
             Case Keys.F11
                 Dim f As New frmDichThuat(Me, "")
                 If f.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then CuaSo.Dich(Me, "")
+                f.Dispose()
                 Return True
             Case Keys.Control Or Keys.F12
                 ' The key is consumed even when focus is on neither grid, and in that case nothing

@@ -53,6 +53,7 @@ Public Class frmTongHopTraVo
                 If frmDT.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     CuaSo.Dich(Me, "")
                 End If
+                frmDT.Dispose()
                 ' Returning True stops the key from going further once the dialog has been
                 ' handled.
                 Return True

@@ -130,6 +130,7 @@ Partial Public Class frmTraLaiDichVu
                 If frm.ShowDialog(Me) = DialogResult.OK Then
                     CuaSo.Dich(Me, "")
                 End If
+                frm.Dispose()
                 Return True
             Case Keys.F12
                 Call ModHieuCom.CapNhatDinhDang(dtgChiTietTra, dtTraLaiCT, Me.Name & "_" & dtgChiTietTra.Name, sDinhDangCTPhieu_, 0, "dgvc", True)

@@ -70,6 +70,7 @@ Partial Public Class frmTraLaiThuocVatTu
                 If f.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     LrSystemCore.CuaSo.Dich(Me)
                 End If
+                f.Dispose()
                 Return True
 
 

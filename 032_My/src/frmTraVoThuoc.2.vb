@@ -91,6 +91,7 @@ Partial Public Class frmTraVoThuoc
                 If frm.ShowDialog(Me) = DialogResult.OK Then
                     LrSystemCore.CuaSo.Dich(Me, "")
                 End If
+                frm.Dispose()
                 Return True
             ' This case is the Ctrl+F12 combination. It acts only on whichever of the four grids
             ' has focus and does nothing elsewhere.

@@ -73,6 +73,7 @@ Partial Public Class frmTraVoPhieuDuTru
                 If _frm.ShowDialog(Me) = DialogResult.OK Then
                     CuaSo.Dich(Me, "")
                 End If
+                _frm.Dispose()
                 Return True
                 'change grid
             Case Keys.Control Or Keys.F12

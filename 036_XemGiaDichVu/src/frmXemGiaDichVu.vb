@@ -118,6 +118,7 @@ Public Class frmXemGiaDichVu
             Dim frm As New LrSystemCore.frmDichThuat(Me, "")
             ' Translate again only when the translation dialog returns OK.
             If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then Call Dich(Me, "")
+            frm.Dispose()
             Return True
         End If
 

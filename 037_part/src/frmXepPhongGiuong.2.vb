@@ -64,6 +64,7 @@ Partial Public Class frmXepPhongGiuong
                     CuaSo.Dich(Me, "")
                     Huy()
                 End If
+                frmDich.Dispose()
                 Return True
 
             Case Keys.Escape

@@ -49,6 +49,7 @@ Partial Public Class frmXuatDungChung
                 If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     CuaSo.Dich(Me, "")
                 End If
+                frm.Dispose()
                 Return True
             Case Keys.F12 Or Keys.Control
                 ' Non-admins still have Ctrl+F12 consumed. For admins, only the grid that has

@@ -73,6 +73,7 @@ Partial Public Class frmXuatKho
                 If oForm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
                     CuaSo.Dich(Me, "")
                 End If
+                oForm.Dispose()
                 Return True
 
             Case Keys.F12 Or Keys.Control

@@ -240,6 +240,7 @@ Partial Public Class frmTongHopTraLai
                 Dim _fr As New frmDichThuat(Me, "")
                 ' The screen is retranslated only when the dialog closes with OK.
                 If _fr.ShowDialog(Me) = DialogResult.OK Then CuaSo.Dich(Me, "")
+                _fr.Dispose()
                 Return True
             ' This matches Ctrl+F12 exactly; F12 with other modifiers goes to Case Else.
             Case (Keys.F12 Or Keys.Control)
