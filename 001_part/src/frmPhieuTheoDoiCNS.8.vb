@@ -272,13 +272,6 @@ Partial Public Class frmPhieuTheoDoiCNS
     , txtTLTenC15.Validated, txtTLTenC15DV.Validated, txtTLTenC16.Validated, txtTLTenC16DV.Validated, txtTLTenC17.Validated, txtTLTenC17DV.Validated, txtTLTenC18.Validated, txtTLTenC18DV.Validated, txtTLTenC19.Validated, txtTLTenC19DV.Validated, txtTLTenC12.Validated, txtTLTenC12DV.Validated _
     , txtTLTenC13.Validated, txtTLTenC13DV.Validated, txtTLTenC14.Validated, txtTLTenC14DV.Validated, txtTLTenC5.Validated, txtTLTenC4.Validated, txtTLTenC4DV.Validated, txtTLTenC5DV.Validated
         If Disposing Then Exit Sub
-        If sender Is txtTLSoDongThem Then
-            If txtTLSoDongThem.LrGiaTri < 2 Then
-                txtTLSoDongThem.LrGiaTri = 2
-            ElseIf txtTLSoDongThem.LrGiaTri > 16 Then
-                txtTLSoDongThem.LrGiaTri = 16
-            End If
-        End If
         ' A label is renamed only when its box is ticked and the name is not blank. Unticking does
         ' not restore the old label.
         If txtTLTenC4.Text.Trim <> "" AndAlso chkTLTenC4.Checked Then lblC4.Text = txtTLTenC4.Text & ":"
