@@ -167,39 +167,8 @@ Public Class frmKetThucTM
                 MsgBox("Đã ký số không thể xóa!", _THONGBAO_, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, Nothing, 0)
                 Exit Sub
             End If
-            sLoi = ""
-            ' Clearing sends DBNull for every field. thongbao1 (size 8) and thongbao2 (size 4000)
-            ' come back as a code and its text, read as oKetQua(0) and oKetQua(1).
-            Dim oKetQua As Object() = duLieuLamViec_.StoredExecReturn("spupdketthugalbemexmau", sLoi, _
-                                                          New String() {"thongbao1", "8", "thongbao2", "4000"}, _
-                                                          "madutru", SqlDbType.Int, LrBanGhi("madutru"), _
-                                                          "iddonvimau", SqlDbType.Int, LrBanGhi("iddonvimau"), _
-                                                          "ngaykt", SqlDbType.SmallDateTime, DBNull.Value, _
-                                                          "mabskt", SqlDbType.Int, DBNull.Value, _
-                                                          "maddkt", SqlDbType.Int, DBNull.Value, _
-                                                          "soluongyc", SqlDbType.Decimal, DBNull.Value, _
-                                                          "soluongtt", SqlDbType.Decimal, DBNull.Value, _
-                                                          "nhanxet", SqlDbType.NVarChar, DBNull.Value, _
-                                                          "thongbao1", SqlDbType.Int, 0, _
-                                                          "thongbao2", SqlDbType.NVarChar, "")
-            If sLoi <> "" Then
-                ThongBao.Hien(52548, sLoi)
-                Exit Sub
-            End If
-            ' The row is blanked only when the returned code is 0, so the caller's row matches the
-            ' database.
-            If oKetQua(0) <> 0 Then
-                ThongBao.Hien(oKetQua(0), oKetQua(1))
-            Else
-                LrBanGhi("ngaykt") = DBNull.Value
-                LrBanGhi("mabskt") = DBNull.Value
-                LrBanGhi("maddkt") = DBNull.Value
-                LrBanGhi("soluongyc") = DBNull.Value
-                LrBanGhi("soluongtt") = DBNull.Value
-                LrBanGhi("nhanxet") = DBNull.Value
-                Me.DialogResult = Windows.Forms.DialogResult.OK
-                Me.Close()
-            End If
+            ' Clearing sends DBNull for every field.
+            GhiKetThuc(DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value, DBNull.Value)
         End With
     End Sub
     Private Sub btnLuu_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnLuu.Click
@@ -257,38 +226,45 @@ Public Class frmKetThucTM
                 MsgBox("Đã ký số không thể thao tác!", _THONGBAO_, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, Nothing, 0)
                 Exit Sub
             End If
-            sLoi = ""
-            Dim oKetQua As Object() = duLieuLamViec_.StoredExecReturn("spupdketthugalbemexmau", sLoi, _
-                                                          New String() {"thongbao1", "8", "thongbao2", "4000"}, _
-                                                          "madutru", SqlDbType.Int, LrBanGhi("madutru"), _
-                                                          "iddonvimau", SqlDbType.Int, LrBanGhi("iddonvimau"), _
-                                                          "ngaykt", SqlDbType.SmallDateTime, txtNgayKT.Value, _
-                                                          "mabskt", SqlDbType.Int, txtMaBSKT.Tag, _
-                                                          "maddkt", SqlDbType.Int, txtMaDDKT.Tag, _
-                                                          "soluongyc", SqlDbType.Decimal, txtSoLuongYC.Text, _
-                                                          "soluongtt", SqlDbType.Decimal, txtSoLuongTT.Text, _
-                                                          "nhanxet", SqlDbType.NVarChar, txtNhanXet.Text, _
-                                                          "thongbao1", SqlDbType.Int, 0, _
-                                                          "thongbao2", SqlDbType.NVarChar, "")
-            If sLoi <> "" Then
-                ThongBao.Hien(52548, sLoi)
-                Exit Sub
-            End If
-            If oKetQua(0) <> 0 Then
-                ThongBao.Hien(oKetQua(0), oKetQua(1))
-                Exit Sub
-            End If
-            ' The row is updated only after the procedure returns code 0, and the caller sees
-            ' DialogResult.OK.
-            LrBanGhi("ngaykt") = txtNgayKT.Value
-            LrBanGhi("mabskt") = txtMaBSKT.Tag
-            LrBanGhi("maddkt") = txtMaDDKT.Tag
-            LrBanGhi("soluongyc") = txtSoLuongYC.Text
-            LrBanGhi("soluongtt") = txtSoLuongTT.Text
-            LrBanGhi("nhanxet") = txtNhanXet.Text
-            Me.DialogResult = Windows.Forms.DialogResult.OK
-            Me.Close()
+            GhiKetThuc(txtNgayKT.Value, txtMaBSKT.Tag, txtMaDDKT.Tag, txtSoLuongYC.Text, txtSoLuongTT.Text, txtNhanXet.Text)
         End With
+    End Sub
+    ''' <summary>
+    ''' Writes the end of the transfusion through spupdketthugalbemexmau. thongbao1 (size 8) and
+    ''' thongbao2 (size 4000) come back as a code and its text, read as oKetQua(0) and oKetQua(1).
+    ''' The record takes the values only when the code is 0, so the caller's row matches the
+    ''' database, and the caller sees DialogResult.OK.
+    ''' </summary>
+    Private Sub GhiKetThuc(ngaykt As Object, mabskt As Object, maddkt As Object, soluongyc As Object, soluongtt As Object, nhanxet As Object)
+        Dim sLoi As String = ""
+        Dim oKetQua As Object() = duLieuLamViec_.StoredExecReturn("spupdketthugalbemexmau", sLoi, _
+                                                      New String() {"thongbao1", "8", "thongbao2", "4000"}, _
+                                                      "madutru", SqlDbType.Int, LrBanGhi("madutru"), _
+                                                      "iddonvimau", SqlDbType.Int, LrBanGhi("iddonvimau"), _
+                                                      "ngaykt", SqlDbType.SmallDateTime, ngaykt, _
+                                                      "mabskt", SqlDbType.Int, mabskt, _
+                                                      "maddkt", SqlDbType.Int, maddkt, _
+                                                      "soluongyc", SqlDbType.Decimal, soluongyc, _
+                                                      "soluongtt", SqlDbType.Decimal, soluongtt, _
+                                                      "nhanxet", SqlDbType.NVarChar, nhanxet, _
+                                                      "thongbao1", SqlDbType.Int, 0, _
+                                                      "thongbao2", SqlDbType.NVarChar, "")
+        If sLoi <> "" Then
+            ThongBao.Hien(52548, sLoi)
+            Exit Sub
+        End If
+        If oKetQua(0) <> 0 Then
+            ThongBao.Hien(oKetQua(0), oKetQua(1))
+            Exit Sub
+        End If
+        LrBanGhi("ngaykt") = ngaykt
+        LrBanGhi("mabskt") = mabskt
+        LrBanGhi("maddkt") = maddkt
+        LrBanGhi("soluongyc") = soluongyc
+        LrBanGhi("soluongtt") = soluongtt
+        LrBanGhi("nhanxet") = nhanxet
+        Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Close()
     End Sub
     Private Sub btnHuy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHuy.Click
         Me.DialogResult = Windows.Forms.DialogResult.Cancel
