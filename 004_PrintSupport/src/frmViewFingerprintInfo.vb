@@ -51,8 +51,6 @@ Public Class frmViewFingerprintInfo
 
 #Region "Constructors"
 
-    Private Declare Auto Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
-
     ''' <summary>
     ''' Hiển thị thông tin ký vân tay.
     ''' </summary>
@@ -71,11 +69,7 @@ Public Class frmViewFingerprintInfo
         ' Add any initialization after the InitializeComponent() call.
 
         Using bmpIcon As System.Drawing.Bitmap = My.Resources.Resources.BlankFingerprint
-            Dim hIcon As IntPtr = bmpIcon.GetHicon()
-            Using tmpIcon As System.Drawing.Icon = System.Drawing.Icon.FromHandle(hIcon)
-                Me.Icon = CType(tmpIcon.Clone(), System.Drawing.Icon)
-            End Using
-            If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
+            Me.Icon = CommonComponents.ImageUlt.IconFromBitmap(bmpIcon)
         End Using
 
         _FingerprintInfo = signInfo

@@ -10,8 +10,6 @@ Public Class frmViewSignInfo
     Protected _SignatureInfo As LrSystemCore.IBVSTSignatureData = Nothing
     Protected _MessageBoxTitle As String = "Thông tin ký"
 
-    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
-
     Public Property SignatureInfo As LrSystemCore.IBVSTSignatureData
         Get
             Return _SignatureInfo
@@ -116,9 +114,7 @@ Public Class frmViewSignInfo
         ' _flgIgnore stays True while the designer controls are being built.
         _flgIgnore = True
         InitializeComponent()
-        Dim hIcon As IntPtr = My.Resources.Resources.Sign.GetHicon
-        Me.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone, System.Drawing.Icon)
-        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
+        Me.Icon = CommonComponents.ImageUlt.IconFromBitmap(My.Resources.Resources.Sign)
         _SignatureInfo = signInfo
         _flgIgnore = False
     End Sub

@@ -37,8 +37,6 @@ Public Class frmThietLapKhungGio
     Protected Friend _dialogResult As DialogResult = DialogResult.None
     Protected Friend _txtEditing As TextBox = Nothing
 
-    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
-
 #End Region
 
 #Region "IDisposable Support"
@@ -228,9 +226,7 @@ Public Class frmThietLapKhungGio
         'This call is required by the Windows Form Designer.
         InitializeComponent()
         ' Add any initialization after the InitializeComponent() call.
-        Dim hIcon As IntPtr = My.Resources.Options.GetHicon()
-        Me.Icon = CType(Drawing.Icon.FromHandle(hIcon).Clone(), Drawing.Icon)
-        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
+        Me.Icon = CommonComponents.ImageUlt.IconFromBitmap(My.Resources.Options)
 
         '//////////////////////////////////////////////////////////////
         DongBoLuoi(dtgKhungGio)

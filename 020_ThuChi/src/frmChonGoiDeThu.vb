@@ -20,7 +20,6 @@ Partial Public Class frmChonGoiDeThu
     Protected Friend _tbDsGoi As DataTable = Nothing
     Protected Friend _tbDsThanhToanCt As DataTable = Nothing
     Protected Friend _MaKCB As String = "" ' Xem mô tả của member tương ứng của class Property trên
-    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
     Protected Friend Property SrcContent() As DataTable
         Get
             Return CType(dtgContent.DataSource, DataTable)
@@ -170,9 +169,7 @@ _exit:
         '
         ' Add any Friend Protected Form initialization after the InitializeComponent() call.
         '
-        Dim hIcon As IntPtr = My.Resources.Group.GetHicon()
-        Me.Icon = CType(Icon.FromHandle(hIcon).Clone(), Icon)
-        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
+        Me.Icon = CommonComponents.ImageUlt.IconFromBitmap(My.Resources.Group)
         '
         Call DongBoLuoi(dtgContent)
         dtgContent.BorderStyle = BorderStyle.None

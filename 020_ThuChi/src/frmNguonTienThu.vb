@@ -951,7 +951,6 @@ Public Class frmNguonTienThu
     End Function
 #End Region
 #Region "Constructor"
-    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
     Public Sub New(ByVal maLoaiTC As LrHelperCore.MaLoaiTCs, ByVal mathuchi As Integer, ByVal soPhieu As String,
                    ByVal maKCB As String, ByVal keyLuuVet As String)
         ' Set during construction so grid events raised while controls are built skip the
@@ -960,9 +959,7 @@ Public Class frmNguonTienThu
 
         InitializeComponent()
 
-        Dim hIcon As IntPtr = My.Resources.NguonTien.GetHicon()
-        Me.Icon = CType(System.Drawing.Icon.FromHandle(hIcon).Clone(), System.Drawing.Icon)
-        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
+        Me.Icon = CommonComponents.ImageUlt.IconFromBitmap(My.Resources.NguonTien)
 
         Call ModDongBoLuoi.DongBoLuoi(dtgNguonTien)
         LrSystemCore.clsUltPrirenor.SuaLoiDongBoLuoi(dtgNguonTien)

@@ -28,22 +28,11 @@ Partial Public Class frmThuChi
 
 #Region "Methods"
 
-    <System.Runtime.InteropServices.DllImport("user32.dll", EntryPoint:="DestroyIcon")>
-    Private Shared Function HuyIconHandle(hIcon As IntPtr) As Boolean
-    End Function
-
     ''' <summary>
     ''' Builds the money icon as an icon that owns its own handle, and frees the temporary handle.
     ''' </summary>
     Private Shared Function TaoIconTien() As System.Drawing.Icon
-        Dim hIcon As IntPtr = My.Resources.money.GetHicon
-        Try
-            Using tmp = System.Drawing.Icon.FromHandle(hIcon)
-                Return CType(tmp.Clone(), System.Drawing.Icon)
-            End Using
-        Finally
-            If Environment.OSVersion.Platform = PlatformID.Win32NT Then HuyIconHandle(hIcon)
-        End Try
+        Return CommonComponents.ImageUlt.IconFromBitmap(My.Resources.money)
     End Function
 
 #Region "Tự động tạm ứng"

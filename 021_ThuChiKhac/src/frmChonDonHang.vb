@@ -7,8 +7,6 @@ Imports LrHelperCore
 ''' reload data.
 ''' </summary>
 Public Class frmChonDonHang
-    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
-
 #Region "Biến hệ thống"
     Protected _flgIgnore As Boolean = False
     Protected _dialogResult As DialogResult = Windows.Forms.DialogResult.None
@@ -176,9 +174,7 @@ Public Class frmChonDonHang
         _flgIgnore = True
 
         InitializeComponent()
-        Dim hIcon As IntPtr = My.Resources.PickUp.GetHicon
-        Icon = CType(Icon.FromHandle(hIcon).Clone(), Icon)
-        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
+        Icon = CommonComponents.ImageUlt.IconFromBitmap(My.Resources.PickUp)
         ClsDongBoLuoi.DongBoLuoi(New DataGridView() {dtgDsPhieu, dtgChiTiet})
         dtgDsPhieu.BorderStyle = BorderStyle.None
         dtgDsPhieu.MultiSelect = True

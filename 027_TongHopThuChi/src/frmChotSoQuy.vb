@@ -8,8 +8,6 @@ Imports LrThietLap
 Imports LrQuyen
 
 Public Class frmChotSoQuy
-    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
-
     ''' <summary>
     ''' Bit flags for DoGetData: TatCa = 1 + 2 + 4 and TatCaTruDanhMuc = 2 + 4.
     ''' </summary>
@@ -301,9 +299,7 @@ Public Class frmChotSoQuy
         InitializeComponent()
 
         ' Thêm bất cứ mã nào sau lời gọi InitializeComponent().
-        Dim hIcon As IntPtr = My.Resources.ChotTonQuy.GetHicon
-        Icon = CType(Icon.FromHandle(hIcon).Clone(), Icon)
-        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
+        Icon = CommonComponents.ImageUlt.IconFromBitmap(My.Resources.ChotTonQuy)
 
         ModDongBoLuoi.DongBoLuoi(dtgContent)
         clsUltGiap.SuaLoiDongBoLuoi(dtgContent)

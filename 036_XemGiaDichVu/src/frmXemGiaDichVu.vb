@@ -10,8 +10,6 @@ Imports LrSystemCore.ModMsgBox
 Imports LrSystemCore.ModDiChuyenConTro
 
 Public Class frmXemGiaDichVu
-    Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
-
 #Region " fields "
     Protected Friend _bFlgIgnore As Boolean = False
     Protected Friend _maDoiTuongDef As Integer = Integer.MinValue
@@ -43,9 +41,7 @@ Public Class frmXemGiaDichVu
         SuaLoiDongBoLuoi(dtgGiaDichVu)
         DongBoTextBox(Me)
         dtgGiaDichVu.BorderStyle = BorderStyle.None
-        Dim hIcon As IntPtr = My.Resources.money.GetHicon
-        Me.Icon = CType(Icon.FromHandle(hIcon).Clone(), Icon)
-        If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
+        Me.Icon = CommonComponents.ImageUlt.IconFromBitmap(My.Resources.money)
         ' The grid's own border is off, so 1-pixel silver strips docked inside it draw the left,
         ' right and bottom edges.
         Dim v As Control = New Control() With {.Width = 1, .BackColor = Color.Silver, .Dock = DockStyle.Left}

@@ -14,6 +14,22 @@ Namespace CommonComponents
             Return CType(img.Clone(), Image)
         End Function
 
+        ''' <summary>
+        ''' A window icon made from the bitmap. The icon holds its own copy, so the handle GetHicon makes is freed here
+        ''' (through Windows' DestroyIcon, which Mono lacks).
+        ''' </summary>
+        Public Shared Function IconFromBitmap(ByVal bmp As Bitmap) As Icon
+            Dim hIcon As IntPtr = bmp.GetHicon()
+            Try
+                Using tmp = Icon.FromHandle(hIcon)
+                    Return CType(tmp.Clone(), Icon)
+                End Using
+            Finally
+                If Environment.OSVersion.Platform = PlatformID.Win32NT Then DestroyIcon(hIcon)
+            End Try
+        End Function
+        Private Declare Function DestroyIcon Lib "user32.dll" (ByVal hIcon As IntPtr) As Boolean
+
         ''' <summary>The file format of the image; an image made in memory counts as Bmp.</summary>
         Public Shared Function GetImageFormat(ByVal img As Image) As ImageFormat
             If img Is Nothing Then Return ImageFormat.Bmp
