@@ -179,8 +179,9 @@ Partial Public Class frmThuChi
             If Not ChkCoTheThaoTac(r) Then Continue For
             ' With selectedOnly, the selection becomes exactly the listed rows and every other row
             ' is cleared. Without it, listed rows are added and other rows are left unchanged.
-            If Not selectedOnly OrElse ht.Contains(CLng(r("mathanhtoanct"))) Then
-                If ht.Contains(CLng(r("mathanhtoanct"))) Then
+            Dim coTrongDs As Boolean = Not r.IsNull("mathanhtoanct") AndAlso ht.Contains(CLng(r("mathanhtoanct")))
+            If Not selectedOnly OrElse coTrongDs Then
+                If coTrongDs Then
                     Dim chd As Boolean = False
                     If IsDBNull(r("tienbn"), 0) <> 0 Then
                         r("thubn") = True
@@ -205,6 +206,7 @@ Partial Public Class frmThuChi
                 If CBool(r("thuch")) Then r.Item("thuch") = False
 
                 If CBool(r("thudc")) Then r.Item("thudc") = False
+                CongTongTien(r)
             End If
 
 
