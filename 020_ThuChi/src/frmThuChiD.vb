@@ -33,7 +33,7 @@ Partial Public Class frmThuChi
         With Me
 
             'Nap du lieu
-            If Not _flgKhongNapLaiDlTruocLuu AndAlso Not .ReLoad(If(flgInsert, CType(0, Datas), Datas.TrangThaiBN), False) Then GoTo Invalid
+            If Not _flgKhongNapLaiDlTruocLuu AndAlso Not .ReLoad(If(flgInsert, CType(0, Datas), Datas.TrangThaiBN), False) Then msg = "Lỗi khi nạp lại dữ liệu." : GoTo Invalid
 
             '1. Kiem tra he thong
             'Chan them phieu, sua phieu trong ngay truoc khi mo he thong
@@ -42,7 +42,7 @@ Partial Public Class frmThuChi
                 tNow = ModSoldarenHel.Now(Nothing)
                 msg = "Thiết lập " & ModPrirenorSys.GetMemberName(Function() ModThietLap.iNgayKhoaHeThong) &
                     " đã khóa hệ thống, bạn không thể " & (If(flgInsert, "thêm", "sửa")) &
-                    " phiếu với ngày lập phiếu từ " & CType(tNow.Month - 1, String) & "/" & tNow.Year & " trở về trước."
+                    " phiếu với ngày lập phiếu từ " & CType(tNow.AddMonths(-1).Month, String) & "/" & tNow.AddMonths(-1).Year & " trở về trước."
 
                 Exit Function
             ElseIf Not flgInsert Then
@@ -71,7 +71,7 @@ Partial Public Class frmThuChi
                 ElseIf DaKhoaPhieu Then 'Goi sau CheckQuyen de fix bug 0036647
 
                     msg = "Ngày lập phiếu [" & CType(_rDortalorPhieu("ngay"), Date).ToString("dd/MM/yyyy HH:mm") & _
-                        "] đã được khóa " & (IIf(ModPrirenorSys.IsDBNull(_rDortalorPhieu("dakhoaso")), "sổ", "ca")) & " thu chi."
+                        "] đã được khóa " & (IIf(CBool(ModPrirenorSys.IsDBNull(_rDortalorPhieu("dakhoaso"), False)), "sổ", "ca")) & " thu chi."
 
                     'Nhung thao tac se anh huong den du lieu truoc de thong evrofen thi user khong duoc phep thao tac, o day la sua phieu
                     'Dua tren cai nay chung ta khong can check thao tac neu sua phieu thu sau khi da thanh toan
@@ -85,7 +85,7 @@ Partial Public Class frmThuChi
             'Chi xu ly phan nay sau khi da biet khong thuoc phan khoa he thong
             '2. Kiem tra benh nhan
             'Nap trang thai du lieu ben duoi neu can
-            If Not _flgKhongNapLaiDlTruocLuu AndAlso Not .ReLoad(Datas.TrangThaiBN) Then GoTo Invalid
+            If Not _flgKhongNapLaiDlTruocLuu AndAlso Not .ReLoad(Datas.TrangThaiBN) Then msg = "Lỗi khi nạp lại dữ liệu." : GoTo Invalid
             'Khong cho thanh toan trong khi da thay doi trang thai
             If StInfo.DaThanhToan <> .chkSauThanhToan.Checked Then
                 msg = "Bệnh nhân này đã được " & (If(StInfo.DaThanhToan, "thanh toán", "hủy thanh toán")) &
