@@ -79,7 +79,7 @@ Partial Public Class frmThuTienV2
             Datas.Doi_Tuong + _
             Datas.Muc_Huong + _
             Datas.Reload_DoiTuong + _
-            Datas.Reload_MucHuong, True) Then GoTo KetThuc
+            Datas.Reload_MucHuong, True) Then msg = "Lỗi khi nạp lại đối tượng và mức hưởng của bệnh nhân." : GoTo KetThuc
         'Xét trường hợp thêm vào đã trả viện
         If MaLoaiTc = 3 AndAlso StInfo.DaThanhToan AndAlso iCpTamThuSauRaVien <> 2 Then
             msg = "Bệnh nhân đã thanh toán ra viện, bạn không thể lập phiếu tạm thu."
