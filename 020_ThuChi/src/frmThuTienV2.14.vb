@@ -267,6 +267,10 @@ Partial Public Class frmThuTienV2
 					If result = DialogResult.Yes Then
 						Dim sMsgHoanUng As String = ""
 						frmThuChi.TuDongChiHoanUng(MaKCB, DateTime.MinValue, Integer.MinValue, "", sMsgHoanUng, Nothing)
+						If Not ModGiapSys.IsNullOrEmpty(sMsgHoanUng) Then
+							ErrorMessage(sMsgHoanUng, "", True, True)
+							Return
+						End If
 					End If
 				End If
 			End If
