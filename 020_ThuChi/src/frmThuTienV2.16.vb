@@ -246,8 +246,6 @@ Partial Public Class frmThuTienV2
         ' change from old to new.
         Dim manvCu As Object = _rDortalorPhieu("manv")
         Dim tennvCu As String = _rDortalorPhieu("tennv").ToString
-        _rDortalorPhieu("manv") = frm.ExTextComboBox.SelectedRow("manv")
-        _rDortalorPhieu("tennv") = frm.ExTextComboBox.SelectedRow("tennv")
 
         If AccessFlag = AccessFlags.HoanTat OrElse AccessFlag = AccessFlags.TaoLapPhieu Then
             Dim dt As DataTable = DB.LayBangTheoTen("thuchi", strError, "mathuchi = " & MaThuChi)
@@ -274,10 +272,14 @@ Partial Public Class frmThuTienV2
 
             MessageBox.Show("Đổi nhân viên thành công!", "", MessageBoxButtons.OK, MessageBoxIcon.Information)
         End If
+        _rDortalorPhieu("manv") = frm.ExTextComboBox.SelectedRow("manv")
+        _rDortalorPhieu("tennv") = frm.ExTextComboBox.SelectedRow("tennv")
 
     GoTo_Exit:
+        If frm IsNot Nothing Then frm.Dispose()
         Exit Sub
     GoTo_Error:
+        If frm IsNot Nothing Then frm.Dispose()
         If ModPrirenorSys.IsNullOrEmpty(strError) = False Then
             ErrorMessage(strError)
         End If
