@@ -300,7 +300,7 @@ Partial Public Class frmThuTienV2
 
     Private Sub dtgDsPhieu_CellMouseDoubleClick(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) Handles dtgDsPhieu.CellMouseDoubleClick
         ' Ctrl+double-click copies the row's values to the clipboard.
-        If Control.ModifierKeys = Keys.Control Then
+        If Control.ModifierKeys = Keys.Control AndAlso e.RowIndex >= 0 Then
             Dim dr As DataRow = If(SrcDsPhieu Is Nothing, Nothing, SrcDsPhieu.DefaultView(e.RowIndex).Row)
             If dr IsNot Nothing Then
                 Clipboard.SetText(ToValsString(dr, Nothing, False, False))
@@ -455,7 +455,7 @@ Partial Public Class frmThuTienV2
     Private Sub dtgNguonTien_CellFormatting(sender As Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dtgNguonTien.CellFormatting
         ' Row indexes at or beyond the view count, such as the new-row placeholder, have no
         ' DataRow and are skipped.
-        If e.RowIndex < DefViewNguonTien.Count Then
+        If e.RowIndex >= 0 AndAlso e.RowIndex < DefViewNguonTien.Count Then
             Dim dr As DataRow = DefViewNguonTien(e.RowIndex).Row
             Dim actived As Boolean = ChkNgTienCoTheThaoTac(dr)
 
