@@ -32,7 +32,7 @@ Partial Public Class frmThuTienV2
         If Not grgNguonTien.IsContentRow(drTien) OrElse Not ChkNgTienCoTheThaoTac(drTien) OrElse Not drTien.Item("manguontien") > 1 Then Return
 
         'Tính toán số tiền còn dư
-        Dim SoTienTm As Decimal = SrcNguonTien.AsEnumerable().Where(Function(t) CInt(t.Item("manguontien")) > enumNguonTien.TienMat).Sum(Function(t) CDec(t.Item("sotien")))
+        Dim SoTienTm As Decimal = SrcNguonTien.AsEnumerable().Where(Function(t) CInt(t.Item("manguontien")) > enumNguonTien.TienMat AndAlso t IsNot drTien).Sum(Function(t) CDec(t.Item("sotien")))
         Dim SoTienDu As Decimal = TienPhieu - SoTienTm
 
         drTien.Item("sotien") = SoTienDu
