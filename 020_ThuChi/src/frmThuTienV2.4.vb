@@ -82,13 +82,16 @@ Partial Public Class frmThuTienV2
         For Each n As DataRow In SrcChiTiet.Rows
             If Not ChkCoTheThaoTac(n) Then Continue For
             ' With selectedOnly False, rows outside the list keep their current flags.
-            If selectedOnly AndAlso Not hashMaThanhToanCt.Contains(CLng(n("mathanhtoanct"))) Then
-                If CBool(n("thubn")) Then n("thubn") = False
-                If CBool(n("thuch")) Then n("thuch") = False
-                If CBool(n("thudc")) Then n("thudc") = False
+            Dim coTrongDs As Boolean = Not n.IsNull("mathanhtoanct") AndAlso hashMaThanhToanCt.Contains(CLng(n("mathanhtoanct")))
+            If selectedOnly AndAlso Not coTrongDs Then
+                Dim bo As Boolean = False
+                If CBool(n("thubn")) Then n("thubn") = False : bo = True
+                If CBool(n("thuch")) Then n("thuch") = False : bo = True
+                If CBool(n("thudc")) Then n("thudc") = False : bo = True
+                If bo Then CongTongTien(n)
                 Continue For
             End If
-            If hashMaThanhToanCt.Contains(CLng(n("mathanhtoanct"))) Then
+            If coTrongDs Then
                 Dim da As Boolean = False
                 If ModPrirenorSys.IsDBNull(n("tienbn"), 0) <> 0 Then n("thubn") = True : da = True
                 If ModPrirenorSys.IsDBNull(n("tiench"), 0) <> 0 Then n("thuch") = True : da = True
