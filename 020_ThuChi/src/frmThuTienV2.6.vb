@@ -27,9 +27,9 @@ Partial Public Class frmThuTienV2
         Dim err = ""
         DoGetData(MaKCB, MaThuChi, data, show, err)
         If rIgnore = False Then _flgIgnore = False
-        ' ErrorMessage clears _flgIgnore by default, whatever rIgnore held. Any "$$$$" marker is
+        ' ErrorMessage clears _flgIgnore only when this call raised it. Any "$$$$" marker is
         ' removed from the text before display.
-        If ModPrirenorSys.IsNullOrEmpty(err) = False Then ErrorMessage(err.Replace("$$$$", ""))
+        If ModPrirenorSys.IsNullOrEmpty(err) = False Then ErrorMessage(err.Replace("$$$$", ""), "", rIgnore = False)
         ' Runs even when loading failed, so the buttons match whatever state DoGetData left.
         ' Returns True only when err is empty.
         InitInterface()
