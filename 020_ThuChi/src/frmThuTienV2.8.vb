@@ -236,7 +236,7 @@ Partial Public Class frmThuTienV2
         'Kiểm tra nếu ngày khóa thì chỉ cho thu từ ngày đó trở lên
         If ModPrirenorHel.KiemTraKhoaHeThong(CDate(_rDortalorPhieu("ngay"))) Then
             Dim dtSvNow As Date = ModSoldarenHel.Now(Nothing)
-            msg = "Thiết lập " & GetMemberName(Function() iNgayKhoaHeThong) & " đã khóa hệ thống, bạn không thể " & strAct & " phiếu được lập từ " & (dtSvNow.Month - 1) & "/" & dtSvNow.Year & " trở về trước."
+            msg = "Thiết lập " & GetMemberName(Function() iNgayKhoaHeThong) & " đã khóa hệ thống, bạn không thể " & strAct & " phiếu được lập từ " & dtSvNow.AddMonths(-1).Month & "/" & dtSvNow.AddMonths(-1).Year & " trở về trước."
             Exit Function
         End If
 
