@@ -28,25 +28,25 @@ Partial Public Class frmThuTienV2
         If Not _flgKhongNapLaiDlTruocLuu AndAlso Not KiemTraCoTrangThaiDb(DB, MaKCB, msg) Then GoTo HasError
         ' New vouchers reload nothing here. Edits reload Datas.MaKhoiCon. Both reloads are skipped
         ' when _flgKhongNapLaiDlTruocLuu is set.
-        If Not _flgKhongNapLaiDlTruocLuu AndAlso Not ReLoad(If(flgAdd, Datas.None, Datas.MaKhoiCon), False) Then GoTo HasError
+        If Not _flgKhongNapLaiDlTruocLuu AndAlso Not ReLoad(If(flgAdd, Datas.None, Datas.MaKhoiCon), False) Then msg = "Lỗi khi nạp lại dữ liệu." : GoTo HasError
 
         If ModGiapHel.KiemTraKhoaHeThong(uctNgayLap.Value) Then
             Dim ngayHienTai = Now()
-            msg = "Thiết lập " & GetMemberName(Function() iNgayKhoaHeThong) & " đã khóa hệ thống, bạn không thể " & If(flgAdd, "thêm", "sửa") & " phiếu với ngày lập phiếu từ " & ngayHienTai.Month - 1 & "/" & ngayHienTai.Year & " trở về trước."
+            msg = "Thiết lập " & GetMemberName(Function() iNgayKhoaHeThong) & " đã khóa hệ thống, bạn không thể " & If(flgAdd, "thêm", "sửa") & " phiếu với ngày lập phiếu từ " & ngayHienTai.AddMonths(-1).Month & "/" & ngayHienTai.AddMonths(-1).Year & " trở về trước."
 
         Else
             If Not flgAdd Then
                 If DaGuiLenThue AndAlso Not _flgKhongKtQuyen AndAlso Not CheckQuyen(LoaiQuyen.ThuChi, Quyens.SuaDortalorPhThuChiDaGuiLenThue, ChucNang.Xem, "", False, "", "", True) Then
                     msg = "Phiếu đã được gửi lên thuế."
                 ElseIf DaKhoaSo Then
-                    ' Shows "sổ" when dakhoaso is null and "ca" otherwise.
-                    msg = "Ngày lập phiếu [" & CDate(_rDortalorPhieu("ngay")).ToString("dd/MM/yyyy HH:mm") & "] đã được khóa " & If(IsDBNull(_rDortalorPhieu("dakhoaso")), "sổ", "ca") & " thu chi."
+                    ' Shows "sổ" when dakhoaso is set and "ca" otherwise.
+                    msg = "Ngày lập phiếu [" & CDate(_rDortalorPhieu("ngay")).ToString("dd/MM/yyyy HH:mm") & "] đã được khóa " & If(CBool(IsDBNull(_rDortalorPhieu("dakhoaso"), False)), "sổ", "ca") & " thu chi."
                     InitInterface()
                     GoTo HasError
                 End If
             End If
 
-            If Not _flgKhongNapLaiDlTruocLuu AndAlso Not ReLoad(Datas.TrangThaiBN, True) Then GoTo HasError
+            If Not _flgKhongNapLaiDlTruocLuu AndAlso Not ReLoad(Datas.TrangThaiBN, True) Then msg = "Lỗi khi nạp lại dữ liệu." : GoTo HasError
 
             ' The patient status reloaded just above must still match the state shown on the form.
             ' Otherwise the payment was changed elsewhere in the meantime.
