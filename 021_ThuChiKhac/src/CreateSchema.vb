@@ -172,12 +172,15 @@ BEGIN
 	WHERE c.name = 'macdinh' AND c.[object_id] = OBJECT_ID('dmlydotckhac')
 	IF @cmdcol IS NOT NULL AND ISNULL(@defval, '') <> '((0))'
 	BEGIN
-		SET @cmdcol = 'ALTER TABLE dmlydotckhac DROP CONSTRAINT ' + @cmdcol
-		EXEC (@cmdcol)
-		SET @cmdcol = 'UPDATE dmlydotckhac SET macdinh = ''0'' WHERE macdinh IS NULL'
-		EXEC (@cmdcol)
+		IF ISNULL(@cmdcol, '') <> ''
+		BEGIN
+			SET @cmdcol = 'ALTER TABLE dmlydotckhac DROP CONSTRAINT ' + @cmdcol
+			EXEC (@cmdcol)
+		END
 		ALTER TABLE dmlydotckhac ADD CONSTRAINT DF_dmlydotckhac_macdinh DEFAULT ((0)) FOR [macdinh]
 	END
+	SET @cmdcol = 'UPDATE dmlydotckhac SET macdinh = ''0'' WHERE macdinh IS NULL'
+	EXEC (@cmdcol)
 	ALTER TABLE dmlydotckhac ALTER COLUMN [macdinh] BIT NOT NULL
 END
 
@@ -712,7 +715,7 @@ END
         Dim mang() As String = Nothing
         sqlname = "huythuchikhac"
         If Not FlgIgnoreUpdateGiap Then
-            ' This follows the macdinh script, with one difference. When xoatudong has no default
+            ' This follows the macdinh script. When xoatudong has no default
             ' constraint, the SELECT assigns nothing and @cmdcol keeps its initial value, so the
             ' inner check skips the DROP. Only the NULL fill and the new
             ' DF_huythuchikhac_xoatudong default then run. The UPDATE goes through EXEC so the
@@ -738,10 +741,10 @@ BEGIN
 			SET @cmdcol = 'ALTER TABLE huythuchikhac DROP CONSTRAINT ' + @cmdcol
 			EXEC (@cmdcol)
 		END
-		SET @cmdcol = 'UPDATE huythuchikhac SET xoatudong = ''0'' WHERE xoatudong IS NULL'
-		EXEC (@cmdcol)
 		ALTER TABLE huythuchikhac ADD CONSTRAINT DF_huythuchikhac_xoatudong DEFAULT ((0)) FOR [xoatudong]
 	END
+	SET @cmdcol = 'UPDATE huythuchikhac SET xoatudong = ''0'' WHERE xoatudong IS NULL'
+	EXEC (@cmdcol)
 	ALTER TABLE huythuchikhac ALTER COLUMN [xoatudong] BIT NOT NULL
 END
 
