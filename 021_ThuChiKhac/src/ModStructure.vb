@@ -77,8 +77,8 @@ Module ModStructure
                 Dim v As String = ""
                 For Each numnode As XmlNode In node.ChildNodes
                     n = numnode.Name
-                    ' If any node lacks a name attribute or a data child, the exception ends the
-                    ' search, and later versions are never checked.
+                    ' If any node lacks a name attribute or a data child, the exception skips that
+                    ' node, and later versions are still checked.
                     Try
                         n = numnode.Attributes("name").InnerText
                         If n = version Then
@@ -91,7 +91,7 @@ Module ModStructure
                             Next
                         End If
                     Catch ex As Exception
-                        Exit For
+                        Continue For
                     End Try
                 Next
                 Exit For
