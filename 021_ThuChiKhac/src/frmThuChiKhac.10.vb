@@ -42,7 +42,7 @@ Partial Public Class frmThuChiKhac
         fi = CInt(If(AccessFlag = AccessFlags.Insert, Nothing, IsDBNull(_rDortalorPhieu.Item("malydotckhac"), Nothing)))
         ff = DB.StoredToDatatable(ProcNames.getdmlydotckhac, msg, _
                                   "maloaitckhac", SqlDbType.Int, ModEnumUlt.IntVal(MaLoaiTcKhac), _
-                                  "malydotckhacinc", SqlDbType.NVarChar, If(AccessFlag = AccessFlags.Update, _rDortalorPhieu("maloaitckhac"), DBNull.Value))
+                                  "malydotckhacinc", SqlDbType.NVarChar, If(AccessFlag = AccessFlags.Update, _rDortalorPhieu("malydotckhac"), DBNull.Value))
         If Not (IsNullOrEmpty(msg) AndAlso ff.Rows.Count <> 0) Then
             msg = "Lỗi khi nạp danh mục lý do thu chi khác: " & IsNullOrEmpty(msg, _
                                                                               "Danh mục lý do " & ModEnumUlt.DisplayedText(MaLoaiTcKhac) & " chưa được khai báo.")
@@ -248,6 +248,7 @@ Partial Public Class frmThuChiKhac
 
                 Dim sf = fSinhMa(TbNames.thuchikhac, "sophieu", DauPhieuMacDinh & nm, _
                                   "SUBSTRING(CONVERT(NVARCHAR, ngay, 112), 3, 2) = " & nm, "000000", False, False, msg, "")
+                If Not IsNullOrEmpty(msg) Then msg = "Lỗi sinh mã trên bảng [" & TbNames.thuchikhac & "]: " & msg : GoTo JmpErr
                 _rDortalorPhieu("sophieu") = sf
             End If
             chinh("sophieu") = _rDortalorPhieu("sophieu")
@@ -305,7 +306,7 @@ Partial Public Class frmThuChiKhac
                       "manoidungtc = " & row.Item("manoidungtc") & ")" & " vào phiếu [" & _rDortalorPhieu("sophieu") & "] " & _
                      "(mathuchi = " & _rDortalorPhieu("mathuchi") & ")"
 
-            lyDo &= vbNewLine & LayDuLieuLuuVet(arow, "", DataRowState.Added, "", True)
+            lyDo &= vbNewLine & LayDuLieuLuuVet(arow, "", DataRowState.Modified, "", True)
         End If
 
         ' The audit entry is written whether the save succeeded or failed, with the outcome
