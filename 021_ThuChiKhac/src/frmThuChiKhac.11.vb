@@ -99,6 +99,7 @@ Process:
         ' reloaded.
         Dim iMaThuChiLuu As Integer = _MaThuChi
         ThemPhieu(sError)
+        If Not ModGiapSys.IsNullOrEmpty(sError) Then GoTo Process
         If Not _frmNguonTien Is Nothing Then
             With _frmNguonTien
                 ' An id of -1 and empty keys clear the funding-source form before it takes the new
@@ -129,6 +130,7 @@ Process:
         End If
         Dim sError As String = ""
         SuaPhieu(sError)
+        If Not ModGiapSys.IsNullOrEmpty(sError) Then GoTo Process
         If Not _frmNguonTien Is Nothing Then
             With _frmNguonTien
                 .Sua(sError, False)
