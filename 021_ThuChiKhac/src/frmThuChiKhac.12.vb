@@ -70,7 +70,7 @@ Partial Public Class frmThuChiKhac
                         ' Only rows with a fund-source code are summed, so the default source is
                         ' left out, as the message says. For example, 300,000 + 200,000 = 500,000
                         ' on a 400,000 voucher is rejected.
-                        dblTotal = dsNguonTien.Tables(0).AsEnumerable.Where(Function(dr As DataRow) (String.IsNullOrEmpty(CStrDBNull(IsDBNull(dr.Item("manguontien"))).Trim) = False)).Sum(Function(dr As DataRow) CDecDBNull(IsDBNull(dr.Item("tienphantra"), 0)))
+                        dblTotal = dsNguonTien.Tables(0).AsEnumerable.Where(Function(dr As DataRow) (String.IsNullOrEmpty(CStrDBNull(IsDBNull(dr.Item("manguontien"), "")).Trim) = False)).Sum(Function(dr As DataRow) CDecDBNull(IsDBNull(dr.Item("tienphantra"), 0)))
                         ' A total equal to the voucher amount is allowed; only a larger total
                         ' fails.
                         If dblTotal > TienPhieu Then
@@ -231,6 +231,7 @@ EndOfSub:
         End If
 
 EndOfSub:
+        If Not IsNullOrEmpty(sMsg) AndAlso sMsg <> "$$$$" Then ErrorMessage(sMsg)
     End Sub
 
     ' Nhấn nút nguồn tiền thu
@@ -330,10 +331,12 @@ EndOfSub:
         Dim iCount As Integer = 0
 
         If frm.ShowDialog(Me) <> DialogResult.OK Then
+            frm.Dispose()
             Exit Sub
         End If
 
         lstCp = frm.GetDsChiPhiChon
+        frm.Dispose()
         For Each drCp As DataRow In lstCp
             droChiPhiMoi = SrcChiTiet.NewRow
 
@@ -376,6 +379,7 @@ EndOfSub:
         AddHandler frmDcHD.Shown, AddressOf ShowFrmHddtDone
         AddHandler frmDcHD.FormClosed, AddressOf FrmDieuChinhHoaDon_Closed
         frmDcHD.ShowDialog(Me)
+        frmDcHD.Dispose()
     End Sub
 
     Private Sub btnThayTheHD_Click(sender As Object, e As EventArgs) Handles btnThayTheHD.Click
@@ -390,6 +394,7 @@ EndOfSub:
         frmDcHD.SoPhieuTcKhacDef = SoPhieu
         ' Replacement attaches no Shown or FormClosed handler, unlike adjustment.
         frmDcHD.ShowDialog(Me)
+        frmDcHD.Dispose()
     End Sub
 
 #Region "Bảng chi tiết giá bán lẻ nhà thuốc"
