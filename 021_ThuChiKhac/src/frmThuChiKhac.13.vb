@@ -359,7 +359,7 @@ klb_error:
     End Sub
     Private Sub mnuXemLuuVet_Click(sender As Object, e As EventArgs) Handles mnuXemLuuVet.Click
         Dim frm As New LrHelperCore.frmLuuVetNguoiDung : frm.TenMenu_ = KeyLuuVet
-        AddHandler frm.Shown, AddressOf frmLuuVetNguoiDung_Shown : SetCursor(Cursors.WaitCursor) : frm.ShowDialog(Me)
+        AddHandler frm.Shown, AddressOf frmLuuVetNguoiDung_Shown : SetCursor(Cursors.WaitCursor) : frm.ShowDialog(Me) : frm.Dispose()
     End Sub
     Private Sub mnuXemLichSuInGiay_Click(sender As Object, e As EventArgs) Handles mnuXemLichSuInGiay.Click
         btnInPhieu.HienLichSuInGiay()
