@@ -66,7 +66,7 @@ Partial Public Class frmThuChiKhac
     ''' <summary>
     ''' DrawBorder widths are left, top, right, bottom. A width of 0 hides that side.
     ''' </summary>
-    Private Sub spcContent_Panel2_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles spcContent.Paint
+    Private Sub spcContent_Panel2_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles spcContent.Panel2.Paint
         ControlPaint.DrawBorder(e.Graphics, sender.ClientRectangle,
         Color.Silver, 0, ButtonBorderStyle.Solid, Color.Silver, 1, ButtonBorderStyle.Solid,
         Color.Silver, 0, ButtonBorderStyle.Solid, Color.Silver, 1, ButtonBorderStyle.Solid)
