@@ -110,6 +110,11 @@ Partial Public Class frmThuChiKhac
                                                       "maloaitckhac", SqlDbType.Int, IntVal(MaLoaiTcKhac), _
                                                       "manv", SqlDbType.NVarChar, If(bAiBanLeNguoiDoThu, iNguoiDungID_, DBNull.Value)})
 
+            If Not IsNullOrEmpty(msg) Then
+                msg = "Lỗi khi nạp danh sách phiếu: " & msg
+                GoTo EndSub
+            End If
+
             ' With no voucher requested, the last row of the freshly loaded list is selected.
             If mathuchi = Integer.MinValue Then
                 Dim nr As DataRow = If(tbDs Is Nothing, Nothing, tbDs.AsEnumerable.LastOrDefault)
@@ -117,9 +122,9 @@ Partial Public Class frmThuChiKhac
                     mathuchi = CInt(nr.Item("mathuchi"))
                 End If
             End If
-            SrcDsPhieu = tbDs
             ' Captured before rebinding, because the new source resets the current cell.
             Dim curRow As Integer = If(dtgDsPhieu.CurrentCell Is Nothing, Integer.MinValue, dtgDsPhieu.CurrentCell.RowIndex)
+            SrcDsPhieu = tbDs
             ' Grid rows are matched by index against DefaultViewDsPhieu, so this relies on the
             ' grid showing the rows in the view's order. A null mathuchi reads as
             ' Integer.MinValue.
