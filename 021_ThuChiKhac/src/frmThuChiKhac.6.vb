@@ -53,7 +53,7 @@ Partial Public Class frmThuChiKhac
         btnInPhieu.LuuLichSuInGiay = MaLoaiTcKhac = MaLoaiTcKhacs.ThuNhaThuoc AndAlso bLuuLsInGiayPhThuNhaThuoc
 
         btnNguonTien.Visible = bSdNguonTienThu AndAlso (MaLoaiTcKhac = MaLoaiTcKhacs.ThuKhac OrElse MaLoaiTcKhac = MaLoaiTcKhacs.ThuNhaThuoc OrElse MaLoaiTcKhac = MaLoaiTcKhacs.ThuBanHang)
-        btnNguonTien.Enabled = Not IsNullOrEmpty(MaThuChi <> Int32.MinValue OrElse AccessFlag = AccessFlags.Create)
+        btnNguonTien.Enabled = MaThuChi <> Int32.MinValue OrElse AccessFlag = AccessFlags.Create
 
         ' A value of 2 enables send-for-cancel approval on every voucher type. A value of 1
         ' enables it only for pharmacy receipts.
@@ -313,7 +313,7 @@ Partial Public Class frmThuChiKhac
             _flgIgnore = False
         End If
         If Not IsNullOrEmpty(info) Then
-            ErrorMessage(info)
+            ErrorMessage(info, resetIgnoreFlag:=Not flgFlg, resetCursor:=Not flgIgnoreCursor)
         End If
 
         ' The interface is rebuilt even after an error, so buttons match whatever state the data
