@@ -29,6 +29,7 @@ Partial Public Class frmThuChiKhac
         Dim isDuyetHuy As Boolean
         If Not ReLoad(Datas.TrangThaiPhieu, True) Then
             'Có tồn tại lỗi
+            If ModPrirenorSys.IsNullOrEmpty(msg) Then msg = "Lỗi khi tải lại trạng thái phiếu."
         Else
             If ModPrirenorSys.IsNullOrEmpty(msg) Then
                 Dim ds As DataSet
@@ -73,7 +74,7 @@ Partial Public Class frmThuChiKhac
                         Dim drbls() As DataRow = If(SrcChiTiet Is Nothing, Nothing, SrcChiTiet.AsEnumerable.Where(Function(x) Not ModPrirenorSys.In_(DB.CInt(x("manv")), iNguoiDungID_, -1)).ToArray)
                         ' Rows whose manv is neither the current user nor -1 count as made by
                         ' someone else.
-                        If drbls.Count > 0 Then
+                        If drbls IsNot Nothing AndAlso drbls.Count > 0 Then
                             msg = "Thiết lập [" & ModPrirenorSys.GetMemberName(Function() bAiBanLeNguoiDoThu) & "] không cho phép bạn lập " & sAction & " phiếu thu trên phiếu bán lẻ do người khác lập."
                             msg &= ModPrirenorSys.StrJoin((From dr In drbls.ToList Select "" & " - " & " Phiếu số " & dr("mahdtbl").ToString & " do " & dr("tennv").ToString & " lập").ToArray, "", vbNewLine & "  - ", "")
                         End If
@@ -292,8 +293,8 @@ Partial Public Class frmThuChiKhac
                     ' The range spans the earliest to latest retail sale date, e.g. sales on the
                     ' 2nd and 5th give the 2nd 00:00 to the 5th 23:59:59. With no details, today
                     ' is used.
-                    dt1 = CDate(SrcChiTiet.AsEnumerable.Where(Function(x) Not x("ngaybanle") Is Nothing).Select(Function(x) x("ngaybanle")).DefaultIfEmpty(Nothing).Min())
-                    dt2 = CDate(SrcChiTiet.AsEnumerable.Where(Function(x) Not x("ngaybanle") Is Nothing).Select(Function(x) x("ngaybanle")).DefaultIfEmpty(Nothing).Max())
+                    dt1 = CDate(SrcChiTiet.AsEnumerable.Where(Function(x) Not IsDBNull(x("ngaybanle"))).Select(Function(x) x("ngaybanle")).DefaultIfEmpty(Nothing).Min())
+                    dt2 = CDate(SrcChiTiet.AsEnumerable.Where(Function(x) Not IsDBNull(x("ngaybanle"))).Select(Function(x) x("ngaybanle")).DefaultIfEmpty(Nothing).Max())
                     If dt1 = Nothing Then dt1 = tNow
                     If dt2 = Nothing Then dt2 = tNow
                     ' Handlers are suppressed so that setting the dates does not trigger a reload.
