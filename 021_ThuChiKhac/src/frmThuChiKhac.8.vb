@@ -417,6 +417,10 @@ Partial Public Class frmThuChiKhac
                     ' rows are added again, so an edit replaces the whole detail set. A new
                     ' voucher loads no rows.
                     tbCt = DB.LayBangTheoTen(TbNames.thuchictbanle, msg, "mathuchi = " & _rDortalorPhieu("mathuchi"))
+                    If Not IsNullOrEmpty(msg) OrElse tbCt Is Nothing Then
+                        msg = "Lỗi khi nạp chi tiết phiếu: " & IsNullOrEmpty(msg, "Dữ liệu Nothing.")
+                        GoTo END_FUNC
+                    End If
 
                     tbCt.Rows.Cast(Of DataRow)().ToList().ForEach(Sub(dr) dr.Delete())
 
@@ -451,6 +455,10 @@ Partial Public Class frmThuChiKhac
 
                 Case MaLoaiTcKhacs.ChiNhaThuoc
                     tbCt = DB.LayBangTheoTen(TbNames.thuchictbanletl, msg, "mathuchi = " & _rDortalorPhieu("mathuchi"))
+                    If Not IsNullOrEmpty(msg) OrElse tbCt Is Nothing Then
+                        msg = "Lỗi khi nạp chi tiết phiếu: " & IsNullOrEmpty(msg, "Dữ liệu Nothing.")
+                        GoTo END_FUNC
+                    End If
 
                     tbCt.Rows.Cast(Of DataRow)().ToList().ForEach(Sub(dr) dr.Delete())
 
@@ -478,6 +486,10 @@ Partial Public Class frmThuChiKhac
 
                 Case MaLoaiTcKhacs.ChiGoiThuThuat, MaLoaiTcKhacs.ChiGoiThaiSan
                     tbCt = DB.LayBangTheoTen(TbNames.thuchictgoi, msg, "mathuchi = " & _rDortalorPhieu("mathuchi"))
+                    If Not IsNullOrEmpty(msg) OrElse tbCt Is Nothing Then
+                        msg = "Lỗi khi nạp chi tiết phiếu: " & IsNullOrEmpty(msg, "Dữ liệu Nothing.")
+                        GoTo END_FUNC
+                    End If
 
                     tbCt.Rows.Cast(Of DataRow)().ToList().ForEach(Sub(dr) dr.Delete())
 
@@ -624,7 +636,7 @@ END_FUNC:
         ' For a new voucher, every header already saved during this call is removed through
         ' spdelthuchikhac and each removal is logged. If one removal fails, the error is shown and
         ' the loop goes on with the rest.
-        If Not IsNullOrEmpty(msg) Then
+        If Not IsNullOrEmpty(msg) OrElse cancel Then
             ' Đánh dấu thêm mới chưa thành công
             SaveActLog("Lưu phiếu thất bại (mathuchi = " & _rDortalorPhieu("mathuchi").ToString() & "; sophieu = " & _rDortalorPhieu("sophieu").ToString() & "). Lỗi: " & msg)
             If them Then
