@@ -229,11 +229,12 @@ Exit_Function:
       End If
       ' thiết lập bán lẻ người đó thu mới đc thu tiền
       If bAiBanLeNguoiDoThu Then
-        ' This filter has no RowState condition. Any detail row of type ThuBanLe blocks the save
+        ' Deleted detail rows are ignored. Any remaining detail row of type ThuBanLe blocks the save
         ' while the setting is on.
         rBL = If(SrcChiTiet Is Nothing, Nothing,
                  (From r In SrcChiTiet
-                  Where r("maloaitckhac") = MaLoaiTcKhacs.ThuBanLe).ToArray)
+                  Where msNotContains(r.RowState, DataRowState.Deleted) _
+                        AndAlso r("maloaitckhac") = MaLoaiTcKhacs.ThuBanLe).ToArray)
         If rBL.Count > 0 Then
           msg = "Thiết lập [" & GetMemberName(Of Boolean)(Function() bAiBanLeNguoiDoThu) _
                 & "] không cho phép bạn lập / sửa / xóa phiếu thu trên phiếu bán lẻ do người khác lập."
@@ -333,10 +334,13 @@ Exit_Function:
       Case MaLoaiTcKhacs.PhuChiMuaThuoc _
         , MaLoaiTcKhacs.PhuChiNguoiBenh _
         , MaLoaiTcKhacs.PhuChiGoiThaiSan _
-        , MaLoaiTcKhacs.ThuDatCocGoiThaiSan
-        ' Deleted rows are skipped, and a null sotien counts as 0.
+        , MaLoaiTcKhacs.ThuDatCocGoiThaiSan _
+        , MaLoaiTcKhacs.ThuNhaThuoc
+        ' Deleted rows are skipped, and a null sotien counts as 0. A pharmacy receipt counts only
+        ' its ticked sales, the ones LuuPhieu saves.
         tiensum = If(SrcChiTiet Is Nothing, 0D, (From r In SrcChiTiet
-                                                Where r.RowState <> DataRowState.Deleted).Sum(Function(r) _
+                                                Where r.RowState <> DataRowState.Deleted _
+                                                      AndAlso (MaLoaiTcKhac <> MaLoaiTcKhacs.ThuNhaThuoc OrElse CBool(DbnullRead_(r("chon"), False)))).Sum(Function(r) _
                                                                                                 DbnullRead_(r("sotien"), 0D)))
         If MaLoaiTcKhac = MaLoaiTcKhacs.ThuNhaThuoc Then
           TienPhieu = Math.Max(0D, tiensum - _tienTamThu)
@@ -380,7 +384,7 @@ Exit_Function:
           If rChiTiet.Count = 1 Then
             txtKhachHang.Text = rChiTiet(0)("hoten").ToString
           Else
-            txtDiaChi.Text = ""
+            txtKhachHang.Text = ""
           End If
       End Select
       ' cập nhật địa chỉ, ngày sinh
