@@ -105,6 +105,7 @@ Where b1.InstrumentID=N'<%= dr("instrumentid").ToString.Replace("'", "''") %>'</
         ' The channel search filters whichever table is in this slot, so the slot is swapped with
         ' each machine.
         _bakSrc(Array.IndexOf(_txt, txtmakenh)) = tblK
+        _srcManager(Array.IndexOf(_txt, txtmakenh)) = Nothing
         dtgmakenh.DataSource = tblK
         dtgmakenh.AutoResizeColumns(DataGridViewAutoSizeColumnsMode.AllCells)
     End Sub
@@ -343,7 +344,7 @@ Delete b1 From dmdichvutheokenh b1(Nolock) Where b1.InstrumentID=N'<%= dr1("inst
         End If
         ' The header box shows Checked when every row is ticked, Indeterminate when some are, and
         ' Unchecked when none are.
-        Dim drc() As DataRow = CType(dtgmahh.DataSource, DataTable).Select("chon=1")
+        Dim drc() As DataRow = (From drv As DataRowView In CType(dtgmahh.DataSource, DataTable).DefaultView Where CBool(drv("chon")) Select drv.Row).ToArray
         If drc.Length = dtgmahh.RowCount Then
             CType(dtgmahh.Controls(dtgmahh.Name.Replace("dtg", "chk")), CheckBox).CheckState = CheckState.Checked
         ElseIf drc.Length > 0 Then
@@ -416,6 +417,10 @@ Delete b1 From dmdichvutheokenh b1(Nolock) Where b1.InstrumentID=N'<%= dr1("inst
         Dim dr1, dr2 As DataRow
         dr1 = GetCurrentRow(dtginstrumentid, dtginstrumentid.Tag)
         dr2 = GetCurrentRow(dtgmakenh, dtgmakenh.Tag)
+        If IsNothing(dr1) OrElse IsNothing(dr2) Then
+            Me.Cursor = Cursors.Default
+            Exit Sub
+        End If
         Dim drv As DataRowView
         ' Walks DefaultView, so only the services the search filter shows are ticked or unticked.
         For Each drv In dt.DefaultView
@@ -424,7 +429,7 @@ Delete b1 From dmdichvutheokenh b1(Nolock) Where b1.InstrumentID=N'<%= dr1("inst
             dr = tblMKD.Rows.Find(New Object() {dr1("instrumentid"), dr2("makenh"), drv("mahh")})
             If drv("chon") AndAlso IsNothing(dr) Then
                 tblMKD.Rows.Add(New Object() {dr1("instrumentid"), dr2("makenh"), drv("mahh")})
-            ElseIf Not IsNothing(dr) Then
+            ElseIf Not drv("chon") AndAlso Not IsNothing(dr) Then
                 dr.Delete()
             End If
         Next
@@ -468,7 +473,7 @@ Delete b1 From dmdichvutheokenh b1(Nolock) Where b1.InstrumentID=N'<%= dr1("inst
                 duLieuLamViec_.CNDLServer(tblMKD, "Select * From dmdichvutheokenh", "")
                 tblMKD.AcceptChanges()
             End If
-            Dim drc() As DataRow = CType(dtgmahh.DataSource, DataTable).Select("chon=1")
+            Dim drc() As DataRow = (From drv As DataRowView In CType(dtgmahh.DataSource, DataTable).DefaultView Where CBool(drv("chon")) Select drv.Row).ToArray
             If drc.Length = dtgmahh.RowCount Then
                 CType(dtgmahh.Controls(dtgmahh.Name.Replace("dtg", "chk")), CheckBox).CheckState = CheckState.Checked
             ElseIf drc.Length > 0 Then
