@@ -103,7 +103,7 @@ Partial Public Class frmMayPTTT
                 drv.AcceptChanges()
             Next
         End If
-        Dim drs() As DataRow = CType(dtginstrumentid.DataSource, DataTable).Select("chon=1")
+        Dim drs() As DataRow = (From rv As DataRowView In CType(dtginstrumentid.DataSource, DataTable).DefaultView Where CBool(rv("chon")) Select rv.Row).ToArray
         If (drs.Length = dtginstrumentid.RowCount) Then
             CType(dtginstrumentid.Controls(dtginstrumentid.Name.Replace("dtg", "chk")), CheckBox).CheckState = CheckState.Checked
         Else
@@ -155,7 +155,7 @@ Partial Public Class frmMayPTTT
                 drv.AcceptChanges()
             Next
         End If
-        Dim drs() As DataRow = CType(dtginstrumentid.DataSource, DataTable).Select("chon=1")
+        Dim drs() As DataRow = (From rv As DataRowView In CType(dtginstrumentid.DataSource, DataTable).DefaultView Where CBool(rv("chon")) Select rv.Row).ToArray
         If (drs.Length = dtginstrumentid.RowCount) Then
             CType(dtginstrumentid.Controls(dtginstrumentid.Name.Replace("dtg", "chk")), CheckBox).CheckState = CheckState.Checked
         Else
@@ -199,7 +199,7 @@ Partial Public Class frmMayPTTT
                 drv.AcceptChanges()
             Next
         End If
-        Dim drs() As DataRow = CType(dtgmahh.DataSource, DataTable).Select("chon=1")
+        Dim drs() As DataRow = (From rv As DataRowView In CType(dtgmahh.DataSource, DataTable).DefaultView Where CBool(rv("chon")) Select rv.Row).ToArray
         If (drs.Length = dtgmahh.RowCount) Then
             CType(dtgmahh.Controls(dtgmahh.Name.Replace("dtg", "chk")), CheckBox).CheckState = CheckState.Checked
         Else
@@ -217,6 +217,7 @@ Partial Public Class frmMayPTTT
                 With New frmKenhMay(makk, drM("instrumentid").ToString)
                     .WindowState = FormWindowState.Maximized
                     .ShowDialog()
+                    .Dispose()
                     ' Lấy dữ liệu cho gorwid
                     Dim tbl As DataTable = duLieuLamViec_.LayBangDL("" & _
                         "Select (Convert(nVarChar(10),(Select Count(1) From dmkenhtheomay s1(Nolock) Where s1.InstrumentID=N'" & drM("instrumentid").ToString.Replace("'", "''") & "'))+N' kênh')sokenh", "", False)
@@ -358,7 +359,7 @@ Partial Public Class frmMayPTTT
                 duLieuLamViec_.CNDLServer(tblKPM, "Select * From dmkhoaphongmaypttt", "")
                 tblKPM.AcceptChanges()
             End If
-            Dim drs() As DataRow = CType(dtginstrumentid.DataSource, DataTable).Select("chon=1")
+            Dim drs() As DataRow = (From rv As DataRowView In CType(dtginstrumentid.DataSource, DataTable).DefaultView Where CBool(rv("chon")) Select rv.Row).ToArray
             If (drs.Length = dtginstrumentid.RowCount) Then
                 CType(dtginstrumentid.Controls(dtginstrumentid.Name.Replace("dtg", "chk")), CheckBox).CheckState = CheckState.Checked
             Else
@@ -374,8 +375,8 @@ Partial Public Class frmMayPTTT
         End If
     End Sub
     Private Sub cmsmahh_Opening(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles cmsmahh.Opening
-        Dim tblM As DataTable = Me.tblM.DefaultView.ToTable()
-        Dim drM() As DataRow = tblM.Select("chon=1")
+        Dim tblM As DataTable = If(IsNothing(Me.tblM), Nothing, Me.tblM.DefaultView.ToTable())
+        Dim drM() As DataRow = If(IsNothing(tblM), New DataRow() {}, tblM.Select("chon=1"))
         tblM = Me.tblD.DefaultView.ToTable()
         Dim drD() As DataRow = tblM.Select("chon=1")
         mnuCacDichVuApChoCacMay.Enabled = (drM.Length > 0 AndAlso drD.Length > 0)
@@ -460,6 +461,11 @@ Partial Public Class frmMayPTTT
 
     Private Sub cmsmakk_Opening(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles cmsmakk.Opening
         Dim dr As DataRow = GetCurrentRow(dtgmakk, CInt(dtgmakk.Tag))
+        If IsNothing(dr) Then
+            mnuXoaCaiDatKhoa.Enabled = False
+            mnuApKhoaChoCacKhoa.Enabled = False
+            Return
+        End If
         Dim okFlag As DataTable = duLieuLamViec_.LayBangDL("" & _
             "Set Dateformat dmy" & vbLf & _
             "Select Top 1 1 From dmkhoaphongmaypttt b1(Nolock) Where b1.ma=" & dr("makk").ToString & " And b1.phong=0" & vbLf & _
@@ -564,6 +570,11 @@ Partial Public Class frmMayPTTT
 
     Private Sub cmsmaphong_Opening(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles cmsmaphong.Opening
         Dim dr As DataRow = GetCurrentRow(dtgmaphong, CInt(dtgmaphong.Tag))
+        If IsNothing(dr) Then
+            mnuXoaCaiDatPhong.Enabled = False
+            mnuApPhongChoCacPhong.Enabled = False
+            Return
+        End If
         Dim okFlag As DataTable = duLieuLamViec_.LayBangDL("" & _
             "Set Dateformat dmy" & vbLf & _
             "Select Top 1 1 From dmkhoaphongmaypttt b1(Nolock) Where b1.ma=" & dr("maphong").ToString & " And b1.phong=1" & vbLf & _
@@ -842,7 +853,7 @@ Partial Public Class frmMayPTTT
                     duLieuLamViec_.CNDLServer(tblKPMD, "Select * From dmkhoaphongmaydichvupttt", "")
                     tblKPMD.AcceptChanges()
                 End If
-                Dim drs() As DataRow = CType(dtgmahh.DataSource, DataTable).Select("chon=1")
+                Dim drs() As DataRow = (From rv As DataRowView In CType(dtgmahh.DataSource, DataTable).DefaultView Where CBool(rv("chon")) Select rv.Row).ToArray
                 If (drs.Length = dtgmahh.RowCount) Then
                     CType(dtgmahh.Controls(dtgmahh.Name.Replace("dtg", "chk")), CheckBox).CheckState = CheckState.Checked
                 Else
@@ -885,7 +896,7 @@ Partial Public Class frmMayPTTT
                 dr = tblKPM.Rows.Find({patientid, isPrimary, drv("instrumentid")})
                 If CBool(drv("chon")) AndAlso (IsNothing(dr)) Then
                     tblKPM.Rows.Add({patientid, isPrimary, drv("instrumentid")})
-                ElseIf Not IsNothing(dr) Then
+                ElseIf Not CBool(drv("chon")) AndAlso Not IsNothing(dr) Then
                     dr.Delete()
                 End If
             Next
@@ -918,13 +929,18 @@ Partial Public Class frmMayPTTT
                 End If
             End If
             Dim drm As DataRow = GetCurrentRow(dtginstrumentid, CInt(dtginstrumentid.Tag))
+            If IsNothing(drm) Then
+                MsgBox("Mời bạn vui lòng xác định máy thực hiện để chọn dịch vụ làm theo máy", MsgBoxStyle.Exclamation, "Thông báo", Nothing, 0)
+                Cursor = Cursors.Default
+                Exit Sub
+            End If
             For Each drv As DataRowView In tbl.DefaultView()
                 drv("chon") = chkmahh.Checked
                 drv.Row.AcceptChanges()
                 dr = tblKPMD.Rows.Find({patientid, isPrimary, drm("instrumentid"), drv("mahh")})
                 If CBool(drv("chon")) AndAlso (IsNothing(dr)) Then
                     tblKPMD.Rows.Add({patientid, isPrimary, drm("instrumentid"), drv("mahh")})
-                ElseIf Not IsNothing(dr) Then
+                ElseIf Not CBool(drv("chon")) AndAlso Not IsNothing(dr) Then
                     dr.Delete()
                 End If
             Next
@@ -955,6 +971,7 @@ Partial Public Class frmMayPTTT
             _srcManager(i).TargetSearchColumns = _TargetSearch(i)
             _srcManager(i).ResultMatchOptions = SearchManager.SearchMatchOptions.All
         End If
+        _srcManager(i).DataSource = _bakSrc(i)
         Dim pelrimex As String = "", drs() As DataRow = Nothing
         For Each ss As String In strS
             ' Lấy dữ liệu tìm kiếm được
@@ -991,6 +1008,7 @@ Partial Public Class frmMayPTTT
         With New frmKenhMay(makk, "")
             .WindowState = FormWindowState.Maximized
             .ShowDialog()
+            .Dispose()
             Select Case tabKhoaPhong.SelectedIndex
                 Case tapKhoa.TabIndex
                     If IsNothing(dtgmakk.CurrentCell) AndAlso dtgmakk.RowCount > 0 AndAlso dtgmakk.ColumnCount > 0 Then
