@@ -128,11 +128,13 @@ Public Class frmQuanLyAnhLuocDo
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         ' The whole canvas is copied to the clipboard and read back after a pause. If the
         ' clipboard holds no image, Bitmap becomes Nothing.
-        SetForegroundWindow(pProcess.MainWindowHandle)
-        SendKeys.Send("^a")
-        SendKeys.Send("^c")
-        Threading.Thread.Sleep(500)
-        Bitmap = My.Computer.Clipboard.GetImage()
+        If Not pProcess.HasExited Then
+            SetForegroundWindow(pProcess.MainWindowHandle)
+            SendKeys.Send("^a")
+            SendKeys.Send("^c")
+            Threading.Thread.Sleep(500)
+            Bitmap = My.Computer.Clipboard.GetImage()
+        End If
         Me.Activate()
         DialogResult = Windows.Forms.DialogResult.OK
     End Sub
@@ -157,6 +159,7 @@ Public Class frmQuanLyAnhLuocDo
         If Not IsNothing(dbFile) Then
             Dim bmpFile = New Bitmap(fGetFile(dbFile, Nothing))
             My.Computer.Clipboard.SetImage(bmpFile)
+            bmpFile.Dispose()
             SetForegroundWindow(pProcess.MainWindowHandle)
             Threading.Thread.Sleep(500)
             SendKeys.Send("^v")
@@ -335,7 +338,10 @@ Public Class frmQuanLyAnhLuocDo
         trvFile.CollapseAll()
         If Not IsNothing(tnDataRow) AndAlso tnDataRow.Length > 0 Then
             For Each drDataRow As DataRow In tnDataRow
-                tn = trvFile.Nodes.Find(drDataRow("id").ToString, True)(0)
+                If drDataRow.RowState = DataRowState.Deleted OrElse drDataRow.RowState = DataRowState.Detached Then Continue For
+                Dim tns = trvFile.Nodes.Find(drDataRow("id").ToString, True)
+                If tns.Length = 0 Then Continue For
+                tn = tns(0)
                 tn.BackColor = Nothing
             Next
         End If
