@@ -86,7 +86,7 @@ Partial Public Class frmThuThuatLam
             Dim drs As DataRow() = dataTbl.Select("chon=1")
             Dim smahh As String = ""
             For Each r In drs
-                If smahh.Contains(CType(IsNullOrEmpty(r("mahh").ToString(), 0), String)) = False Then
+                If ("," & smahh & ",").Contains("," & CType(IsNullOrEmpty(r("mahh").ToString(), 0), String) & ",") = False Then
                     smahh += If(smahh.Length > 0, ",", "") + CType(IsNullOrEmpty(r("mahh").ToString, 0), String)
                 End If
             Next
@@ -105,16 +105,16 @@ Partial Public Class frmThuThuatLam
             If Not mti Is Nothing Then
                 For Each r In CType(dgvThucHien.DataSource, DataTable).Select("NOT mathuchien IS NULL")
                     If CType(mti.Invoke(Nothing, New Object() {CType(r("manv"), Integer), txtNgayBatDauMo.Value}), Boolean) = False Then
-                        Return False
+                        GoTo KetThuc
                     End If
                 Next
             End If
         End If
         If chkHoanTatMo.Checked AndAlso KiemSoatNTH(True) = False Then
-            Return False
+            GoTo KetThuc
         End If
         If (chkHoanTatMo.Checked AndAlso checkNTH() = False) Then
-            Return False
+            GoTo KetThuc
         End If
         If Not oDtTM_ Is Nothing AndAlso oDtTM_.Rows.Count = 0 Then
             ModJalnolioCom.DuaRaThongBao(Me, dgvCDTruocMo, ThongBao.NoiDung(52356))
@@ -151,7 +151,7 @@ Partial Public Class frmThuThuatLam
                         ModJalnolioCom.DuaRaThongBao(Me, txtMoTa, ThongBao.NoiDung(94005, "1024", "iCanhBaoDoDaiTrinhTuPTTTTheo4210"))
                         tabThucHien.SelectedTab = tpThucHien
                         txtMoTa.Select()
-                        Return False
+                        GoTo KetThuc
                     End If
                 End If
             End If
@@ -160,7 +160,7 @@ Partial Public Class frmThuThuatLam
                 tabThucHien.SelectedTab = tbQuariMex
                 ModJalnolioCom.DuaRaThongBao(Me, txtQuariMex, ThongBao.NoiDung(51004, tbQuariMex.Text))
 
-                Return False
+                GoTo KetThuc
             End If
 
             If Not (LrSystemCore.CheckQuyen(LrSystemCore.LoaiQuyen.NutBam, "PhauThuatToTrinh", LrSystemCore.ChucNang.Them, "", True, "", "", True) AndAlso LrSystemCore.CheckQuyen(LrSystemCore.LoaiQuyen.NutBam, "PhauThuatToTrinh", LrSystemCore.ChucNang.Sua, "", True, "", "", True)) Then
@@ -178,7 +178,7 @@ Partial Public Class frmThuThuatLam
 
             Dim dThoiGianBatDauTonThat As Date = Nothing
             Dim iSTTAnh As Integer = 0
-            Dim bCoAnhLD As Boolean = False, sAnhLD As String = ""
+            Dim bCoAnhLD As Boolean = False, sAnhLD As String = "", bXoaAnhLD As Boolean = False
             If chkDaLam.Checked Then
                 Dim rowPT As DataRow = oDtPT_.Rows(0)
                 If txtNgayBatDauMo.Value <> dThoiGianBatDauTonThat AndAlso txtNgayKetThucMo.Value <> dThoiGianBatDauTonThat Then
@@ -209,7 +209,8 @@ Partial Public Class frmThuThuatLam
                     ModJalnolioSys.GanGiaTri(rowPT, "InstrumentID", ModJalnolioSys.ValNull(cboInstrumentID.SelectedValue))
                     ModJalnolioSys.GanGiaTri(rowPT, "hoantatmo", chkHoanTatMo.Checked)
                     ModJalnolioSys.GanGiaTri(rowPT, "nguoiky", txtNguoiKy.Tag)
-                    tblAnhLD = duLieuLamViec_.LayBangDL("Delete b1 From duongdanluocdo b1 Where b1.maphauthuat=" & rowPT("maphauthuat") & "; " & "Select * From duongdanluocdo b1 Where (1=0)")
+                    tblAnhLD = duLieuLamViec_.LayBangDL("Select * From duongdanluocdo b1 Where (1=0)")
+                    bXoaAnhLD = True
                     For i As Integer = 0 To bAnhLD.Count - 1
                         'Đường dẫn ảnh phải tương ứng với mã BA * thanhtoan.ct
                         sAnhLD = sDuongDanAnhBenhNhan_ & "\AnhLuocDo\" & rowPT("ct").ToString() & "\TT" & rowPT("mathanhtoanct").ToString() & If(iSTTAnh = 0, "", "_" & iSTTAnh.ToString()) & ".bmp"
@@ -255,6 +256,7 @@ Partial Public Class frmThuThuatLam
                             ThongBao.Hien(objs(0), objs(1))
                             GoTo KetThuc
                         End If
+                        If bXoaAnhLD Then duLieuLamViec_.ThucThiSQL("Delete b1 From duongdanluocdo b1 Where b1.maphauthuat=" & rowPT("maphauthuat"))
                         duLieuLamViec_.CNDatatable(tblAnhLD, "duongdanluocdo")
                         LuuVetNguoiDung(DuLieuLV.ThuThuatLamngay, sLuuVet, Name)
                         lblAiLam.Tag = rowPT("ailam")
@@ -275,6 +277,7 @@ Partial Public Class frmThuThuatLam
                 dtNgayQuariMex.Columns.Add("ngayketthucth", GetType(Date))
 
                 tblAnhLD = duLieuLamViec_.LayBangDL("Select * From duongdanluocdo b1 Where (1=0)")
+                Dim lXoaAnhLD As New List(Of Object)
 
                 For Each rTT As DataRow In oDrs_
                     If ",52021,".Contains(String.Format(",{0},", ModThietLap.sMaCoSoKCB)) Then
@@ -299,11 +302,9 @@ Partial Public Class frmThuThuatLam
                         End If
                     End If
 
-                    If ModPrirenorSys.IsDBNull(rTT("maphauthuat")) Then
-                        tblAnhLD = duLieuLamViec_.LayBangDL("Select * From duongdanluocdo b1 Where (1=0)")
-                    Else
-                        'Lấy các đường dẫn ảnh phẫu thuật cần remove ra
-                        tblAnhLD = duLieuLamViec_.LayBangDL("Delete b1 From duongdanluocdo b1 Where b1.maphauthuat=" & rTT("maphauthuat") & "; " & "Select * From duongdanluocdo b1 Where (1=0)")
+                    If ModPrirenorSys.IsDBNull(rTT("maphauthuat")) = False Then
+                        'Lấy các đường dẫn ảnh phẫu thuật cần remove ra (xóa sau khi lưu thành công)
+                        lXoaAnhLD.Add(rTT("maphauthuat"))
                     End If
 
                     For i As Integer = 0 To bAnhLD.Count - 1
@@ -368,7 +369,7 @@ Partial Public Class frmThuThuatLam
                     dtNgayQuariMex.AcceptChanges()
                 Next
 
-                sMaTT = sMaTT.Substring(1)
+                If sMaTT <> "" Then sMaTT = sMaTT.Substring(1)
                 ii = 1
 
                 For Each r In oDtTM_.Rows
@@ -431,7 +432,7 @@ Partial Public Class frmThuThuatLam
                     If iVTMau < 0 Then
                         ModMsgBox.MsgBox("Chưa xác định được mẫu View bệnh án. Mời bạn vui lòng xác định mẫu View bệnh án trước khi thực hiện chức năng này.", MsgBoxStyle.Exclamation, "Thông báo", Nothing, 0)
                         cboMau.Focus()
-                        Return False
+                        GoTo KetThuc
                     End If
                 End If
                 Dim ssMsg = ""
@@ -477,11 +478,15 @@ Partial Public Class frmThuThuatLam
                     ThongBao.Hien(o(0), o(1))
                     GoTo KetThuc
                 End If
+                lXoaAnhLD.ForEach(Sub(m) duLieuLamViec_.ThucThiSQL("Delete b1 From duongdanluocdo b1 Where b1.maphauthuat=" & m))
                 Dim drs_() As DataRow = Nothing
                 Dim slDotDieuTri As String() = o(2).ToString().Split(CType(",", Char))
                 Dim drs__() As DataRow = tblAnhLD.DefaultView.ToTable(True, "maphauthuat").Select("", "maphauthuat")
+                ' The rows of every service are picked before any is given its new id, so a new id
+                ' equal to another service's old key picks no rows twice.
+                Dim lDrs = drs__.Select(Function(d) tblAnhLD.Select("maphauthuat=" & d("maphauthuat").ToString())).ToArray()
                 For i As Integer = 0 To drs__.Length - 1
-                    drs_ = tblAnhLD.Select("maphauthuat=" & drs__(i)("maphauthuat").ToString())
+                    drs_ = lDrs(i)
                     For j As Integer = 0 To drs_.Length - 1
                         drs_(j)("maphauthuat") = slDotDieuTri(i)
                     Next
@@ -527,7 +532,7 @@ Partial Public Class frmThuThuatLam
                     If iVTMau < 0 Then
                         ModMsgBox.MsgBox("Chưa xác định được mẫu View bệnh án. Mời bạn vui lòng xác định mẫu View bệnh án trước khi thực hiện chức năng này.", MsgBoxStyle.Exclamation, "Thông báo", Nothing, 0)
                         cboMau.Focus()
-                        Return False
+                        GoTo KetThuc
                     End If
                     sMaTT = sDsMaTT
                     Dim dtTemp = duLieuLamViec_.LayBangDL(<Sql>Select maphauthuat From phauthuat b1(Nolock) Where b1.mathanhtoanct In({0})</Sql>.Value.Replace("{0}", sMaTT))
