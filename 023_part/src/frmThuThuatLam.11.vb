@@ -154,7 +154,7 @@ Partial Public Class frmThuThuatLam
         Dim iViTri_ = 0
         Dim sWhere_ = ""
         ' Converting to String lets Like match numeric and date columns too.
-        If txtLocTim.Text.Trim <> "" Then sWhere_ = String.Format("Convert({0}, System.String) Like '%{1}%'", cboLocTim.SelectedValue, txtLocTim.Text)
+        If txtLocTim.Text.Trim <> "" Then sWhere_ = String.Format("Convert({0}, System.String) Like '%{1}%'", cboLocTim.SelectedValue, Replace(txtLocTim.Text, "'", "''"))
         Dim oCol_ = dgvBN.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
         If chkLocTim.Checked Then
             oDtBN_.DefaultView.RowFilter = sWhere_
@@ -181,14 +181,22 @@ Partial Public Class frmThuThuatLam
                     txtLocTim.Tag = cboLocTim.SelectedValue & "|" & txtLocTim.Text
                 End If
                 If iDong_ >= oRows.Length Then iDong_ = 0
-                ' The row's index in the table is used directly as the grid row index.
-                iViTri_ = oDtBN_.Rows.IndexOf(oRows(iDong_))
+                ' The matching row is looked up among the grid rows, so the grid sort order is respected.
+                iViTri_ = ViTriTrenLuoi(oRows(iDong_))
                 dgvBN.CurrentCell = dgvBN(oCol_.Index, iViTri_)
             End If
         End If
         bDangNap_ = False
         dgvBN_RowEnter(dgvBN, New DataGridViewCellEventArgs(0, iViTri_))
     End Sub
+
+    Private Function ViTriTrenLuoi(oRow_ As DataRow) As Integer
+        For Each oDong_ As DataGridViewRow In dgvBN.Rows
+            Dim oDrv_ = TryCast(oDong_.DataBoundItem, DataRowView)
+            If oDrv_ IsNot Nothing AndAlso oDrv_.Row Is oRow_ Then Return oDong_.Index
+        Next
+        Return oDtBN_.Rows.IndexOf(oRow_)
+    End Function
 
     Private Sub cbomakk_SelectedValueChanged(sender As Object, e As System.EventArgs) Handles cbomakk.SelectedValueChanged
         ' With no department selected, every room is listed. Otherwise only rooms in the chosen
@@ -230,6 +238,7 @@ Partial Public Class frmThuThuatLam
         End If
         frmMPTTT.WindowState = FormWindowState.Maximized
         frmMPTTT.ShowDialog(Me)
+        frmMPTTT.Dispose()
         ' The device list is reloaded after the dialog closes, because devices may have been
         ' changed there.
         Dim dtTT = GetDatatableFromDataSource(dgvTT.DataSource, "")
@@ -239,7 +248,7 @@ Partial Public Class frmThuThuatLam
         ' in the list.
         Dim arrmahh As String = ""
         For Each dr In result
-            If arrmahh.Contains(IsNullOrEmpty(dr("mahh").ToString, 0)) Then Continue For
+            If ("," & arrmahh & ",").Contains("," & IsNullOrEmpty(dr("mahh").ToString, 0) & ",") Then Continue For
             arrmahh += (If(arrmahh.Length > 0, ",", "") & IsNullOrEmpty(dr("mahh").ToString, 0))
         Next
 
