@@ -215,7 +215,7 @@ Partial Public Class frmThuThuatLam
             rows = oDt.Select("chon=1")
             Dim sMahh As String = ""
             For Each rr As DataRow In rows
-                If sMahh.Contains(IsNullOrEmpty(rr.Item("mahh").ToString, 0)) = False Then
+                If ("," & sMahh & ",").Contains("," & IsNullOrEmpty(rr.Item("mahh").ToString, 0) & ",") = False Then
                     sMahh &= If(sMahh.Length > 0, ",", "") & IsNullOrEmpty(rr.Item("mahh").ToString, 0)
                 End If
             Next
@@ -264,7 +264,8 @@ Partial Public Class frmThuThuatLam
                     ' the current image stays.
                     Dim bytes As Byte() = Convert.FromBase64String(r.Item("anhluocdo").ToString)
                     Using ms As New MemoryStream(bytes)
-                        Dim anh As Image = Image.FromStream(ms)
+                        ' The image reads from its own stream, which is left open for the image's lifetime.
+                        Dim anh As Image = Image.FromStream(New MemoryStream(bytes))
                         ptbLuocDo.BackgroundImage = anh
                         ptbLuocDo.Tag = "AnhTuDong"
                         If IsNothing(bAnhLD) Then bAnhLD = New Dictionary(Of String, Byte())
@@ -431,7 +432,7 @@ Partial Public Class frmThuThuatLam
             Dim rr() As DataRow = dt.Select("chon=1")
             Dim sMahh As String = ""
             For Each row As DataRow In rr
-                If sMahh.Contains(IsNullOrEmpty(row.Item("mahh").ToString, 0)) = False Then
+                If ("," & sMahh & ",").Contains("," & IsNullOrEmpty(row.Item("mahh").ToString, 0) & ",") = False Then
                     sMahh &= If(sMahh.Length > 0, ",", "") & IsNullOrEmpty(row.Item("mahh").ToString, 0)
                 End If
             Next
