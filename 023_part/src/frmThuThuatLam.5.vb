@@ -137,8 +137,8 @@ ThoatDau:
 
         e.Cancel = True
 
-        If ModHieuCom.ChuaNhapOLuoi(dgvThucHien, e.RowIndex, "mabenh", 51040, "", "dgvc", True) Then Exit Sub
-        If ModHieuCom.ChuaNhapOLuoi(dgvThucHien, e.RowIndex, "tenbenh", 51040, "", "dgvc", True) Then Exit Sub
+        If ModHieuCom.ChuaNhapOLuoi(sender, e.RowIndex, "mabenh", 51040, "", "dgvc", True) Then Exit Sub
+        If ModHieuCom.ChuaNhapOLuoi(sender, e.RowIndex, "tenbenh", 51040, "", "dgvc", True) Then Exit Sub
 
         Dim r As DataRow = CType(sender.CurrentRow.DataBoundItem, DataRowView).Row
         Dim s As String = "mabenh = '" & r("mabenh") & "'"
@@ -336,9 +336,9 @@ ThoatDau:
         End If
         ' At least one pre-op diagnosis must remain, and the main one cannot be deleted while
         ' others exist.
-        If oDtTM_.Rows.Count = 1 Then
+        If oDtTM_.Select("", "", DataViewRowState.CurrentRows).Length = 1 Then
             ThongBao.Hien(52398, MsgBoxStyle.OkOnly, "", Nothing, 1, 0) : GoTo ThoatDau
-        ElseIf ModHieuSys.ValBoolean(r("benhchinh")) AndAlso oDtTM_.Rows.Count > 1 Then
+        ElseIf ModHieuSys.ValBoolean(r("benhchinh")) AndAlso oDtTM_.Select("", "", DataViewRowState.CurrentRows).Length > 1 Then
             ThongBao.Hien(52080, MsgBoxStyle.OkOnly, "", Nothing, 1, 0) : GoTo ThoatDau
         End If
         If Not Linh_ModPhanQuyen.CheckQuyen(LoaiQuyen.BacSi, "PhauThuatToTrinh", ChucNang.Xoa, "", True, "", "", True) Then GoTo ThoatDau
