@@ -10,6 +10,7 @@ Partial Public Class frmThuThuatLam
     Private Sub ptbXoaCDSM_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles ptbXoaCDSM.Click
         Me.Cursor = Cursors.WaitCursor
         If dgvCDSauMo.CurrentRow Is Nothing OrElse dgvCDSauMo.CurrentRow.DataBoundItem Is Nothing Then
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
         Dim mRow As DataRow = CType(dgvCDSauMo.CurrentRow.DataBoundItem, DataRowView).Row
@@ -19,9 +20,9 @@ Partial Public Class frmThuThuatLam
             bThemCT_ = False
             bSuaCT_ = False
             dgvCDSauMo.CancelEdit()
-        ElseIf oDtSM_.Rows.Count = 1 Then
+        ElseIf oDtSM_.Select("", "", DataViewRowState.CurrentRows).Length = 1 Then
             ThongBao.Hien(52398, MsgBoxStyle.OkOnly, "", Nothing, 1, 0)
-        ElseIf ModHieuSys.ValBoolean(mRow("benhchinh")) AndAlso oDtSM_.Rows.Count > 1 Then
+        ElseIf ModHieuSys.ValBoolean(mRow("benhchinh")) AndAlso oDtSM_.Select("", "", DataViewRowState.CurrentRows).Length > 1 Then
             ThongBao.Hien(52080, MsgBoxStyle.OkOnly, "", Nothing, 1, 0)
         ElseIf CheckQuyen(LoaiQuyen.ChucNang, "PhauThuatToTrinh", ChucNang.Xoa, "", True, "", "", True) Then
             If ThongBao.HienLap(52364, iSoLanHoiKhiXoa_, mRow("mabenh").ToString & "-" & mRow("tenbenh").ToString) <> MsgBoxResult.Cancel Then
@@ -87,7 +88,9 @@ Partial Public Class frmThuThuatLam
             Dim mdlg As OpenFileDialog = New OpenFileDialog
             mdlg.Filter = "Image Files (*.jpg; *.bmp; *.gif; *.tif; *.jpeg; *.png)|*.jpg;*.bmp;*.gif;*.tif;*.jpeg;*.png"
             If mdlg.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
-                ptbLuocDo.BackgroundImage = System.Drawing.Image.FromFile(mdlg.FileName)
+                Dim mAnhCu As System.Drawing.Image = ptbLuocDo.BackgroundImage
+                ptbLuocDo.BackgroundImage = System.Drawing.Image.FromStream(New System.IO.MemoryStream(System.IO.File.ReadAllBytes(mdlg.FileName)))
+                If mAnhCu IsNot Nothing Then mAnhCu.Dispose()
                 ptbLuocDo.Tag = mdlg.FileName
                 If IsNothing(ptbLuocDo.BackgroundImage) = False Then
 
@@ -136,28 +139,29 @@ Partial Public Class frmThuThuatLam
         Else
             ' The diagram editor opens on the current image. On OK its result replaces the image
             ' in the current slot.
-            Dim mf As New frmQuanLyAnhLuocDo(CType(ptbLuocDo.BackgroundImage, Bitmap))
-            If mf.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ptbLuocDo.BackgroundImage = mf.Bitmap
-                ptbLuocDo.Tag = mf.File
-                If IsNothing(ptbLuocDo.BackgroundImage) = False Then
+            Using mf As New frmQuanLyAnhLuocDo(CType(ptbLuocDo.BackgroundImage, Bitmap))
+                If mf.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    ptbLuocDo.BackgroundImage = mf.Bitmap
+                    ptbLuocDo.Tag = mf.File
+                    If IsNothing(ptbLuocDo.BackgroundImage) = False Then
 
-                    If bAnhLD.ContainsKey("Anh" & hsbAnh.Value.ToString) Then
-                        bAnhLD("Anh" & hsbAnh.Value.ToString) = ImageToByteArray(ptbLuocDo.BackgroundImage)
+                        If bAnhLD.ContainsKey("Anh" & hsbAnh.Value.ToString) Then
+                            bAnhLD("Anh" & hsbAnh.Value.ToString) = ImageToByteArray(ptbLuocDo.BackgroundImage)
+                        Else
+                            bAnhLD.Add("Anh" & hsbAnh.Value.ToString, ImageToByteArray(ptbLuocDo.BackgroundImage))
+                        End If
+
                     Else
-                        bAnhLD.Add("Anh" & hsbAnh.Value.ToString, ImageToByteArray(ptbLuocDo.BackgroundImage))
+
+                        If bAnhLD.ContainsKey("Anh" & hsbAnh.Value.ToString) Then
+                            bAnhLD("Anh" & hsbAnh.Value.ToString) = Nothing
+                        Else
+                            bAnhLD.Add("Anh" & hsbAnh.Value.ToString, Nothing)
+                        End If
+
                     End If
-
-                Else
-
-                    If bAnhLD.ContainsKey("Anh" & hsbAnh.Value.ToString) Then
-                        bAnhLD("Anh" & hsbAnh.Value.ToString) = Nothing
-                    Else
-                        bAnhLD.Add("Anh" & hsbAnh.Value.ToString, Nothing)
-                    End If
-
                 End If
-            End If
+            End Using
             ' Brings this form back to the front after the editor closes.
             Me.Activate()
         End If
