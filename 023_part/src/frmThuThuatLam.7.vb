@@ -25,10 +25,10 @@ Partial Public Class frmThuThuatLam
         ' does not already contain them.
         For Each drx As DataRow In oDtTT_.Select("chon = 1")
             sMaLoaiPTTT &= "," & drx("maloaipttt").ToString()
-            If Not sMaJalnolioHangHoa.Contains(IsNullOrEmpty(drx("mahh").ToString(), 0)) Then
+            If Not ("," & sMaJalnolioHangHoa & ",").Contains("," & IsNullOrEmpty(drx("mahh").ToString(), 0) & ",") Then
                 sMaJalnolioHangHoa &= (If(sMaJalnolioHangHoa.Length > 0, ",", "")) & IsNullOrEmpty(drx("mahh").ToString(), 0)
             End If
-            If Not sMaThanhToanCT.Contains(IsNullOrEmpty(drx("mathanhtoanct").ToString(), 0)) Then
+            If Not ("," & sMaThanhToanCT & ",").Contains("," & IsNullOrEmpty(drx("mathanhtoanct").ToString(), 0) & ",") Then
                 sMaThanhToanCT &= (If(sMaThanhToanCT.Length > 0, ",", "")) & IsNullOrEmpty(drx("mathanhtoanct").ToString(), 0)
             End If
         Next
@@ -83,7 +83,7 @@ Partial Public Class frmThuThuatLam
                 If brBuffer IsNot Nothing Then
                     Using ms = New IO.MemoryStream(brBuffer, 0, brBuffer.Length)
                         ms.Write(brBuffer, 0, brBuffer.Length)
-                        ptbLuocDo.BackgroundImage = Drawing.Image.FromStream(ms)
+                        ptbLuocDo.BackgroundImage = Drawing.Image.FromStream(New IO.MemoryStream(brBuffer, 0, brBuffer.Length))
                         ptbLuocDo.Tag = dropThem("duongdanluocdo").ToString()
                         ' This only replaces an existing "Anh0" entry and never adds one.
                         If Not IsNothing(bAnhLD) Then
