@@ -269,9 +269,9 @@ Partial Public Class frmThuThuatLam
 
         Me.Cursor = Cursors.Default
         If oDtTH_ Is Nothing OrElse sLoi <> "" Then ThongBao.Hien(52304, sLoi) : Exit Sub
-        ' With no performers, the grid keeps its previous data and the signer filter is not
-        ' rebuilt.
-        If oDtTH_.Rows.Count = 0 Then ThongBao.Hien(52394, MsgBoxStyle.OkOnly, "", Nothing, 1, 0) : Exit Sub
+        ' With no performers, a message is shown and the grid is still bound to the empty
+        ' table.
+        If oDtTH_.Rows.Count = 0 Then ThongBao.Hien(52394, MsgBoxStyle.OkOnly, "", Nothing, 1, 0)
         bDangNap_ = True
         oDtTH_.Columns("bold").DefaultValue = False : oDtTH_.Columns("sapxep").DefaultValue = 0 : oDtTH_.Columns("tyle").DefaultValue = 100
         ' Rows with bold set stay in the table but are hidden from the grid.
