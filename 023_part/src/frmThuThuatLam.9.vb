@@ -41,6 +41,7 @@ Partial Public Class frmThuThuatLam
             txtNgayKetThucMo.Text = ""
             txtNgayKetThucTH.Text = ""
             cboKhongTinhPhuCap.SelectedValue = 0
+            cboInstrumentID.SelectedValue = ""
             chkHoanTatMo.Checked = False
             txtDanLuu.Text = ""
             txtBac.Text = ""
@@ -83,6 +84,8 @@ Partial Public Class frmThuThuatLam
                 Dim aKq() As DataRow = oDtTH_.Select("bold = 1")
                 If aKq.Length <> 0 Then
                     oDtTH_ = aKq.CopyToDataTable
+                Else
+                    oDtTH_.Clear()
                 End If
                 oDtTH_.Columns("bold").DefaultValue = False
                 oDtTH_.Columns("sapxep").DefaultValue = 0
@@ -173,7 +176,10 @@ Partial Public Class frmThuThuatLam
                 If data IsNot Nothing Then
                     Using stream As New System.IO.MemoryStream(data, 0, data.Length)
                         stream.Write(data, 0, data.Length)
-                        ptbLuocDo.BackgroundImage = System.Drawing.Image.FromStream(stream)
+                        stream.Position = 0
+                        Using img As System.Drawing.Image = System.Drawing.Image.FromStream(stream)
+                            ptbLuocDo.BackgroundImage = New System.Drawing.Bitmap(img)
+                        End Using
                     End Using
                 End If
             End If
@@ -246,7 +252,10 @@ Partial Public Class frmThuThuatLam
             If data IsNot Nothing Then
                 Using stream As New System.IO.MemoryStream(data, 0, data.Length)
                     stream.Write(data, 0, data.Length)
-                    ptbLuocDo.BackgroundImage = System.Drawing.Image.FromStream(stream)
+                    stream.Position = 0
+                    Using img As System.Drawing.Image = System.Drawing.Image.FromStream(stream)
+                        ptbLuocDo.BackgroundImage = New System.Drawing.Bitmap(img)
+                    End Using
                 End Using
             End If
         End If
