@@ -120,7 +120,7 @@ Partial Public Class frmThuThuatLam
                         ' dr is only a template built on oDtTM_'s schema and is never added
                         ' itself. oDtSM_ must keep the same column order for ItemArray to fit.
                         Dim dr As DataRow = oDtTM_.NewRow()
-                        dr("benhchinh") = 1
+                        dr("benhchinh") = drX("benhchinh")
                         dr("mabenh") = drX("mabenh")
                         dr("tenbenh") = drX("tenbenh")
                         dr("diengiai") = drX("diengiai")
