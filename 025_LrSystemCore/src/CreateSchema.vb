@@ -212,7 +212,7 @@ IF EXISTS (SELECT 1 FROM INFORMATION_SCHEMA.[COLUMNS] WHERE TABLE_NAME = 'thanht
 BEGIN
     EXEC spdelcoldefault @tbname = N'thanhtoan', @colname = N'daky', @dbname = null;
 	ALTER TABLE thanhtoan ALTER COLUMN daky NVARCHAR(MAX);
-    UPDATE thanhtoan SET daky = NULL WHERE daky = 0;
+    SET @sql = N'UPDATE thanhtoan SET daky = NULL WHERE daky = 0;'; EXEC (@sql);
 END
 
 IF EXISTS (SELECT * FROM INFORMATION_SCHEMA.[COLUMNS] WHERE TABLE_NAME = 'thanhtoan' AND COLUMN_NAME = 'daky' AND DATA_TYPE = 'bit') 
