@@ -246,6 +246,7 @@ Public Class frmADR
                 End If
             Else
                 tblADRct.RejectChanges()
+                tblADR.RejectChanges()
                 MsgBox("Có lỗi khi cập nhật ADRct" & vbCrLf & strErr, MsgBoxStyle.Exclamation, "Thông báo", Nothing, 0)
             End If
         End If
