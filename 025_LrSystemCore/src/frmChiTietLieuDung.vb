@@ -163,7 +163,7 @@ Public Class frmChiTietLieuDung
             End If
 
             '- Cách xử lý mũi tên trong textbox
-            If CType(msg.WParam.ToInt32() And 65535, Keys) = Keys.Right Then
+            If CType(msg.WParam.ToInt32() And 65535, Keys) = Keys.Right AndAlso Not dgvLieuDung.ContainsFocus Then
 
                 With CType(Me.ActiveControl, Object)
 
@@ -204,7 +204,7 @@ Public Class frmChiTietLieuDung
 
                 Return True
 
-            ElseIf CType(msg.WParam.ToInt32() And 65535, Keys) = Keys.Left Then
+            ElseIf CType(msg.WParam.ToInt32() And 65535, Keys) = Keys.Left AndAlso Not dgvLieuDung.ContainsFocus Then
 
                 With CType(Me.ActiveControl, Object)
 
@@ -526,11 +526,11 @@ Public Class frmChiTietLieuDung
 
             '-
             Dim sDieuKien As String = "giosudung = '" & drLieuDung("giosudung") & "'"
-            ' The row being edited is already in the table and matches its own time once, so more
-            ' than one match means a duplicate. A row still being added is expected not to be in
-            ' the table yet, so any match means a duplicate.
-            Dim iTim = oDt_.Select(sDieuKien).Length
-            If (bThem_ AndAlso iTim > 0) OrElse (Not bThem_ AndAlso iTim > 1) Then
+            ' The row being checked is left out of the matches, so any other row with the same
+            ' time means a duplicate.
+            Dim aTim = oDt_.Select(sDieuKien)
+            Dim iTim = aTim.Length - If(Array.IndexOf(aTim, drLieuDung) >= 0, 1, 0)
+            If iTim > 0 Then
 
                 '- 52901 - Bạn phải chọn giờ sử dụng khác vì ô giờ sử dụng đã được sử dụng
                 LrSystemCore.ThongBao.Hien(52901, drLieuDung("giosudung"))
@@ -587,6 +587,7 @@ Public Class frmChiTietLieuDung
                     ' away without saving. bDangNap_ is set around this so the rollback does not
                     ' re-enter the grid handlers.
                     dgvLieuDung.CancelEdit()
+                    drLieuDung.RejectChanges()
 
                     bThem_ = False
                     bSua_ = False
@@ -658,6 +659,16 @@ Public Class frmChiTietLieuDung
                     End If
 
                 End If
+
+            Else
+
+                '- Nạp lại giao diện cũ
+                bDangNap_ = True
+
+                dgvLieuDung.CancelEdit()
+                drLieuDung.RejectChanges()
+
+                bDangNap_ = False
 
             End If
 
