@@ -98,6 +98,7 @@ Public Class frmChonQuariMex
         lblTieuDe.ForeColor = ModColor.cColorTextTitle_
 
         ModHieuCom.LayDinhDangLuoi(Me.Name & "_" & dgvQuariMex.Name, sDinhDang_)
+        ModHieuCom.LayDinhDangLuoi(Me.Name & "_" & dgvYLenh.Name, sDinhDangYLenh_)
 
         CuaSo.Dich(Me, "")
 
@@ -276,6 +277,8 @@ Public Class frmChonQuariMex
         ModConnectData.duLieuLamViec_.LayBangDL("Delete quarimexylenh where maquarimex = " & iMaQuariMexChon_, "", False)
 
         If LrSystemCore.ModConnectData.duLieuLamViec_.CNDatatable(oDtDL, "quarimexylenh", sThongBao, True) Then
+
+            bSua_ = False
 
             ' Reloads the orders grid so it shows what was saved.
             dgvQuariMex_RowEnter(dgvQuariMex, New DataGridViewCellEventArgs(0, dgvQuariMex.CurrentRow.Index))
