@@ -122,7 +122,7 @@ Public Class frmGopGhiChu
                         End If
                         o("chon") = iChon
                     Next
-                    oRow("chon") = True
+                    oRow("chon") = (iChon <> 0)
                 End If
             End If
         End If
@@ -182,6 +182,7 @@ Public Class frmGopGhiChu
         Me.Cursor = Cursors.Default
     End Sub
     Private Sub XuLyGop(ByVal bXoa As Boolean)
+        If oDt_ Is Nothing Then Exit Sub
         Dim dt As DataRow() = oDt_.Select("chon = 1")
         If dt.Length = 0 Then Exit Sub
 
