@@ -209,7 +209,7 @@ Public Class frmPhieuKhamCK
                         If i >= 0 Then
                             obj = oParams(i + 1)
                         Else
-                            obj = oParams(i + 1)
+                            obj = c("propertyvalue").ToString
                         End If
                     End If
                     'gán giá trị theo tham số
@@ -379,19 +379,21 @@ Public Class frmPhieuKhamCK
                 End If
             End If
             For Each o As TextBox In txt
-                If Not IsNothing(r.Table.Columns(o.Name.Replace("txt", ""))) Then
-                    If Not IsNothing(o.Parent) AndAlso TypeOf (o.Parent) Is uc_NgayGio Then
+                If Not IsNothing(o.Parent) AndAlso TypeOf (o.Parent) Is uc_NgayGio Then
+                    If Not IsNothing(r.Table.Columns(o.Parent.Name.Replace("txt", ""))) Then
                         r(o.Parent.Name.Replace("txt", "")) = ValNull(CType(o.Parent, uc_NgayGio).Value)
-                    Else
-                        r(o.Name.Replace("txt", "")) = o.Text
                     End If
+                ElseIf Not IsNothing(r.Table.Columns(o.Name.Replace("txt", ""))) Then
+                    r(o.Name.Replace("txt", "")) = o.Text
                 End If
             Next
             For Each o As ComboBox In cbo
-                If Not IsNothing(r.Table.Columns(o.Name.Replace("cbo", ""))) AndAlso Not IsNothing(o.DataSource) AndAlso Not IsNothing(o.ValueMember) Then
-                    r(o.Name.Replace("cbo", "")) = o.SelectedValue
-                Else
-                    r(o.Name.Replace("cbo", "")) = o.Text
+                If Not IsNothing(r.Table.Columns(o.Name.Replace("cbo", ""))) Then
+                    If Not IsNothing(o.DataSource) AndAlso Not IsNothing(o.ValueMember) Then
+                        r(o.Name.Replace("cbo", "")) = o.SelectedValue
+                    Else
+                        r(o.Name.Replace("cbo", "")) = o.Text
+                    End If
                 End If
             Next
             For Each o As CommonComponents.CheckBoxX In chk
