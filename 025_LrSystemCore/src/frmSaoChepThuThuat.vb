@@ -153,7 +153,7 @@ Public Class frmSaoChepThuThuat
             ' The copy range starts the day after the filter date and spans the number of days,
             ' e.g. filter 10/03 with 3 days gives 11/03 to 13/03.
             txtTuNgay.Text = DateAdd(DateInterval.Day, 1, CDate(cboLocNgay.SelectedValue))
-            txtDenNgay.Value = DateAdd(DateInterval.Day, CInt(txtSoNgay.Text), CDate(cboLocNgay.SelectedValue))
+            If IsNumeric(txtSoNgay.Text) Then txtDenNgay.Value = DateAdd(DateInterval.Day, CInt(txtSoNgay.Text), CDate(cboLocNgay.SelectedValue))
 
             oDt_.DefaultView.RowFilter = "ngayloc = '" & cboLocNgay.SelectedValue & "'"
         Else
@@ -178,7 +178,7 @@ Public Class frmSaoChepThuThuat
             If Val(txtSoNgay.Text) < iSoNgaySaoChep_ Then mIni.WriteString(txtSoNgay.Name, Name, Nothing) = Val(txtSoNgay.Text)
         End If
 
-        If txtTuNgay.Text <> "" AndAlso txtDenNgay.Text <> "" Then
+        If IsNumeric(txtSoNgay.Text) AndAlso txtTuNgay.Text <> "" AndAlso txtDenNgay.Text <> "" Then
             ' The to-date is recomputed from the filter date, not from the current from-date.
             txtDenNgay.Value = DateAdd(DateInterval.Day, CInt(txtSoNgay.Text), CDate(cboLocNgay.SelectedValue))
         End If
