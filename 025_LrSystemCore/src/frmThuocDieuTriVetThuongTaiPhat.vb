@@ -78,10 +78,10 @@ Public Class frmThuocDieuTriVetThuongTaiPhat
             Case Keys.Escape
                 ' A disabled Close button means edit mode. btnSave takes focus first so the
                 ' current cell edit is committed before RejectChanges undoes every tick since the
-                ' last load.
+                ' last load or save.
                 If Not btnClose.Enabled Then
                     btnSave.Focus()
-                    tblChiTiet.RejectChanges()
+                    If Not IsNothing(tblChiTiet) Then tblChiTiet.RejectChanges()
 
                     btnSave.Enabled = False
                     btnEdit.Enabled = True
@@ -150,7 +150,7 @@ Public Class frmThuocDieuTriVetThuongTaiPhat
     ''' </summary>
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
         Dim tblChanges As DataTable
-        tblChanges = tblChiTiet.GetChanges()
+        tblChanges = If(IsNothing(tblChiTiet), Nothing, tblChiTiet.GetChanges())
         If Not IsNothing(tblChanges) AndAlso tblChanges.Rows.Count > 0 Then
             Dim sDSDuyet As String
             sDSDuyet = ""
@@ -163,6 +163,7 @@ Public Class frmThuocDieuTriVetThuongTaiPhat
             aLog = GetChanges(tblChanges, "Thay đổi xác nhận thuốc sử dụng trong điều trị vết thương tái phát của makcb " & makcb & ":", "/makcb/mathanhtoan/mathanhtoanct/mahh/maview/tenhh/")
 
             If CnDLServer(tblChanges, "Select mathanhtoanct,thocdtvttaiphat,vattutaisudung From thanhtoanct Where mathanhtoanct In(" & sDSDuyet & ")", DL.Thuoc, "", sDSDuyet, True) Then
+                tblChiTiet.AcceptChanges()
                 ' The user log is written only after the server update succeeds, and only when
                 ' GetChanges produced text.
                 If aLog(1).Length > 0 Then LuuVetNguoiDung(DuLieuLV.ThayDoi, aLog(1), Me.Name, 0, "")
