@@ -43,6 +43,7 @@ Partial Public Class frmToDieuTri
         ' The grid reuses one editing control across cells of a column type, so the filter is
         ' detached when another column is edited.
         If dgvYLenh.Columns(dgvYLenh.CurrentCell.ColumnIndex).Name = "dgvcsoluongchia" Then
+            RemoveHandler dgvYLenh.EditingControl.KeyPress, AddressOf EditingControl_KeyPress
             AddHandler dgvYLenh.EditingControl.KeyPress, AddressOf EditingControl_KeyPress
         Else
             RemoveHandler dgvYLenh.EditingControl.KeyPress, AddressOf EditingControl_KeyPress
@@ -154,9 +155,10 @@ Partial Public Class frmToDieuTri
             ' RichTextBox throws on text that is not valid RTF, so this probe decides whether
             ' chidinh is shown as RTF or as plain red text.
             Try
-                Dim tmpRTB As New RichTextBox
-                tmpRTB.Rtf = e.BanGhi("chidinh").ToString
-                bRtf = True
+                Using tmpRTB As New RichTextBox
+                    tmpRTB.Rtf = e.BanGhi("chidinh").ToString
+                    bRtf = True
+                End Using
             Catch ex As Exception
 
             End Try
@@ -169,7 +171,7 @@ Partial Public Class frmToDieuTri
                 .ThemDieuKhien("txttenthuoc", KieuDieuKhien.NhapLieu, 0, 1, New String() {"Width", "Text", "ReadOnly", "Anchor"}, New Object() {CInt(aBc(0)), e.BanGhi("tenhh"), True, AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right})
                 .ThemDieuKhien("lblhoatchat", KieuDieuKhien.NhanDan, 0, 2, New String() {"Text", "Top"}, New Object() {"Hoạt chất:", 5})
                 .ThemDieuKhien("txthoatchat", KieuDieuKhien.NhapLieu, 0, 3, New String() {"Width", "Text", "ReadOnly", "Anchor"}, New Object() {CInt(aBc(0)), e.BanGhi("tenhoatchat"), True, AnchorStyles.Top Or AnchorStyles.Left Or AnchorStyles.Right})
-                .ThemDieuKhien("lblchidinh", KieuDieuKhien.NhanDan, 0, 4, New String() {"Text", "Top"}, New Object() {"Hoạt chất:", 5})
+                .ThemDieuKhien("lblchidinh", KieuDieuKhien.NhanDan, 0, 4, New String() {"Text", "Top"}, New Object() {"Chỉ định:", 5})
                 If bRtf Then
                     .ThemDieuKhien("txtchidinh", KieuDieuKhien.NhapLoRo, 0, 5, New String() {"Width", "Height", "Rtf", "ReadOnly", "BackColor", "Anchor"}, New Object() {CInt(aBc(0)), 250, e.BanGhi("chidinh"), True, cColorEnter, AnchorStyles.Top Or AnchorStyles.Bottom Or AnchorStyles.Left Or AnchorStyles.Right})
                 Else
