@@ -78,6 +78,7 @@ Partial Public Class frmToDieuTri
     Private Sub btnXTGiaiDoanBenh_Click(sender As Object, e As EventArgs) Handles btnXTGiaiDoanBenh.Click
         Dim Frm As New frmGiaiDoanBenh(LrMaKcb)
         Frm.ShowDialog()
+        Frm.Dispose()
     End Sub
 
     Private Sub btnXTChuyenKhoa_Click(sender As Object, e As EventArgs) Handles btnXTChuyenKhoa.Click
@@ -242,7 +243,7 @@ Partial Public Class frmToDieuTri
         Me.Cursor = Cursors.WaitCursor
         Dim dlr As DialogResult = Windows.Forms.DialogResult.Cancel
         OpenNewFormWBase(New WTinhGiuongTuDong(LrMaKcb), , , True, Me, dlr)
-        If dlr Then
+        If dlr = Windows.Forms.DialogResult.OK Then
             LayYLenh(True)
         End If
         Me.Cursor = Cursors.Default
