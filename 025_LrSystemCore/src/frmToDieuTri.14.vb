@@ -187,7 +187,7 @@ Partial Public Class frmToDieuTri
                                             "thongbao1", SqlDbType.Int, 0,
                                             "thongbao2", SqlDbType.NVarChar, "",
                                             "tylecanke", SqlDbType.Decimal, iTyLe)
-                                If sError <> "" Then ThongBao.Hien(53121, sError) : Exit Sub
+                                If sError <> "" Then ThongBao.Hien(53121, sError) : Cursor = Cursors.Default : Exit Sub
                                 If obGiuongGhep(0) <> 0 Then ThongBao.Hien(CInt(obGiuongGhep(0)), iTyLe, obGiuongGhep(1)) : Exit Select
                             End If
                             ''End Kiem tra canh bao chi phi giuong ghep
@@ -291,7 +291,7 @@ Partial Public Class frmToDieuTri
                                         If dtSoNgay.Rows(0)(0) + drChon.Length > iSoNgayCongDonThuoc Then
                                             drChiDinh = oDtSCChiTiet_.Select("mahh=" & drThuoc("mahh").ToString)
                                             ThongBao.Hien("Thuốc <" & drChiDinh(0)("maview") & " - " & drChiDinh(0)("tenhh") & " - " & drChiDinh(0)("mahh") & "> bệnh nhân đã dùng " & dtSoNgay.Rows(0)(0) & " ngày, theo khai báo trong danh mục thì chỉ được dùng " & iSoNgayCongDonThuoc & " ngày cho bệnh nhân. Bạn không thể sao chép thuốc này cho bệnh nhân dùng thêm " & drChon.Length & " ngày nữa")
-                                            If Not ModHieuSys.ValBoolean(drThuoc("khongcamsongaydungtoida")) Then Exit Sub
+                                            If Not ModHieuSys.ValBoolean(drThuoc("khongcamsongaydungtoida")) Then Cursor = Cursors.Default : Exit Sub
                                         End If
                                     End With
                                 End If
