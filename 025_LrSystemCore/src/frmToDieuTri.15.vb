@@ -91,7 +91,7 @@ Partial Public Class frmToDieuTri
         ' {mathanhtoan} in the signature query is replaced with the current payment id.
         oData = duLieuLamViec_.LayBangDL(btnNVInChiDinh.LenhNapKySo.Replace("{mathanhtoan}", iMaThanhToan_))
 
-        If iCamInChiDinhKhiChuaKy > 0 Then
+        If e.Cancel = False AndAlso iCamInChiDinhKhiChuaKy > 0 Then
             ' When iCamInChiDinhKhiChuaKy is above 0, a missing signature table, no rows or an
             ' empty daky blocks printing. The value 2 also requires the full signature count
             ' below.
@@ -179,7 +179,7 @@ Order By b1.idphieugoc Desc]]>.Value)
 
             ' Signature info comes from the first daky row. An empty string is used when there is
             ' no row or no daky column.
-            If oData.Rows.Count > 0 AndAlso Not IsNothing(oData.Columns("daky")) Then
+            If Not IsNothing(oData) AndAlso oData.Rows.Count > 0 AndAlso Not IsNothing(oData.Columns("daky")) Then
                 ListCK = AddSignInfo(oData.Rows(0).Item("daky").ToString())
             Else
                 ListCK = AddSignInfo("")
