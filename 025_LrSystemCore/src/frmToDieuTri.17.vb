@@ -254,10 +254,10 @@ Or (b1.manvtv10=N'{1}'))</Sql>.Value, txtNgayTHYL.Value, ChuoiSql(txtMaNV.Tag))
             End If
         End If
 
-        ' A value of -1 turns this check off. Otherwise the limit is today minus (value - 1) days,
-        ' compared on whole dates. With 3 the limit is today minus 2 days; with 0 it is tomorrow.
-        ' Any order date after the limit is rejected.
-        If iCamKeYlenhLuiNgay > -1 AndAlso CDate(txtNgay.Value.ToString("dd/MM/yyyy")) > CDate(Now.ToString("dd/MM/yyyy")).AddDays(0 - (iCamKeYlenhLuiNgay - 1)) Then
+        ' A value of -1 turns this check off. Otherwise the limit is today minus the value in days,
+        ' compared on whole dates. With 3 the limit is today minus 3 days; with 0 it is today.
+        ' Any order date before the limit is rejected.
+        If iCamKeYlenhLuiNgay > -1 AndAlso CDate(txtNgay.Value.ToString("dd/MM/yyyy")) < CDate(Now.ToString("dd/MM/yyyy")).AddDays(0 - iCamKeYlenhLuiNgay) Then
             ThongBao.Hien(If(iCamKeYlenhLuiNgay = 0, "Cấm kê lùi ngày", "Cấm kê lùi về trước quá " & iCamKeYlenhLuiNgay & " ngày so với ngày hiện tại."))
             Return False
         End If
