@@ -230,8 +230,9 @@ Partial Public Class frmToDieuTri
                 If cboKhoaPhauThuat.SelectedItem Is Nothing Then
                     ' In the operating room the department is iMaKk_ when chkKhoaChiDinh is
                     ' ticked. Otherwise it is the selected surgery department's makk, or the
-                    ' surgery's makkm if no department is selected.
-                    sMaKhoaQuyen = CStr(If(chkKhoaChiDinh.Checked, iMaKk_, cboPhauThuat.SelectedItem("makkm")))
+                    ' surgery's makkm if no department is selected (empty when no surgery is
+                    ' selected either).
+                    sMaKhoaQuyen = CStr(If(chkKhoaChiDinh.Checked, iMaKk_, If(cboPhauThuat.SelectedItem Is Nothing, "", cboPhauThuat.SelectedItem("makkm"))))
                 Else
                     sMaKhoaQuyen = CStr(If(chkKhoaChiDinh.Checked, iMaKk_, cboKhoaPhauThuat.SelectedItem("makk")))
                 End If
@@ -436,7 +437,7 @@ Partial Public Class frmToDieuTri
                 Dim myRowsTT() As DataRow
                 myRowsTT = oDtTuTruc_.Select("makk = " & iMaThayThe)
                 If myRowsTT.Length = 0 Then
-                    ThongBao.Hien(52294, oDtChiTiet_.DefaultView(0)("makk"))
+                    ThongBao.Hien(52294, If(myRows.Length <> 0, myRows(0)("makk").ToString, ""))
                 Else
                     ThongBao.Hien(52295, myRowsTT(0)("makk").ToString & "-" & myRowsTT(0)("tenkk").ToString)
                 End If
