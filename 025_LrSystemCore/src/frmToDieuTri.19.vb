@@ -40,6 +40,7 @@ Partial Public Class frmToDieuTri
                 oDtLamView = duLieuLamViec_.LayBangDL($"Select Top 1 1 From pacsdagui Where mathanhtoanct=Any(Select mathanhtoanct From thanhtoanct Where mathanhtoan={oDrDortalor_("mathanhtoan")} And ladichvu=1)")
             End If
             If oDtLamView.Rows.Count > 0 Then
+                Cursor = Cursors.Default
                 MsgBox("Chỉ định đã được gửi Pacs, bạn không thể tiếp tục thực hiện thao tác này.", vbExclamation, $"Thông báo")
                 Exit Function
             End If
@@ -51,6 +52,7 @@ Partial Public Class frmToDieuTri
                 oDtLamView = duLieuLamViec_.LayBangDL($"Select Top 1 1 From giaonhanbenhphamv2 Where trangthai In(1,2) And mathanhtoanct=Any(Select mathanhtoanct From thanhtoanct Where mathanhtoan={oDrDortalor_("mathanhtoan")} And ladichvu=1)")
             End If
             If oDtLamView.Rows.Count > 0 Then
+                Cursor = Cursors.Default
                 MsgBox("Chỉ định đã được giao, nhận bệnh phẩm. Bạn không thể tiếp tục thực hiện thao tác này.", vbExclamation, $"Thông báo")
                 Exit Function
             End If
@@ -63,6 +65,7 @@ Partial Public Class frmToDieuTri
             oDtLamView = duLieuLamViec_.LayBangDL("Select Top 1 1 From bieudogayme_note b1(Nolock) Inner Join phauthuat b2(Nolock) On b1.maphauthuat=b2.maphauthuat Where b2.mathanhtoan=" & IsNullOrEmpty(oDrDortalor_("mathanhtoan"), 0))
         End If
         If oDtLamView.Rows.Count > 0 Then
+            Cursor = Cursors.Default
             MsgBox("Chỉ định đđã làm biểu đồ gây mê. Bạn không thể tiếp tục thực hiện thao tác này.", vbExclamation, $"Thông báo")
             Exit Function
         End If
