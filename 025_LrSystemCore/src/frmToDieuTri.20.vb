@@ -388,7 +388,9 @@ Partial Public Class frmToDieuTri
             ' Single quotes are doubled before being placed in the SQL. The date is sent as
             ' dd/MM/yyyy text, read day-first under Set Dateformat dmy.
             Dim sSQL As String = String.Format("Set Dateformat dmy Insert Into egfr_lydoke(makcb,mathanhtoan,mathanhtoanct,mahh,manv,lydo,ngay,loai,noidungtb,dongy)Values(N'{0}',{1},{2},{3},{4},N'{5}',N'{6}',N'{7}',N'{8}',N'{9}')", makcb.Replace("'", "''"), mathanhtoan, mathanhtoanct, mahh, iNguoiDungID_, lydokedantc(0).Replace("'", "''"), Now.ToString("dd/MM/yyyy HH:mm"), loai.Replace("'", "''"), lydokedantc(1).Replace("'", "''"), lydokedantc(2).Replace("'", "''"))
-            ThucThiSQL(sSQL, DL.DONGY, "")
+            Dim sError As String = ""
+            ThucThiSQL(sSQL, DL.DONGY, sError)
+            If sError <> "" Then ThongBao.Hien(LrMsgID.IDError, sError)
         End If
     End Sub
 #End Region
