@@ -118,7 +118,7 @@ Partial Public Class frmToDieuTri 'Kê nhanh
 
             ' An item bound to one account must match the chosen account. Otherwise the chosen
             ' account code must appear in the item's makhoangop list, which is matched as a
-            ' substring of the text.
+            ' whole comma-separated entry.
             If txtNhanhMaHh.LrBanGhi("makhoan").ToString <> "" Then
                 If txtNhanhMaHh.LrBanGhi("makhoan").ToString <> txtNhanhMaKhoan.Tag.ToString Then
                     Dim oDrKhoan As DataRow() = txtNhanhMaKhoan.LrDuLieu.Select("makhoan = " + txtNhanhMaHh.LrBanGhi("makhoan").ToString)
@@ -127,7 +127,7 @@ Partial Public Class frmToDieuTri 'Kê nhanh
                     Exit Sub
                 End If
             Else
-                If Not txtNhanhMaHh.LrBanGhi("makhoangop").ToString.Contains(txtNhanhMaKhoan.Tag.ToString) Then
+                If Not ("," & txtNhanhMaHh.LrBanGhi("makhoangop").ToString.Replace(" ", "") & ",").Contains("," & txtNhanhMaKhoan.Tag.ToString & ",") Then
                     If txtNhanhMaHh.LrBanGhi("makhoangop").ToString = "" Then
                         ModHieuCom.DuaRaThongBao(Me, txtNhanhMaKhoan, ThongBao.NoiDung(53205))
                     Else
@@ -266,7 +266,7 @@ Partial Public Class frmToDieuTri 'Kê nhanh
                         Exit Sub
                     End If
                 Else
-                    If Not txtNhanhMaHh.LrBanGhi("makhoangop").ToString.Contains(txtNhanhMaKhoan.Tag.ToString) Then
+                    If Not ("," & txtNhanhMaHh.LrBanGhi("makhoangop").ToString.Replace(" ", "") & ",").Contains("," & txtNhanhMaKhoan.Tag.ToString & ",") Then
                         If txtNhanhMaHh.LrBanGhi("makhoangop").ToString = "" Then
                             ModHieuCom.DuaRaThongBao(Me, txtNhanhMaKhoan, ThongBao.NoiDung(53205))
                         Else
@@ -316,7 +316,7 @@ Partial Public Class frmToDieuTri 'Kê nhanh
                 If sThuocTinh.Length >= Len("LrTenTruongGoc[:]") AndAlso sThuocTinh.Substring(0, Len("LrTenTruongGoc[:]")) = "LrTenTruongGoc[:]" Then sTruongXuatThuoc_Field = sThuocTinh.Substring(Len("LrTenTruongGoc[:]"))
             Next
             Dim arrTruongDuLieu As String() = sTruongXuatThuoc.Split(","c)
-            Dim arrTruongBCDuLieu As String() = sTruongXuatThuoc.Split(","c)
+            Dim arrTruongBCDuLieu As String() = If(sTruongXuatThuoc_Field = "", sTruongXuatThuoc, sTruongXuatThuoc_Field).Split(","c)
 
             For i1 As Integer = 0 To Math.Min(arrTruongDuLieu.Length, arrTruongBCDuLieu.Length) - 1
                 If sLuoiDanhDaXoaThuoc.Contains("," + arrTruongDuLieu(i1) + ",") Then
