@@ -349,7 +349,9 @@ Partial Public Class frmToDieuTri
                                                                                                                      "maphieulinh", SqlDbType.NVarChar, "", _
                                                                                                                      "duyettaikho", SqlDbType.Bit, False, _
                                                                                                                      "duyettaikhoa", SqlDbType.Bit, False)
-                                    If Not IsNothing(oKetQua) AndAlso Not String.IsNullOrEmpty(oKetQua(2).ToString) Then
+                                    If Not IsNothing(sLoi) AndAlso sLoi.Length > 0 Then
+                                        MsgBox("Có lổi khi cập nhật phiếu lĩnh duyệt tại khoa" & vbNewLine & sLoi, 48 + vbOKOnly, "Thông báo", Nothing, 0)
+                                    ElseIf Not IsNothing(oKetQua) AndAlso Not String.IsNullOrEmpty(oKetQua(2).ToString) Then
                                         Dim sPhieuLinhKhoaThayThe As String = CStr(oKetQua(2))
                                         If CBool(oKetQua(3)) Then
                                             Dim ilygiatriloi As Integer = 0
@@ -372,7 +374,7 @@ Partial Public Class frmToDieuTri
                                                     ' to the next slip.
                                                     If IsNothing(oDulieu) Then ThongBao.Hien(71400, sLoi)
                                                     If Not IsNothing(oDulieu) AndAlso Not String.IsNullOrEmpty(oDulieu(1).ToString) Then
-                                                        ThongBao.Hien(oDulieu(1), oDulieu(0))
+                                                        ThongBao.Hien(oDulieu(0), oDulieu(1))
                                                     End If
                                                 Next
                                             End If
