@@ -121,12 +121,12 @@ Partial Public Class frmToDieuTri
 
 
             Case Keys.F11
-                Dim f As New frmDichThuat(Me, "")
-                If f.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-                    CuaSo.Dich(Me, "")
-                    NutBam("122211113")
-                End If
-                f.Dispose()
+                Using f As New frmDichThuat(Me, "")
+                    If f.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                        CuaSo.Dich(Me, "")
+                        NutBam("122211113")
+                    End If
+                End Using
                 Return True
 
             Case Keys.F12
