@@ -173,6 +173,7 @@ Partial Public Class frmToDieuTri
                         obj.Text = oFrm.TextView
                     End If
                 End If
+                oFrm.Dispose()
                 Me.Cursor = Cursors.Default
             End Sub
         Next
