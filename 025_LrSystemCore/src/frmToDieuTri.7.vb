@@ -9,7 +9,7 @@ Partial Public Class frmToDieuTri
         Me.Cursor = Cursors.WaitCursor
         If CoQuyen(ChucNang.ThayDoi, "") = False Then GoTo Thoat
         If ModHieuHel.TrangThai(LrMaKcb, ucHC.LrMaDoiTuong) Then GoTo Thoat
-        Dim frmNhapNgay As New frmNhapGiaTri("Sửa ngày xuất tủ trực", NhapGiaTri.xLichNgayDenNgay, "Ngày y lệnh: ", txtNgay.Value, ,,, , , True, "ToDieuTriSuaNgay")
+        Using frmNhapNgay As New frmNhapGiaTri("Sửa ngày xuất tủ trực", NhapGiaTri.xLichNgayDenNgay, "Ngày y lệnh: ", txtNgay.Value, ,,, , , True, "ToDieuTriSuaNgay")
         If frmNhapNgay.ShowDialog(Me) = DialogResult.OK Then
             ' The new order date may not be later than the execution date. An equal date is
             ' allowed.
@@ -98,6 +98,7 @@ Partial Public Class frmToDieuTri
                 bThayDoi_ = True
             End If
         End If
+        End Using
 Thoat:
         Me.Cursor = Cursors.Default
     End Sub
@@ -161,14 +162,14 @@ Thoat:
         If bDangNap_ OrElse e.BanGhi Is Nothing Then Exit Sub
         Dim bChungChiHanhNghe As Boolean
         If ucHC.LrKeChungChi Then
-            bChungChiHanhNghe = ValBoolean(txtMaNV.LrBanGhi("chungchinghe"))
+            bChungChiHanhNghe = ValBoolean(e.BanGhi("chungchinghe"))
             ' When practising dates are controlled, the doctor counts as licensed only if the
             ' order date falls inside at least one registration window.
             If bChungChiHanhNghe AndAlso bKiemSoatCCHNTheoNgayNhapTrongHoSoNhanSu_ Then
                 'check ngày đăng ký chứng chỉ nghề trước khi chọn bác sỹ khai báo
                 Dim iMaNV As Long = 0
-                ' A Tag that cannot be parsed leaves iMaNV at 0.
-                Long.TryParse(Convert.ToString(txtMaNV.Tag), iMaNV)
+                ' A manv that cannot be parsed leaves iMaNV at 0.
+                Long.TryParse(Convert.ToString(e.BanGhi("manv")), iMaNV)
                 Dim dtBacSy As DataTable = duLieuLamViec_.LayBangDL("Set Dateformat dmy Exec spGet_NgayDangKy_CCHN @manv=" & iMaNV, "", False)
                 If Not IsNothing(dtBacSy) AndAlso dtBacSy.Rows.Count > 0 Then
                     bChungChiHanhNghe = False
@@ -178,6 +179,7 @@ Thoat:
                         If Not IsDate(row("tuNgayDKLV")) OrElse Not IsDate(row("denNgayDKLV")) Then
                             e.Cancel = True
                             MsgBox("Bạn chưa nhập ngày bắt đầu hoặc ngày kết thúc theo chứng chỉ nghề cho nhân viên trong hồ sơ nhân sự.", MsgBoxStyle.Exclamation, "Thông báo")
+                            Continue For
                         End If
                         If txtNgay.Value >= row("tuNgayDKLV") AndAlso txtNgay.Value <= row("denNgayDKLV") Then
                             bChungChiHanhNghe = True
@@ -188,7 +190,7 @@ Thoat:
 
             ' Cancelling keeps the previously chosen doctor.
             If Not bChungChiHanhNghe Then
-                e.Cancel = True : ThongBao.Hien(53401, txtMaNV.LrBanGhi("tennv").ToString())
+                e.Cancel = True : ThongBao.Hien(53401, e.BanGhi("tennv").ToString())
             End If
         End If
     End Sub
