@@ -92,10 +92,14 @@ tieptucCheck:
         ptbChanDoanSauDieuTri.Visible = chkSauDieuTri.Checked
     End Sub
 
+    ' True when the last header save started from dgvYLenh_Enter did not succeed.
+    Private bLuuDortalorLoi_ As Boolean = False
+
     Private Sub ptbChanDoanSauDieuTri_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ptbChanDoanSauDieuTri.Click
         ' Saves an unsaved header first, so iMaThanhToan_ refers to a stored sheet before the
         ' diagnosis form opens.
         dgvYLenh_Enter(dgvYLenh, New System.EventArgs)
+        If bLuuDortalorLoi_ Then Exit Sub
         Dim oForm As New LrHelperCore.frmNhapBenh(ChanDoan.BieuMauCongKhai, iMaKk_, ucHC.LrCT, ucHC.LrMaKCB, ucHC.LrDangDieuTri, iMaThanhToan_)
         oForm.ShowDialog()
     End Sub
@@ -248,6 +252,7 @@ tieptucCheck:
     End Sub
 
     Private Sub dgvYLenh_Enter(ByVal sender As Object, ByVal e As System.EventArgs) Handles dgvYLenh.Enter
+        bLuuDortalorLoi_ = False
         If bThem_ OrElse bSua_ Then
             ' Entering the grid saves a new or edited header first. On success the form switches
             ' to edit mode on the saved sheet. On failure focus returns to the control that held
@@ -265,6 +270,7 @@ tieptucCheck:
 
                 NutBam("221222224")
             Else
+                bLuuDortalorLoi_ = True
                 If Not IsNothing(Me.ActiveControl) Then FocusAndSelectAll(Me.ActiveControl)
             End If
         End If
