@@ -60,7 +60,7 @@ Partial Public Class frmTongHopBanLe
                                                         sDinhDangDSPhieu_, 0, "dgvc", True)
                     Case "dgvDSPhieuTH"
                         Call ModJalnolioCom.CapNhatDinhDang(dgvDSPhieuTH, _
-                                                        dtDSPhieu_, _
+                                                        dtDSPhieuTH_, _
                                                         Me.Name & "_" & dgvDSPhieuTH.Name, _
                                                         sDinhDangDSPhieuTH_, 0, "dgvc", True)
                     Case "dgvChiTietTH"
