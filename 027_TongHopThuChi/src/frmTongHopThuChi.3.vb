@@ -30,7 +30,7 @@ Partial Public Class frmTongHopThuChi
 
         If (data And Datas.DanhMuc) <> 0 Then
 
-            Dim viTri = ""
+            Dim viTri = mtsLoaiPhieu.SelectedString
             Dim dt As DataTable = Nothing
 
             dt = LrSystemCore.ExEnum(Of MaLoaiTCs).ToDataTable(True)
@@ -55,9 +55,10 @@ Partial Public Class frmTongHopThuChi
             dt.Rows.Add(0, "Trong giờ")
             dt.Rows.Add(1, "Ngoài giờ")
             mtsNgoaiGio.DataSource = dt
+            If Not IsNullOrEmpty(viTri) Then mtsNgoaiGio.SelectedString = viTri
 
             viTri = mtsLyDoTK.SelectedString
-            dt = DB.StoredToDatatable(ProcNames.spgetdmlydotc, msg, "maloaitc", SqlDbType.NVarChar, If(mtsLoaiPhieu.IsUnSelectedAll OrElse mtsLoaiPhieu.IsUnSelectedAll, DBNull.Value, mtsLoaiPhieu.SelectedString))
+            dt = DB.StoredToDatatable(ProcNames.spgetdmlydotc, msg, "maloaitc", SqlDbType.NVarChar, If(mtsLoaiPhieu.IsSelectedAll OrElse mtsLoaiPhieu.IsUnSelectedAll, DBNull.Value, mtsLoaiPhieu.SelectedString))
             If Not IsNullOrEmpty(msg) Then
                 msg = "Lỗi khi nạp danh mục lý do thống kê: " & msg
                 GoTo __Cleanup
@@ -263,9 +264,9 @@ Partial Public Class frmTongHopThuChi
                                               "madangtc", SqlDbType.NVarChar, If(mtsDangThuChi.IsIntermediateSelect, mtsDangThuChi.SelectedString, DBNull.Value),
                                               "manv", SqlDbType.NVarChar, If(_camXemThTcCuaNguoiKhac, iNguoiDungID_.ToString(), If(mtsNhanVien.IsIntermediateSelect, mtsNhanVien.SelectedString, DBNull.Value)),
                                               "malydotc", SqlDbType.NVarChar, If(mtsLyDoTK.IsIntermediateSelect, mtsLyDoTK.SelectedString, DBNull.Value),
-                                              "madoituong", SqlDbType.NVarChar, If(mtsDoiTuong.IsSelectedAll, DBNull.Value, mtsDoiTuong.SelectedString),
-                                              "dangdieutri", SqlDbType.NVarChar, If(mtsDangDieuTri.IsSelectedAll, DBNull.Value, mtsDangDieuTri.SelectedString),
-                                              "mahinhthuctt", SqlDbType.NVarChar, If(mtsHinhThucTT.IsSelectedAll, DBNull.Value, mtsHinhThucTT.SelectedString),
+                                              "madoituong", SqlDbType.NVarChar, If(mtsDoiTuong.IsSelectedAll OrElse mtsDoiTuong.IsUnSelectedAll, DBNull.Value, mtsDoiTuong.SelectedString),
+                                              "dangdieutri", SqlDbType.NVarChar, If(mtsDangDieuTri.IsSelectedAll OrElse mtsDangDieuTri.IsUnSelectedAll, DBNull.Value, mtsDangDieuTri.SelectedString),
+                                              "mahinhthuctt", SqlDbType.NVarChar, If(mtsHinhThucTT.IsSelectedAll OrElse mtsHinhThucTT.IsUnSelectedAll, DBNull.Value, mtsHinhThucTT.SelectedString),
                                               "makk", SqlDbType.NVarChar, If(Not fpnKhoa.Visible OrElse Not mtsKhoa.IsIntermediateSelect, DBNull.Value, mtsKhoa.SelectedString),
                                               "maphong", SqlDbType.NVarChar, If(Not fpnPhong.Visible OrElse Not mtsPhong.IsIntermediateSelect, DBNull.Value, mtsPhong.SelectedString),
                                               "thanhtoan", SqlDbType.NVarChar, If(Not fpnThanhToan.Visible OrElse Not mtsThanhToan.IsIntermediateSelect, DBNull.Value, mtsThanhToan.SelectedString),
@@ -291,7 +292,7 @@ Partial Public Class frmTongHopThuChi
                         {"ngoaigio", If(mtsNgoaiGio.IsIntermediateSelect, CBool(mtsNgoaiGio.SelectedString), DBNull.Value)},
                         {"maloaitc", If(mtsLoaiPhieu.IsIntermediateSelect, mtsLoaiPhieu.SelectedString, DBNull.Value)},
                         {"maquyentc", If(mtsQuyen.IsIntermediateSelect, mtsQuyen.SelectedString, DBNull.Value)},
-                        {"madangtc", mtsDangThuChi.SelectedString},
+                        {"madangtc", If(mtsDangThuChi.IsIntermediateSelect, mtsDangThuChi.SelectedString, DBNull.Value)},
                         {"manv", If(_camXemThTcCuaNguoiKhac, iNguoiDungID_.ToString(), If(mtsNhanVien.IsIntermediateSelect, mtsNhanVien.SelectedString, DBNull.Value))},
                         {"malydotc", If(mtsLyDoTK.IsIntermediateSelect, mtsLyDoTK.SelectedString, DBNull.Value)},
                         {"madoituong", If(mtsDoiTuong.IsIntermediateSelect, mtsDoiTuong.SelectedString, DBNull.Value)},
