@@ -30,7 +30,7 @@ Partial Public Class frmTongHopThuChi
         Dim msg As String = EmptyString
         DoGetData(Nothing, data, True, msg)
         If Not flg Then _flgIgnore = False
-        If Not IsNullOrEmpty(msg) Then ErrorMessage(msg)
+        If Not IsNullOrEmpty(msg) Then ErrorMessage(msg, resetIgnoreFlag:=Not flg)
         ' The interface is set up after the data load, so column visibility reflects the settings
         ' current at load time.
         InitInterface()
@@ -104,9 +104,9 @@ Partial Public Class frmTongHopThuChi
             ElseIf _viewTienThu = LoaiTienThus.TienThu Then
                 lblTongThu.Text = "Thu"
             Else
-                ' Other views take the label from the first menu item of cmsTienThu. When the menu
-                ' has none, the old text is kept.
-                Dim tsmi = (From i As ToolStripMenuItem In (From j As ToolStripItem In cmsTienThu.Items Where TypeOf j Is ToolStripMenuItem)).FirstOrDefault
+                ' Other views take the label from the checked menu item of cmsTienThu. When no
+                ' item is checked, the old text is kept.
+                Dim tsmi = (From i As ToolStripMenuItem In (From j As ToolStripItem In cmsTienThu.Items Where TypeOf j Is ToolStripMenuItem) Where i.Checked).FirstOrDefault
                 If tsmi IsNot Nothing Then
                     lblTongThu.Text = tsmi.Text
                 End If
@@ -120,7 +120,7 @@ Partial Public Class frmTongHopThuChi
             ElseIf _viewTienThu = LoaiTienThus.TienThu Then
                 lblTongThu.Text = "Tổng thu"
             Else
-                Dim tsmi = (From i As ToolStripMenuItem In (From j As ToolStripItem In cmsTienThu.Items Where TypeOf j Is ToolStripMenuItem)).FirstOrDefault
+                Dim tsmi = (From i As ToolStripMenuItem In (From j As ToolStripItem In cmsTienThu.Items Where TypeOf j Is ToolStripMenuItem) Where i.Checked).FirstOrDefault
                 If tsmi IsNot Nothing Then
                     lblTongThu.Text = tsmi.Text
                 End If
