@@ -333,14 +333,15 @@ Partial Public Class frmTongHopThuChi
             End If
 
             ' Update DB
-            Dim frmW As New frmKhoaCaThuChi
+            Using frmW As New frmKhoaCaThuChi
 
-            AddHandler frmW.Shown, AddressOf frmW_Shown
+                AddHandler frmW.Shown, AddressOf frmW_Shown
 
-            ' The list is reloaded only when the dialog returns OK.
-            If frmW.ShowDialog() = Windows.Forms.DialogResult.OK Then
-                ReLoad()
-            End If
+                ' The list is reloaded only when the dialog returns OK.
+                If frmW.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    ReLoad()
+                End If
+            End Using
 
         End If
 
@@ -354,6 +355,7 @@ Close1:
         Dim frmW As New frmChotSoQuy()
 
         frmW.ShowDialog(Me)
+        frmW.Dispose()
     End Sub
 
 #End Region
