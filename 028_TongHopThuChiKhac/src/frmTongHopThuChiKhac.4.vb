@@ -129,8 +129,8 @@ Partial Public Class frmTongHopThuChiKhac
     End Sub
 
     ''' <summary>
-    ''' An emptied picker is refilled with the current time minus 7 days. This applies to both the
-    ''' start and the end date.
+    ''' An emptied start picker is refilled with the current time minus 7 days, and an emptied end
+    ''' picker with the current time.
     ''' </summary>
     Private Sub uctNgay_Validated(ByVal sender As Object, ByVal e As EventArgs) Handles uctTuNgay.Validated, uctDenNgay.Validated
         If _flgIgnore Then
@@ -144,7 +144,7 @@ Partial Public Class frmTongHopThuChiKhac
                 oNgay = ModSoldarenHel.Now.AddDays(-7)
                 _oTuNgay = oNgay
             ElseIf sender Is uctDenNgay Then
-                oNgay = ModSoldarenHel.Now.AddDays(-7)
+                oNgay = ModSoldarenHel.Now
                 _oDenNgay = oNgay
             End If
             sender.Value = oNgay
