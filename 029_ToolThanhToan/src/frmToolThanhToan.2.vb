@@ -181,7 +181,7 @@ Partial Public Class frmToolThanhToan
                                           "checkinthucong", SqlDbType.Bit, True,
                                           "checkinlai", SqlDbType.Bit, True)
                     '' Thực hiện lưu vết
-                    Dim strSend As String = $"{ "{makcb}"} Chạy {KyHieu} cho bệnh nhân {"{makcb}"} {If(IsNullOrEmpty(_loi), $"thành công ({ "{tienbn}"}).", $"thất bại. Lỗi: {_loi}")}"
+                    Dim strSend As String = $"{ "{makcb}"} Chạy {KyHieu} cho bệnh nhân {"{makcb}"} {If(IsNullOrEmpty(_loi), "thành công.", $"thất bại. Lỗi: {_loi}")}"
                     strSend = strSend.Replace("{makcb}", "{" & curRow("makcb") & "}")
 
                     Call ModQuavoVia.LuuVetNguoiDungDb(tmpAi, DuLieuLV.ThanhToan, "", BtnThanhToan.GetKeyLuuVet(curRow("makcb")), 0,
@@ -333,6 +333,7 @@ Partial Public Class frmToolThanhToan
         Dim fr As New frmLuuVetNguoiDung()
         fr.TenMenu_ = KeyLuuVet
         fr.ShowDialog(Me)
+        fr.Dispose()
     End Sub
 
     ''' <summary>Runs the action on the ticked patients: RunAllAction on _bgDoWork, ShowProgress beside it.</summary>
