@@ -432,7 +432,7 @@ KetThuc:
 
         If Not _bFlgIg Then _bFlgIgnore = False
 
-        If Not LrSystemCore.ModPrirenorSys.IsNullOrEmpty(smsg) Then ErrorMessage(smsg, "", True, True)
+        If Not LrSystemCore.ModPrirenorSys.IsNullOrEmpty(smsg) Then ErrorMessage(smsg, "", Not _bFlgIg, True)
 
         InitInterface()
         If Not _bCur_IsWaitCursor Then SetCursor(Nothing)
