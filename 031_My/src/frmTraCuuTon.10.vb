@@ -131,7 +131,7 @@ Partial Public Class frmTraCuuTon
                             ' Embedded values become XML text and .Value returns them unescaped,
                             ' so names containing & or < appear as typed.
                             sChuoi = <pre>
-Cấm dạng điều trị có đối tượng {<%= sDsma %>} xuất hàng hóa {(<%= iMahh %>) <%= oRowD("maview") %> - <%= oRowD("tenhh") %> (<%= oRowD("tendonvitinh") %>)} từ kho {(<%= iMakk %>) <%= dgvDSKK.CurrentRow.Cells(dgvcDSKKtenkk.Name).Value %>}
+Cấm đối tượng có madoituong {<%= sDsma %>} xuất hàng hóa {(<%= iMahh %>) <%= oRowD("maview") %> - <%= oRowD("tenhh") %> (<%= oRowD("tendonvitinh") %>)} từ kho {(<%= iMakk %>) <%= dgvDSKK.CurrentRow.Cells(dgvcDSKKtenkk.Name).Value %>}
 </pre>.Value
                             ' Both values come from the same checkbox, so both are strings
                             ' whenever either one is not DBNull.
