@@ -20,9 +20,10 @@ Partial Public Class frmTraCuuTon
 
         Call lanreNixChkFlag(False, bIgnoreFlag_)
 
-        ' Clearing the other box raises its own CheckedChanged; that handler returns early only
+        ' Clearing the other boxes raises their own CheckedChanged; those handlers return early only
         ' while bIgnoreFlag_ is True.
         chkloccamxuat.Checked = False
+        chklocbocamxuat.Checked = False
 
         Call lanreNixChkFlag(False, bIgnoreFlag_)
 
