@@ -319,8 +319,11 @@ Partial Public Class frmTraCuuTon
     End Sub
     Private Sub mnuContextMenu_Opening(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs)
         ' Nothing below ever sets Cancel back to False. With no current row, or in the summary
-        ' view, the menu stays cancelled whatever the rights check says.
-        If IsNothing(dgvchitietton.CurrentRow) OrElse chkxemtonghop.Checked Then e.Cancel = True
+        ' view, or with no current store, the menu is cancelled and no rights check runs.
+        If IsNothing(dgvchitietton.CurrentRow) OrElse IsNothing(dgvDSKK.CurrentRow) OrElse chkxemtonghop.Checked Then
+            e.Cancel = True
+            Exit Sub
+        End If
         Dim tmpMakk As Object = dgvDSKK.CurrentRow.Cells(dgvcDSKKmakk.Name).Value
 
         ' This looks in the full store list, not the rights-filtered one, so stores dropped by the
