@@ -280,6 +280,7 @@ Partial Public Class frmTraCuuTon
         f.mahh = r("mahh")
         f.madoituong = cbodoituonglaygia.SelectedValue
         f.ShowDialog()
+        f.Form?.Dispose()
     End Sub
 
 #End Region
