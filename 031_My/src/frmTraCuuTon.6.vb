@@ -17,6 +17,7 @@ Partial Public Class frmTraCuuTon
         sIcout = GetRegedit("TRACUUTON", "CANHBAOTON", 1000000)
         ' If this probe returns nothing, the report-data option is unchecked.
         Dim dt As DataTable = duLieuBaoCao_.LayBangDL("Select Top 1 1 From bangton", "", False)
+        Dim bCoDLBaoCao As Boolean = Not IsNothing(dt)
         If IsNothing(dt) Then
             chktracuuDLBaoCao.Checked = False
         End If
@@ -49,14 +50,15 @@ Partial Public Class frmTraCuuTon
         If Not IsNothing(obj) AndAlso CBool(obj(0)) Then
             Dim sRegvar As String = GetRegedit("chkAutoCNTon", "chkAutoCNTon", "")
             Dim sTime_Num() As String = sRegvar.ToString.Split("|")
+            Dim dNgayLuu As Date
             ' The registry value has the form "date|flag". It is used only when it has exactly two
             ' parts and the date lies strictly inside the application's allowed date range.
-            If sTime_Num.Length = 2 AndAlso IsDate(sTime_Num(0)) AndAlso (CDate(sTime_Num(0)) > LanreNixHel.DuocdateMinValue_ And CDate(sTime_Num(0)) < LanreNixHel.DuocdateMaxValue_) Then
+            If sTime_Num.Length = 2 AndAlso Date.TryParseExact(sTime_Num(0), "dd/MM/yyyy", System.Globalization.CultureInfo.CurrentCulture, System.Globalization.DateTimeStyles.None, dNgayLuu) AndAlso (dNgayLuu > LanreNixHel.DuocdateMinValue_ And dNgayLuu < LanreNixHel.DuocdateMaxValue_) Then
                 ' Flag "0" with less than one day since the stored date means no reminder is
                 ' shown.
-                If sTime_Num(1) = "0" And DateDiff(DateInterval.Day, CDate(sTime_Num(0)), Now) < 1 Then
+                If sTime_Num(1) = "0" And DateDiff(DateInterval.Day, dNgayLuu, Now) < 1 Then
                 Else
-                    If DateDiff(DateInterval.Day, CDate(sTime_Num(0)), Now) > 3 Then
+                    If DateDiff(DateInterval.Day, dNgayLuu, Now) > 3 Then
                         Do
                             ThongBao.Hien(71423, MsgBoxStyle.OkOnly, "", Nothing, 1, 0)
                         Loop Until bTaiKhoanPhanMem_
@@ -92,7 +94,7 @@ Partial Public Class frmTraCuuTon
         Call LanreNixHel.lanreNixChkFlag(bCboLoaiKkLoaded, bIgnoreFlag_)
 
         For Each x As Control In {chktracuuDLBaoCao}
-            chktracuuDLBaoCao.Checked = GetRegedit(Name, chktracuuDLBaoCao.Name, chktracuuDLBaoCao.Checked)
+            chktracuuDLBaoCao.Checked = bCoDLBaoCao AndAlso CBool(GetRegedit(Name, chktracuuDLBaoCao.Name, chktracuuDLBaoCao.Checked))
         Next
 
         If Not dmLoad() Then
@@ -104,6 +106,7 @@ Partial Public Class frmTraCuuTon
         If dtdmkkTheoQuyen_.Rows.Count = 0 Then
             MsgBox("Bạn không có quyền kho!", MsgBoxStyle.Critical, "Thông báo", Nothing, 0)
             Me.Close()
+            Exit Sub
         End If
         ' Colours are stored as ARGB integers, and each colour defaults to its current value.
         PicBlue.BackColor = Color.FromArgb(GetRegedit(Name, PicBlue.Name, PicBlue.BackColor.ToArgb))
