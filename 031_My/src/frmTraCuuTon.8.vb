@@ -297,7 +297,7 @@ EXEC @ReturnCode = msdb.dbo.sp_add_jobschedule @job_id=@jobId, @name=N'AutoCNTon
 		@freq_recurrence_factor=0, 
 		@active_start_date=20190605, 
 		@active_end_date=99991231, 
-		@active_start_time=<%= If(IsNumeric(ctgio_), ctgio_, "040000") %>, 
+		@active_start_time=<%= If(System.Text.RegularExpressions.Regex.IsMatch(ctgio_, "\A[0-9]+\z"), ctgio_, "040000") %>, 
 		@active_end_time=235959, 
 		@schedule_uid=N'<%= scheduleid %>'
 
@@ -317,7 +317,13 @@ EndSave:
             ' The scripts run in array order. The stub must come before the ALTER, and the deletes
             ' must come before the add.
             For Each sSQL As String In arrschSQL_
-                duLieuLamViec_.ThucThiSQL(sSQL, String.Empty)
+                sErrMsg_ = String.Empty
+                duLieuLamViec_.ThucThiSQL(sSQL, sErrMsg_)
+                If Not String.IsNullOrEmpty(sErrMsg_) Then
+                    Me.Cursor = Cursors.Default
+                    ThongBao.Hien(71400, sErrMsg_)
+                    Exit Sub
+                End If
             Next
             ' Stores today's date as dd/MM/yyyy plus "|0" under chkAutoCNTon once the scripts have
             ' run.
@@ -423,6 +429,9 @@ EndSave:
 
     Private Sub btnlammoi_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnlammoi.Click
         ' Refreshing re-runs RowEnter for the current row, so dtgdmloaidv must have a current row.
+        If IsNothing(dtgdmloaidv.CurrentRow) Then
+            Exit Sub
+        End If
         dtgdmloaidv_RowEnter(dtgdmloaidv, New DataGridViewCellEventArgs(0, dtgdmloaidv.CurrentRow.Index))
     End Sub
 
