@@ -3,6 +3,8 @@ Imports LrSystemCore
 Partial Public Class frmTraCuuTon
     Inherits System.Windows.Forms.Form
 
+    Private mTonChoXuLy As Integer() = Nothing
+
     Private Sub PicBlue_DoubleClick(sender As Object, e As EventArgs) Handles PicBlue.DoubleClick, Picred.DoubleClick, PicPurple.DoubleClick, PicOrange.DoubleClick, Picgreen.DoubleClick, Picgray.DoubleClick
         Dim Color As New ColorDialog
         ' sender is typed Object, so BackColor and Name are resolved late.
@@ -26,9 +28,12 @@ Partial Public Class frmTraCuuTon
         ' When the selection is -1 the warehouse comes from the detail row itself; otherwise it
         ' comes from the current warehouse list row.
         Dim makk As Integer = If(cboLoaikk.SelectedValue = -1, CR("makk"), dgvDSKK.CurrentRow.Cells(dgvcDSKKmakk.Name).Value)
-        ' A row change while the worker is still busy is dropped, so the labels can keep showing
-        ' the previous item's figures.
-        If Not bgwTinhTon.IsBusy Then bgwTinhTon.RunWorkerAsync(New Integer() {makk, mahh})
+        ' A row change while the worker is still busy is kept and run once the worker completes.
+        If Not bgwTinhTon.IsBusy Then
+            bgwTinhTon.RunWorkerAsync(New Integer() {makk, mahh})
+        Else
+            mTonChoXuLy = New Integer() {makk, mahh}
+        End If
     End Sub
 
     Private Sub bgwTinhTon_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgwTinhTon.DoWork
@@ -39,6 +44,12 @@ Partial Public Class frmTraCuuTon
     End Sub
 
     Private Sub bgwTinhTon_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgwTinhTon.RunWorkerCompleted
+        If mTonChoXuLy IsNot Nothing Then
+            Dim args As Integer() = mTonChoXuLy
+            mTonChoXuLy = Nothing
+            bgwTinhTon.RunWorkerAsync(args)
+            Exit Sub
+        End If
         ' A non-empty message is shown in the unapproved label, and the actual-quantity label
         ' keeps its old value.
         If e.Result(0) <> "" Then
@@ -53,6 +64,10 @@ Partial Public Class frmTraCuuTon
                 ' A copy of the table is kept in Tag, so the pending-documents grid binds to data
                 ' held apart from the returned DataSet.
                 txtchuaduyet.Tag = DS.Tables(2).Copy
+            Else
+                txttonthuc.Text = ""
+                txtchuaduyet.Text = ""
+                txtchuaduyet.Tag = Nothing
             End If
         End If
     End Sub
