@@ -51,11 +51,11 @@ BEGIN
 END
 IF Not COL_LENGTH('tralai', 'nguoitra') IS NULL
 BEGIN
-	if Exists(Select nguoitra From tralai Where ISNUMERIC (nguoitra)=0 And Not nguoitra Is Null)
+	if Exists(Select nguoitra From tralai Where (ISNUMERIC (nguoitra)=0 Or LTRIM(RTRIM(nguoitra)) Like '%[^0-9]%' Or LEN(LTRIM(RTRIM(nguoitra))) > 9) And Not nguoitra Is Null)
 	Begin
 		ALTER TABLE tralai
 		ALTER COLUMN nguoitra nVarchar(500) Null;
-		Exec('Update tralai Set nguoitratxt=nguoitra,nguoitra=Null Where ISNUMERIC (nguoitra)=0 And Not nguoitra Is Null')
+		Exec('Update tralai Set nguoitratxt=nguoitra,nguoitra=Null Where (ISNUMERIC (nguoitra)=0 Or LTRIM(RTRIM(nguoitra)) Like ''%[^0-9]%'' Or LEN(LTRIM(RTRIM(nguoitra))) > 9) And Not nguoitra Is Null')
 	End
     ALTER TABLE tralai
 	ALTER COLUMN nguoitra Int Null;
