@@ -237,10 +237,10 @@ Partial Public Class frmTongHopTraLai
             Case Keys.F10
                 btnInPhieuDaDuyetTongHopAll.PerformClick()
             Case Keys.F11
-                Dim _fr As New frmDichThuat(Me, "")
-                ' The screen is retranslated only when the dialog closes with OK.
-                If _fr.ShowDialog(Me) = DialogResult.OK Then CuaSo.Dich(Me, "")
-                _fr.Dispose()
+                Using _fr As New frmDichThuat(Me, "")
+                    ' The screen is retranslated only when the dialog closes with OK.
+                    If _fr.ShowDialog(Me) = DialogResult.OK Then CuaSo.Dich(Me, "")
+                End Using
                 Return True
             ' This matches Ctrl+F12 exactly; F12 with other modifiers goes to Case Else.
             Case (Keys.F12 Or Keys.Control)
