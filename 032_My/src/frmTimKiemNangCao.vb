@@ -16,7 +16,7 @@ Public Class frmTimKiemNangCao
          Return _makcbTk
       End Get
       Set(ByVal Value As String)
-         _makcbTk = CType(False, String)
+         _makcbTk = Value
       End Set
    End Property
 
