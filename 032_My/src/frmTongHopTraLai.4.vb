@@ -24,7 +24,7 @@ Partial Public Class frmTongHopTraLai
         Dim strmakcb As String = ""
         sDongy = ""
         ' This is a distinct list. Three slips for two patients yield two makcb values, not three.
-        strmakcb = String.Join(",", (From p In DataTableExtensions.CopyToDataTable(DrPhieuTraLai).DefaultView.ToTable(True, "makcb").Rows Select p("makcb")).ToArray)
+        strmakcb = If(DrPhieuTraLai.Length = 0, "", String.Join(",", (From p In DataTableExtensions.CopyToDataTable(DrPhieuTraLai).DefaultView.ToTable(True, "makcb").Rows Select p("makcb")).ToArray))
         Dim sError As String = ""
         Dim sLoi As String = ""
         ' Every denied ward or unit is gathered first, so a single message lists all offending
