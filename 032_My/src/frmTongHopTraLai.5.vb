@@ -198,9 +198,9 @@ Partial Public Class frmTongHopTraLai
         If checkKhoaSoDuocTh(oDrPhieuTH("matralaith")) Then
             Return
         End If
-        ' Only the month number is compared. For example, created 31/01 and approved 01/02 is
+        ' The month and the year are compared. For example, created 31/01 and approved 01/02 is
         ' rejected.
-        If _bTraLaiThuocVatTuTrongThang AndAlso CDate(oDrPhieuTH("ngaylap")).Month <> txtNgayDuyet.Value.Month Then
+        If _bTraLaiThuocVatTuTrongThang AndAlso (CDate(oDrPhieuTH("ngaylap")).Month <> txtNgayDuyet.Value.Month OrElse CDate(oDrPhieuTH("ngaylap")).Year <> txtNgayDuyet.Value.Year) Then
             ThongBao.Hien(90818, CDate(oDrPhieuTH("ngaylap")).ToString("dd/MM/yyyy HH:mm"))
             Return
         End If
@@ -258,6 +258,10 @@ nguoinhan = {<%= txtNguoiNhan.Tag.ToString %>}
                 If dtChiTietPhieuTongHop IsNot Nothing Then
                     dtChiTietPhieuTongHop.Clear()
                 End If
+                If dtTongHop IsNot Nothing Then
+                    dtTongHop.Clear()
+                End If
+                txtTongTienTH.Text = ""
 
             End If
 
