@@ -66,6 +66,7 @@ Partial Public Class frmTongHopTraLai
         Else
             If Not String.IsNullOrEmpty(dsRet(0).ToString) Then
                 ThongBao.Hien(dsRet(1), dsRet(0.ToString))
+                Exit Sub
             End If
         End If
 
@@ -241,6 +242,8 @@ chuoimakcb = {<%= chuoi %>}
                 ' compares against it. If the call fails, the row stays Modified with the old
                 ' original.
                 dr.AcceptChanges()
+            Else
+                ThongBao.Hien(71400, sM)
             End If
         End If
 #End Region
@@ -250,11 +253,19 @@ chuoimakcb = {<%= chuoi %>}
         Handles dtgChiTietNo.CellValidating
         Dim dr As DataRow
         dr = dtgChiTietNo.DataSource.DefaultView(dtgChiTietNo.CurrentRow.Index).Row
+        Dim tp As Object = dr("thucphat")
+        If e.ColumnIndex = thucphat.Index Then
+            If IsNumeric(e.FormattedValue) Then
+                tp = CDec(e.FormattedValue)
+            Else
+                tp = DBNull.Value
+            End If
+        End If
         If Not IsDBNull(dr("soluongtonghopsauno")) AndAlso
-            Not IsDBNull(dr("thucphat")) Then
-            ' nolai is derived from the row's stored values. For example, soluongtonghopsauno 10
-            ' minus thucphat 4 gives nolai 6.
-            dr("nolai") = dr("soluongtonghopsauno") - dr("thucphat")
+            Not IsDBNull(tp) Then
+            ' nolai is derived from soluongtonghopsauno and the thucphat being entered. For
+            ' example, soluongtonghopsauno 10 minus thucphat 4 gives nolai 6.
+            dr("nolai") = dr("soluongtonghopsauno") - tp
 
         End If
 
