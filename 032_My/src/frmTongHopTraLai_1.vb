@@ -218,7 +218,7 @@ Partial Public Class frmTongHopTraLai
             ElseIf Not String.IsNullOrEmpty(ketqua(1).ToString) Then
                 ThongBao.Hien(CInt(ketqua(0)), ketqua(1).ToString)
             Else
-                Dim ds As Object = s(1).Split("\")
+                Dim ds As Object = s(1).Split(",")
                 For Each id In ds
                     Dim dr() As DataRow = dtTongPhieuTra.Select("matralaith = " & id)
                     If dr.Length > 0 Then
