@@ -269,7 +269,7 @@ Public Class frmTongHopTraVo
             ' read the date text as day-month-year.
             Dim tbTraVoTrungNgay As DataTable = duLieuLamViec_.LayBangDL(" SET DATEFORMAT dmy; " & _
                 "SELECT STUFF((SELECT ',' + t.sophieu +' Ngày: '+ dbo.formatdatetime(t.ngay) " & _
-                " FROM tralaivothuoc AS t WHERE t.ngay > '" & txtNgayTongHop.Value & "' " & _
+                " FROM tralaivothuoc AS t WHERE t.ngay > '" & txtNgayTongHop.Value.ToString("dd/MM/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "' " & _
                 " AND  t.matralaivothuoc IN (" & aryMaTRaLai & ") FOR XML PATH ('')), 1, 1, '')  sophieu", sError)
             ' The FOR XML query returns one row even when nothing matches, with a NULL value, so
             ' the DBNull check decides whether any slip is later than the summary date.
