@@ -238,7 +238,7 @@ Partial Public Class frmTraLaiDichVu
                     If txtNguoiNhan.Text = "" Then
                         txtNguoiNhan.Text = .Item("nguoinhantxt").ToString
                     End If
-                    txtLyDo.Text = .Item("lydo")
+                    txtLyDo.Text = .Item("lydo").ToString
                     cboKhoa.SelectedValue = If(IsDBNull(.Item("makk")), -1, .Item("makk"))
 
                 End With
@@ -281,7 +281,7 @@ Partial Public Class frmTraLaiDichVu
 
         ' The department must exist in dtDmKK_. Types 1, 3 and 4 need outpatient permission and
         ' types 2 and 5 need obstetrics permission. Other types get no department check.
-        Dim dr() = dtDmKK_.Select("makk = " & cboKhoa.SelectedValue)
+        Dim dr() = If(cboKhoa.SelectedValue Is Nothing, New DataRow() {}, dtDmKK_.Select("makk = " & cboKhoa.SelectedValue))
         If dr.Length <= 0 Then
             ThongBao.Hien("Khoa không có trong danh mục (hoặc không sử dụng)!")
             Exit Sub
@@ -352,7 +352,7 @@ Partial Public Class frmTraLaiDichVu
         End If
         If Not CheckQuyen(LoaiQuyen.Sua, Quyens.TraLaiDichVu, ChucNang.Sua, "", True, "", "", True) Then Exit Sub
 
-        Dim dr() = dtDmKK_.Select("makk = " & cboKhoa.SelectedValue)
+        Dim dr() = If(cboKhoa.SelectedValue Is Nothing, New DataRow() {}, dtDmKK_.Select("makk = " & cboKhoa.SelectedValue))
         If dr.Length <= 0 Then
             ThongBao.Hien("Khoa không có trong danh mục (hoặc không sử dụng)!")
             Exit Sub
