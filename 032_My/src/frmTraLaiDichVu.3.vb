@@ -39,7 +39,7 @@ Partial Public Class frmTraLaiDichVu
             If ucdatengay.Text = "" Then
                 ucdatengay.Focus()
                 Exit Sub
-            ElseIf ucdatengay.Value <= Uc_HanhChinh.txtNgayDK.Value AndAlso ucdatengay.Value > ModLinhHel.Now(Nothing) Then
+            ElseIf ucdatengay.Value <= Uc_HanhChinh.txtNgayDK.Value Then
                 ThongBao.Hien(90544, MsgBoxStyle.OkOnly, "", Nothing, 1, 0)
                 ucdatengay.Focus()
                 Exit Sub
@@ -140,6 +140,9 @@ Partial Public Class frmTraLaiDichVu
                     ' and the recalculation, refund voucher and e-invoice steps are skipped.
                     If ktra Is Nothing Then
                         ThongBao.Hien(71400, msg)
+                        LuuHien()
+                        TrangThaiThemSua = -1
+                        loadTraLaiDV(smakcb)
                         Exit Sub
                     End If
                     ' The XElement only joins the parts into one string through Value.
@@ -151,9 +154,9 @@ Partial Public Class frmTraLaiDichVu
                                 "mathanhtoan = {", drChiTietTra.Item("mathanhtoan"), "}," & vbLf & _
                                 "makhoa = {", drChiTietTra.Item("makk"), "}" & vbLf & _
                                 "mahh = {", drChiTietTra.Item("mahh"), "}," & vbLf & _
-                                "soluong = {", drChiTietTra.Item("soluong"), "}," & vbLf & _
+                                "soluong = {", drChiTietTra.Item("tralai"), "}," & vbLf & _
                                 "dongia = {", drChiTietTra.Item("dongia"), "}," & vbLf & _
-                                "thanhtien = {", drChiTietTra.Item("thanhtien"), "}" & vbLf _
+                                "thanhtien = {", thanhtien, "}" & vbLf _
                         ).Value
                     LuuVetNguoiDung(DuLieuLV.NhapLieu, strLuuVet, "Trả lại dịch vụ", 0, "")
                     ' Each detail is adjusted right after it is saved, before the patient's total
@@ -206,7 +209,7 @@ Partial Public Class frmTraLaiDichVu
         Else
             ' The department must exist in dtDmKK_. Its maloaikk decides which extra permission is
             ' required.
-            Dim qr = dtDmKK_.Select("makk = " & cboKhoa.SelectedValue)
+            Dim qr = If(cboKhoa.SelectedValue Is Nothing, New DataRow() {}, dtDmKK_.Select("makk = " & cboKhoa.SelectedValue))
             If qr.Length <= 0 Then
                 ThongBao.Hien("Khoa không có trong danh mục (hoặc không sử dụng)!")
                 Exit Sub
