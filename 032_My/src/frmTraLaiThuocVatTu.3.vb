@@ -201,6 +201,10 @@ Partial Public Class frmTraLaiThuocVatTu
 
     Private Sub loadTraLai(makcb As String)
         dtTraLai = duLieuLamViec_.StoredToDatatable("getDStralai", msg, "makcb", NVarChar, makcb)
+        If IsNothing(dtTraLai) Then
+            ThongBao.Hien(71400, msg)
+            Exit Sub
+        End If
 
         dtgTraLai.AutoGenerateColumns = False
         dtgTraLai.DataSource = dtTraLai
