@@ -173,6 +173,10 @@ Partial Public Class frmTraLaiThuocVatTu
         If Not Linh_ModPhanQuyen.CheckQuyen(LoaiQuyen.ChucNangHeThong, Quyens.TraLaiThuocVatTu, ChucNang.Sua, "", True, "", "", True) Then
             Exit Sub
         End If
+        If Not IsNumeric(txtkhoake.Tag) Then
+            ThongBao.Hien("Khoa không có trong danh mục (hoặc không sử dụng)!")
+            Exit Sub
+        End If
         Dim _rows() As DataRow = dtDmKK_.Select("makk = " & txtkhoake.Tag)
         If _rows.Length <= 0 Then
             ThongBao.Hien("Khoa không có trong danh mục (hoặc không sử dụng)!")
