@@ -24,6 +24,7 @@ Partial Public Class frmTraLaiThuocVatTu
         If (Uc_HanhChinh.DaChuyenKhoa(bLaNoiTru, True, "", True)) Then
             Exit Sub
         End If
+        Dim bLoiChiTiet As Boolean = False
 
         ' Only add mode stores a new slip. In any other state the click skips to the over-return
         ' check, recalculation, reload and optional approval.
@@ -209,11 +210,12 @@ Partial Public Class frmTraLaiThuocVatTu
                                                                )
 
                     ' If a line fails, the slip and any lines already stored stay saved. The
-                    ' remaining lines are not sent, and the recalculation below is skipped.
+                    ' remaining lines are not sent, and the recalculation below still runs.
                     If IsNothing(obj) Then
                         ThongBao.Hien(71400, msg)
                         Me.Cursor = Cursors.Default
-                        Exit Sub
+                        bLoiChiTiet = True
+                        Exit For
                     Else
                         ' The XElement only joins the pieces, and .Value returns their text for
                         ' the log.
@@ -231,11 +233,11 @@ Partial Public Class frmTraLaiThuocVatTu
                                                    "mahh = {" + ControlChars.Lf, _
                                                    dr("mahh"), "},", ControlChars.Lf, _
                                                    "soluong = {" + ControlChars.Lf, _
-                                                   dr("soluong"), "},", ControlChars.Lf, _
+                                                   dr("tralai"), "},", ControlChars.Lf, _
                                                    "dongia = {" + ControlChars.Lf, _
                                                    dr("dongia"), "},", ControlChars.Lf, _
                                                    "thanhtien = {" + ControlChars.Lf, _
-                                                   dr("thanhtien"), "}" + ControlChars.Lf + ControlChars.Lf).Value
+                                                   thanhtien, "}" + ControlChars.Lf + ControlChars.Lf).Value
                         sLog = Message
                         LuuVetNguoiDung(DuLieuLV.Them, sLog, "Trả lại dịch vụ", 0L, "")
 
@@ -268,8 +270,9 @@ Partial Public Class frmTraLaiThuocVatTu
         TrangThaiThemSua = -1
         loadTraLai(smakcb_)
 
-        If bDuyetNgay Then
-            ' Approval goes through the button's own handler, so its checks still apply.
+        If bDuyetNgay AndAlso Not bLoiChiTiet Then
+            ' Approval goes through the button's own handler, so its checks still apply. A slip
+            ' whose lines were not all stored is not approved.
             btnDuyetTraLai.PerformClick()
         End If
 
