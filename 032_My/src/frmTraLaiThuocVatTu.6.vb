@@ -244,11 +244,10 @@ makcb = {<%= maKCB_ID %>}
             End If
         End If
         Dim dNow As DateTime = get_Now()
-        ' Formatting to date only and parsing back drops the time, and CDate reads the text in the
-        ' current culture. For a current time of day D at 10:20, the range is D-7 at 00:00 through
-        ' D at 23:59:59.
-        txtTuNgay.Value = CDate(dNow.ToString("dd/MM/yyyy")).AddDays(-7)
-        txtDenNgay.Value = CDate(dNow.ToString("dd/MM/yyyy")).AddDays(1).AddSeconds(-1)
+        ' Taking the date part drops the time. For a current time of day D at 10:20, the range is
+        ' D-7 at 00:00 through D at 23:59:59.
+        txtTuNgay.Value = dNow.Date.AddDays(-7)
+        txtDenNgay.Value = dNow.Date.AddDays(1).AddSeconds(-1)
         ucdatengayduyet.Value = dNow
 
         Dim sTemp As String = mIni_.ReadString("HienTatCacTiet", "", Me.Name)
