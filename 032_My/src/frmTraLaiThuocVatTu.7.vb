@@ -67,6 +67,7 @@ Partial Public Class frmTraLaiThuocVatTu
             ' shows a quantity the database did not take.
             If IsNothing(dr) Then
                 row.RejectChanges()
+                rowEdit = False
                 ThongBao.Hien(71400, msg)
                 Return
             Else
@@ -134,7 +135,7 @@ Partial Public Class frmTraLaiThuocVatTu
             ' An emptied quantity removes this slip's share from tongtra and clears datra. No
             ' stored procedure is called in this branch.
             If row.Item("tralai").ToString = "" Then
-                row.Item("conlai") = datra
+                row.Item("conlai") = soluongxinlinh - (tongtra - datra)
                 row.Item("tongtra") = tongtra - datra
                 row.Item("datra") = DBNull.Value
             Else
@@ -146,7 +147,7 @@ Partial Public Class frmTraLaiThuocVatTu
             row.AcceptChanges()
         End If
         ' Totals are refreshed and the edit flag is reset only when the row was handled. An early
-        ' return above leaves rowEdit as it was.
+        ' return above leaves rowEdit as it was, except a failed save, which clears it.
         TongTien()
         rowEdit = False
     End Sub
