@@ -50,6 +50,7 @@ Partial Public Class frmTraLaiThuocVatTu
         Dim r As DataRow = (DirectCast((dtgChiTietTra.CurrentRow).DataBoundItem, DataRowView)).Row
         Me.Cursor = Cursors.WaitCursor
         If ThongBao.Hien(70802, (r("maview") & " - " & r("tenhh") & " (" & r("tendonvitinh") & ")")) = DialogResult.Cancel Then
+            Me.Cursor = Cursors.Default
             Exit Sub
         End If
         ' A line with no matralaict has not been saved yet, so only the grid row is reset and
@@ -68,6 +69,7 @@ Partial Public Class frmTraLaiThuocVatTu
             r("datra") = tl
             r("thanhtien") = ThayTheRong(tl) * ThayTheRong(r("dongia"))
             r.AcceptChanges()
+            Me.Cursor = Cursors.Default
 
         Else
 
@@ -210,12 +212,12 @@ Partial Public Class frmTraLaiThuocVatTu
                     dr("solandain") = 0
                     dt.Rows.Add(dr)
                 End If
+                With dr
+                    .Item("solandain") += 1
+                    .Item("ngayincuoi") = LrHelperCore.ModLinhHel.Now
+                    .Item("ailam") = AiLam()
+                End With
             Next
-            With dr
-                .Item("solandain") += 1
-                .Item("ngayincuoi") = LrHelperCore.ModLinhHel.Now
-                .Item("ailam") = AiLam()
-            End With
             duLieuLamViec_.CNDatatable(dt, TbNames.LanInGiay, msg, True)
         End If
     End Sub
@@ -318,10 +320,9 @@ Partial Public Class frmTraLaiThuocVatTu
         ' never filled twice.
         If Not IsNothing(iTraHetNhom_) AndAlso iTraHetNhom_.Length > 0 Then
             If iTraHetNhom_.Contains(CInt(drGrTra("mathanhtoan"))) Then Exit Sub
-        Else
-            ReDim Preserve iTraHetNhom_(If(IsNothing(iTraHetNhom_), 0, iTraHetNhom_.Length))
-            iTraHetNhom_(UBound(iTraHetNhom_)) = drGrTra("mathanhtoan")
         End If
+        ReDim Preserve iTraHetNhom_(If(IsNothing(iTraHetNhom_), 0, iTraHetNhom_.Length))
+        iTraHetNhom_(UBound(iTraHetNhom_)) = drGrTra("mathanhtoan")
 
         Dim dtbd As DataTable = dtgChiTietTra.DataSource
         Dim r = dtbd.AsEnumerable.Where(Function(x) x("mathanhtoan") = CInt(drGrTra("mathanhtoan"))).ToArray
@@ -346,7 +347,7 @@ Partial Public Class frmTraLaiThuocVatTu
     End Sub
 
     Private Sub dtgChuaDuyet_CellFormatting(sender As Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dtgChuaDuyet.CellFormatting
-        If e.RowIndex < 1 OrElse e.ColumnIndex < 1 Then Exit Sub
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
         Dim drv As DataRowView = dtgChuaDuyet.Rows(e.RowIndex).DataBoundItem
         ' Rows whose dain value is 1 are shown green to mark printed slips.
         If Not IsDBNull(drv("dain")) AndAlso Not String.IsNullOrWhiteSpace(drv("dain")) AndAlso Integer.Parse(drv("dain")) = 1 Then
@@ -355,7 +356,7 @@ Partial Public Class frmTraLaiThuocVatTu
     End Sub
 
     Private Sub dtgDaDuyet_CellFormatting(sender As Object, e As System.Windows.Forms.DataGridViewCellFormattingEventArgs) Handles dtgDaDuyet.CellFormatting
-        If e.RowIndex < 1 OrElse e.ColumnIndex < 1 Then Exit Sub
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
         Dim drv As DataRowView = dtgDaDuyet.Rows(e.RowIndex).DataBoundItem
         If Not IsDBNull(drv("dain")) AndAlso Not String.IsNullOrWhiteSpace(drv("dain")) AndAlso Integer.Parse(drv("dain")) = 1 Then
             dtgDaDuyet.Rows(e.RowIndex).Cells(e.ColumnIndex).Style.BackColor = Color.Green
