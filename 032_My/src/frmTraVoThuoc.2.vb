@@ -87,11 +87,11 @@ Partial Public Class frmTraVoThuoc
             Case Keys.F9
                 InTraVo.PerformClick()
             Case Keys.F11
-                Dim frm As New LrSystemCore.frmDichThuat(Me, "")
-                If frm.ShowDialog(Me) = DialogResult.OK Then
-                    LrSystemCore.CuaSo.Dich(Me, "")
-                End If
-                frm.Dispose()
+                Using frm As New LrSystemCore.frmDichThuat(Me, "")
+                    If frm.ShowDialog(Me) = DialogResult.OK Then
+                        LrSystemCore.CuaSo.Dich(Me, "")
+                    End If
+                End Using
                 Return True
             ' This case is the Ctrl+F12 combination. It acts only on whichever of the four grids
             ' has focus and does nothing elsewhere.
