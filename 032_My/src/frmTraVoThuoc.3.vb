@@ -79,7 +79,7 @@ Partial Public Class frmTraVoThuoc
                 If Not checkNgayKeYLenh(txtNgayGio.Value, strThuoc) Then Exit Sub
             End If
             'ngày nhập lớn hơn ngày KCB
-            If txtNgayGio.Value <= Uc_HanhChinh.txtNgayDK.Value AndAlso txtNgayGio.Value > Now() Then
+            If txtNgayGio.Value <= Uc_HanhChinh.txtNgayDK.Value AndAlso txtNgayGio.Value <= Now() Then
                 ThongBao.Hien(90544)
                 txtNgayGio.Focus()
                 Exit Sub
@@ -145,9 +145,7 @@ Partial Public Class frmTraVoThuoc
                 ' The new id links every detail row saved below to this header.
                 Me.matralaivothuocID = ketqua(0)
                 'ghi vet
-                If LuuVetNguoiDung(DuLieuLV.Them, "Thêm trả lại vỏ thuốc matralaivothuocID =" & Me.matralaivothuocID, "Trả lại vỏ thuốc") = False Then
-                    Exit Sub
-                End If
+                LuuVetNguoiDung(DuLieuLV.Them, "Thêm trả lại vỏ thuốc matralaivothuocID =" & Me.matralaivothuocID, "Trả lại vỏ thuốc")
                 For Each ct As DataRow In dtTraLaiCT.Rows
                     Dim tralai = ct("tralai")
                     ' DBNull converts to an empty string here, so blank rows are skipped, but a
