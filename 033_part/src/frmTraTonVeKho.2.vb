@@ -118,8 +118,8 @@ manv {<%= r("manv") %>}
                     k("danhap") = False
                     k("ngay") = CDate(oDrDortalorDuLieu.ngayDuyet)
                     ' When the dialog gives no numeric madvg, each receipt takes its own warehouse
-                    ' code. The multi-receipt branch finds receipts by madvg, so it depends on
-                    ' this value.
+                    ' code. The multi-receipt branch finds receipts by their position in dtMaKk,
+                    ' so receipts are added in that order.
                     k("madvg") = If(IsNumeric(oDrDortalorDuLieu.madvg), oDrDortalorDuLieu.madvg, drKk("makk"))
                     k("mabpn") = If(IsNumeric(oDrDortalorDuLieu.mabpn), oDrDortalorDuLieu.mabpn, drKk("makk"))
                     k("nguoigiao") = oDrDortalorDuLieu.nguoiGiao
@@ -211,9 +211,9 @@ dongia {<%= c("dongia") %>}
                 ElseIf dtpx.Rows.Count > 1 Then
                     For Each drXuat In lstThuoc
                         c = dtpxct.NewRow
-                        ' Finds the receipt whose madvg equals the line's warehouse. The filter is
-                        ' built by concatenation, so makk must be numeric.
-                        Dim drPhieu() As DataRow = dtpx.Select("madvg = " & drXuat.makk)
+                        ' Finds the receipt created for the line's warehouse. Receipts were added in
+                        ' the same order as the rows of dtMaKk.
+                        Dim drPhieu() As DataRow = {dtpx.Rows(dtMaKk.Rows.IndexOf(dtMaKk.AsEnumerable().First(Function(x) Object.Equals(x("makk"), drXuat.makk))))}
                         Dim manx As Object = drPhieu(0)("manx")
                         Dim sophieu As Object = drPhieu(0)("sophieu")
                         c("manxct") = fSinhMa("duocnhapxuatct", "manxct", "", "", "", False, False, "", "")
