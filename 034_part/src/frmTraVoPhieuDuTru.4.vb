@@ -123,15 +123,17 @@ sophieu {<%= txtSoPhieu.Text %>},
 
         ' The header is stored before any line, so a line that fails later leaves the header and
         ' earlier lines stored. Edit flags stay set.
+        Dim bPhieuMoi As Boolean = bNew_
         err = duLieuLamViec_.CNDatatable(dtDSPhieu_, "duoctravo", _msg)
         If Not err Then ' Loi
             ThongBao.Hien(71400, _msg)
-            dtDSPhieu_.Rows.Remove(oDrDortalorPhieu_)
+            If bNew_ Then dtDSPhieu_.Rows.Remove(oDrDortalorPhieu_) Else oDrDortalorPhieu_.RejectChanges()
             oDrDortalorPhieu_ = Nothing
             ' The detail grid is reloaded with key -999.
             ChiTietLoad(-999, "", False)
             Return False
         Else
+            bNew_ = False
             LuuVetNguoiDung(DuLieuLV.LogFile_, sNoidungLuuVet_, "DUOCTRAVO", 0)
         End If
 
@@ -206,12 +208,15 @@ madutrulinh = {<%= drChiTiet("madutrulinh") %>}
             End If
         Next
 
-        If bNew_ Then
+        If bPhieuMoi Then
             bNew_ = False
-            ' A new slip was appended, so it is the last row. It is coloured green and selected.
-            Dim row As Object = dgvDSPhieu.DataSource.Rows.Count - 1
-            dgvDSPhieu.Rows(row).DefaultCellStyle.ForeColor = Color.FromArgb(12, 152, 19)
-            dgvDSPhieu.CurrentCell = dgvDSPhieu.Rows(row).Cells("dgvcsophieu")
+            ' The grid row bound to the new slip is coloured green and selected.
+            ' A search filter may hide it; then nothing is marked.
+            Dim row As DataGridViewRow = dgvDSPhieu.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(x) TypeOf x.DataBoundItem Is DataRowView AndAlso CType(x.DataBoundItem, DataRowView).Row Is oDrDortalorPhieu_)
+            If row IsNot Nothing Then
+                row.DefaultCellStyle.ForeColor = Color.FromArgb(12, 152, 19)
+                dgvDSPhieu.CurrentCell = row.Cells("dgvcsophieu")
+            End If
         End If
         ' Flags are cleared only after every line saved.
         bEditCP_ = False : bEditCT_ = False
