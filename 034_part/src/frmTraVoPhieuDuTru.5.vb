@@ -164,6 +164,7 @@ sophieu: {<%= oDrDortalorPhieu_.Item("sophieu") %>}
         End If
         Dim i As DataRow() = dtDmkk_.Select("makk = " & oDrDortalorPhieu_.Item("makk"))
         If i.Length <= 0 Then
+            e.CancelAll = True
             Exit Sub
         End If
         Dim makk As Object = i(0).Item("maloaikk")
@@ -254,10 +255,10 @@ sophieu: {<%= oDrDortalorPhieu_.Item("sophieu") %>}
             ThongBao.Hien(71104)
             Exit Sub
         End If
-        ' When bDuocAiLamNguoiDoSua is set, a non-admin can change the approval only if they are
-        ' the recorded approver, manvduyet.
+        ' When bDuocAiLamNguoiDoSua is set and an approver, manvduyet, is recorded, a non-admin
+        ' can change the approval only if they are that approver.
         If IsAdmin() = False AndAlso bDuocAiLamNguoiDoSua = True Then
-            If Not iNguoiDungID_ = oDrDortalorPhieu_.Item("manvduyet") Then
+            If ModPrirenorSys.IsDBNull(oDrDortalorPhieu_.Item("manvduyet")) = False AndAlso Not iNguoiDungID_ = oDrDortalorPhieu_.Item("manvduyet") Then
                 i = dtDmnhanvien_.Select("manv = " & oDrDortalorPhieu_.Item("manvduyet"))
                 If i.Length > 0 Then
                     ThongBao.Hien(70510, i(0).Item("manv") & " - " & i(0).Item("tennv"))
@@ -280,6 +281,9 @@ sophieu: {<%= oDrDortalorPhieu_.Item("sophieu") %>}
         End If
 
 
+        Dim oNguoiNhanCu As Object = oDrDortalorPhieu_.Item("nguoinhan")
+        Dim oNgayDuyetCu As Object = oDrDortalorPhieu_.Item("ngayduyet")
+        Dim oManvDuyetCu As Object = oDrDortalorPhieu_.Item("manvduyet")
         If Not oDrDortalorPhieu_.Item("daduyet") Then
             If ThongBao.Hien(71102, oDrDortalorPhieu_.Item("sophieu")) = MsgBoxResult.Cancel Then
                 Exit Sub
@@ -346,8 +350,11 @@ sophieu: {<%= oDrDortalorPhieu_.Item("sophieu") %>}
 
         If IsNothing(bRet) = True OrElse bRet = False Then
             ThongBao.Hien(71400, sErrMsg_)
-            ' This turns daduyet back to its value from before this click.
+            ' This turns daduyet and the approval fields back to their values from before this click.
             oDrDortalorPhieu_.Item("daduyet") = Not oDrDortalorPhieu_.Item("daduyet")
+            oDrDortalorPhieu_.Item("nguoinhan") = oNguoiNhanCu
+            oDrDortalorPhieu_.Item("ngayduyet") = oNgayDuyetCu
+            oDrDortalorPhieu_.Item("manvduyet") = oManvDuyetCu
         Else
             LuuVetNguoiDung(DuLieuLV.DaSua, sNoidungLuuVet_, "DUOCTRAVO")
             ' Message 71100 reports an approval and 71106 reports an unapproval.
