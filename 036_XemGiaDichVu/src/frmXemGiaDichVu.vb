@@ -158,14 +158,15 @@ Public Class frmXemGiaDichVu
             If Not IsNullOrEmpty(msg) Then msg = "Lỗi khi nạp danh mục đối tượng: " & msg : GoTo PROPER_EXIT
             ' Read the current selection before the list is replaced, so a reload keeps the user's
             ' choice. Integer.MinValue means nothing was selected.
-            Dim madoituong As Integer = If(cbxDoiTuong.DataSource Is Nothing OrElse cbxDoiTuong.SelectedIndex < 0, Integer.MinValue, CInt(cbxDoiTuong.SelectedValue))
+            Dim madoituong As Integer = If(cbxDoiTuong.DataSource Is Nothing OrElse cbxDoiTuong.SelectedIndex < 0 OrElse IsDBNull(cbxDoiTuong.SelectedValue), Integer.MinValue, CInt(cbxDoiTuong.SelectedValue))
+            Dim bTatCa As Boolean = cbxDoiTuong.DataSource IsNot Nothing AndAlso cbxDoiTuong.SelectedIndex = 0
             ' The "Tất cả" row must stay at index 0. InitFilter treats index 0 as no filter.
             Dim dr As DataRow = dt.NewRow : With dr : .Item("madoituong") = DBNull.Value : .Item("tendoituong") = "Tất cả" : End With
             Call dt.Rows.InsertAt(dr, 0)
             cbxDoiTuong.DataSource = dt
             If Not madoituong = Integer.MinValue Then
                 cbxDoiTuong.SelectedValue = madoituong
-            ElseIf Not _maDoiTuongDef = Integer.MinValue Then
+            ElseIf Not bTatCa AndAlso Not _maDoiTuongDef = Integer.MinValue Then
                 cbxDoiTuong.SelectedValue = _maDoiTuongDef
             End If
             ' If the remembered or default value is not in the new list, SelectedIndex stays -1,
@@ -182,7 +183,7 @@ Public Class frmXemGiaDichVu
             dt.AsEnumerable.ToList().ForEach(Sub(r) r("text") = CDate(r("ngayapdung")).ToString("dd/MM/yyyy"))
             ' Nothing for a DateTime is DateTime.MinValue, which the check below reads as no
             ' previous selection.
-            ngayapdung = If(cbxNgayApDung.DataSource Is Nothing OrElse cbxNgayApDung.SelectedIndex < 0, Nothing, CDate(cbxNgayApDung.SelectedValue))
+            ngayapdung = If(cbxNgayApDung.DataSource Is Nothing OrElse cbxNgayApDung.SelectedIndex < 0 OrElse IsDBNull(cbxNgayApDung.SelectedValue), Nothing, CDate(cbxNgayApDung.SelectedValue))
             dr = dt.NewRow : With dr : .Item("ngayapdung") = DBNull.Value : .Item("text") = "Tất cả" : End With
             Call dt.Rows.InsertAt(dr, 0)
             cbxNgayApDung.DataSource = dt
@@ -196,7 +197,7 @@ Public Class frmXemGiaDichVu
         If IsSetBitOf(Datas.DichVu, data) Then
             Dim dtDichVu As DataTable = Nothing
             If Not _MaHH = Integer.MinValue Then dtDichVu = duLieuLamViec_.LayBangTheoTen(LrHelperCore.TbNames.DmDichVu, msg, "mahh = " & _MaHH, False, True, "", "") : If Not IsNullOrEmpty(msg) Then msg = "Lỗi khi nạp danh mục dịch vụ: " & msg : GoTo PROPER_EXIT
-            txtTenDichVu.Text = If(_MaHH = Integer.MinValue OrElse dtDichVu Is Nothing, "", String.Concat(dtDichVu.Rows(0).Item("tendichvu").ToString, " (mahh: ", dtDichVu.Rows(0).Item("mahh").ToString, "; maview: ", dtDichVu.Rows(0).Item("maview").ToString, ")"))
+            txtTenDichVu.Text = If(_MaHH = Integer.MinValue OrElse dtDichVu Is Nothing OrElse dtDichVu.Rows.Count = 0, "", String.Concat(dtDichVu.Rows(0).Item("tendichvu").ToString, " (mahh: ", dtDichVu.Rows(0).Item("mahh").ToString, "; maview: ", dtDichVu.Rows(0).Item("maview").ToString, ")"))
             Call ToolTip.SetToolTip(txtTenDichVu, txtTenDichVu.Text)
         End If
         If IsSetBitOf(Datas.GiaDichVu, data) Then
@@ -228,7 +229,7 @@ PROPER_EXIT:
             End If
             ' Same rule as above: index 0 of the date list means every date.
             If cbxNgayApDung.SelectedIndex > 0 Then
-                sFilter &= If(sFilter = "", "", " AND ") & "ngayapdung = '" & CDate(cbxNgayApDung.SelectedValue).ToString("dd/MM/yyyy HH:mm") & "'"
+                sFilter &= If(sFilter = "", "", " AND ") & "ngayapdung = #" & CDate(cbxNgayApDung.SelectedValue).ToString("MM/dd/yyyy HH:mm:ss", System.Globalization.CultureInfo.InvariantCulture) & "#"
             End If
             SrcChiTiet.DefaultView.RowFilter = sFilter
         End If
@@ -259,7 +260,9 @@ PROPER_EXIT:
     End Sub
     Public Sub NapDichVu(ByVal maHH As Integer, Optional ByVal maDoiTuong As Integer = Integer.MinValue)
         _MaHH = maHH
-        ' The combo lists are not reloaded, so the current group and date filters stay in place.
+        If Not maDoiTuong = Integer.MinValue Then _maDoiTuongDef = maDoiTuong : cbxDoiTuong.SelectedValue = maDoiTuong
+        ' The combo lists are not reloaded, so the date filter and, unless a group is given, the
+        ' group filter stay in place.
         Call ReLoad(Datas.DichVu Or Datas.GiaDichVu)
     End Sub
 #End Region
