@@ -341,7 +341,7 @@ Module ModQuy
     ''' <summary>
     ''' Fills a row's cells by position. A missing cell, or a font, colour or alignment array
     ''' shorter than nd, is skipped item by item. Null entries in nd are replaced with "" in the
-    ''' caller's array.
+    ''' caller's array. The fonts are only read, then disposed.
     ''' </summary>
     Private Sub NapTieuDeTrang(ByRef f As Rows, nd() As String, Optional ft() As Font = Nothing, Optional fcr() As Integer = Nothing, Optional fcg() As Integer = Nothing, Optional fcb() As Integer = Nothing, Optional le() As ContentAlignment = Nothing)
         For i As Integer = 0 To nd.Length - 1
@@ -373,6 +373,7 @@ Module ModQuy
                 End Try
             End If
         Next
+        If ft IsNot Nothing Then Array.ForEach(ft, Sub(x) x.Dispose())
     End Sub
 
 End Module
