@@ -80,7 +80,7 @@ Partial Public Class frmXepPhongGiuong
             chkPhuThu.Checked = ValBoolean(oDr_("phuthu"))
             chkTheoGio.Checked = ValBoolean(oDr_("theogio"))
 
-            If cboBenhNhan.SelectedIndex <> 0 AndAlso cboKhoaXepGiuong.SelectedIndex = 1 Then
+            If cboBenhNhan.SelectedIndex <> 0 AndAlso cboKhoaXepGiuong.SelectedIndex > 0 Then
                 ' The pattern depends on whether the chosen department's madieutri appears in
                 ' oDtDN_ while the first unit entry is selected.
                 If (Not oDtDN_ Is Nothing AndAlso oDtDN_.Select("madieutri = " & cboKhoaXepGiuong.SelectedValue).Length > 0) AndAlso cboDonEvrofenXepGiuong.SelectedIndex = 0 Then
