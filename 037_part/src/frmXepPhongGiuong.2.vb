@@ -28,9 +28,9 @@ Partial Public Class frmXepPhongGiuong
             End If
         End If
 
-        ' WParam holds only the virtual-key code, so the low 16 bits ignore Ctrl, Shift and Alt,
-        ' and Ctrl+F2 saves just as F2 does.
-        Dim keyCode As Keys = CType(msg.WParam.ToInt32() And &HFFFF, Keys)
+        ' keyData includes Ctrl, Shift and Alt, so Ctrl+F2 does not match F2 and goes to base
+        ' processing.
+        Dim keyCode As Keys = keyData
 
         Select Case keyCode
 
@@ -76,7 +76,7 @@ Partial Public Class frmXepPhongGiuong
         End Select
 
         Select Case keyCode
-            Case Keys.F12
+            Case Keys.F12, Keys.Control Or Keys.F12
                 ' The layout is saved under the same form_grid key that LayDinhDangLuoi reads at
                 ' load.
                 ModHieuCom.CapNhatDinhDang(dgvChuyenPhong, oDtPG_, Me.Name & "_" & dgvChuyenPhong.Name, sDinhDang_, 0UI, "dgvc", True)
@@ -113,11 +113,11 @@ Partial Public Class frmXepPhongGiuong
                         Case GetType(TextBox), GetType(LrTextBox)
                             ' Right leaves the box only when the caret is at the end with nothing
                             ' selected; a selection of start 2 and length 3 instead puts the caret
-                            ' at 6.
+                            ' at 5.
                             If ctrl.SelectionStart = ctrl.Text.Length AndAlso ctrl.SelectionLength = 0 Then
                                 Me.ProcessDialogKey(Keys.Tab)
                             ElseIf ctrl.SelectionLength <> 0 Then
-                                ctrl.SelectionStart = ctrl.SelectionStart + ctrl.SelectionLength + 1
+                                ctrl.SelectionStart = ctrl.SelectionStart + ctrl.SelectionLength
                                 ctrl.SelectionLength = 0
                             Else
                                 ctrl.SelectionStart += 1
