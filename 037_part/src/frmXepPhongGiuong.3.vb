@@ -301,9 +301,16 @@ Partial Public Class frmXepPhongGiuong
 
         ' The range runs from the first treatment date to the first discharge registration, or to
         ' now if there is none. Single quotes in makcb are doubled to stay inside the literal.
-        Dim dtFrom As Date = modReport.LayBangDL("select min(ngay) from dieutri where makcb=N'" & sMaKcb_.Replace("'", "''") & "'", modReport.DL.SQL, "").Rows(0).Item(0).ToString
+        Dim oTuNgay As Object = modReport.LayBangDL("select min(ngay) from dieutri where makcb=N'" & sMaKcb_.Replace("'", "''") & "'", modReport.DL.SQL, "").Rows(0).Item(0)
+        If IsDBNull(oTuNgay) Then
+            Cursor = Cursors.Default
+            ModMsgBox.MsgBox("Bệnh nhân chưa có thông tin điều trị", MsgBoxStyle.Exclamation, "Thông báo")
+            Return
+        End If
+        Dim dtFrom As Date = oTuNgay.ToString
         Dim dtTo As Date = modReport.LayBangDL("Select IsNull((select Min(ngay) from dangkyravien where makcb=N'" & sMaKcb_.Replace("'", "''") & "'),Format(GetDate(),N'dd/MM/yyyy HH:mm'))", modReport.DL.SQL, "").Rows(0).Item(0).ToString
         If dtFrom > dtTo Then
+            Cursor = Cursors.Default
             ModMsgBox.MsgBox("Từ ngày không lớn hơn đến ngày", MsgBoxStyle.Exclamation, "Thông báo")
             Return
         End If
@@ -336,6 +343,7 @@ Partial Public Class frmXepPhongGiuong
         End While
 
         Dim bDaGanTag As Boolean = False
+        Dim PrDangMo As clsPrint = Nothing
         ' The report list is 1-based. Every report shares the full list, and a report already open
         ' as a form supplies its own print object from Tag.
         For i As Integer = 1 To PrIn.DanhSachMauIn.Count
@@ -347,10 +355,11 @@ Partial Public Class frmXepPhongGiuong
             End With
             Dim ctlF = Application.OpenForms(PrIn.DanhSachMauIn.Item(i).Name)
             If Not IsNothing(ctlF) Then
-                PrIn = ctlF.Tag
+                PrDangMo = ctlF.Tag
                 bDaGanTag = True
             End If
         Next
+        If bDaGanTag Then PrIn = PrDangMo
 
         ' With no open report found, the first monthly report is shown.
         If bDaGanTag = False AndAlso PrIn.DanhSachMauIn.Count > 0 Then
