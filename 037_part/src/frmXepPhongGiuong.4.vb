@@ -270,7 +270,7 @@ Partial Public Class frmXepPhongGiuong
             .DisplayMember = "tenkk"
             .ValueMember = "madieutri"
             .DataSource = oDtDT_
-            .SelectedIndex = 0
+            If oDtDT_.Rows.Count > 0 Then .SelectedIndex = 0
         End With
 
         oDtDN_ = oDs.Tables(1)
@@ -290,7 +290,7 @@ Partial Public Class frmXepPhongGiuong
             .DisplayMember = "tendonnguyen"
             .ValueMember = "madieutridn"
             .DataSource = oDtDN_.DefaultView
-            .SelectedIndex = 0
+            If oDtDN_.DefaultView.Count > 0 Then .SelectedIndex = 0
         End With
         bDangNap_ = False
     End Sub
