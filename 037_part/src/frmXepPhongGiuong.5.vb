@@ -145,7 +145,7 @@ SELECT Top 1 1 FROM dangky b1 Where b1.makcb=N'{0}' And b1.dangdieutri=1</Sql>
         Dim sAiLam As String = AiLam()
 
         ' When the form is neither adding nor editing, only the pause fields are saved. The method
-        ' then returns True without the checks, log or warnings below.
+        ' then returns True once they are saved, without the checks, log or warnings below.
         If bThem_ Or DangSua() Then
             ' Facility 31031 runs the bed checks only while the dangky row has con = 0 or NULL.
             ' Every other facility always runs them.
@@ -230,6 +230,10 @@ SELECT Top 1 1 FROM dangky b1 Where b1.makcb=N'{0}' And b1.dangdieutri=1</Sql>
                 "lydodung", SqlDbType.NVarChar, txtLyDoDung.Text _
                 )
             Cursor = Cursors.Default
+            If sLoi <> "" Then
+                ThongBao.Hien(52149, sLoi)
+                Return False
+            End If
             bThem_ = False
             bSua_ = False
             lblTrangThai.Dung()
