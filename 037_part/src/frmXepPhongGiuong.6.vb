@@ -91,7 +91,7 @@ Partial Public Class frmXepPhongGiuong
         txtSCTuNgay.ValueOld = txtSCTuNgay.Value
         ' The copy end is the start date plus (days - 1) at the assignment's end time, so a 3-day
         ' copy starting on day D ends on day D+2 at that time.
-        txtSCDenNgay.Value = CDate(txtSCTuNgay.Value.AddDays(nSoNgay - 1).ToString("dd/MM/yyyy") & " " & txtDenNgay.Value.ToString("HH:mm"))
+        txtSCDenNgay.Value = txtSCTuNgay.Value.AddDays(nSoNgay - 1).Date.AddHours(txtDenNgay.Value.Hour).AddMinutes(txtDenNgay.Value.Minute)
         txtSCDenNgay.ValueOld = txtSCDenNgay.Value
     End Sub
 
@@ -102,7 +102,7 @@ Partial Public Class frmXepPhongGiuong
         If nSoNgay > 365 Then nSoNgay = 365
         ' Only the date part changes here; the end time of day is kept, and the clamped day count
         ' is written back to the box.
-        txtSCDenNgay.Value = CDate(txtSCTuNgay.Value.AddDays(nSoNgay - 1).ToString("dd/MM/yyyy") & " " & txtSCDenNgay.Value.ToString("HH:mm"))
+        txtSCDenNgay.Value = txtSCTuNgay.Value.AddDays(nSoNgay - 1).Date.AddHours(txtSCDenNgay.Value.Hour).AddMinutes(txtSCDenNgay.Value.Minute)
         txtSCDenNgay.ValueOld = txtSCDenNgay.Value
         txtSCSoNgay.Text = nSoNgay.ToString
     End Sub
@@ -144,7 +144,7 @@ Partial Public Class frmXepPhongGiuong
 
             ' The start moves forward one day per copy, and the end takes that day's date with the
             ' time of day of the copy end field.
-            txtTuNgay.Value = txtSCTuNgay.Value.AddDays(iNgay) : txtDenNgay.Value = CDate(txtSCTuNgay.Value.AddDays(iNgay).ToString("dd/MM/yyyy") & " " & txtSCDenNgay.Value.ToString("HH:mm"))
+            txtTuNgay.Value = txtSCTuNgay.Value.AddDays(iNgay) : txtDenNgay.Value = txtSCTuNgay.Value.AddDays(iNgay).Date.AddHours(txtSCDenNgay.Value.Hour).AddMinutes(txtSCDenNgay.Value.Minute)
 
             txtMaNv.LrGiaTri(False) = oDrCur("manv").ToString
             txtLyDo.Text = oDrCur("lydo").ToString
