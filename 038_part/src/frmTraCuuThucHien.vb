@@ -9,8 +9,8 @@ Public Class frmTraCuuThucHien
         ModSysOld.SetDataSource(duLieuLamViec_.LayBangDL("Select maloaidichvu,tenloaidichvu From dmloaidichvu Where matldv In (3,11,17)", "", False), "maloaidichvu", "tenloaidichvu", txtLoaiDV)
         ModSysOld.SetDataSource(duLieuLamViec_.LayBangDL("Select makk,tenkk From dmkk Where maloaikk In (2)", "", False), "makk", "tenkk", txtKhoa)
         ' From-date is today at midnight, and the to-date is today at 23:59.
-        txtTuNgay.Value = CDate(Date.Now.ToString("dd/MM/yyyy"))
-        txtDenNgay.Value = CDate(Date.Now.ToString("dd/MM/yyyy") & " 23:59")
+        txtTuNgay.Value = Date.Today
+        txtDenNgay.Value = Date.Today.AddHours(23).AddMinutes(59)
         LoadBN()
         bReady = True
     End Sub
