@@ -275,9 +275,11 @@ Public Class APINet40
             Dim requestStream As System.IO.Stream = request.GetRequestStream()
             requestStream.Write(postBytes, 0, postBytes.Length)
             requestStream.Close()
-            Dim response As System.Net.HttpWebResponse = CType(request.GetResponse(), System.Net.HttpWebResponse)
-            Dim responseStream As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream())
-            Return responseStream.ReadToEnd()
+            Using response As System.Net.HttpWebResponse = CType(request.GetResponse(), System.Net.HttpWebResponse)
+                Using responseStream As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream())
+                    Return responseStream.ReadToEnd()
+                End Using
+            End Using
         Catch ex As Exception
             ' Any exception, including an HTTP error status raised by GetResponse, comes back as
             ' plain text. The caller cannot tell it apart from a response body.
@@ -296,8 +298,10 @@ Public Class APINet40
         Dim request As System.Net.HttpWebRequest = CType(System.Net.WebRequest.Create(url), System.Net.HttpWebRequest)
         request.Method = "GET"
 
-        Dim response As System.Net.HttpWebResponse = CType(request.GetResponse(), System.Net.HttpWebResponse)
-        Dim responseStream As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream())
-        Return responseStream.ReadToEnd()
+        Using response As System.Net.HttpWebResponse = CType(request.GetResponse(), System.Net.HttpWebResponse)
+            Using responseStream As System.IO.StreamReader = New System.IO.StreamReader(response.GetResponseStream())
+                Return responseStream.ReadToEnd()
+            End Using
+        End Using
     End Function
 End Class
