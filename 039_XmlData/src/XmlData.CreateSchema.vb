@@ -486,8 +486,11 @@ BEGIN
 	WHERE c.name = 'khongdayxml' AND c.[object_id] = OBJECT_ID('dmptnhomthuchien')
 	IF @cmdcol IS NOT NULL AND ISNULL(@defval, '') &lt;&gt; '((0))'
 	BEGIN
-		SET @cmdcol = 'ALTER TABLE dmptnhomthuchien DROP CONSTRAINT ' + @cmdcol
-		EXEC (@cmdcol)
+		IF ISNULL(@cmdcol, '') &lt;&gt; ''
+		BEGIN
+			SET @cmdcol = 'ALTER TABLE dmptnhomthuchien DROP CONSTRAINT ' + @cmdcol
+			EXEC (@cmdcol)
+		END
 		SET @cmdcol = 'UPDATE dmptnhomthuchien SET khongdayxml = ''0'' WHERE khongdayxml IS NULL'
 		EXEC (@cmdcol)
 		ALTER TABLE dmptnhomthuchien ADD CONSTRAINT DF_dmptnhomthuchien_khongdayxml DEFAULT ((0)) FOR [khongdayxml]
@@ -537,8 +540,11 @@ BEGIN
 	WHERE c.name = 'khongdayxml' AND c.[object_id] = OBJECT_ID('dmptthuchien')
 	IF @cmdcol IS NOT NULL AND ISNULL(@defval, '') &lt;&gt; '((0))'
 	BEGIN
-		SET @cmdcol = 'ALTER TABLE dmptthuchien DROP CONSTRAINT ' + @cmdcol
-		EXEC (@cmdcol)
+		IF ISNULL(@cmdcol, '') &lt;&gt; ''
+		BEGIN
+			SET @cmdcol = 'ALTER TABLE dmptthuchien DROP CONSTRAINT ' + @cmdcol
+			EXEC (@cmdcol)
+		END
 		SET @cmdcol = 'UPDATE dmptthuchien SET khongdayxml = ''0'' WHERE khongdayxml IS NULL'
 		EXEC (@cmdcol)
 		ALTER TABLE dmptthuchien ADD CONSTRAINT DF_dmptthuchien_khongdayxml DEFAULT ((0)) FOR [khongdayxml]
@@ -571,7 +577,7 @@ END
         ' ALTER fails if a stored value is longer than 50 characters.
         xelCmd = <s>
 -- Thêm cột maBHXH vào bảng dmnhanvien
-IF NOT EXISTS (SELECT 1 FROM INFORMATION_SCHEMA.COLUMNS WHERE LOWER(TABLE_NAME) = 'dmnhanvien' AND LOWER(COLUMN_NAME) = 'maBHXH')
+IF NOT EXISTS (SELECT 1 FROM INFORMATION_SCHEMA.COLUMNS WHERE LOWER(TABLE_NAME) = 'dmnhanvien' AND LOWER(COLUMN_NAME) = 'mabhxh')
 	ALTER TABLE dmnhanvien ADD [maBHXH] NVARCHAR(50)
 ELSE
 BEGIN
@@ -922,14 +928,22 @@ BEGIN
 	
 	-- Nạp thông tin liên quan
 	DECLARE @makcb NVARCHAR(15)
-	SELECT @makcb = b1.makcb
+	DECLARE curCheckin CURSOR LOCAL FAST_FORWARD FOR
+	SELECT b1.makcb
 	FROM INSERTED AS b1 WITH (NOLOCK)
-
+	OPEN curCheckin
+	FETCH NEXT FROM curCheckin INTO @makcb
+	WHILE @@FETCH_STATUS = 0
+	BEGIN
     -- Gọi Proc CheckIn XML 130
     EXEC spcheckinxml130
     	@makcb = @makcb,
     	@noicheckin = 1,
     	@ngaycheckin = null
+		FETCH NEXT FROM curCheckin INTO @makcb
+	END
+	CLOSE curCheckin
+	DEALLOCATE curCheckin
 END
 '
 IF NOT EXISTS (SELECT 1 FROM sys.triggers WHERE [name] = 'checkinxml130dk')
@@ -985,14 +999,22 @@ BEGIN
 	
 	-- Nạp thông tin liên quan
 	DECLARE @makcb NVARCHAR(15)
-	SELECT @makcb = b1.makcb
+	DECLARE curCheckin CURSOR LOCAL FAST_FORWARD FOR
+	SELECT b1.makcb
 	FROM INSERTED AS b1 WITH (NOLOCK)
-
+	OPEN curCheckin
+	FETCH NEXT FROM curCheckin INTO @makcb
+	WHILE @@FETCH_STATUS = 0
+	BEGIN
     -- Gọi Proc CheckIn XML 130
     EXEC spcheckinxml130
     	@makcb = @makcb,
     	@noicheckin = 2,
     	@ngaycheckin = null
+		FETCH NEXT FROM curCheckin INTO @makcb
+	END
+	CLOSE curCheckin
+	DEALLOCATE curCheckin
 END
 '
 IF NOT EXISTS (SELECT 1 FROM sys.triggers WHERE [name] = 'checkinxml130kb')
