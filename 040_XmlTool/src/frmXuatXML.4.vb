@@ -177,25 +177,26 @@ Finished:
 
     Private Sub btnBrowse_Click(sender As Object, e As EventArgs) Handles btnBrowse.Click
         ' mở  cửa sổ chọn thư mục lưu XML
-        Dim dlg As FolderBrowserDialog = New FolderBrowserDialog()
+        Using dlg As FolderBrowserDialog = New FolderBrowserDialog()
 
-        ' If the saved folder no longer exists, the dialog opens at the current working directory
-        ' instead.
-        If System.IO.Directory.Exists(XmlPath) Then
-            dlg.SelectedPath = XmlPath
-        Else
-            dlg.SelectedPath = System.IO.Directory.GetCurrentDirectory()
-        End If
+            ' If the saved folder no longer exists, the dialog opens at the current working directory
+            ' instead.
+            If System.IO.Directory.Exists(XmlPath) Then
+                dlg.SelectedPath = XmlPath
+            Else
+                dlg.SelectedPath = System.IO.Directory.GetCurrentDirectory()
+            End If
 
-        If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-            XmlPath = dlg.SelectedPath
-            txtXmlPath.Text = Me.XmlPath
+            If dlg.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
+                XmlPath = dlg.SelectedPath
+                txtXmlPath.Text = Me.XmlPath
 
-            'Lưu thiết lập vào cấu hình
-            Configs.WriteConfig(CfgKeys.XmlWritePath, CfgSection, XmlPath)
-            'Lưu cấu hình vào file để phục vụ việc cmd chạy từ service
-            IniFile.WriteString(CfgKeys.XmlWritePath, CfgSection, Nothing) = XmlPath
-        End If
+                'Lưu thiết lập vào cấu hình
+                Configs.WriteConfig(CfgKeys.XmlWritePath, CfgSection, XmlPath)
+                'Lưu cấu hình vào file để phục vụ việc cmd chạy từ service
+                IniFile.WriteString(CfgKeys.XmlWritePath, CfgSection, Nothing) = XmlPath
+            End If
+        End Using
     End Sub
 
     Private Sub btnMoThuMuc_Click(sender As Object, e As EventArgs) Handles btnMoThuMuc.Click
@@ -213,33 +214,34 @@ Finished:
         ' The dialog edits a copy, so Cancel leaves _tbKhungGio untouched. On OK, the rows are
         ' copied back into the same table instance rather than replacing it.
         Dim tb As DataTable = _tbKhungGio.Copy()
-        Dim frm As frmThietLapKhungGio = New frmThietLapKhungGio(tb)
+        Using frm As frmThietLapKhungGio = New frmThietLapKhungGio(tb)
 
-        If frm.ShowDialog(Me) = DialogResult.OK Then
-            ' This flag stays set while the rows are being replaced, so code that checks it can
-            ' tell the table is being rebuilt.
-            _flgDangDocKhungGio = True
-            _tbKhungGio.Rows.Clear()
+            If frm.ShowDialog(Me) = DialogResult.OK Then
+                ' This flag stays set while the rows are being replaced, so code that checks it can
+                ' tell the table is being rebuilt.
+                _flgDangDocKhungGio = True
+                _tbKhungGio.Rows.Clear()
 
-            For Each r As DataRow In tb.Rows
-                Dim r1 As DataRow = _tbKhungGio.NewRow()
-                CopyDataTo(r, r1, Nothing, Nothing)
-                _tbKhungGio.Rows.Add(r1)
-            Next
+                For Each r As DataRow In tb.Rows
+                    Dim r1 As DataRow = _tbKhungGio.NewRow()
+                    CopyDataTo(r, r1, Nothing, Nothing)
+                    _tbKhungGio.Rows.Add(r1)
+                Next
 
-            If _tbKhungGio.Rows.Count > 0 Then
-                Me.lblDaCauHinh.Visible = True
-                _flgDaThietLapKhungGio = True
-            Else
-                Me.lblDaCauHinh.Visible = False
-                _flgDaThietLapKhungGio = False
+                If _tbKhungGio.Rows.Count > 0 Then
+                    Me.lblDaCauHinh.Visible = True
+                    _flgDaThietLapKhungGio = True
+                Else
+                    Me.lblDaCauHinh.Visible = False
+                    _flgDaThietLapKhungGio = False
+                End If
+
+                _flgDangDocKhungGio = False
+                ' The time slots are saved only after _flgDaThietLapKhungGio matches the new row
+                ' count.
+                LuuThietLapKhungGio()
             End If
-
-            _flgDangDocKhungGio = False
-            ' The time slots are saved only after _flgDaThietLapKhungGio matches the new row
-            ' count.
-            LuuThietLapKhungGio()
-        End If
+        End Using
     End Sub
 
     Protected Overridable Sub ReadConfigs()
@@ -670,7 +672,7 @@ Finished:
             txtXmlPath.Width = 200
         ElseIf Me.Width > 1300 AndAlso Me.Width <= 1600 AndAlso Not (txtXmlPath.Width = 350) Then
             txtXmlPath.Width = 350
-        ElseIf Me.Width >= 1600 AndAlso Not (txtXmlPath.Width = 500) Then
+        ElseIf Me.Width > 1600 AndAlso Not (txtXmlPath.Width = 500) Then
             txtXmlPath.Width = 500
         End If
     End Sub
