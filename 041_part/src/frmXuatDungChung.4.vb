@@ -50,7 +50,9 @@ Partial Public Class frmXuatDungChung
             Else
                 sNgay = Nothing
                 sErr = "Đầu phiếu chưa xác định!"
+                bIgnoreFlag_ = False
                 Me.Cursor = Cursors.Default
+                ThongBao.Hien(71400, sErr)
                 Exit Sub
             End If
             ' The number prefix is the slip type's dauphieu, or "XC" when that is empty or null,
@@ -84,11 +86,13 @@ Kho xuất {<%= txtkhoxuat.Text %>}
             ' The activity log entry is written only after the header has saved.
             ModQuavoVia.LuuVetNguoiDung(3, sNoidungLuuVet_, "NHAPXUAT", 0, "")
             If bNew_ Then
-                ' This takes the new slip to be the last row of the grid's data source, which
-                ' holds only while the grid shows dtDSPhieu_ rows in table order.
-                oDongMoi = dgvdsphieu.DataSource.Rows.Count - 1
-                dgvdsphieu.Rows(oDongMoi).DefaultCellStyle.ForeColor = Color.FromArgb(12, 152, 19)
-                dgvdsphieu.CurrentCell = dgvdsphieu.Rows(oDongMoi).Cells("dgvcsophieu")
+                ' The grid row bound to the new slip is coloured green and selected.
+                ' A search filter may hide it; then nothing is marked.
+                oDongMoi = dgvdsphieu.Rows.Cast(Of DataGridViewRow).FirstOrDefault(Function(x) TypeOf x.DataBoundItem Is DataRowView AndAlso CType(x.DataBoundItem, DataRowView).Row Is oDrDortalorPhieu_)
+                If oDongMoi IsNot Nothing Then
+                    oDongMoi.DefaultCellStyle.ForeColor = Color.FromArgb(12, 152, 19)
+                    dgvdsphieu.CurrentCell = oDongMoi.Cells("dgvcsophieu")
+                End If
                 bNew_ = False
             End If
         Else
@@ -160,7 +164,7 @@ mattthau {<%= drWrite("mattthau") %>}
             Next
         Else
             'chỉ lưu các dòng đã thay đổi
-            Dim oDtNotXuDung As DataTable = dtChiTiet_.GetChanges
+            Dim oDtNotXuDung As DataTable = dtChiTiet_.GetChanges(DataRowState.Added Or DataRowState.Modified)
             If Not IsNothing(oDtNotXuDung) Then
                 For Each drWrite As DataRow In oDtNotXuDung.Rows
                     If Not IsNumeric(drWrite("soluongxuat")) OrElse drWrite("soluongxuat") <= 0 Then Continue For
