@@ -121,22 +121,22 @@ Partial Public Class frmXuatKho
         Dim arr() As String
 
         ' These are the warehouses whose makktl is 20. In pharmacy mode only those may be picked,
-        ' otherwise they are excluded. AND binds tighter than OR, so the slip's own warehouse
-        ' always stays selectable. For example, with arr {7,9} and makk 3 the filter is
-        ' "khongsudung = 0 AND makk = 3 OR (maloaikk IN (1,2,3,4,5) AND makk IN (7,9))". An empty
+        ' otherwise they are excluded. The unused flag applies to every choice, and the slip's own
+        ' warehouse stays selectable while in use. For example, with arr {7,9} and makk 3 the filter is
+        ' "khongsudung = 0 AND (makk = 3 OR (maloaikk IN (1,2,3,4,5) AND makk IN (7,9)))". An empty
         ' arr drops the makk IN part.
         Dim lstrstr As Object = dtDmkksd_.Rows.Cast(Of Object)().Select(Function(row) CType(row, DataRow)).Where(Function(row) row.Item("makktl") = 20).Select(Function(row) Convert.ToString(row("makk"))).ToArray()
         arr = CType(lstrstr, String())
         If Not IsNothing(dtDmkksd_) Then
             If bNhaThuoc_ Then
-                txtKhoNhap.LrDieuKienLoc = "khongsudung = 0 AND makk = " & oDrDortalorPhieu_("makk") &
+                txtKhoNhap.LrDieuKienLoc = "khongsudung = 0 AND (makk = " & oDrDortalorPhieu_("makk") &
                                            " OR (maloaikk IN (1,2,3,4,5)" & If(arr.Length > 0,
-                                            " AND makk IN (" & Join(arr, ",") & "))", ")")
+                                            " AND makk IN (" & Join(arr, ",") & "))", ")") & ")"
             Else
-                txtKhoNhap.LrDieuKienLoc = "khongsudung = 0 AND makk = " & oDrDortalorPhieu_("makk") &
+                txtKhoNhap.LrDieuKienLoc = "khongsudung = 0 AND (makk = " & oDrDortalorPhieu_("makk") &
                                            " OR (maloaikk IN (1,2,3,4,5)" & If(arr.Length > 0,
                                                                                " AND NOT makk IN (" &
-                                                                               Join(arr, ",") & "))", ")")
+                                                                               Join(arr, ",") & "))", ")") & ")"
             End If
         End If
 
