@@ -17,7 +17,7 @@ Partial Public Class frmXuatKho
         Dim sPrexPhieu As String = "" 'Tiền tố, ngày tháng trước số phiếu.
         Dim sChuoi As String = "00000000"
 
-        Dim dNgayGioCP_ As DateTime = CDate(ucdateNgayPhieu.LrNgay & " " & ucdateNgayPhieu.LrGio)
+        Dim dNgayGioCP_ As DateTime
 
         Dim oCtrlLoi_ As Control() = {}
         Dim oTuongTac_ As Object = Nothing
@@ -73,6 +73,7 @@ Partial Public Class frmXuatKho
             Me.ActiveControl = oCtrlLoi_(0)
             Return False
         End If
+        dNgayGioCP_ = CDate(ucdateNgayPhieu.LrNgay & " " & ucdateNgayPhieu.LrGio)
 
         ' An unknown store stops the save without a message.
         Dim oDrDmloaikho = dtDmkk_.Select("makk = " & txtKhoNhap.Tag)
@@ -114,7 +115,7 @@ Partial Public Class frmXuatKho
                 If String.IsNullOrWhiteSpace(oHd.ToString) Then
                     oHd = Nothing
                 End If
-                sPrexPhieu = oDtDmloaiphieu_.Rows(0)("dinhdangsophieu")
+                sPrexPhieu = oDtDmloaiphieu_.Rows(0)("dinhdangsophieu").ToString
                 ' The dinhdangsophieu value of the voucher type is used as a date format string on
                 ' the voucher date.
                 sPrexPhieu = dNgayGioCP_.ToString(sPrexPhieu)
@@ -278,11 +279,18 @@ Partial Public Class frmXuatKho
 
             If bNew_ Then
                 bNew_ = False
-                ' The new voucher is taken to be the last row of the list, which is marked green
+                ' The grid row bound to the new voucher is marked green
                 ' and selected.
-                Dim oDong = dgvDSPhieu.DataSource.Rows.Count - 1
-                dgvDSPhieu.Rows(oDong).DefaultCellStyle.ForeColor = Color.FromArgb(12, 152, 19)
-                dgvDSPhieu.CurrentCell = dgvDSPhieu.Rows(oDong).Cells("dgvcsophieu")
+                Dim oDong = -1
+                For Each oDgvr As DataGridViewRow In dgvDSPhieu.Rows
+                    If TypeOf oDgvr.DataBoundItem Is DataRowView AndAlso CType(oDgvr.DataBoundItem, DataRowView).Row Is oDrDortalorPhieu_ Then
+                        oDong = oDgvr.Index : Exit For
+                    End If
+                Next
+                If oDong >= 0 Then
+                    dgvDSPhieu.Rows(oDong).DefaultCellStyle.ForeColor = Color.FromArgb(12, 152, 19)
+                    dgvDSPhieu.CurrentCell = dgvDSPhieu.Rows(oDong).Cells("dgvcsophieu")
+                End If
             End If
             ' Keys are form name plus control name; the saved values become the defaults for the
             ' next voucher.
