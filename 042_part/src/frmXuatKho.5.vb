@@ -191,7 +191,7 @@ Partial Public Class frmXuatKho
         Dim sErrmsg As String = ""
         ' Unlocking the current slip must succeed before the form may close, so a failed release
         ' keeps the form open rather than leaving the slip locked.
-        If Not IsNothing(oDrDortalorPhieu_) AndAlso Not KhoaPhieu(False, oDrDortalorPhieu_, sErrmsg) Then
+        If Not e.Cancel AndAlso Not IsNothing(oDrDortalorPhieu_) AndAlso Not KhoaPhieu(False, oDrDortalorPhieu_, sErrmsg) Then
             e.Cancel = True
         End If
 
