@@ -139,6 +139,44 @@ Public Class TraCuuTonTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub LuoiTrong_MenuChuotPhaiVaLamMoi_KhongLoi()
+        KetNoi()
+        Using f As New frmTraCuuTon()
+            Dim e As New ComponentModel.CancelEventArgs()
+            Goi(f, "mnuContextMenu_Opening", Nothing, e)
+            Assert.True(e.Cancel)
+            Goi(f, "btnlammoi_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub XemChiTiet_DoiDongKhiDangTinhTon_TinhChoDongMoi()
+        KetNoi()
+        Dim ngCu = Threading.SynchronizationContext.Current
+        Threading.SynchronizationContext.SetSynchronizationContext(New WindowsFormsSynchronizationContext())
+        Try
+            Using f As New frmTraCuuTon()
+                NapLuoi(C(f, "dgvDSKK"), Kho())
+                Dim ton As New DataTable()
+                ton.Columns.Add("mahh", GetType(Integer)) : ton.Rows.Add(901) : ton.Rows.Add(902)
+                NapLuoi(C(f, "dgvchitietton"), ton)
+                Gan(f, "cLayDLTon", ModConnectData.duLieuLamViec_.Clone())
+                C(f, "chkxemchitiet").Checked = True
+                Goi(f, "dgvchitietton_RowEnter", Nothing, New DataGridViewCellEventArgs(0, 0))
+                Goi(f, "dgvchitietton_RowEnter", Nothing, New DataGridViewCellEventArgs(0, 1))
+                Dim bgw As ComponentModel.BackgroundWorker = C(f, "bgwTinhTon"), han = Now.AddSeconds(30)
+                Do
+                    Application.DoEvents() : Threading.Thread.Sleep(10)
+                Loop While bgw.IsBusy AndAlso Now < han
+                Assert.Contains("902", C(f, "txtchuaduyet").Text)
+            End Using
+        Finally
+            Threading.SynchronizationContext.SetSynchronizationContext(ngCu)
+        End Try
+    End Sub
+
     ''' <summary>Each test runs as the administrator; the next one starts as a plain user again.</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         ModSystem.bTaiKhoanQuanTri_ = False

@@ -75,6 +75,18 @@ Public Class XuatKhoTests
     End Sub
 
     <Fact>
+    Public Sub LuuDauPhieu_DeTrongNgay_BaoThieuNgay()
+        KetNoi()
+        Using f As New frmXuatKho()
+            Gan(f, "bEditCP_", True)
+            f.ActiveControl = C(f, "btnLuu")
+            Assert.False(f.LuuDortalorPhieu())
+            Assert.StartsWith("71601", ModMsgBox.ThongBaoCuoi)
+            Assert.Contains("Ngày", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub XoaPhieu_DaChuyenDang_71604_DaNhap_70809()
         KetNoi()
         Using f As New frmXuatKho()
