@@ -146,6 +146,35 @@ Public Class ToDieuTriTests
         Next
     End Sub
 
+    ''' <summary>Dialogs whose data did not load (the stand-in refuses it) take Save, and an emptied day count, without
+    ''' an error.</summary>
+    <Fact>
+    Public Sub HopThoai_ChuaNapDuLieu_LuuVaXoaSoNgayKhongLoi()
+        Dim goi = Sub(frm As Form, ten As String) frm.GetType().GetMethod(ten, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(frm, {Nothing, EventArgs.Empty})
+        Using frm As New frmGopGhiChu(0, True)
+            frm.Show()
+            Application.DoEvents()
+            goi(frm, "btnLuu_Click")
+        End Using
+        Using frm As New frmThuocDieuTriVetThuongTaiPhat("BN1")
+            goi(frm, "btnEdit_Click")
+            goi(frm, "btnSave_Click")
+        End Using
+        Using frm As New frmSaoChepThuThuat("BN1", 3, 7, 1, False)
+            frm.Show()
+            Application.DoEvents()
+            CType(Truong(frm, "_cboLocNgay"), ComboBox).DataSource = New List(Of String) From {"01/01/2024"}
+            CType(Truong(frm, "_txtTuNgay"), uc_NgayGio).Value = New Date(2024, 1, 2)
+            CType(Truong(frm, "_txtDenNgay"), uc_NgayGio).Value = New Date(2024, 1, 4)
+            ' The user empties the day count (typed deletion goes past the box's Text setter).
+            Dim soNgay = CType(Truong(frm, "_txtSoNgay"), TextBox)
+            soNgay.SelectAll()
+            soNgay.SelectedText = ""
+            Assert.Equal("", soNgay.Text)
+            goi(frm, "txtSoNgay_Validated")
+        End Using
+    End Sub
+
     <Fact>
     Public Sub WToDieuTri_MoToDieuTri_ManHinhKhongCoThiKhongMo()
         Using frm = CType(New WToDieuTri("BN1").TaoForm(), Form)
