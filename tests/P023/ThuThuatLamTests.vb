@@ -68,6 +68,40 @@ Public Class ThuThuatLamTests
     End Sub
 
     <Fact>
+    Public Sub KenhMay_TichChonTatCaDichVu_GiuLienKetDaCo()
+        ' Service 10 is already linked to channel 1 of machine M1; ticking the header box adds 11 and keeps 10.
+        Dim ds As New DataSet("StandIn")
+        Dim t = ds.Tables.Add("dmdichvutheokenh")
+        t.Columns.Add("InstrumentID", GetType(String)) : t.Columns.Add("makenh", GetType(Integer)) : t.Columns.Add("mahh", GetType(Integer))
+        t.PrimaryKey = {t.Columns(0), t.Columns(1), t.Columns(2)}
+        t.Rows.Add("M1", 1, 10)
+        Dim db = StandIn.MoDuLieu(ds, "p023k")
+        Using frm As New frmKenhMay(-1, "")
+            ' Its load batch is refused by the stand-in, so Shown stops; the tables are set here instead.
+            Try
+                frm.Show()
+            Catch ex As NullReferenceException
+            End Try
+            Dim tblMKD = db.LayBangDL("Select * From dmdichvutheokenh")
+            tblMKD.PrimaryKey = {tblMKD.Columns("InstrumentID"), tblMKD.Columns("makenh"), tblMKD.Columns("mahh")}
+            frm.GetType().GetField("tblMKD", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frm, tblMKD)
+            Dim luoi = Function(ten As String) CType(frm.Controls.Find(ten, True)(0), DataGridView)
+            Dim m As New DataTable : m.Columns.Add("InstrumentID") : m.Rows.Add("M1")
+            Dim k As New DataTable : k.Columns.Add("makenh", GetType(Integer)) : k.Rows.Add(1)
+            Dim d As New DataTable : d.Columns.Add("chon", GetType(Boolean)) : d.Columns.Add("mahh", GetType(Integer))
+            d.Rows.Add(True, 10) : d.Rows.Add(False, 11)
+            luoi("dtginstrumentid").DataSource = m : luoi("dtginstrumentid").Tag = 0
+            luoi("dtgmakenh").DataSource = k : luoi("dtgmakenh").Tag = 0
+            luoi("dtgmahh").DataSource = d
+            Dim chk = CType(frm.Controls.Find("chkmahh", True)(0), CheckBox)
+            frm.ActiveControl = chk
+            chk.Checked = True
+        End Using
+        Dim mahh = db.LayBangDL("Select * From dmdichvutheokenh").AsEnumerable().Select(Function(r) CInt(r("mahh"))).OrderBy(Function(x) x)
+        Assert.Equal({10, 11}, mahh)
+    End Sub
+
+    <Fact>
     Public Sub KiemTraTienXN_DenThuTucTinhTienBiTuChoi()
         Dim sMsg As String = ""
         Assert.Equal(0, LrHelperCore.ModCLS.KiemTraTienXN("BN1", 11, sMsg))

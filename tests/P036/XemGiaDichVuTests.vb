@@ -77,4 +77,46 @@ Public Class XemGiaDichVuTests
             Assert.Equal("", Tim(Of TextBox)(frm, "txtTenDichVu").Text)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub TaiLaiKhiChonTatCa_NapDichVuKhongCo_ChonNhomDuocGiao()
+        KetNoi()
+        Using frm As New XemGiaDichVu.frmXemGiaDichVu()
+            frm.Show()
+            Application.DoEvents()
+            Dim cbx = Tim(Of ComboBox)(frm, "cbxDoiTuong")
+            ' "Tất cả" (value DBNull) is chosen; a reload keeps it.
+            frm.ReLoad()
+            Assert.Equal(0, cbx.SelectedIndex)
+            ' A service code missing from the catalogue leaves the name empty; the group given is chosen.
+            frm.NapDichVu(99, 2)
+            Assert.Equal("", Tim(Of TextBox)(frm, "txtTenDichVu").Text)
+            Assert.Equal(2, CInt(cbx.SelectedValue))
+            ' With that group as the default, "Tất cả" chosen by the user still survives a reload.
+            cbx.SelectedIndex = 0
+            frm.ReLoad()
+            Assert.Equal(0, cbx.SelectedIndex)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LocNgayApDung_NgaySau12CoGiay_GiuDongCuaNgayDo()
+        KetNoi()
+        Using frm As New XemGiaDichVu.frmXemGiaDichVu()
+            frm.Show()
+            Application.DoEvents()
+            Dim ngay As New Date(2024, 3, 25, 8, 30, 15)
+            Dim gia As New DataTable
+            gia.Columns.Add("madoituong", GetType(Integer)) : gia.Columns.Add("ngayapdung", GetType(Date))
+            gia.Rows.Add(1, ngay) : gia.Rows.Add(1, New Date(2024, 2, 1))
+            Tim(Of DataGridView)(frm, "dtgGiaDichVu").DataSource = gia
+            Dim ngays As New DataTable
+            ngays.Columns.Add("ngayapdung", GetType(Date)) : ngays.Columns.Add("text")
+            ngays.Rows.Add(DBNull.Value, "Tất cả") : ngays.Rows.Add(ngay, "25/03/2024")
+            Dim cbx = Tim(Of ComboBox)(frm, "cbxNgayApDung")
+            cbx.DataSource = ngays
+            cbx.SelectedIndex = 1
+            Assert.Equal(1, gia.DefaultView.Count)
+        End Using
+    End Sub
 End Class
