@@ -151,6 +151,58 @@ Public Class TraLaiTests
             Assert.Contains("spchkngaytralaict", ModMsgBox.ThongBaoCuoi)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub TraLaiThuoc_SuaDong_ConLaiKhiXoaSoLuong_LuuLoiBoCoSua()
+        KetNoi()
+        Using f As New frmTraLaiThuocVatTu()
+            Dim ct = DongTra(DBNull.Value)
+            ct.Rows(0)("datra") = 1D
+            ct.Columns.AddRange({New DataColumn("madonnguyen"), New DataColumn("khongtru"), New DataColumn("lydokhongtru")})
+            ct.AcceptChanges()
+            Dim g As DataGridView = C(f, "dtgChiTietTra")
+            g.BindingContext = New BindingContext()
+            g.DataSource = ct
+            Dim ev As New DataGridViewCellEventArgs(0, 0)
+            ' Not saving: an emptied quantity gives back this slip's share, 5 - (2 - 1).
+            Gan(f, "TrangThaiThemSua", 0)
+            Gan(f, "rowEdit", True)
+            f.GetType().GetMethod("dtgChiTietTra_RowValidated", Rieng).Invoke(f, {Nothing, ev})
+            Assert.Equal(4D, CDec(ct.Rows(0)("conlai")))
+            ' Editing a stored slip: a refused save leaves no pending edit behind.
+            Gan(f, "TrangThaiThemSua", 1)
+            Gan(f, "rowEdit", True)
+            Gan(f, "oDrDortalorPhieu_", Bang("tralai", "matralai:System.Int32,sophieu", New Object() {5, "TL001"}).Rows(0))
+            f.GetType().GetMethod("dtgChiTietTra_RowValidated", Rieng).Invoke(f, {Nothing, ev})
+            Assert.Contains("settralaict", ModMsgBox.ThongBaoCuoi)
+            Assert.False(CBool(Lay(f, "rowEdit")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TraLaiThuoc_DanhSachPhieuBiTuChoi_BaoLoi()
+        KetNoi()
+        Using f As New frmTraLaiThuocVatTu()
+            f.GetType().GetMethod("loadTraLai", Rieng).Invoke(f, {"KCB001"})
+            Assert.StartsWith("71400", ModMsgBox.ThongBaoCuoi)
+            Assert.Contains("getDStralai", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TraLaiThuoc_MoManHinhKhiVanHoaThangTruoc_KhoangNgayMacDinh()
+        KetNoi()
+        Dim cu = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("en-US")
+        Try
+            Using f As New frmTraLaiThuocVatTu()
+                f.Show()
+                Assert.Equal(Date.Today.AddDays(-7), CDate(C(f, "txtTuNgay").Value))
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cu
+        End Try
+    End Sub
 #End Region
 
 #Region "frmTraLaiDichVu"
@@ -178,6 +230,23 @@ Public Class TraLaiTests
     End Sub
 
     <Fact>
+    Public Sub NgayTraTruocNgayDangKy_90544()
+        KetNoi()
+        Using f = DichVu()
+            C(f, "ucdatengay").Value = Now.AddDays(-3)
+            Goi(f, "btnLuu_Click")
+            Assert.StartsWith("90544", ModMsgBox.ThongBaoCuoi)
+        End Using
+        ModMsgBox.ThongBaoCuoi = ""
+        Using f = TraVo()
+            C(f, "txtLyDo").Text = "Trả vỏ"
+            C(f, "txtNgayGio").Value = Now.AddDays(-3)
+            Goi(f, "btnLuu_Click")
+            Assert.StartsWith("90544", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TraLaiDichVu_LuuThieuLyDoKhiBatBuoc_BiChan()
         KetNoi()
         Using f = DichVu(True)
@@ -195,6 +264,15 @@ Public Class TraLaiTests
             ChonKhoa(C(f, "cboKhoa"), 2)
             Gan(f, "khoaDangDung", 2)
             Goi(f, "btnThem_Click")
+            Assert.Equal("Khoa không có trong danh mục (hoặc không sử dụng)!", ModMsgBox.ThongBaoCuoi)
+            ' A current ward that the combo doesn't list leaves it without a value.
+            ModMsgBox.ThongBaoCuoi = ""
+            Gan(f, "khoaDangDung", 7)
+            Goi(f, "btnThem_Click")
+            Assert.Equal("Khoa không có trong danh mục (hoặc không sử dụng)!", ModMsgBox.ThongBaoCuoi)
+            ModMsgBox.ThongBaoCuoi = ""
+            Gan(f, "oDrDortalorPhieu_", Bang("tralai", "matralai:System.Int32", New Object() {5}).Rows(0))
+            Goi(f, "btnSua_Click")
             Assert.Equal("Khoa không có trong danh mục (hoặc không sử dụng)!", ModMsgBox.ThongBaoCuoi)
         End Using
     End Sub
@@ -225,6 +303,21 @@ Public Class TraLaiTests
             f.GetType().GetMethod("txtLyDo_Validated", Rieng).Invoke(f, {C(f, "txtNguoiTra"), EventArgs.Empty})
             Assert.StartsWith("71400", ModMsgBox.ThongBaoCuoi)
             Assert.Contains("settralai", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TraLaiDichVu_ChonPhieuKhongCoLyDo_HienPhieu()
+        KetNoi()
+        Using f As New frmTraLaiDichVu()
+            Dim t = Bang("tralai", "matralai:System.Int32,sophieu,ngay:System.DateTime,nguoitra,nguoinhan,nguoitratxt,nguoinhantxt,lydo,makk:System.Int32",
+                         New Object() {5, "TLD001", Now, DBNull.Value, DBNull.Value, "Nguyễn A", "", DBNull.Value, 2})
+            Gan(f, "dtTraLai", t)
+            Gan(f, "oDrDortalorPhieu_", t.Rows(0))
+            Gan(f, "TrangThaiThemSua", -1)
+            f.GetType().GetMethod("loadTraLaiDV_TraLaiCT", Rieng).Invoke(f, Nothing)
+            Assert.Equal("", C(f, "txtLyDo").Text)
+            Assert.Contains("getDichVuTraLai", ModMsgBox.ThongBaoCuoi)
         End Using
     End Sub
 
@@ -322,6 +415,11 @@ Public Class TraLaiTests
             C(f, "dtgPhieuTraLai").DataSource = Bang("tralai", "chon:System.Int32,matralai:System.Int32,makcb", New Object() {1, 5, "KCB001"})
             Goi(f, "btnTongHop_Click")
             Assert.StartsWith("90525", ModMsgBox.ThongBaoCuoi)
+            C(f, "dtgPhieuTraLai").DataSource = Bang("tralai", "chon:System.Int32,matralai:System.Int32,makcb", New Object() {0, 5, "KCB001"})
+            C(f, "txtNguoiTongHop").Text = "Nguyễn A"
+            C(f, "txtNguoiTongHop").Tag = 3
+            Goi(f, "btnTongHop_Click")
+            Assert.StartsWith("90526", ModMsgBox.ThongBaoCuoi)
         End Using
     End Sub
 
