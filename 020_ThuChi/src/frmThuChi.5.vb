@@ -273,6 +273,7 @@ Partial Public Class frmThuChi
                 frm.ShowDialog(owner)
                 msg = msgShow
             End If
+            frm.Dispose()
         End If
         Return flgTr AndAlso IsNullOrEmpty(msg)
     End Function
@@ -305,6 +306,7 @@ Partial Public Class frmThuChi
             If Not frm.NapBenhNhan(maKCB) Then
                 flgTr = False
             ElseIf frm._tbTienMacDinh Is Nothing OrElse frm._tbTienMacDinh.Rows.Count = 0 OrElse Not IsDBNull(frm._tbTienMacDinh.Rows(0)("tiencomcl"), 0) > 0 Then
+                frm.Dispose()
                 Return Not flgTr
             Else
                 Dim msgShow As String = ""
@@ -328,6 +330,7 @@ Partial Public Class frmThuChi
                 frm.ShowDialog(owner)
                 msg = msgShow
             End If
+            frm.Dispose()
         End If
 
 
@@ -373,10 +376,12 @@ Partial Public Class frmThuChi
                     frm.DB = db
                     If Not frm.NapBenhNhan(maKCB) Then
                         ' Returns False with msg still empty, as cleared on entry.
+                        frm.Dispose()
                         Return False
                     End If
                     Dim bnInfo As DataRow = frm._tbTienMacDinh.Rows(0)
                     If bnInfo("tientralaicl") <= 0 Then
+                        frm.Dispose()
                         Return False
                     End If
                     Dim msgShow As String = ""
@@ -398,6 +403,7 @@ Partial Public Class frmThuChi
                     ' Read after ShowDialog returns, once the Shown handler has finished.
                     flgTr = IsNullOrEmpty(msgShow)
                     msg = msgShow
+                    frm.Dispose()
                 End If
             End If
         End If

@@ -66,7 +66,11 @@ Partial Public Class frmThuChi
                                                               ' The voucher is loaded only after the new window
                                                               ' has been shown. Per the note above, this keeps its
                                                               ' changes from being lost to the window's requery.
-                                                              Call DirectCast(sender, frmThuChi).NapPhieu(CStr(dtb.Rows(0)("makcb")), CInt(dtb.Rows(0)("mathuchi")), msg)
+                                                              Dim msgNap = ""
+                                                              Call DirectCast(sender, frmThuChi).NapPhieu(CStr(dtb.Rows(0)("makcb")), CInt(dtb.Rows(0)("mathuchi")), msgNap)
+                                                              If Not IsNullOrEmpty(msgNap) Then
+                                                                  ModMsgBox.MsgBox(msgNap, "", MessageBoxButtons.OK, MessageBoxIcon.Hand, MessageBoxDefaultButton.Button1, Nothing, 0)
+                                                              End If
 
                                                           End Sub)
 
@@ -94,10 +98,12 @@ Partial Public Class frmThuChi
 
         OpenNewForm(frm, Nothing, False, Nothing, DialogResult.Cancel, False, False)
 
+        Dim frmMoi = frm
+
         ' If no window without a modal show is found, no handler is attached and the voucher is
         ' not loaded. No message is shown in that case.
         frm = (From formX In Application.OpenForms.OfType(Of frmThuChi)()
-               Where formX.hasShowModal = False
+               Where formX Is frmMoi AndAlso formX.hasShowModal = False
                Select formX
         ).FirstOrDefault()
 
@@ -299,6 +305,8 @@ EXIT_SUB:
 
 THOAT:
         If Not wasWaitCursor Then SetCursor(Nothing)
+
+        If hasNew Then frm.Dispose()
 
 
     End Sub

@@ -153,12 +153,12 @@ Inherits System.Windows.Forms.Form
       mathanhtoanct = CLng(row("mathanhtoanct"))
       If Not srcMathanhtoanct.TryGetValue(mathanhtoanct, drCp) Then
         msg = "Chi phí có mathanhtoanct = " & row("mathanhtoanct").ToString & " không tồn tại, đã bị xóa, không còn tiền để thu hoặc không thể thu tại thời điểm hiện tại."
-        GoTo lbl_Exit
+        GoTo lbl_EndUpdate
       Else
         With drCp
           If Not frm.ChkCoTheThaoTac(drCp, ct_notav) Then
             msg = "Không thể chọn thu trên chi phí có mathanhtoan = " & drCp("mathanhtoanct").ToString & ". " & ct_notav
-            GoTo lbl_Exit
+            GoTo lbl_EndUpdate
           End If
           If Not IsDBNull(row("tienthubn")) Then
             ' The requested amount must equal the owed amount exactly, so no partial collection is
@@ -222,6 +222,7 @@ lbl_EndUpdate:
     lstMaThuChiOut = lstMaCpNgoai
 
 lbl_Exit:
+    If flgLoad Then frm.Dispose()
     If chgWT Then SetCursor(Nothing)
   End Sub
 

@@ -34,7 +34,7 @@ Partial Public Class frmThuTienV2
         WriteLineConsole(Now.ToString("dd/MM/yyyy HH:mm") & ": Step 1 - 2")
 
         If MaLoaiTc = MaLoaiTCs.TamThu Then
-            If Not ReLoad(Datas.All Or Datas.TienBN, False) Then GoTo KetThuc
+            If Not ReLoad(Datas.All Or Datas.TienBN, False) Then msg = "Lỗi khi nạp lại dữ liệu." : GoTo KetThuc
         End If
         WriteLineConsole(Now.ToString("dd/MM/yyyy HH:mm") & ": Step 1 - 3")
         If Not ValidateData(msg) Then GoTo KetThuc
@@ -161,11 +161,12 @@ Partial Public Class frmThuTienV2
             ' without writing anything. _flgKhongCNTien is raised only while the tick states
             ' are refreshed.
             If Not ModGiapSys.IsNullOrEmpty(msg) Then
-                Dim dt As DataTable = chiTietAfterCheck.CopyToDataTable
+                Dim dt As DataTable = If(chiTietAfterCheck.Length = 0, SrcChiTiet.Clone(), chiTietAfterCheck.CopyToDataTable)
                 _flgKhongCNTien = True
                 SrcChiTiet = _tbChiTiet
                 For Each r As DataRow In dt.Rows
-                    Dim rPhieuTiench As DataRow = (From rTl In SrcChiTiet Where rTl.Equals(r)).FirstOrDefault()
+                    Dim rPhieuTiench As DataRow = (From rTl In SrcChiTiet Where rTl("mahh").Equals(r("mahh")) AndAlso
+                                                                               rTl("ladichvu").Equals(r("ladichvu"))).FirstOrDefault()
                     If rPhieuTiench IsNot Nothing Then
                         If r("thubn") AndAlso ModGiapSys.IsDBNull(rPhieuTiench("tienbn"), 0) <> 0 Then rPhieuTiench("thubn") = True
                         If r("thuch") AndAlso ModGiapSys.IsDBNull(rPhieuTiench("tiench"), 0) <> 0 Then rPhieuTiench("thuch") = True
@@ -874,7 +875,7 @@ Partial Public Class frmThuTienV2
         WriteLineConsole(Now.ToString("dd/MM/yyyy HH:mm") & ": Step 1 - 18")
         ' Runs the automatic deposit refund decided before splitting. A failure triggers the
         ' rollback.
-        If ModThietLap.sdQtKhongChiHoanUng = 0 AndAlso ModThietLap.iAnPhieuChiHUTrenTongHopTc = 1 AndAlso
+        If ModThietLap.sdQtKhongChiHoanUng = 0 AndAlso (ModThietLap.iAnPhieuChiHUTrenTongHopTc = 1 OrElse ModThietLap.iAnPhieuChiHUTrenTongHopTc = 2) AndAlso
             flgSuaHu Then
             frmThuChi.TuDongChiHoanUngDb(DB, MaKCB, CDate(_rDortalorPhieu("ngay")), Integer.MinValue, Nothing, msg, Me)
             If Not ModGiapSys.IsNullOrEmpty(msg) Then msg = "Lỗi khi tự động chi hoàn ứng: " & msg : GoTo KetThuc

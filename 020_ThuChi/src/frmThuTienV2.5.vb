@@ -348,7 +348,7 @@ Partial Public Class frmThuTienV2
                 BindingPullData(_rDortalorPhieu, True, True, pnlDortalorPhieu)
 
                 'Cách này sẽ thay đổi giá trị của vùng chứa
-                If _rDortalorPhieu Is Nothing OrElse IsDBNull(_rDortalorPhieu!sotien) AndAlso IsDBNull(_rDortalorPhieu!sotien) Then
+                If _rDortalorPhieu Is Nothing OrElse IsDBNull(_rDortalorPhieu!sotien) AndAlso IsDBNull(_rDortalorPhieu!tongtienchitiet) Then
                     txtTienBangSo.Text = ""
                 Else
                     SetTienBangSo(IsDBNull(_rDortalorPhieu!tongtienchitiet, _rDortalorPhieu!sotien))
@@ -671,7 +671,7 @@ Partial Public Class frmThuTienV2
             _rDortalorPhieu!dakhoaca = dakhoacath
             _rDortalorPhieu!dakhoa = dakhoasoth OrElse dakhoacath
 
-            If sdChucNangDuyetHuyThuChi = 2 OrElse (sdChucNangDuyetHuyThuChi = 1 AndAlso MaLoaiTc = 1S) Then
+            If tbDuyetHuy IsNot Nothing AndAlso (sdChucNangDuyetHuyThuChi = 2 OrElse (sdChucNangDuyetHuyThuChi = 1 AndAlso MaLoaiTc = 1S)) Then
                 _rDortalorPhieu!daguiduyethuy = tbDuyetHuy.Rows(0)!daguiduyethuy
                 _rDortalorPhieu!manvguiduyethuy = tbDuyetHuy.Rows(0)!manvguiduyethuy
                 _rDortalorPhieu!ngayguiduyethuy = tbDuyetHuy.Rows(0)!ngayguiduyethuy
@@ -786,7 +786,7 @@ Partial Public Class frmThuTienV2
                 Try
                     btnInPhieu.PerformClick()
                 Catch ex
-                    msg = "Lỗi khi nạp mẫu in: " & msg
+                    msg = "Lỗi khi nạp mẫu in: " & ex.Message
                 End Try
 
                 btnInPhieu.InLuon = inLuon
