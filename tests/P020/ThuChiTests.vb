@@ -233,6 +233,96 @@ Public Class ThuChiTests
         Assert.Equal("PAID", getQRDong.getQRDong_New(so, "", 0)("trangthai"))
     End Sub
 
+    ''' <summary>Calls a private member of the screen; ByRef arguments come back in a.</summary>
+    Private Shared Function Goi(o As Object, ten As String, ParamArray a() As Object) As Object
+        Dim m = o.GetType().GetMethods(Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            First(Function(x) x.Name = ten AndAlso x.GetParameters().Length = a.Length)
+        Return m.Invoke(o, a)
+    End Function
+
+    ''' <summary>Saving an edit of a slip whose date is locked: a ledger lock (dakhoaso set) is named "sổ", a shift lock "ca".</summary>
+    <Fact>
+    Public Sub SuaPhieu_NgayDaKhoa_BaoKhoaSoHayKhoaCa()
+        KetNoi()
+        Using frm1 As New ThuChi.frmThuChi(LrHelperCore.MaLoaiTCs.ThuTien), frm2 As New ThuChi.frmThuTienV2()
+            For Each frm As Object In {frm1, frm2}
+                For Each ca In {New KeyValuePair(Of Boolean, String)(True, "khóa sổ"), New KeyValuePair(Of Boolean, String)(False, "khóa ca")}
+                    Dim t As New DataTable()
+                    t.Columns.Add("ngay", GetType(Date)) : t.Columns.Add("dakhoa", GetType(Boolean)) : t.Columns.Add("dakhoaso", GetType(Boolean))
+                    For Each c In {"guilenthue", "dachottonquy", "makhoaca", "manv", "tiendctong"} : t.Columns.Add(c) : Next
+                    TruyenMauTests.DatTruong(frm, "_rDortalorPhieu", t.Rows.Add(Date.Today, True, ca.Key))
+                    TruyenMauTests.DatTruong(frm, "_flgKhongNapLaiDlTruocLuu", True)
+                    TruyenMauTests.DatTruong(frm, "_AccessFlag", LrHelperCore.AccessFlags.Edit)
+                    Dim a = {CObj("")}
+                    Assert.False(CBool(Goi(frm, "KiemTraTrangThaiLuuPhieu", a)))
+                    Assert.Contains(ca.Value & " thu chi", CStr(a(0)))
+                Next
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>Picking cost lines by payment-detail id, both cashier screens: a line outside the list is unticked with
+    ''' its line total back to 0, and a line with no id is left alone.</summary>
+    <Fact>
+    Public Sub ChonThuTheoDsThanhToanCt_BoChonDongNgoaiDs_VaDongKhongMa()
+        KetNoi()
+        Using frm1 As New ThuChi.frmThuChi(LrHelperCore.MaLoaiTCs.ThuTien), frm2 As New ThuChi.frmThuTienV2()
+            For Each frm As Object In {frm1, frm2}
+                Dim t As New DataTable()
+                t.Columns.Add("mathanhtoanct", GetType(Long))
+                For Each c In {"tienbn", "tiench", "tiendc", "congtien"} : t.Columns.Add(c, GetType(Decimal)) : Next
+                For Each c In {"thubn", "thuch", "thudc", "thutusd"} : t.Columns.Add(c, GetType(Boolean)) : Next
+                Dim a = t.Rows.Add(1L, 100D, 0D, 0D, 0D, False, False, False, True)
+                Dim b = t.Rows.Add(2L, 50D, 0D, 0D, 50D, True, False, False, True)
+                t.Rows.Add(DBNull.Value, 30D, 0D, 0D, 0D, False, False, False, True)
+                frm.GetType().GetProperty("SrcChiTiet", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frm, t)
+                Goi(frm, "ChonThuTheoDsThanhToanCt", New Long() {1}, True)
+                Assert.Equal({True, False}, {CBool(a("thubn")), CBool(b("thubn"))})
+                Assert.Equal({100D, 0D}, {CDec(a("congtien")), CDec(b("congtien"))})
+            Next
+        End Using
+    End Sub
+
+    ''' <summary>The old cashier screen: a new, unsaved slip's state loads with cancel approval on (setting 2); the grid
+    ''' formats its header cells (row -1); a double-click on a non-cash source's amount fills in the rest of the slip
+    ''' beside the other non-cash sources, its own old amount not counted.</summary>
+    <Fact>
+    Public Sub ThuTienV2_PhieuMoi_TrangThai_TieuDeLuoi_VaDienTienNguon()
+        KetNoi()
+        Dim cu = ModThietLap.sdChucNangDuyetHuyThuChi
+        Using frm As New ThuChi.frmThuTienV2()
+            frm.Show()
+            Application.DoEvents()
+            Dim t As New DataTable()
+            For Each c In {"sophieu", "dakhoaso", "dakhoaca", "dakhoa"} : t.Columns.Add(c) : Next
+            TruyenMauTests.DatTruong(frm, "_rDortalorPhieu", t.Rows.Add())
+            TruyenMauTests.DatTruong(frm, "_AccessFlag", LrHelperCore.AccessFlags.Add)
+            Dim datas = GetType(ThuChi.frmThuTienV2).GetNestedType("Datas", Reflection.BindingFlags.NonPublic)
+            Try
+                ModThietLap.sdChucNangDuyetHuyThuChi = 2
+                Assert.True(CBool(Goi(frm, "ReLoad", [Enum].Parse(datas, "TrangThaiPhieu"), False)))
+            Finally
+                ModThietLap.sdChucNangDuyetHuyThuChi = cu
+            End Try
+
+            Dim nt As New DataTable()
+            nt.Columns.Add("manguontien", GetType(Integer)) : nt.Columns.Add("sotien", GetType(Decimal))
+            Dim tm = nt.Rows.Add(1, 0D)
+            nt.Rows.Add(2, 30D)
+            Dim the = nt.Rows.Add(3, 40D)
+            frm.GetType().GetProperty("SrcNguonTien", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(frm, nt)
+            Application.DoEvents()
+            Dim luoi = CType(TruyenMauTests.DieuKhien(frm, "dtgNguonTien"), DataGridView)
+            Goi(frm, "dtgNguonTien_CellFormatting", luoi, New DataGridViewCellFormattingEventArgs(0, -1, "", GetType(String), New DataGridViewCellStyle()))
+            TruyenMauTests.DatTruong(frm, "_rTienDef", tm)
+            TruyenMauTests.DatTruong(frm, "_MaThuChi", 7)
+            TruyenMauTests.DatTruong(frm, "_TienPhieu", 100D)
+            Dim cot = CType(frm.GetType().GetProperty("dtcSotien", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), DataGridViewColumn).Index
+            Goi(frm, "dtgNguonTien_CellDoubleClick", luoi, New DataGridViewCellEventArgs(cot, 1))
+            Assert.Equal(70D, CDec(the("sotien")))
+        End Using
+    End Sub
+
     <Fact>
     Public Sub VanTay_KhongCoDauDoc_KetQuaThatBai()
         Using f As New ThuChi.frmVanTay("BN01", "53", "BN01_7", ThuChi.TrangThaiVanTay.KySo)
