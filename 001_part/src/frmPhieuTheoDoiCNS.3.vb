@@ -6,10 +6,9 @@ Partial Public Class frmPhieuTheoDoiCNS
     Inherits System.Windows.Forms.Form
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
-        ' Only the low 16 bits of WParam are read as the key code, so modifiers are ignored here.
-        ' Ctrl+F2 still saves, for example. Shortcuts that need a modifier test
-        ' Control.ModifierKeys themselves.
-        Select Case CType(msg.WParam.ToInt32() And 65535, Keys)
+        ' keyData includes Ctrl, Shift and Alt, so Ctrl+F2 does not save and Alt+F4 goes to base
+        ' processing; the Ctrl shortcuts have cases of their own.
+        Select Case keyData
             Case Keys.F2
                 btnLuu.PerformClick()
                 Return True
@@ -46,7 +45,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                 End If
                 go.Dispose()
                 Return True
-            Case Keys.F12
+            Case Keys.Control Or Keys.F12
                 ' Without Ctrl, F12 is not consumed. It falls through to the Alt and no-modifier
                 ' checks and then to the base class.
                 If Control.ModifierKeys = Keys.Control Then
@@ -91,12 +90,12 @@ Partial Public Class frmPhieuTheoDoiCNS
                     Close()
                 End If
                 Return True
-            Case Keys.Oemplus
+            Case Keys.Control Or Keys.Oemplus
                 If Control.ModifierKeys = Keys.Control Then
                     ZoomX(True)
                     Return True
                 End If
-            Case Keys.OemMinus
+            Case Keys.Control Or Keys.OemMinus
                 If Control.ModifierKeys = Keys.Control Then
                     ZoomX(False)
                     Return True
@@ -140,9 +139,9 @@ Partial Public Class frmPhieuTheoDoiCNS
                         If .SelectionStart = .Text.Length AndAlso .SelectionLength = 0 Then
                             ProcessDialogKey(Keys.Tab)
                         ElseIf .SelectionLength <> 0 Then
-                            ' The caret goes one past the end of the selection. With start 1 and
-                            ' length 2 it lands at 4, not 3.
-                            .SelectionStart = .SelectionStart + .SelectionLength + 1
+                            ' The caret goes to the end of the selection. With start 1 and
+                            ' length 2 it lands at 3.
+                            .SelectionStart = .SelectionStart + .SelectionLength
                             .SelectionLength = 0
                         Else
                             .SelectionStart += 1

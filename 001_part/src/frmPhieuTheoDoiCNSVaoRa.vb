@@ -60,7 +60,7 @@ Public Class frmPhieuTheoDoiCNSVaoRa
                                 If .SelectionStart = .Text.Length AndAlso .SelectionLength = 0 Then
                                     ProcessDialogKey(Keys.Tab)
                                 ElseIf .SelectionLength <> 0 Then
-                                    .SelectionStart = .SelectionStart + .SelectionLength + 1
+                                    .SelectionStart = .SelectionStart + .SelectionLength
                                     .SelectionLength = 0
                                 Else
                                     .SelectionStart += 1

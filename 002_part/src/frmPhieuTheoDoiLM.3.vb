@@ -17,9 +17,9 @@ Partial Public Class frmPhieuTheoDoiLM
     Inherits System.Windows.Forms.Form
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
-        ' Only the key code is compared and modifier bits are masked off. So F2 to F9 also fire
-        ' with Shift, Ctrl or Alt held.
-        Select Case CType((msg.WParam.ToInt32() And CInt(Keys.KeyCode)), Keys)
+        ' keyData includes Ctrl, Shift and Alt, so a modified key such as Alt+F4 matches no case
+        ' and goes to base processing; only Ctrl+F12 has a case of its own.
+        Select Case keyData
             Case Keys.F2
                 btnLuu.PerformClick()
                 Return True
@@ -49,7 +49,7 @@ Partial Public Class frmPhieuTheoDoiLM
                 p.Dispose()
                 Return True
 
-            Case Keys.F12
+            Case Keys.Control Or Keys.F12
                 ' F12 only acts with Ctrl alone. Otherwise there is no Return here, and the key
                 ' falls through to the checks below and then to the base handler.
                 If ModifierKeys = Keys.Control Then
@@ -113,7 +113,7 @@ Partial Public Class frmPhieuTheoDoiLM
                         If .SelectionStart = .Text.Length AndAlso .SelectionLength = 0 Then
                             ProcessDialogKey(Keys.Tab)
                         ElseIf .SelectionLength <> 0 Then
-                            .SelectionStart += .SelectionLength + 1
+                            .SelectionStart += .SelectionLength
                             .SelectionLength = 0
                         Else
                             .SelectionStart += 1

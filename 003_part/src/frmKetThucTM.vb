@@ -85,12 +85,11 @@ Public Class frmKetThucTM
                 With CObj(Me.ActiveControl)
                     If .GetType Is GetType(TextBox) OrElse .GetType Is GetType(LrTextBox) Then
                         ' Right arrow at the end of the text with nothing selected moves to the
-                        ' next control. With a selection, the caret goes one past the selection's
-                        ' end.
+                        ' next control. With a selection, the caret goes to the selection's end.
                         If .SelectionStart = .Text.Length AndAlso .SelectionLength = 0 Then
                             Me.ProcessDialogKey(Keys.Tab)
                         ElseIf .SelectionLength <> 0 Then
-                            .SelectionStart = .SelectionStart + .SelectionLength + 1
+                            .SelectionStart = .SelectionStart + .SelectionLength
                             .SelectionLength = 0
                         Else
                             .SelectionStart += 1

@@ -45,9 +45,9 @@ Public Class frmPhieuTheoDoiTM
     End Sub
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
 
-        ' Modifier keys are not part of the virtual-key code, so Ctrl, Shift and Alt combinations
-        ' of these keys also match.
-        Select Case CType(msg.WParam.ToInt32() And Not Keys.Modifiers, Keys)
+        ' keyData includes Ctrl, Shift and Alt, so a modified key such as Alt+F4 matches no case
+        ' and goes to base processing.
+        Select Case keyData
             Case Keys.F2
                 btnLuu.PerformClick()
                 Return True
@@ -72,7 +72,7 @@ Public Class frmPhieuTheoDoiTM
                 End If
                 frm.Dispose()
                 Return True
-            Case Keys.F12
+            Case Keys.F12, Keys.Control Or Keys.F12
                 If Me.ActiveControl Is dgvDuTru Then
                     CapNhatDinhDang(dgvDuTru, oDtDT_, Me.Name & "_" & dgvDuTru.Name, sDinhDangDT_, 0UI, "dgvc", True)
                 Else
@@ -107,9 +107,9 @@ Public Class frmPhieuTheoDoiTM
                             Me.ProcessDialogKey(Keys.Tab)
                             Return True
                         ElseIf .SelectionLength <> 0 Then
-                            ' Caret moves one past the end of the selection. For example, start 1
-                            ' and length 2 in "12345" puts the caret at 4.
-                            .SelectionStart += .SelectionLength + 1
+                            ' Caret moves to the end of the selection. For example, start 1
+                            ' and length 2 in "12345" puts the caret at 3.
+                            .SelectionStart += .SelectionLength
                             .SelectionLength = 0
                             Return True
                         Else

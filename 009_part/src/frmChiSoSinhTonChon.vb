@@ -169,7 +169,7 @@ Public Class frmChiSoSinhTonChon
                             Me.ProcessDialogKey(Keys.Tab)
                         Else
                             If .SelectionLength <> 0 Then
-                                .SelectionStart = .SelectionStart + .SelectionLength + 1
+                                .SelectionStart = .SelectionStart + .SelectionLength
                                 .SelectionLength = 0
                             Else
                                 .SelectionStart += 1

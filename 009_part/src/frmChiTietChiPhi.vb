@@ -120,7 +120,7 @@ Public Class frmChiTietChiPhi
                         If txt.SelectionStart = txt.Text.Length AndAlso txt.SelectionLength = 0 Then
                             Me.ProcessDialogKey(Keys.Tab)
                         ElseIf txt.SelectionLength <> 0 Then
-                            txt.SelectionStart = txt.SelectionStart + txt.SelectionLength + 1
+                            txt.SelectionStart = txt.SelectionStart + txt.SelectionLength
                             txt.SelectionLength = 0
                         Else
                             txt.SelectionStart += 1

@@ -69,7 +69,7 @@ Public Class frmChiTietGiuongBenh
                         If txtTamDt.SelectionStart = txtTamDt.Text.Length AndAlso txtTamDt.SelectionLength = 0 Then
                             Me.ProcessDialogKey(Windows.Forms.Keys.Tab)
                         ElseIf txtTamDt.SelectionLength <> 0 Then
-                            txtTamDt.SelectionStart = txtTamDt.SelectionStart + txtTamDt.SelectionLength + 1
+                            txtTamDt.SelectionStart = txtTamDt.SelectionStart + txtTamDt.SelectionLength
                             txtTamDt.SelectionLength = 0
                         Else
                             txtTamDt.SelectionStart = txtTamDt.SelectionStart + 1

@@ -88,10 +88,10 @@ Partial Public Class frmPhieuDieuTriChon
 #Region "2. PHÍM NÓNG * RIÊNG TỪNG FORM"
 
     Protected Overrides Function ProcessCmdKey(ByRef msg As System.Windows.Forms.Message, ByVal keyData As System.Windows.Forms.Keys) As Boolean
-        ' KeyCode is taken from the message's key alone, so the F-key cases below also fire when
-        ' Ctrl, Shift or Alt is held.
+        ' keyData includes Ctrl, Shift and Alt, so a modified F-key such as Alt+F4 matches no case
+        ' and goes to base processing.
         Dim e As KeyEventArgs = New KeyEventArgs(CType(msg.WParam.ToInt32 Or CInt(ModifierKeys), Keys))
-        Select Case e.KeyCode
+        Select Case keyData
 
             Case Keys.F3
                 btnChen.PerformClick()
@@ -114,7 +114,7 @@ Partial Public Class frmPhieuDieuTriChon
                 End Using
                 Return True
 
-            Case Keys.F12
+            Case Keys.F12, Keys.Control Or Keys.F12
                 If ActiveControl Is dgvCT Then
                     ' Edits the layout of the focused grid under the same Name_grid key that Load
                     ' reads, with the CLS spec for the detail grid in CLS mode.
@@ -153,7 +153,7 @@ Partial Public Class frmPhieuDieuTriChon
                     If oCtl_.SelectionStart = oCtl_.Text.Length AndAlso oCtl_.SelectionLength = 0 Then
                         ProcessDialogKey(Keys.Tab)
                     ElseIf oCtl_.SelectionLength <> 0 Then
-                        oCtl_.SelectionStart = oCtl_.SelectionStart + oCtl_.SelectionLength + 1
+                        oCtl_.SelectionStart = oCtl_.SelectionStart + oCtl_.SelectionLength
                         oCtl_.SelectionLength = 0
                     Else
                         oCtl_.SelectionStart += 1

@@ -141,9 +141,9 @@ Partial Public Class frmTinhGiuongTuDong
                     If txtBoxKeys.SelectionStart = txtBoxKeys.Text.Length AndAlso txtBoxKeys.SelectionLength = 0 Then
                         Me.ProcessDialogKey(Keys.Tab)
                     ElseIf txtBoxKeys.SelectionLength <> 0 Then
-                        ' With a selection, the caret moves one past its end; for example start 2,
-                        ' length 3 puts it at 6.
-                        txtBoxKeys.SelectionStart = txtBoxKeys.SelectionStart + txtBoxKeys.SelectionLength + 1
+                        ' With a selection, the caret moves to its end; for example start 2,
+                        ' length 3 puts it at 5.
+                        txtBoxKeys.SelectionStart = txtBoxKeys.SelectionStart + txtBoxKeys.SelectionLength
                         txtBoxKeys.SelectionLength = 0
                     Else
                         txtBoxKeys.SelectionStart += 1

@@ -62,15 +62,15 @@ Public Class frmXuLyAmTon
             End Select
             If ModifierKeys = Keys.None Then
                 ' Right at the end of a text box, or on any other control, moves to the next
-                ' control. Inside a text box it moves the caret. A selection is collapsed to one
-                ' place past its end.
+                ' control. Inside a text box it moves the caret. A selection is collapsed to its
+                ' end.
                 If key = Keys.Right Then
                     Dim ctr As Object = ActiveControl
                     If ctr.GetType Is GetType(TextBox) OrElse ctr.GetType Is GetType(LrTextBox) Then
                         If ctr.SelectionStart = ctr.Text.Length AndAlso ctr.SelectionLength = 0 Then
                             MyBase.ProcessDialogKey(Keys.Tab)
                         ElseIf ctr.SelectionLength <> 0 Then
-                            ctr.SelectionStart = ctr.SelectionStart + ctr.SelectionLength + 1
+                            ctr.SelectionStart = ctr.SelectionStart + ctr.SelectionLength
                             ctr.SelectionLength = 0
                         Else
                             ctr.SelectionStart += 1

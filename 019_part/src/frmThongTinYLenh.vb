@@ -238,7 +238,7 @@ Public Class frmThongTinYLenh
           If oCtl.SelectionStart = oCtl.Text.Length AndAlso oCtl.SelectionLength = 0 Then
             Me.ProcessDialogKey(Keys.Tab)
           ElseIf oCtl.SelectionLength <> 0 Then
-            oCtl.SelectionStart = oCtl.SelectionStart + oCtl.SelectionLength + 1
+            oCtl.SelectionStart = oCtl.SelectionStart + oCtl.SelectionLength
             oCtl.SelectionLength = 0
           Else
             oCtl.SelectionStart = oCtl.SelectionStart + 1

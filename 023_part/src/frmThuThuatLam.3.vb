@@ -15,9 +15,9 @@ Partial Public Class frmThuThuatLam
         ' A multi-line input helper stored in a TextBox's Tag gets the key first. If it handles
         ' the key, no shortcut below runs.
         If TypeOf ActiveControl Is TextBox AndAlso TypeOf ActiveControl.Tag Is uc_NhapNhieuDong AndAlso DirectCast(ActiveControl.Tag, uc_NhapNhieuDong).ControlProcessCmdKey(msg, keyData) Then Return True
-        ' Only the key code is compared here, with modifiers masked off, so Shift+F2 saves just
-        ' like F2.
-        Select Case CType(msg.WParam.ToInt32() And Keys.KeyCode, Keys)
+        ' keyData includes Ctrl, Shift and Alt, so a modified key such as Alt+F4 matches no case
+        ' and goes to base processing; only Ctrl+Q has a case of its own.
+        Select Case keyData
             Case Keys.F1 'Phím phụ
                 ' F1 is only taken when the template combo is shown and bound; otherwise it passes
                 ' through unhandled.
@@ -44,7 +44,7 @@ Partial Public Class frmThuThuatLam
                 If frmDichThuat1.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then CuaSo.Dich(Me)
                 frmDichThuat1.Dispose()
                 Return True
-            Case Keys.F12
+            Case Keys.F12, Keys.Control Or Keys.F12
                 ' Any control outside the four named grids updates the layout of dgvTT.
                 Select Case LayDieuKhienLuoi(ActiveControl).Name
                     Case dgvCDTruocMo.Name
@@ -97,7 +97,7 @@ Partial Public Class frmThuThuatLam
                     btnThoat.PerformClick()
                     Return True
                 End If
-            Case Keys.Q
+            Case Keys.Control Or Keys.Q
                 ' Only Ctrl+Q completes; a plain Q falls through so it can still be typed.
                 If My.Computer.Keyboard.CtrlKeyDown Then btnHoanTat.PerformClick() : Return True
             ' F7, F9 and F10 do nothing here and go to the base handler.
@@ -124,8 +124,8 @@ Partial Public Class frmThuThuatLam
                                 ProcessDialogKey(Keys.Tab)
                             ElseIf .SelectionLength <> 0 Then
                                 ' Example: with the selection starting at 2 with length 3, the
-                                ' caret goes to 6.
-                                .SelectionStart += .SelectionLength + 1 : .SelectionLength = 0
+                                ' caret goes to 5.
+                                .SelectionStart += .SelectionLength : .SelectionLength = 0
                             Else
                                 .SelectionStart += 1
                             End If

@@ -183,8 +183,8 @@ Public Class frmChiTietLieuDung
                         ElseIf .SelectionLength <> 0 Then
 
                             ' Example: a selection starting at 2 with length 3 puts the caret at
-                            ' 6, one past the selection end.
-                            .SelectionStart = .SelectionStart + .SelectionLength + 1
+                            ' 5, the selection end.
+                            .SelectionStart = .SelectionStart + .SelectionLength
                             .SelectionLength = 0
 
                         Else

@@ -18,9 +18,9 @@ Public Class frmChonQuariMex
             End If
         End If
 
-        ' The key is read from the message's low 16 bits, not from keyData, so a function key
-        ' matches its case even with Ctrl, Shift or Alt held.
-        Select Case CType((msg.WParam.ToInt32 And 65535), Keys)
+        ' keyData includes Ctrl, Shift and Alt, so a modified function key such as Alt+F4 matches
+        ' no case and goes to base processing.
+        Select Case keyData
             Case Keys.F2
                 btnLuu.PerformClick()
                 Return True
@@ -30,7 +30,7 @@ Public Class frmChonQuariMex
             Case Keys.F8
                 btnXoa.PerformClick()
                 Return True
-            Case Keys.F12
+            Case Keys.F12, Keys.Control Or Keys.F12
                 If TypeOf Me.ActiveControl Is DataGridView Then
                     If Me.ActiveControl.Name = dgvQuariMex.Name Then
                         CapNhatDinhDang(dgvQuariMex, oDt_, Me.Name & "_" & dgvQuariMex.Name, sDinhDang_, 0UI, "dgvc", True)

@@ -62,7 +62,7 @@ Public Class frmGopGhiChu
                         If ctl.SelectionStart = ctl.Text.Length AndAlso ctl.SelectionLength = 0 Then
                             Me.ProcessDialogKey(Keys.Tab)
                         ElseIf ctl.SelectionLength <> 0 Then ' bôi đen
-                            ctl.SelectionStart = ctl.SelectionStart + ctl.SelectionLength + 1 ' bỏ bôi đen
+                            ctl.SelectionStart = ctl.SelectionStart + ctl.SelectionLength ' bỏ bôi đen
                             ctl.SelectionLength = 0
                         Else 'Sang chữ tiếp theo
                             ctl.SelectionStart = ctl.SelectionStart + 1

@@ -78,7 +78,7 @@ Public Class frmSaoChepThuThuat
                             ProcessDialogKey(Keys.Tab)
                         ElseIf oNext.SelectionLength <> 0 Then
                             'Nếu bôi đen và nhấn phím mũi tên phải thì tắt vùng bôi đen và di chuyển con trỏ qua sau vùng bôi đen
-                            oNext.SelectionStart += oNext.SelectionLength + 1
+                            oNext.SelectionStart += oNext.SelectionLength
                             oNext.SelectionLength = 0
                         Else
                             oNext.SelectionStart += 1

@@ -45,9 +45,9 @@ Partial Public Class frmToDieuTri
 
         End If
 
-        ' Modifiers are masked off, so F-keys match even with Ctrl or Shift held. Ctrl
-        ' combinations are checked separately through Control.ModifierKeys.
-        Dim keys0 As Keys = msg.WParam.ToInt32 And Keys.KeyCode
+        ' keyData includes Ctrl, Shift and Alt, so Alt+F4 matches no case and goes to base
+        ' processing; only the Ctrl combinations listed below are handled.
+        Dim keys0 As Keys = keyData
         Dim dr As DataRow
         Select Case keys0
             Case Keys.F1
@@ -129,7 +129,7 @@ Partial Public Class frmToDieuTri
                 End Using
                 Return True
 
-            Case Keys.F12
+            Case Keys.F12, Keys.Control Or Keys.F12
                 ' Ctrl+F12 saves the grid layout of the active mode, drug or service, and re-reads
                 ' sCotLuuVet_ from it. Plain F12 opens the copy popup, and a second press runs the
                 ' copy.
@@ -185,7 +185,7 @@ Partial Public Class frmToDieuTri
                 End If
                 btnThoat.PerformClick()
                 Return True
-            Case Keys.T
+            Case Keys.Control Or Keys.T
                 If Control.ModifierKeys = Keys.Control Then
                     If ptbToTrinh.Visible Then
                         ptbToTrinh_Click(ptbToTrinh, Nothing)
@@ -193,7 +193,7 @@ Partial Public Class frmToDieuTri
                     End If
 
                 End If
-            Case Keys.D
+            Case Keys.Control Or Keys.D
                 If Control.ModifierKeys = Keys.Control Then
                     If ptbChuyenMo.Visible Then
                         ptbChuyenMo_Click(ptbChuyenMo, Nothing)
@@ -225,9 +225,9 @@ Partial Public Class frmToDieuTri
                     If c.SelectionStart = c.Text.Length AndAlso c.SelectionLength = 0 Then
                         Me.ProcessDialogKey(Keys.Tab)
                     ElseIf c.SelectionLength <> 0 Then
-                        ' With a selection, the caret lands one past its end. For example, start 2
-                        ' and length 3 puts the caret at 6.
-                        c.SelectionStart = c.SelectionStart + c.SelectionLength + 1
+                        ' With a selection, the caret lands at its end. For example, start 2
+                        ' and length 3 puts the caret at 5.
+                        c.SelectionStart = c.SelectionStart + c.SelectionLength
                         c.SelectionLength = 0
                     Else
                         With c
