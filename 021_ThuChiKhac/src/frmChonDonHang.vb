@@ -160,8 +160,7 @@ Public Class frmChonDonHang
         Dim smsg As String = ""
         DoGetData(data, smsg)
         If bflg = False Then _flgIgnore = False
-        ' ErrorMessage also clears _flgIgnore here.
-        If IsNullOrEmpty(smsg) = False Then ErrorMessage(smsg, , True)
+        If IsNullOrEmpty(smsg) = False Then ErrorMessage(smsg, , Not bflg)
         InitInterface()
         If orgCursorWaiting = False Then SetCursor(Nothing)
         Return IsNullOrEmpty(smsg)
@@ -172,6 +171,7 @@ Public Class frmChonDonHang
     Public Sub New(ByVal mathuchi As Integer)
         ' Blocks reloads from events raised while the controls are being built.
         _flgIgnore = True
+        _MaThuChi = mathuchi
 
         InitializeComponent()
         Icon = CommonComponents.ImageUlt.IconFromBitmap(My.Resources.PickUp)
