@@ -124,4 +124,49 @@ Public Class ThuChiKhacTests
         Assert.Contains("spchkphieuthuchikhac", ModMsgBox.ThongBaoCuoi)
         Assert.Null(frm)
     End Sub
+
+    <Fact>
+    Public Sub ThuNhaThuoc_TongTien_ChiCongPhieuBanLeDuocChon()
+        KetNoi()
+        Using frm As New ThuChiKhac.frmThuChiKhac()
+            frm.Show()
+            Application.DoEvents()
+            Dim t = GetType(ThuChiKhac.frmThuChiKhac), bf = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            Dim tb As New DataTable()
+            tb.Columns.Add("sotien", GetType(Decimal)) : tb.Columns.Add("chon", GetType(Boolean))
+            tb.Rows.Add(100000D, True) : tb.Rows.Add(50000D, False)
+            t.GetProperty("SrcChiTiet", bf).SetValue(frm, tb)
+            t.GetMethod("UpdateTongTien", bf).Invoke(frm, Nothing)
+            Assert.Equal(100000D, CDec(t.GetProperty("TienPhieu", bf).GetValue(frm)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ThuKhac_Xoa_KhongXoaDuoc_BaoLyDo()
+        KetNoi()
+        Dim quanTri = ModSystem.bTaiKhoanQuanTri_
+        ModSystem.bTaiKhoanQuanTri_ = True
+        Try
+            Using frm As New ThuChiKhac.frmThuChiKhac(ThuChiKhac.MaLoaiTcKhacs.ThuKhac)
+                frm.Show()
+                Application.DoEvents()
+                Dim t = GetType(ThuChiKhac.frmThuChiKhac), bf = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                ' No detail line selected.
+                ModMsgBox.ThongBaoCuoi = ""
+                t.GetMethod("btnXoaDong_Click", bf).Invoke(frm, {Nothing, EventArgs.Empty})
+                Assert.Equal("Không có mục nào được chọn để xóa.", ModMsgBox.ThongBaoCuoi)
+                ' A voucher whose status can't be reloaded is not deleted.
+                Dim h As New DataTable()
+                For Each c In "mathuchi,sophieu,dakhoa,makhoaca,guilenthue,daguiduyethuy,daduyethuy".Split(","c)
+                    h.Columns.Add(c, GetType(Object))
+                Next
+                t.GetField("_rDortalorPhieu", bf).SetValue(frm, h.Rows.Add(5))
+                ModMsgBox.ThongBaoCuoi = ""
+                t.GetMethod("btnXoa_Click", bf).Invoke(frm, {Nothing, EventArgs.Empty})
+                Assert.Equal("Lỗi khi tải lại trạng thái phiếu.", ModMsgBox.ThongBaoCuoi)
+            End Using
+        Finally
+            ModSystem.bTaiKhoanQuanTri_ = quanTri
+        End Try
+    End Sub
 End Class

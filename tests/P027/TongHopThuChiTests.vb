@@ -116,4 +116,25 @@ Public Class TongHopThuChiTests
         Assert.Contains("Lỗi khi kiểm tra phiếu: ", ModMsgBox.ThongBaoCuoi)
         Assert.Contains("spchkphieuthuchi", ModMsgBox.ThongBaoCuoi)
     End Sub
+
+    <Fact>
+    Public Sub TongHop_NapLaiDanhMuc_GiuLoaiPhieuDaChon_ChonHetGuiNull()
+        KetNoi()
+        Using frm As New TongHopThuChi.frmTongHopThuChi()
+            frm.Show()
+            Application.DoEvents()
+            Dim t = GetType(TongHopThuChi.frmTongHopThuChi), bf = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+            Dim kieu = t.GetNestedType("Datas", bf)
+            Dim napDanhMuc = Sub() t.GetMethod("ReLoad", bf, Nothing, {kieu}, Nothing).Invoke(frm, {[Enum].ToObject(kieu, 1)})
+            Dim loai = DirectCast(frm.Controls.Find("mtsLoaiPhieu", True)(0), MultiSelect)
+            loai.SelectedString = CStr(loai.View(0).Row(0))
+            Dim chon = loai.SelectedString
+            napDanhMuc()
+            Assert.Equal(chon, loai.SelectedString)
+            Assert.Contains("spgetdmlydotc with @maloaitc (String) = '" & chon & "'", ModMsgBox.ThongBaoCuoi)
+            loai.SelectAll()
+            napDanhMuc()
+            Assert.Contains("spgetdmlydotc with @maloaitc (String) = NULL", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
 End Class
