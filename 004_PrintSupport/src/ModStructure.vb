@@ -76,8 +76,8 @@ Module ModStructure
                     Dim _nodeCls As Xml.XmlNode
                     _verNum = _node.Name
                     Dim _cmpVer As String
-                    ' Any exception here, such as a node with no name attribute, ends the whole
-                    ' search with an empty result, since a match returns directly.
+                    ' Any exception here, such as a node with no name attribute, skips that node,
+                    ' and later versions are still checked.
                     Try
                         _cmpVer = _node.Attributes("name").InnerText
                         If _cmpVer = version Then
@@ -92,7 +92,7 @@ Module ModStructure
                             Next
                         End If
                     Catch ex As Exception
-                        Return _resultSearchByVer
+                        Continue For
                     End Try
                 Next
                 ' Only the first resource entry with the wanted name is searched.

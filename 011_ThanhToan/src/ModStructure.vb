@@ -75,7 +75,7 @@ Module ModStructure
             For Each _curVerResNode As Xml.XmlNode In table_vers.ChildNodes
                _cur_name = _curVerResNode.Name
                ' A child without a name attribute, such as an XML comment, or an object node
-               ' without a data child, throws here and ends the whole search with "".
+               ' without a data child, throws here; that node is skipped and later ones are read.
                Try
                   _cur_name = _curVerResNode.Attributes("name").InnerText
                   If (_cur_name = version) Then
@@ -90,7 +90,7 @@ Module ModStructure
                      Next
                   End If
                Catch ex As Exception
-                  GoTo _pass_curResourceSet
+                  Continue For
                End Try
             Next
             ' Only the first resource entry with this key is searched.

@@ -76,8 +76,8 @@ Module ModStructure
         ' nodes with a "name" attribute and a "data" child.
         For Each versionnode As XmlNode In objRootNode.ChildNodes
           versionNodeName = versionnode.Name
-          ' A node lacking "name", or an item lacking "data", throws here; the catch ends the
-          ' search and the empty string is returned.
+          ' A node lacking "name", or an item lacking "data", throws here; the catch skips that
+          ' node, and later versions are still checked.
           Try
             versionNodeName = versionnode.Attributes("name").InnerText
             If versionNodeName = version Then
@@ -94,7 +94,7 @@ Module ModStructure
 
             End If
           Catch ex As Exception
-            Exit For
+            Continue For
           End Try
         Next
 

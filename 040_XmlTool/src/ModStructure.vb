@@ -70,8 +70,8 @@ Module ModStructure
                 For Each node As Xml.XmlNode In xmlNodeVer.ChildNodes
                     nodename = node.Name 'la dang node_x_xx_xx
                     Try
-                        ' A node without a name attribute throws here, and the catch ends the
-                        ' whole search with an empty result.
+                        ' A node without a name attribute throws here, and the catch skips that
+                        ' node, so later versions are still checked.
                         nodename = node.Attributes.Item("name").InnerText
                         If nodename = version Then
                             With node
@@ -87,7 +87,7 @@ Module ModStructure
                             End With
                         End If
                     Catch ex As Exception
-                        Exit For
+                        Continue For
                     End Try
                 Next
 
