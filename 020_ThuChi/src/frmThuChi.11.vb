@@ -10,7 +10,7 @@ Partial Public Class frmThuChi
         If Not flg Then _flgIgnore = True
         DoGetData(MaKCB, MaThuChi, data, show, msg)
         If Not flg Then _flgIgnore = False
-        If Not IsNullOrEmpty(msg) Then ErrorMessage(msg.Replace("$$$$", ""), "", True, True)
+        If Not IsNullOrEmpty(msg) Then ErrorMessage(msg.Replace("$$$$", ""), "", Not flg, True)
         InitInterface()
         ' Succeeds only when loading left no message.
         Return IsNullOrEmpty(msg)

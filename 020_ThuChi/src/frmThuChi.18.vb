@@ -32,12 +32,12 @@ Partial Public Class frmThuChi
 
         WriteLineConsole($"{Date.Now.ToString("dd/MM/yyyy HH:mm")}: Step 1 - 2", True)
         If MaLoaiTc = MaLoaiTCs.Thu Then
-            If Not ReLoad(Datas.MacDinhThu, False) Then GoTo Kethuc
+            If Not ReLoad(Datas.MacDinhThu, False) Then msg = "Lỗi khi nạp lại dữ liệu." : GoTo Kethuc
         ElseIf MaLoaiTc = MaLoaiTCs.Chi Then
             If ModThietLap.iCpChiTienTheoChiPhi = 1 AndAlso chkChiTraLai.Checked AndAlso dtcChiTien.Visible Then
-                If Not ReLoad(Datas.MacDinhChi, False) Then GoTo Kethuc
+                If Not ReLoad(Datas.MacDinhChi, False) Then msg = "Lỗi khi nạp lại dữ liệu." : GoTo Kethuc
             Else
-                If Not ReLoad(Datas.MacDinhTien) Then GoTo Kethuc
+                If Not ReLoad(Datas.MacDinhTien) Then msg = "Lỗi khi nạp lại dữ liệu." : GoTo Kethuc
             End If
         End If
 
