@@ -42,4 +42,18 @@ Public Class TongHopThuChiKhacTests
             Assert.IsAssignableFrom(Of LrHelperCore.IFrmKhoaCa)(frm.ActiveControl)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub TongHop_XoaTrongDenNgay_DienLaiNgayHienTai()
+        KetNoi()
+        Using frm As New TongHopThuChiKhac.frmTongHopThuChiKhac()
+            frm.Show()
+            Application.DoEvents()
+            Dim t = frm.GetType()
+            Dim den = CType(t.GetProperty("uctDenNgay", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(frm), uc_NgayGio)
+            den.Value = Date.MinValue
+            t.GetMethod("uctNgay_Validated", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(frm, {den, EventArgs.Empty})
+            Assert.Equal(Date.Today, den.Value.Date)
+        End Using
+    End Sub
 End Class

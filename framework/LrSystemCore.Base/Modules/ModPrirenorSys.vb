@@ -8,12 +8,12 @@ Namespace LrSystemCore
     ''' code; only this module declares them so that unqualified calls stay unambiguous.
     ''' </summary>
     Partial Public Module ModPrirenorSys
-        ''' <summary>True for Nothing, DBNull and text that is empty or blank.</summary>
+        ''' <summary>True for Nothing, DBNull, an empty date (Date.MinValue) and text that is empty or blank.</summary>
         Public Function IsNullOrEmpty(ByVal value As Object) As Boolean
-            Return value Is Nothing OrElse TypeOf value Is DBNull OrElse String.IsNullOrWhiteSpace(value.ToString())
+            Return value Is Nothing OrElse TypeOf value Is DBNull OrElse (TypeOf value Is Date AndAlso CDate(value) = Date.MinValue) OrElse String.IsNullOrWhiteSpace(value.ToString())
         End Function
 
-        ''' <summary>The value itself, or defaultValue when it is Nothing, DBNull or empty text.</summary>
+        ''' <summary>The value itself, or defaultValue when it is Nothing, DBNull, an empty date or empty text.</summary>
         Public Function IsNullOrEmpty(ByVal value As Object, ByVal defaultValue As Object) As Object
             Return If(IsNullOrEmpty(value), defaultValue, value)
         End Function
