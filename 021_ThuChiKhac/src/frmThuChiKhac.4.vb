@@ -53,12 +53,10 @@ Partial Public Class frmThuChiKhac
                     Return dtgChiTiet.DataSource
                 Case MaLoaiTcKhacs.ThuGoiThaiSan, MaLoaiTcKhacs.ChiGoiThaiSan
                     Return dtgChiTietGoi.DataSource
-                Case Else
-                    Return dtgChiTiet.DataSource
             End Select
             ' Any other type, such as TamThuNhaThuoc or ThuBanHang, reads dtgChiTiet, the same
             ' grid the setter binds for it.
-            Return Nothing
+            Return dtgChiTiet.DataSource
         End Get
         Set(ByVal value As DataTable)
             Select Case MaLoaiTcKhac
