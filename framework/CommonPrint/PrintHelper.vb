@@ -196,7 +196,7 @@ Namespace CommonPrint
         Friend Shared Function BangTheoMauIn(db As CommonComponents.IDatabaseAccess, table As String, idMauIn As Integer, ByRef msg As String) As DataTable
             Dim cd = TryCast(db, LrSystemCore.ConnectData)
             If cd IsNot Nothing Then Return cd.LayBangTheoTenThamSo(table, msg, "idmauin = @idmauin", "idmauin", SqlDbType.Int, idMauIn)
-            Return db.GetTableByName(table, "idmauin = " & CInt(idMauIn), msg)
+            Return db.GetTableByName(table, "idmauin = " & idMauIn, msg)
         End Function
 
         Public Shared Function CreateInputDialogKey(keyMauIn As String, idMauIn As Integer, idLoaiMauIn As Integer) As String

@@ -82,7 +82,7 @@ Namespace LrHelperCore
         ''' <summary>The period key (ct) of the patient's registration: dangky.ct, else the registration month as yyyyMM.</summary>
         Public Function getNgayDKCT(maKCB As String) As Integer
             Dim msg As String = ""
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("dangky", msg, "makcb = @makcb", "makcb", SqlDbType.NVarChar, CStr(maKCB))
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("dangky", msg, "makcb = @makcb", "makcb", SqlDbType.NVarChar, maKCB)
             If tb Is Nothing OrElse tb.Rows.Count = 0 Then Return 0
             Dim r As DataRow = tb.Rows(0)
             If tb.Columns.Contains("ct") AndAlso Not IsDBNull(r("ct")) Then Return CInt(r("ct"))
@@ -157,7 +157,7 @@ Namespace LrHelperCore
 
         ''' <summary>True when the patient has registered discharge (dangkyravien holds a row).</summary>
         Public Shared Function checkDangKyRaVien(maKCB As String) As Boolean
-            Dim tb As DataTable = Bang("dangkyravien", "makcb = @makcb", "makcb", SqlDbType.NVarChar, CStr(maKCB))
+            Dim tb As DataTable = Bang("dangkyravien", "makcb = @makcb", "makcb", SqlDbType.NVarChar, maKCB)
             Return tb IsNot Nothing AndAlso tb.Rows.Count > 0
         End Function
 
@@ -235,7 +235,7 @@ Namespace LrHelperCore
         ''' <summary>Payment state of the patient: 0 open, 1 paid (thanhtoanrv holds a row), 2 discharge registered.</summary>
         Public Shared Function TrangThai(maKCB As String, Optional maDoiTuong As Object = Nothing, Optional hienThongBao As Boolean = True, Optional kiemTraRaVien As Boolean = False,
                                          Optional loai As Integer = 0, Optional ByRef msg As String = Nothing) As Integer
-            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("thanhtoanrv", msg, "makcb = @makcb", "makcb", SqlDbType.NVarChar, CStr(maKCB))
+            Dim tb As DataTable = ModConnectData.duLieuLamViec_.LayBangTheoTenThamSo("thanhtoanrv", msg, "makcb = @makcb", "makcb", SqlDbType.NVarChar, maKCB)
             Dim kq As Integer = If(tb IsNot Nothing AndAlso tb.Rows.Count > 0, 1, 0)
             If kq = 0 AndAlso kiemTraRaVien AndAlso ModQuavoVia.checkDangKyRaVien(maKCB) Then kq = 2
             If kq <> 0 AndAlso hienThongBao Then ThongBao.Hien(90580, maKCB)

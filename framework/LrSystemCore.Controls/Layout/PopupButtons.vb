@@ -331,8 +331,7 @@ Namespace LrSystemCore
 
         Protected Overrides Function OpenPopup() As Boolean
             Dim p = Popup
-            Dim sz = _exPanel.Size
-            p.ClientSize = sz
+            p.ClientSize = _exPanel.Size
             p.Location = PopupLocation(p.Size)
             p.Show(FindForm())
             p.Activate()
