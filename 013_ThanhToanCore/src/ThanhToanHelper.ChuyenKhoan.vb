@@ -398,24 +398,25 @@ Partial Public Class ThanhToanHelper
         _tTc2Time = Date.Now()
         WriteLineConsole(_tTc2Time.ToString & ": Khởi tạo xong chi tiết chuyển khoản - Time: " & (_tTc2Time - _tTc1Time).TotalMilliseconds & "ms", True)
 
-        ' The delegates below are the methods of q over this call's tables and settings.
-        Dim q_ As New q With {.et = thayDoiNguonDvtq, .eu = db, .ev = Dic_MaKhoanNhom, .ew = dic_DsThietLapDichVu, .ex = dinhDangGia_, .ey = dinhDangSoLuong_,
-            .fc = coDonThuoc, .fd = coTheBHYT, .fe = danhSachMa, .ff = maDoiTuongDich, .fg = ngayMaxGiaCu, .fh = options, .fi = bill, .fj = _inf,
-            .fk = dsBenhBnIp, .fl = dschiphis, .fm = ctDsChuyen, .fn = ctDsChuyenKhoan, .fo = dtGiaDichVu, .fp = dmkhoan, .fq = dmkhoansd, .fr = dt_BaoHiem}
+        ' The delegates below are the methods of XuLyChuyenKhoan over this call's tables and
+        ' settings.
+        Dim xuLyCk As New XuLyChuyenKhoan With {.thayDoiNguonDvtq = thayDoiNguonDvtq, .db = db, .Dic_MaKhoanNhom = Dic_MaKhoanNhom, .dic_DsThietLapDichVu = dic_DsThietLapDichVu, .dinhDangGia_ = dinhDangGia_, .dinhDangSoLuong_ = dinhDangSoLuong_,
+            .coDonThuoc = coDonThuoc, .coTheBHYT = coTheBHYT, .danhSachMa = danhSachMa, .maDoiTuongDich = maDoiTuongDich, .ngayMaxGiaCu = ngayMaxGiaCu, .options = options, .bill = bill, ._inf = _inf,
+            .dsBenhBnIp = dsBenhBnIp, .dschiphis = dschiphis, .ctDsChuyen = ctDsChuyen, .ctDsChuyenKhoan = ctDsChuyenKhoan, .dtGiaDichVu = dtGiaDichVu, .dmkhoan = dmkhoan, .dmkhoansd = dmkhoansd, .dt_BaoHiem = dt_BaoHiem}
         ' The delegate signature picks which overload of getTenKhoan or getChiTietDoiFlex each
         ' name binds to.
-        Dim tenKhoan As Func(Of Integer, String) = AddressOf q_.ft
-        Dim getTenKhoanByInfo As Func(Of DataRow, String) = AddressOf q_.fu
-        Dim chiTietTenKhoan As Func(Of DataRow, String) = AddressOf q_.fu
-        Dim tenDoiTuongLayGia As Func(Of Integer, String) = AddressOf q_.fv
-        q_.ez = chiTietTenKhoan : q_.fa = tenDoiTuongLayGia : q_.fb = tenKhoan
+        Dim tenKhoan As Func(Of Integer, String) = AddressOf xuLyCk.GetTenKhoan
+        Dim getTenKhoanByInfo As Func(Of DataRow, String) = AddressOf xuLyCk.GetTenKhoanByInfo
+        Dim chiTietTenKhoan As Func(Of DataRow, String) = AddressOf xuLyCk.GetTenKhoanByInfo
+        Dim tenDoiTuongLayGia As Func(Of Integer, String) = AddressOf xuLyCk.GetTenDoiTuongLayGia
+        xuLyCk.chiTietTenKhoan = chiTietTenKhoan : xuLyCk.tenDoiTuongLayGia = tenDoiTuongLayGia : xuLyCk.tenKhoan = tenKhoan
 
         _tTc1Time = Date.Now()
-        Dim layChiTietTenKhoan As Func(Of DataRow, Integer, Decimal, Integer, String) = AddressOf q_.fw
-        Dim themChiTietMoi As Func(Of DataRow, Boolean, Boolean, DataRow) = AddressOf q_.fx
-        Dim chiTietDoi As Func(Of DataRow, Integer, Decimal, Integer, String) = AddressOf q_.fy
-        Dim chiTietDoiFlex As Func(Of DataRow, Integer, Decimal, Integer, String) = AddressOf q_.fz
-        Dim chiTietDoiFlexGiuKho As Func(Of DataRow, Integer, Decimal, Integer, Boolean, String) = AddressOf q_.ga
+        Dim layChiTietTenKhoan As Func(Of DataRow, Integer, Decimal, Integer, String) = AddressOf xuLyCk.KiemTraChuyenKhoan
+        Dim themChiTietMoi As Func(Of DataRow, Boolean, Boolean, DataRow) = AddressOf xuLyCk.ThemChiTietMoi
+        Dim chiTietDoi As Func(Of DataRow, Integer, Decimal, Integer, String) = AddressOf xuLyCk.ChiTietDoi
+        Dim chiTietDoiFlex As Func(Of DataRow, Integer, Decimal, Integer, String) = AddressOf xuLyCk.ChiTietDoiFlex
+        Dim chiTietDoiFlexGiuKho As Func(Of DataRow, Integer, Decimal, Integer, Boolean, String) = AddressOf xuLyCk.ChiTietDoiFlexGiuKho
         _tTc2Time = Date.Now()
         WriteLineConsole(_tTc2Time.ToString & ": Khai báo xong Action - Time: " & (_tTc2Time - _tTc1Time).TotalMilliseconds & "ms", True)
 
@@ -649,7 +650,7 @@ Partial Public Class ThanhToanHelper
         If Not IsNullOrEmpty(msg) Then
             'Neu bi loi thi norbera hoi lai
             Dim msg_NorberaHoiCt As String = ""
-            dtChkGia = dschiphis.AsEnumerable().Where(AddressOf q_.fs).ToArray()
+            dtChkGia = dschiphis.AsEnumerable().Where(AddressOf xuLyCk.ThuocDanhSachMa).ToArray()
             Dim dsctChuyensDung = If(dtChkGia.Count() = 0, dschiphis.Clone(), dtChkGia.CopyToDataTable)
             ' The reload passes only makcb, so it may return more rows than the first load, which
             ' also passed noisudung.
@@ -658,7 +659,7 @@ Partial Public Class ThanhToanHelper
                 msg_NorberaHoiCt = "Lỗi khi nạp dữ liệu khôi phục chi tiết thanh toán: " & msg_NorberaHoiCt
                 msg &= vbCrLf & msg_NorberaHoiCt
             Else
-                dtChkGia = dsctChuyensSai.AsEnumerable().Where(AddressOf q_.fs).ToArray()
+                dtChkGia = dsctChuyensSai.AsEnumerable().Where(AddressOf xuLyCk.ThuocDanhSachMa).ToArray()
                 dsctChuyensSai = If(dtChkGia.Count() = 0, dsctChuyensSai.Clone(), dtChkGia.CopyToDataTable)
                 Dim ctDs As DataRow = Nothing
                 For ctSai As Integer = 0 To dsctChuyensSai.Rows.Count - 1
@@ -729,7 +730,7 @@ Partial Public Class ThanhToanHelper
                 dtChkGia = (From ct In dschiphis Where ct.RowState = DataRowState.Deleted AndAlso (ct.Item("mathanhtoanchuyen") IsNot Nothing)).ToArray
                 Dim dsRllback = If(dtChkGia.Count() = 0, dschiphis.Clone, dtChkGia.CopyToDataTable)
                 ctDsChuyenKhoan = db.GetTableByName(TbNames.chuyenkhoanct, "machuyenkhoan = " & maChuyenKhoan, msg)
-                q_.fn = ctDsChuyenKhoan
+                xuLyCk.ctDsChuyenKhoan = ctDsChuyenKhoan
                 If Not IsNullOrEmpty(msg) Then
                     msg = "Lỗi khi nạp dữ liệu chuyenkhoanct sau chuyển khoản: " & msg
                     GoTo thoat_ham

@@ -7,11 +7,12 @@ Imports CommonComponents.TransXml
 
 Partial Public Class ThanhToanHelper
 
-    Partial Friend Class b
+    Partial Friend Class TinhTienBHHelper
         ''' <summary>
-        ''' dd, de and df are the decimal places for unit price, quantity and amount respectively.
+        ''' dinhDangGia, dinhDangSoLuong and dinhDangThanhTien are the decimal places for unit
+        ''' price, quantity and amount respectively.
         ''' </summary>
-        Public dd, de, df As Integer
+        Public dinhDangGia, dinhDangSoLuong, dinhDangThanhTien As Integer
 
         Public Sub ApDungMucChuyenTuyen(ByVal rChiPhi As DataRow, ByVal rTheBH As DataRow)
             Dim ty_the_bh, pthuong As Decimal
@@ -48,9 +49,9 @@ Partial Public Class ThanhToanHelper
 
                 Else
                     rChiPhi.Item("tienbh") = mucMC
-                    ' Both terms are rounded to df before subtracting, so tienbh plus tienbn
-                    ' equals the rounded thanhtienbhst.
-                    rChiPhi.Item("tienbn") = Round(Round(CDec(rChiPhi.Item("thanhtienbhst")), df) - Round(CDec(rChiPhi.Item("tienbh")), df), df)
+                    ' Both terms are rounded to dinhDangThanhTien before subtracting, so tienbh
+                    ' plus tienbn equals the rounded thanhtienbhst.
+                    rChiPhi.Item("tienbn") = Round(Round(CDec(rChiPhi.Item("thanhtienbhst")), dinhDangThanhTien) - Round(CDec(rChiPhi.Item("tienbh")), dinhDangThanhTien), dinhDangThanhTien)
                     rChiPhi.Item("tienbncct") = 0
                     rChiPhi.Item("pthuong") = 100
                 End If
@@ -64,27 +65,27 @@ Partial Public Class ThanhToanHelper
                 If IsDBNull(rChiPhi.Item("kythuatcao"), False) AndAlso Not IsDBNull(rChiPhi.Item("khongadtranktc"), False) AndAlso rChiPhi.Item("thanhtienbhst") > mucMC Then
                     ' Over the high-tech cap, the insurer pays pthuong% of the cap. For example,
                     ' cap 1,000,000 at 80 gives 800,000.
-                    rChiPhi.Item("tienbh") = Round(mucMC * pthuong / 100, df)
+                    rChiPhi.Item("tienbh") = Round(mucMC * pthuong / 100, dinhDangThanhTien)
                 ElseIf IsDBNull(rChiPhi.Item("kythuatcao"), False) Then
-                    rChiPhi.Item("tienbh") = Round(CDec(Round(Round(CDec(IsDBNull(rChiPhi.Item("dongiabhyt"), rChiPhi.Item("dongia"))), dd) * Round(CDec(rChiPhi.Item("soluongst")), de), df) * rChiPhi.Item("tyle") / 100 * pthuong / 100), df)
+                    rChiPhi.Item("tienbh") = Round(CDec(Round(Round(CDec(IsDBNull(rChiPhi.Item("dongiabhyt"), rChiPhi.Item("dongia"))), dinhDangGia) * Round(CDec(rChiPhi.Item("soluongst")), dinhDangSoLuong), dinhDangThanhTien) * rChiPhi.Item("tyle") / 100 * pthuong / 100), dinhDangThanhTien)
 
                 Else
-                    rChiPhi.Item("tienbh") = Round(CDec(rChiPhi.Item("thanhtienbhst") * pthuong / 100), df)
+                    rChiPhi.Item("tienbh") = Round(CDec(rChiPhi.Item("thanhtienbhst") * pthuong / 100), dinhDangThanhTien)
                 End If
-                ' The patient share is the rounded insured amount, taking the price at dd and the
-                ' quantity at de, minus the rounded insurer share.
-                rChiPhi.Item("tienbn") = Round(Round(CDec(Round(CDec(IsDBNull(rChiPhi.Item("dongiabhyt"), rChiPhi.Item("dongia"))), dd) * Round(CDec(rChiPhi.Item("soluongst")), de) * rChiPhi.Item("tyle") / 100), df) - Round(CDec(rChiPhi.Item("tienbh")), df), df)
+                ' The patient share is the rounded insured amount, taking the price at dinhDangGia
+                ' and the quantity at dinhDangSoLuong, minus the rounded insurer share.
+                rChiPhi.Item("tienbn") = Round(Round(CDec(Round(CDec(IsDBNull(rChiPhi.Item("dongiabhyt"), rChiPhi.Item("dongia"))), dinhDangGia) * Round(CDec(rChiPhi.Item("soluongst")), dinhDangSoLuong) * rChiPhi.Item("tyle") / 100), dinhDangThanhTien) - Round(CDec(rChiPhi.Item("tienbh")), dinhDangThanhTien), dinhDangThanhTien)
                 ' A repeat fixed stent (lankestent above 1) carries no co-payment.
                 If rChiPhi.Item("lastent") AndAlso rChiPhi.Item("dmstentcodinh") AndAlso rChiPhi.Item("lankestent") > 1 Then
                     rChiPhi.Item("tienbncct") = 0
                 ElseIf dung_tuyen Then
-                    rChiPhi.Item("tienbncct") = Math.Min(rChiPhi.Item("tienbn"), Round(CDec(Round(CDec(IsDBNull(rChiPhi.Item("dongiabhyt"), rChiPhi.Item("dongia"))), dd) * Round(CDec(rChiPhi.Item("soluongst")), de) * rChiPhi.Item("tyle") / 100), df) - rChiPhi.Item("tienbh"))
+                    rChiPhi.Item("tienbncct") = Math.Min(rChiPhi.Item("tienbn"), Round(CDec(Round(CDec(IsDBNull(rChiPhi.Item("dongiabhyt"), rChiPhi.Item("dongia"))), dinhDangGia) * Round(CDec(rChiPhi.Item("soluongst")), dinhDangSoLuong) * rChiPhi.Item("tyle") / 100), dinhDangThanhTien) - rChiPhi.Item("tienbh"))
 
                 Else
                     ' This is reached with a null rTheBH only when ty_the_bh is 0, and If() then
                     ' never evaluates the theoptthe branch. The co-payment can never exceed
                     ' tienbn.
-                    rChiPhi.Item("tienbncct") = Math.Min(rChiPhi.Item("tienbn"), If(ty_the_bh = 0, 0, Round(Round(CDec(Round(CDec(IsDBNull(rChiPhi.Item("dongiabhyt"), rChiPhi.Item("dongia"))), dd) * Round(CDec(rChiPhi.Item("soluongst")), de) * rChiPhi.Item("tyle") / 100), df) * If(rTheBH.Item("theoptthe"), pthuong / ty_the_bh, 1), df) - rChiPhi.Item("tienbh")))
+                    rChiPhi.Item("tienbncct") = Math.Min(rChiPhi.Item("tienbn"), If(ty_the_bh = 0, 0, Round(Round(CDec(Round(CDec(IsDBNull(rChiPhi.Item("dongiabhyt"), rChiPhi.Item("dongia"))), dinhDangGia) * Round(CDec(rChiPhi.Item("soluongst")), dinhDangSoLuong) * rChiPhi.Item("tyle") / 100), dinhDangThanhTien) * If(rTheBH.Item("theoptthe"), pthuong / ty_the_bh, 1), dinhDangThanhTien) - rChiPhi.Item("tienbh")))
                 End If
                 rChiPhi.Item("pthuong") = pthuong
             Else
@@ -99,11 +100,11 @@ Partial Public Class ThanhToanHelper
         Public Function LamTronCPGoi(ByVal r As DataRow) As Decimal
             ' This uses the ordered quantity soluong, while LamTronCPTrongGoi uses soluongst.
             ' Otherwise the rounding is the same.
-            Return Round(CDec(Round(CDec(r.Item("soluong")), de) * Round(CDec(IsNullOrEmpty(r.Item("dongiabhyt"), r.Item("dongia"))), dd) * r.Item("tyle") / 100), df)
+            Return Round(CDec(Round(CDec(r.Item("soluong")), dinhDangSoLuong) * Round(CDec(IsNullOrEmpty(r.Item("dongiabhyt"), r.Item("dongia"))), dinhDangGia) * r.Item("tyle") / 100), dinhDangThanhTien)
         End Function
 
         Public Function LamTronCPTrongGoi(ByVal r As DataRow) As Decimal
-            Return Round(CDec(Round(CDec(r.Item("soluongst")), de) * Round(CDec(IsNullOrEmpty(r.Item("dongiabhyt"), r.Item("dongia"))), dd) * r.Item("tyle") / 100), df)
+            Return Round(CDec(Round(CDec(r.Item("soluongst")), dinhDangSoLuong) * Round(CDec(IsNullOrEmpty(r.Item("dongiabhyt"), r.Item("dongia"))), dinhDangGia) * r.Item("tyle") / 100), dinhDangThanhTien)
         End Function
 
 #Region "Class for functions"
@@ -188,7 +189,7 @@ Partial Public Class ThanhToanHelper
         End Function
     End Class
 
-    Partial Friend Class m
+    Partial Friend Class ChiPhiFilter
         Public rChiPhi As DataRow
         Public rChiPhiGoc As DataRow
 
