@@ -95,7 +95,7 @@ Partial Public Class ThanhToanHelper
         'Hàm tính tiền BHYT, BN cùng chi trả cho trường hợp thông thường
         Dim hamCaseThuongTuyen As Action(Of DataRow, DataRow) = Sub(ridtl As DataRow, riTyLe As DataRow)
                                                                     If riTyLe Is Nothing Then riTyLe = ridtl
-                                                                    Dim iTyleCtHuongpt = CBool(ModSystem.IsDBNull(ridtl("theoptthe"), CInt(1)))
+                                                                    Dim iTyleCtHuongpt = CBool(ModSystem.IsDBNull(ridtl("theoptthe"), 1))
                                                                     Dim tlCtBh As Decimal = 0
                                                                     Dim tlCtBhnn As Decimal = 0
                                                                     Dim tienclCt As Decimal = 0
@@ -255,7 +255,7 @@ Partial Public Class ThanhToanHelper
             ' Only rows not yet collected are allocated, whatever tlCtDaThu says; groups are keyed
             ' by NhomBoId.
             Dim drBos = tbChiPhi.AsEnumerable.Where(Function(r) CBool(r("ckgianhang")) AndAlso CBool(CInt(r("maloaik")) = 3) AndAlso Not CBool(r("dathu"))).ToArray()
-            Dim dctNhomBos As Dictionary(Of Integer, DataRow()) = drBos.GroupBy(Function(ri) CInt(ri(CSColKey.NhomBoId))).ToDictionary(Function(gr) CInt(gr.Key), Function(gr) gr.ToArray)
+            Dim dctNhomBos As Dictionary(Of Integer, DataRow()) = drBos.GroupBy(Function(ri) CInt(ri(CSColKey.NhomBoId))).ToDictionary(Function(gr) gr.Key, Function(gr) gr.ToArray)
             If drBos.Count > 0 Then
                 Dim tnTheoKeBoDungCu As Decimal = 0
                 Dim bndcsIdls() As DataRow = Nothing
@@ -266,7 +266,7 @@ Partial Public Class ThanhToanHelper
                 Dim rDmBoDungCu As DataRow = Nothing
                 For Each item In dctNhomBos
                     ' A group whose kit has no row in tbBoDungCu keeps its own prices.
-                    rDmBoDungCu = tbBoDungCu.AsEnumerable.Where(Function(r) CInt(r(ThuocVtCtChung.KeId)) = CInt(item.Key)).FirstOrDefault
+                    rDmBoDungCu = tbBoDungCu.AsEnumerable.Where(Function(r) CInt(r(ThuocVtCtChung.KeId)) = item.Key).FirstOrDefault
                     If rDmBoDungCu Is Nothing Then Continue For
                     'Tổng thành tiền của các chi phí trong bộ
                     tnTheoKeBoDungCu = item.Value.Sum(Function(r) CDec(r("thanhtienst")))

@@ -17,7 +17,7 @@ Partial Public Class ThanhToanHelper
         Dim iDinhDangGia As Integer = HisHelper.iDinhDangGia_
         Dim iDinhDangSoLuong As Integer = HisHelper.iDinhDangSoLuong_
         Dim iDinhDangThanhTien As Integer = HisHelper.iDinhDangThanhTien_
-        Dim ctSage As String = ""
+        Dim msg As String = ""
 
         'Tính lại chênh nếu cần
         If tlChenhDaCo <> TlChenhOptions.KhongTinhLaiChenh Then
@@ -158,17 +158,17 @@ XONGTINHCHENH:
         Next
 
         ' Any cost line with more than one live surcharge row of the same kind is reported.
-        Dim mecm As IGrouping(Of String, DataRow)() = tbChenh.AsEnumerable.Where(Function(r) r.RowState <> DataRowState.Deleted AndAlso r("mathanhtoan") IsNot DBNull.Value) _
+        Dim arNhomTrung As IGrouping(Of String, DataRow)() = tbChenh.AsEnumerable.Where(Function(r) r.RowState <> DataRowState.Deleted AndAlso r("mathanhtoan") IsNot DBNull.Value) _
                                             .GroupBy(Function(k) String.Concat(k("mathanhtoanct").ToString, " (", k("chenhdm").ToString, "/", k("chenhtyle").ToString, "/", k("chenhgia").ToString, ")")) _
                                             .Where(Function(g) g.Count > 1).ToArray
-        If mecm.Count > 0 Then
-            Dim dsDong As String = StrJoin(mecm.Select(Function(g) g.Key).ToArray, vbCrLf & " + ", "", "")
-            ctSage = "Các dòng chi phí sau có nhiều hơn 1 dòng tiền chênh trên một loại chênh:" & dsDong
-            Logs.SaveLog(ctSage)
+        If arNhomTrung.Count > 0 Then
+            Dim dsDong As String = StrJoin(arNhomTrung.Select(Function(g) g.Key).ToArray, vbCrLf & " + ", "", "")
+            msg = "Các dòng chi phí sau có nhiều hơn 1 dòng tiền chênh trên một loại chênh:" & dsDong
+            Logs.SaveLog(msg)
             ' Appended after logging, so the log holds only the list of lines.
-            ctSage &= vbCrLf & "Xin vui lòng thực hiện lại tác vụ tính tiền cho bệnh nhân."
+            msg &= vbCrLf & "Xin vui lòng thực hiện lại tác vụ tính tiền cho bệnh nhân."
         End If
-        Return ctSage
+        Return msg
     End Function
 
 #End Region
