@@ -59,7 +59,7 @@ Partial Public Class frmThuChi
                     msg = "Phiếu đã được gửi lên thuế."
 
                     Exit Function
-                ElseIf DaChotTonQuy Then 'Goi sau CheckQuyen de fix bug 0036647
+                ElseIf DaChotTonQuy Then 'Goi sau CheckQuyen
 
                     msg = "Ngày lập phiếu [" & CType(_rDortalorPhieu("ngay"), Date).ToString("dd/MM/yyyy HH:mm") & "] đã được chốt tồn quỹ."
 
@@ -68,7 +68,7 @@ Partial Public Class frmThuChi
                     'xuat vien vi thao tac neu sua phieu thu se khien benh nhan thanh toan sai thuc te truoc do
                     InitInterface()
                     GoTo Invalid
-                ElseIf DaKhoaPhieu Then 'Goi sau CheckQuyen de fix bug 0036647
+                ElseIf DaKhoaPhieu Then 'Goi sau CheckQuyen
 
                     msg = "Ngày lập phiếu [" & CType(_rDortalorPhieu("ngay"), Date).ToString("dd/MM/yyyy HH:mm") & _
                         "] đã được khóa " & (IIf(CBool(ModPrirenorSys.IsDBNull(_rDortalorPhieu("dakhoaso"), False)), "sổ", "ca")) & " thu chi."

@@ -274,7 +274,7 @@ Partial Public Class frmThuTienV2
         End If
 
         ' Read whether or not the default box is ticked.
-        s = mIni_.ReadString(KeyMiniCfgs.NhoLoaiChiPhi, "False", MIniKey) '#798
+        s = mIni_.ReadString(KeyMiniCfgs.NhoLoaiChiPhi, "False", MIniKey)
         s = s.Replace("1", "True").Replace("0", "False")
 
         If Not IsNullOrEmpty(s) AndAlso Boolean.TryParse(s, flgChkTuDongIn) Then
@@ -282,7 +282,7 @@ Partial Public Class frmThuTienV2
         End If
 
         If flgMacDinh Then
-            s = mIni_.ReadString(KeyMiniCfgs.ChkTdTachPhieu, "False", MIniKey) '#1695
+            s = mIni_.ReadString(KeyMiniCfgs.ChkTdTachPhieu, "False", MIniKey)
             s = s.Replace("1", "True").Replace("0", "False")
 
             If Not IsNullOrEmpty(s) AndAlso Boolean.TryParse(s, flgChkTuDongIn) Then
@@ -290,7 +290,7 @@ Partial Public Class frmThuTienV2
             Else
                 chkTdTachPhieu.Checked = (iTdTachPhieuThuTienBN = 1)
             End If
-        Else '#1695
+        Else
             chkTdTachPhieu.Checked = (iTdTachPhieuThuTienBN = 1)
         End If
 
