@@ -344,7 +344,7 @@ Partial Public Class frmThuChi
                 End If
                 ' The mask for each view mode must match the one in ReLoad(); change both
                 ' together.
-                dataFlags = If(_viewMode = Views.LapPhieu, CType(6903, Datas), If(_viewMode = Views.XemPhieu, CType(6911, Datas), If(_viewMode = Views.XemCpChuaThu, CType(7863, Datas), CType(7935, Datas))))
+                dataFlags = If(_viewMode = Views.LapPhieu, Datas.TatCaLapPhieu, If(_viewMode = Views.XemPhieu, Datas.TatCaXemPhieu, If(_viewMode = Views.XemCpChuaThu, Datas.TatCaXemCpChuaThu, Datas.TatCa)))
                 ' When _flgTuDong is set, bit 4 is always cleared and bit 2 is cleared too unless
                 ' this is a Chi voucher. For example, 6903 becomes 6897 for Thu and 6899 for Chi.
                 If _flgTuDong Then dataFlags = CType(dataFlags And Not (4 Or If(MaLoaiTc = MaLoaiTCs.Chi, 0, 2)), Datas)
@@ -369,7 +369,7 @@ Partial Public Class frmThuChi
 
     Public Sub ReLoad()
         ' Same view-to-mask mapping as NapBenhNhan; keep the two in step.
-        Dim dataFlags As Datas = If(_viewMode = Views.LapPhieu, CType(6903, Datas), If(_viewMode = Views.XemPhieu, CType(6911, Datas), If(_viewMode = Views.XemCpChuaThu, CType(7863, Datas), CType(7935, Datas))))
+        Dim dataFlags As Datas = If(_viewMode = Views.LapPhieu, Datas.TatCaLapPhieu, If(_viewMode = Views.XemPhieu, Datas.TatCaXemPhieu, If(_viewMode = Views.XemCpChuaThu, Datas.TatCaXemCpChuaThu, Datas.TatCa)))
         ReLoad(dataFlags)
     End Sub
 

@@ -50,7 +50,7 @@ Partial Public Class frmThuChi
         ' form is still in edit mode.
         If AccessFlag = AccessFlags.Sua Then
             txtSoHoaDon.Text = _rDortalorPhieu("sohoadon").ToString
-            If sdQtKhongChiHoanUng = 1 AndAlso MaLoaiTc = 1 AndAlso Not _frmNguonTien Is Nothing Then
+            If sdQtKhongChiHoanUng = 1 AndAlso MaLoaiTc = MaLoaiTCs.Thu AndAlso Not _frmNguonTien Is Nothing Then
                 ' The limits are read from the first row of _tbTienMacDinh, so that table must
                 ' have a row here.
                 _frmNguonTien.TienDoiTruTamThuMax = IsDBNull(_tbTienMacDinh.Rows(0)("doitrutamthucl"), 0)

@@ -47,7 +47,7 @@ Partial Public Class frmThuTienV2
 
     Private Sub expMouseChk_CheckStateChanged(ByVal sender As Object, ByVal column As DataGridViewCheckBoxColumn) Handles expCheck.CheckStateChanged
         If _flgIgnore Then Return
-        If Not MaLoaiTc = 1 Then Return
+        If Not MaLoaiTc = MaLoaiTCs.Thu Then Return
 
         ' Totals are recalculated only for dtgChiTiet, and only when editing or in LapPhieu view.
         If column.DataGridView Is dtgChiTiet AndAlso (Not IsViewMode OrElse _viewMode = ViewModes.LapPhieu) Then
@@ -65,7 +65,7 @@ Partial Public Class frmThuTienV2
         Dim dr As DataRow = e.DataRow
 
         ' For other ticket kinds e.Actived is left as it came in.
-        If Not MaLoaiTc = 1 Then Return
+        If Not MaLoaiTc = MaLoaiTCs.Thu Then Return
         e.Actived = True
 
         ' After DaGuiLenThue, content rows are locked. Group headers still go through the column
@@ -98,7 +98,7 @@ Partial Public Class frmThuTienV2
 
     Private Sub expCheck_RowCheckChanged(ByVal sender As Object, ByVal e As RowCheckChangeEventArgs) Handles expCheck.RowCheckChanged
         If _flgIgnore Then Return
-        If Not MaLoaiTc = 1 Then Return
+        If Not MaLoaiTc = MaLoaiTCs.Thu Then Return
 
         ' Only content rows add to the total. Header rows are skipped so a group is not counted as
         ' well as its lines.

@@ -54,7 +54,7 @@ Partial Public Class frmThuTienV2
                 msg = "Bệnh nhân này đã được " & If(StInfo.DaThanhToan, "thanh toán", "hủy thanh toán") & " xin vui lòng hủy bỏ và thực hiện lại thao tác."
 
             Else
-                If MaLoaiTc = 3 Then
+                If MaLoaiTc = MaLoaiTCs.TamThu Then
                     ' With iCpTamThuSauRaVien = 2, advance receipts are allowed even after
                     ' payment. With 0, they are also refused once discharge is registered.
                     If StInfo.DaThanhToan AndAlso iCpTamThuSauRaVien <> 2 Then

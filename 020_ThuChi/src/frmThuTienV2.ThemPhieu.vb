@@ -81,21 +81,21 @@ Partial Public Class frmThuTienV2
             Datas.Reload_DoiTuong + _
             Datas.Reload_MucHuong, True) Then msg = "Lỗi khi nạp lại đối tượng và mức hưởng của bệnh nhân." : GoTo KetThuc
         'Xét trường hợp thêm vào đã trả viện
-        If MaLoaiTc = 3 AndAlso StInfo.DaThanhToan AndAlso iCpTamThuSauRaVien <> 2 Then
+        If MaLoaiTc = MaLoaiTCs.TamThu AndAlso StInfo.DaThanhToan AndAlso iCpTamThuSauRaVien <> 2 Then
             msg = "Bệnh nhân đã thanh toán ra viện, bạn không thể lập phiếu tạm thu."
             GoTo KetThuc
-        ElseIf MaLoaiTc = 3 AndAlso StInfo.DangKyRaVien AndAlso iCpTamThuSauRaVien = 0 Then
+        ElseIf MaLoaiTc = MaLoaiTCs.TamThu AndAlso StInfo.DangKyRaVien AndAlso iCpTamThuSauRaVien = 0 Then
             msg = "Thiết lập " & GetMemberName(Function() iCpTamThuSauRaVien) & " không cho phép lập phiếu tạm thu cho bệnh nhân đã đăng ký ra viện (Kết thúc khám bệnh)."
             GoTo KetThuc
-        ElseIf MaLoaiTc = 1 AndAlso StInfo.NoiTru AndAlso
+        ElseIf MaLoaiTc = MaLoaiTCs.Thu AndAlso StInfo.NoiTru AndAlso
             iKhongCpThuNoiTruThuTruocRv = 1 AndAlso Not StInfo.DangKyRaVien Then
             msg = "Thiết lập " & GetMemberName(Function() iKhongCpThuNoiTruThuTruocRv) & " không cho phép lập phiếu thu cho bệnh nhân nội trú chưa đăng ký ra viện."
             GoTo KetThuc
-        ElseIf (MaLoaiTc = 1 AndAlso iKhongCpThuNoiTruThuTruocRv = 2) AndAlso
+        ElseIf (MaLoaiTc = MaLoaiTCs.Thu AndAlso iKhongCpThuNoiTruThuTruocRv = 2) AndAlso
                Not StInfo.DaThanhToan AndAlso (StInfo.DangDieuTri = IntVal(DangDieuTri.NoiTru) OrElse StInfo.DangDieuTri = IntVal(DangDieuTri.VeNhaLv)) Then
             msg = "Thiết lập [" & GetMemberName(Function() iKhongCpThuNoiTruThuTruocRv) & "] không cho phép bạn lập phiếu thu trước thanh toán cho bệnh nhân nội trú."
             GoTo KetThuc
-        ElseIf MaLoaiTc = 2 AndAlso StInfo.DaThanhToan AndAlso iCamChiSauThanhToan <> 0 Then
+        ElseIf MaLoaiTc = MaLoaiTCs.Chi AndAlso StInfo.DaThanhToan AndAlso iCamChiSauThanhToan <> 0 Then
             msg = "Thiết lập [" & GetMemberName(Function() iCamChiSauThanhToan) & "] không cho phép lập phiếu chi sau thanh toán."
             GoTo KetThuc
         End If
@@ -103,7 +103,7 @@ Partial Public Class frmThuTienV2
         ' Stops if an earlier check left a message even though it reported success.
         If Not IsNullOrEmpty(msg) Then GoTo KetThuc
 
-        If MaLoaiTc = 1 AndAlso iCanhBaoThuTienSauRVTruocTT = 1 Then
+        If MaLoaiTc = MaLoaiTCs.Thu AndAlso iCanhBaoThuTienSauRVTruocTT = 1 Then
             If StInfo.DangKyRaVien AndAlso Not StInfo.DaThanhToan Then
                 If ModMsgBox.MsgBox("Bệnh nhân chưa thanh toán ra viện." & vbCrLf & _
                           "Bạn có chắc chắn muốn lập phiếu thu sau ra viện, trước thanh toán cho bệnh nhân?", "", _
@@ -119,7 +119,7 @@ Partial Public Class frmThuTienV2
 
         'Thanh toán xong không tính lại tiền: không cho phép chi tiền dự ứng tự động; 
         'tuy nhiên vẫn phải cho phép bổ sung chi phí khác
-        If Not StInfo.DaThanhToan AndAlso MaLoaiTc = 1 AndAlso tinhLaiTien Then ClsThanhToan.TinhTienBNdb(DB, MaKCB, TinhTienBNOptions.TinhLaiTien, msg, Nothing) 'Non-V3
+        If Not StInfo.DaThanhToan AndAlso MaLoaiTc = MaLoaiTCs.Thu AndAlso tinhLaiTien Then ClsThanhToan.TinhTienBNdb(DB, MaKCB, TinhTienBNOptions.TinhLaiTien, msg, Nothing) 'Non-V3
         ' Recalculation only runs for unpaid receipts when tinhLaiTien is set. Any message from it
         ' stops the voucher.
         If Not IsNullOrEmpty(msg) Then GoTo KetThuc
@@ -286,7 +286,7 @@ Partial Public Class frmThuTienV2
                 If Not flgSetCauHinhTkCo Then Me.txtTkCo.Text = _tbMacDinhTc.Rows(0)("tkco").ToString
                 ' For MaLoaiTc 2 the default amount always wins, even over a config amount. For
                 ' MaLoaiTc 3 it applies only when config gave none.
-                If (Not flgSetCauHinhSoTien AndAlso MaLoaiTc = 3) OrElse MaLoaiTc = 2 Then _
+                If (Not flgSetCauHinhSoTien AndAlso MaLoaiTc = MaLoaiTCs.TamThu) OrElse MaLoaiTc = MaLoaiTCs.Chi Then _
                     TienPhieu = IsDBNull(_tbMacDinhTc.Rows(0)("sotien"), 0) : SetTienBangSo(TienPhieu)
             End If
         Else 'Không nạp mặc định thu chi mà lấy theo cấu trúc phiếu thu chi.
@@ -382,7 +382,7 @@ Partial Public Class frmThuTienV2
 
         If Not IsNullOrEmpty(msg) Then GoTo KetThuc
         UpdateTienChiTiet()
-        If MaLoaiTc = 1 AndAlso sdQtKhongChiHoanUng = 1 AndAlso StInfo.DaThanhToan Then
+        If MaLoaiTc = MaLoaiTCs.Thu AndAlso sdQtKhongChiHoanUng = 1 AndAlso StInfo.DaThanhToan Then
             '' Thiết lập "Không cho phép chi hoàn ứng" đã thanh toán thì mới xử lý
             Dim rPM As DataRow = _tbTienMacDinh.Rows(0)
             ' The offset is capped at the detail total. For example, doitrutamthucl = 800000 with
@@ -393,7 +393,7 @@ Partial Public Class frmThuTienV2
             If _rDoiTruTamThu IsNot Nothing Then _rDoiTruTamThu("sotien") = doiTruTamThu
         End If
 
-        If MaLoaiTc = 1 Then
+        If MaLoaiTc = MaLoaiTCs.Thu Then
             dtgChiTiet.Focus()
         Else
             txtTienBangSo.Focus() : txtTienBangSo.SelectAll()
