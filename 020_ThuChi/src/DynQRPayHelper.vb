@@ -50,8 +50,7 @@ Public Class DynQRPayHelper
         Dim para = New Object() {sophieu, msg, manganhang}
         ' DirectCast throws if the result is not exactly Dictionary(Of String, Object). A Nothing
         ' result is returned as Nothing.
-        Dim Ret = DirectCast(_mInfogetQRDong_New.Invoke(Nothing, para), Dictionary(Of String, Object))
-        Return Ret
+        Return DirectCast(_mInfogetQRDong_New.Invoke(Nothing, para), Dictionary(Of String, Object))
     End Function
 
     Private Shared _mInfogetQRDong_New As MethodInfo = Nothing

@@ -311,16 +311,16 @@ Partial Public Class frmThuChi
         End If
         ' Receipt types other than receipt, advance and total adjustment pass 0 as the fingerprint
         ' document type.
-        Dim vanay16 As KySoPhieu
+        Dim loaiKy As KySoPhieu
         Select Case MaLoaiTc
-            Case enumMaLoaiTC.Thu : vanay16 = KySoPhieu.PhieuThu
-            Case enumMaLoaiTC.Tam_ung : vanay16 = KySoPhieu.TamUng
-            Case enumMaLoaiTC.Dieu_chinh_tong : vanay16 = KySoPhieu.PhieuDieuChinhTong
-            Case Else : vanay16 = 0
+            Case enumMaLoaiTC.Thu : loaiKy = KySoPhieu.PhieuThu
+            Case enumMaLoaiTC.Tam_ung : loaiKy = KySoPhieu.TamUng
+            Case enumMaLoaiTC.Dieu_chinh_tong : loaiKy = KySoPhieu.PhieuDieuChinhTong
+            Case Else : loaiKy = 0
         End Select
         ' The fingerprint key is MaKCB and MaThuChi joined by "_", e.g. "A" and 15 give "A_15".
         Dim SoPhieu As String = MaKCB & "_" & MaThuChi
-        If IsNullOrEmpty(MaKCB) OrElse Not DaKyVanTay(vanay16, SoPhieu, MaKCB) Then
+        If IsNullOrEmpty(MaKCB) OrElse Not DaKyVanTay(loaiKy, SoPhieu, MaKCB) Then
             btnVanTay.BackColor = SystemColors.Control
             btnVanTay.Image = My.Resources.Fingerprint
         Else

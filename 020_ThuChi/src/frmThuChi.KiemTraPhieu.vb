@@ -78,21 +78,21 @@ Partial Public Class frmThuChi
             ' flnb is true only on the first load. The current selection is read before the
             ' rebinding replaces the source.
             Dim flnb As Boolean = mtsLoaiChiPhi.DataSource Is Nothing
-            Dim mutemt As String = mtsLoaiChiPhi.SelectedString
+            Dim sLoaiChiPhiChon As String = mtsLoaiChiPhi.SelectedString
             ' _flgIgnore stays raised while the source and selection change, and it is reset only
             ' if this call raised it.
-            Dim ssi As Boolean = _flgIgnore : If Not ssi Then _flgIgnore = True
+            Dim flgIgnoreCu As Boolean = _flgIgnore : If Not flgIgnoreCu Then _flgIgnore = True
             mtsLoaiChiPhi.DataSource = tb
             If chkNhoMayCon.Checked Then
                 If flnb Then
                     mtsLoaiChiPhi.SelectedString = mIni_.ReadString(KeyMiniCfgs.LoaiChiPhiThu, "", MIniKey, Nothing)
                 Else
-                    mtsLoaiChiPhi.SelectedString = mutemt
+                    mtsLoaiChiPhi.SelectedString = sLoaiChiPhiChon
                 End If
             Else
                 mtsLoaiChiPhi.SelectedString = "" 'Bỏ chọn các loại chi phí đang được chọn.
             End If
-            If Not ssi Then _flgIgnore = False
+            If Not flgIgnoreCu Then _flgIgnore = False
         Else
             ' Only receipts use split rules.
             _tbTlTuDongTach = Nothing

@@ -1085,22 +1085,22 @@ Dữ liệu:
                             If manguontien = ModEnumUlt.IntVal(NguonTiens.MacDinh) Then
                                 ' Nguồn tiền mặc định không lưu ở đây
                             Else
-                                Dim rexsis = (From drLuu In tbNguonTienLuu Where drLuu.RowState <> DataRowState.Deleted AndAlso CInt(drLuu("manguontien")) = manguontien).FirstOrDefault
+                                Dim drDaLuu = (From drLuu In tbNguonTienLuu Where drLuu.RowState <> DataRowState.Deleted AndAlso CInt(drLuu("manguontien")) = manguontien).FirstOrDefault
                                 If Not capnhatnguontien AndAlso manguontien < 0 Then
-                                    If rexsis IsNot Nothing Then
-                                        rexsis.Delete()
+                                    If drDaLuu IsNot Nothing Then
+                                        drDaLuu.Delete()
                                     End If
                                 ElseIf manguontien = ModEnumUlt.IntVal(NguonTiens.TongChiTiet) Then
                                     ' Không thay đổi dữ liệu chi tiết thu chi ở đây
                                 ElseIf ModPrirenorSys.IsDBNull(drow("sotien")) Then
-                                ElseIf rexsis IsNot Nothing Then
-                                    rexsis("sotien") = drow("sotien") * tytrongsauvat
+                                ElseIf drDaLuu IsNot Nothing Then
+                                    drDaLuu("sotien") = drow("sotien") * tytrongsauvat
                                 Else
-                                    rexsis = tbNguonTienLuu.NewRow
-                                    tbNguonTienLuu.Rows.Add(rexsis)
-                                    rexsis("mathuchi") = maThuChiPhieu
-                                    rexsis("manguontien") = drow("manguontien")
-                                    rexsis("sotien") = drow("sotien") * tytrongsauvat
+                                    drDaLuu = tbNguonTienLuu.NewRow
+                                    tbNguonTienLuu.Rows.Add(drDaLuu)
+                                    drDaLuu("mathuchi") = maThuChiPhieu
+                                    drDaLuu("manguontien") = drow("manguontien")
+                                    drDaLuu("sotien") = drow("sotien") * tytrongsauvat
                                 End If
                             End If
                         Next

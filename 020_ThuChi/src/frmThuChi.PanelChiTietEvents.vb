@@ -248,7 +248,7 @@ Finalize:
         If AccessFlag = AccessFlags.Create Then
             ' If loading costs changed the total-adjustment box, restore the user's choice when
             ' anything is selected.
-            Dim flgGomDcTong = CBool(chkGomDcTong.Checked)
+            Dim flgGomDcTong = chkGomDcTong.Checked
             ThuTcChiPhi(True, Nothing)
             If bCpNapCpThuTheoTlTach AndAlso Not mtsLoaiChiPhi.IsUnSelectedAll AndAlso chkGomDcTong.Checked <> flgGomDcTong Then chkGomDcTong.Checked = flgGomDcTong
         End If

@@ -175,7 +175,7 @@ Partial Public Class frmThuChi
         ' The lambda captures res, msgTmp and the arguments. Their results are read only after
         ' ShowDialog returns.
         Dim onShown As EventHandler = Sub(sender As Object, e As EventArgs)
-                                  frm._lydoTUDONG = CType(lydo, String)
+                                  frm._lydoTUDONG = lydo
 
                                   'Chọn bệnh nhân khi đã hiển thị lên
                                   If Not frm.NapBenhNhan(maKCB) Then
@@ -370,7 +370,7 @@ Partial Public Class frmThuChi
 
                     Dim msgTmp As String = ""
                     Dim onShown As EventHandler = Sub(sender As Object, e As EventArgs)
-                                              frm._lydoTUDONG = CType(lydo, String)
+                                              frm._lydoTUDONG = lydo
                                               frm.TaoPhieuTuDong(db, ProcNames.chihoanungkh, LoaiChiPhis.DoiTuong, maKCB, ngay, ProcNames.loaichihoanung, lydo, luuLuon, flgHide, False, msgTmp, maNVLapPhieu:=maNV)
                                               frm.flgCloseFromLuu = True
                                           End Sub
@@ -533,7 +533,7 @@ Partial Public Class frmThuChi
             ' On this path the Shown handler only passes the reason and tinhLaiTien to the form.
             ' This method makes no receipt call of its own.
             Dim onShown As EventHandler = Sub(sender As Object, e As EventArgs)
-                                      frm._lydoTUDONG = CType(lydo, String)
+                                      frm._lydoTUDONG = lydo
                                       frm._tinhLaiTien = tinhLaiTien
                                   End Sub
             AddHandler frm.Shown, onShown

@@ -293,7 +293,7 @@ Partial Public Class frmThuChi
             If Me.ThaoTacPhieu Then
                 btnInCLS.KeyData = "mathuchi: " & Me.MaThuChi
             Else
-                r = If(dtgCpChuaThu.CurrentRow Is Nothing, Nothing, DirectCast(DirectCast(dtgCpChuaThu.CurrentRow.DataBoundItem, DataRowView).Row, DataRow))
+                r = If(dtgCpChuaThu.CurrentRow Is Nothing, Nothing, DirectCast(dtgCpChuaThu.CurrentRow.DataBoundItem, DataRowView).Row)
                 btnInCLS.KeyData = "mathanhtoan: " & If(r Is Nothing, DBNull.Value, r("mathanhtoan"))
             End If
         End If
@@ -304,9 +304,9 @@ Partial Public Class frmThuChi
                                           Handles btnInCLS.PrintParamNeeded
         Dim r As DataRow = Nothing
         If Me.ThaoTacPhieu Then
-            r = If(dtgChiTiet.CurrentRow Is Nothing, Nothing, DirectCast(DirectCast(dtgChiTiet.CurrentRow.DataBoundItem, DataRowView).Row, DataRow))
+            r = If(dtgChiTiet.CurrentRow Is Nothing, Nothing, DirectCast(dtgChiTiet.CurrentRow.DataBoundItem, DataRowView).Row)
         Else
-            r = If(dtgCpChuaThu.CurrentRow Is Nothing, Nothing, DirectCast(DirectCast(dtgCpChuaThu.CurrentRow.DataBoundItem, DataRowView).Row, DataRow))
+            r = If(dtgCpChuaThu.CurrentRow Is Nothing, Nothing, DirectCast(dtgCpChuaThu.CurrentRow.DataBoundItem, DataRowView).Row)
         End If
 
         e.Params.TrySetValue("makcb", MaKCB, True)
