@@ -118,7 +118,7 @@ Partial Public Class frmThuChiKhac
         SetPropertySameValue("Enabled", IsViewMode AndAlso MaThuChi <> Int32.MinValue, btnHoaDonDT)
 
         'Nếu không dùng MB Bank thì ẩn nút thanh toán này đi
-        btnTtKhongTMat.Visible = bSdMBBank AndAlso ThaoTacPhieu 'BAF865CC-50B4-42C3-8DB4-187D5C045548
+        btnTtKhongTMat.Visible = bSdMBBank AndAlso ThaoTacPhieu
         btnTtKhongTMat.Enabled = IsViewMode AndAlso Not IsNullOrEmpty(SoPhieu)
 
         chkTdTachPhieu.Visible = MaLoaiTcKhac = MaLoaiTcKhacs.ThuNhaThuoc
@@ -142,7 +142,7 @@ Partial Public Class frmThuChiKhac
         ' SetAccessFlag granted _flgCpSuaNgay.
         SetPropertySameValue("ReadOnly", Not (Not IsViewMode AndAlso _flgCpSuaNgay), uctNgayLap, chkNgoaiGio)
         txtTienBangSo.ReadOnly = MaLoaiTcKhac = MaLoaiTcKhacs.ThuNhaThuoc OrElse MaLoaiTcKhac = MaLoaiTcKhacs.ThuBanHang
-        SetPropertySameValue("Visible", MaLoaiTcKhac = MaLoaiTcKhacs.ThuKhac OrElse MaLoaiTcKhac = MaLoaiTcKhacs.ThuNhaThuoc, lblTienBnDua, txtTienBnDua, lblTienTraLai, txtTienTraLai) '1D36E607-5BE6-4E26-9DD7-A62A2904B988
+        SetPropertySameValue("Visible", MaLoaiTcKhac = MaLoaiTcKhacs.ThuKhac OrElse MaLoaiTcKhac = MaLoaiTcKhacs.ThuNhaThuoc, lblTienBnDua, txtTienBnDua, lblTienTraLai, txtTienTraLai)
         txtTienBnDua.ReadOnly = False
 
         SetPropertySameValue("Visible", MaLoaiTcKhac = MaLoaiTcKhacs.ThuNhaThuoc OrElse MaLoaiTcKhac = MaLoaiTcKhacs.ChiNhaThuoc, lblTamThuTruoc, txtTamThuTruoc)

@@ -174,7 +174,7 @@ Partial Public Class frmThuChiKhac
     ''' <summary>
     ''' Until assigned, these two fields hold Date.MinValue and 0 respectively.
     ''' </summary>
-    Protected _timeBeginAct As Date    'TT-1188
+    Protected _timeBeginAct As Date
     Protected _manvBeginAct As Integer
 
     ''' <summary>
