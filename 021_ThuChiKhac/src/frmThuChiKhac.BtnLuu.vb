@@ -498,7 +498,7 @@ EndOfSub:
                 ' Kiểm tra nội dung
                 sMsg = "Nội dung không được phép để trống."
                 ' Focus moves to the content cell so the user can fill it in.
-                dtgChiTietTcKhac.CurrentCell = dtgChiTietTcKhac.Rows(e.RowIndex).Cells(CType(dtcNoiDungTcKhac, DataGridViewBand).Index)
+                dtgChiTietTcKhac.CurrentCell = dtgChiTietTcKhac.Rows(e.RowIndex).Cells(dtcNoiDungTcKhac.Index)
             Else
             End If
         End If

@@ -183,7 +183,7 @@ Partial Public Class frmThuChiKhac
         End If
         ' An empty or zero amount is stored as -2147483648, which means nothing was entered. The
         ' save below turns that value into DBNull.
-        _tienBnDua = If(tienDua <> 0, CDec(tienDua), CDec(-2147483648)) 'Khong nhap so tien trong toolstripitem clear 
+        _tienBnDua = If(tienDua <> 0, CDec(tienDua), CDec(Int32.MinValue)) 'Khong nhap so tien trong toolstripitem clear 
         If Not IsNullOrEmpty(txtTienBnDua.Text) Then
             txtTienBnDua.Text = CStr(FormatNumber(tienDua, 2, 0, iAnSo0VoNghiaTienTrenCacCs = 0))
             If tienDua < TienPhieu Then
@@ -204,7 +204,7 @@ Partial Public Class frmThuChiKhac
             If _tbl.Rows.Count > 0 Then
                 ' tientralai is the amount handed over minus sotien, so it is negative when the
                 ' patient owes money.
-                If _tienBnDua <> -2147483648 Then _rDortalorPhieu.Item("tienbndua") = _tienBnDua : _rDortalorPhieu.Item("tientralai") = _tienBnDua - _rDortalorPhieu.Item("sotien") Else _rDortalorPhieu.Item("tienbndua") = DBNull.Value : _rDortalorPhieu.Item("tientralai") = DBNull.Value
+                If _tienBnDua <> Int32.MinValue Then _rDortalorPhieu.Item("tienbndua") = _tienBnDua : _rDortalorPhieu.Item("tientralai") = _tienBnDua - _rDortalorPhieu.Item("sotien") Else _rDortalorPhieu.Item("tienbndua") = DBNull.Value : _rDortalorPhieu.Item("tientralai") = DBNull.Value
                 _tbl.Rows(0).Item("tienbndua") = _rDortalorPhieu.Item("tienbndua")
                 _tbl.Rows(0).Item("tientralai") = _rDortalorPhieu.Item("tientralai")
                 Me.DB.CNDatatable(_tbl, TbNames.thuchikhac, strError, True)

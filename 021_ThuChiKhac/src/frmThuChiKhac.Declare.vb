@@ -109,7 +109,7 @@ Partial Public Class frmThuChiKhac
             ' The shift counts as locked whenever makhoaca holds any value; only a database null
             ' means the voucher is still open to the shift.
             Return If(_rDortalorPhieu Is Nothing, _
-                              False, Not CBool(IsDBNull(_rDortalorPhieu!makhoaca)))
+                              False, Not IsDBNull(_rDortalorPhieu!makhoaca))
         End Get
     End Property
 

@@ -625,10 +625,9 @@ Partial Public Class frmThuChiKhac
         Next
 
         ' The last voucher's header values are remembered as defaults for the next voucher.
-        Dim val = ToValsString(_rDortalorPhieu, Nothing, False, True)
         WriteConfig(ValDortalorPhieu,
                     CfgSection,
-                    val)
+                    ToValsString(_rDortalorPhieu, Nothing, False, True))
 
         SystemCore.mIni_.WriteString("malydotckhac", Me.Name) = IsNullOrEmpty(txtLyDoTK.SelectedValue, "")
 

@@ -466,12 +466,12 @@ Partial Public Class frmMayPTTT
             mnuApKhoaChoCacKhoa.Enabled = False
             Return
         End If
-        Dim okFlag As DataTable = duLieuLamViec_.LayBangDL("" & _
+        Dim tblDaCaiDat As DataTable = duLieuLamViec_.LayBangDL("" & _
             "Set Dateformat dmy" & vbLf & _
             "Select Top 1 1 From dmkhoaphongmaypttt b1(Nolock) Where b1.ma=" & dr("makk").ToString & " And b1.phong=0" & vbLf & _
             "Union Select Top 1 1 From dmkhoaphongmaydichvupttt b1(Nolock) Where b1.ma=" & dr("makk").ToString & " And b1.phong=0", "", False)
-        mnuXoaCaiDatKhoa.Enabled = Not IsNothing(okFlag) AndAlso okFlag.Rows.Count > 0
-        mnuApKhoaChoCacKhoa.Enabled = Not IsNothing(okFlag) AndAlso okFlag.Rows.Count > 0
+        mnuXoaCaiDatKhoa.Enabled = Not IsNothing(tblDaCaiDat) AndAlso tblDaCaiDat.Rows.Count > 0
+        mnuApKhoaChoCacKhoa.Enabled = Not IsNothing(tblDaCaiDat) AndAlso tblDaCaiDat.Rows.Count > 0
     End Sub
 
     Private Sub mnuApKhoaChoCacKhoa_Click(sender As System.Object, e As System.EventArgs) Handles mnuApKhoaChoCacKhoa.Click
@@ -493,11 +493,11 @@ Partial Public Class frmMayPTTT
                     If MsgBox("Bạn chắc chắn muốn áp các cài đặt của khoa có mã <" & dr("makk").ToString & "> sang cho các khoa có mã <" & .MultiSelect.SelectedString & "> không?", MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, "Áp cấu hình khoa cho khoa", Nothing, 0) = MsgBoxResult.No Then
                         Exit Sub
                     End If
-                    Dim okFlag As DataTable = duLieuLamViec_.LayBangDL("" & _
+                    Dim tblDaCaiDat As DataTable = duLieuLamViec_.LayBangDL("" & _
                         "Set Dateformat dmy" & vbLf & _
                         "Select Top 1 1 From dmkhoaphongmaypttt b1(Nolock) Where b1.ma In(" & pelrimex & ") And b1.phong=0" & vbLf & _
                         "Union Select Top 1 1 From dmkhoaphongmaydichvupttt b1(Nolock) Where b1.ma In(" & pelrimex & ") And b1.phong=0", "", False)
-                    If Not IsNothing(okFlag) AndAlso okFlag.Rows.Count > 0 Then
+                    If Not IsNothing(tblDaCaiDat) AndAlso tblDaCaiDat.Rows.Count > 0 Then
                         If MsgBox("Các khoa có mã <" & .MultiSelect.SelectedString & "> đã có khoa được cài đặt. Bạn chắc chắn muốn xóa hết cài đặt cũ đi để áp mới cài đặt của khoa có mã <" & dr("makk").ToString & "> sang không?", MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, "Áp cấu hình khoa cho khoa", Nothing, 0) = MsgBoxResult.No Then
                             Exit Sub
                         End If
@@ -575,12 +575,12 @@ Partial Public Class frmMayPTTT
             mnuApPhongChoCacPhong.Enabled = False
             Return
         End If
-        Dim okFlag As DataTable = duLieuLamViec_.LayBangDL("" & _
+        Dim tblDaCaiDat As DataTable = duLieuLamViec_.LayBangDL("" & _
             "Set Dateformat dmy" & vbLf & _
             "Select Top 1 1 From dmkhoaphongmaypttt b1(Nolock) Where b1.ma=" & dr("maphong").ToString & " And b1.phong=1" & vbLf & _
             "Union Select Top 1 1 From dmkhoaphongmaydichvupttt b1(Nolock) Where b1.ma=" & dr("maphong").ToString & " And b1.phong=1", "", False)
-        mnuXoaCaiDatPhong.Enabled = Not IsNothing(okFlag) AndAlso okFlag.Rows.Count > 0
-        mnuApPhongChoCacPhong.Enabled = Not IsNothing(okFlag) AndAlso okFlag.Rows.Count > 0
+        mnuXoaCaiDatPhong.Enabled = Not IsNothing(tblDaCaiDat) AndAlso tblDaCaiDat.Rows.Count > 0
+        mnuApPhongChoCacPhong.Enabled = Not IsNothing(tblDaCaiDat) AndAlso tblDaCaiDat.Rows.Count > 0
     End Sub
 
     Private Sub mnuApPhongChoCacPhong_Click(sender As System.Object, e As System.EventArgs) Handles mnuApPhongChoCacPhong.Click
@@ -604,11 +604,11 @@ Partial Public Class frmMayPTTT
                     If MsgBox("Bạn chắc chắn muốn áp các cài đặt của phòng có mã <" & dr("maphong").ToString & "> sang cho các phòng có mã <" & .MultiSelect.SelectedString & "> không?", MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, "Áp cấu hình phòng cho phòng", Nothing, 0) = MsgBoxResult.No Then
                         Exit Sub
                     End If
-                    Dim okFlag As DataTable = duLieuLamViec_.LayBangDL("" & _
+                    Dim tblDaCaiDat As DataTable = duLieuLamViec_.LayBangDL("" & _
                         "Set Dateformat dmy" & vbLf & _
                         "Select Top 1 1 From dmkhoaphongmaypttt b1(Nolock) Where b1.ma In(" & pelrimex & ") And b1.phong=1" & vbLf & _
                         "Union Select Top 1 1 From dmkhoaphongmaydichvupttt b1(Nolock) Where b1.ma In(" & pelrimex & ") And b1.phong=1", "", False)
-                    If Not IsNothing(okFlag) AndAlso okFlag.Rows.Count > 0 Then
+                    If Not IsNothing(tblDaCaiDat) AndAlso tblDaCaiDat.Rows.Count > 0 Then
                         If MsgBox("Các phòng có mã <" & .MultiSelect.SelectedString & "> đã có phòng được cài đặt. Bạn chắc chắn muốn xóa hết cài đặt cũ đi để áp mới cài đặt của phòng có mã <" & dr("maphong").ToString & "> sang không?", MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, "Áp cấu hình phòng cho phòng", Nothing, 0) = MsgBoxResult.No Then
                             Exit Sub
                         End If
@@ -694,11 +694,11 @@ Partial Public Class frmMayPTTT
             End If
         End If
         Dim drM As DataRow = GetCurrentRow(dtginstrumentid, CInt(dtginstrumentid.Tag))
-        Dim okFlag As DataTable = duLieuLamViec_.LayBangDL("" & _
+        Dim tblDaCaiDat As DataTable = duLieuLamViec_.LayBangDL("" & _
             "Set Dateformat dmy" & vbLf & _
             "Select Top 1 1 From dmkhoaphongmaydichvupttt b1(Nolock) Where b1.ma=" & patientid & " And b1.phong=" & CShort(isPrimary And 1).ToString & " And b1.instrumentid=N'" & drM("instrumentid").ToString.Replace("'", "''") & "'", "", False)
-        mnuXoaCaiDatMay.Enabled = Not IsNothing(okFlag) AndAlso okFlag.Rows.Count > 0
-        mnuApMayChoCacMay.Enabled = Not IsNothing(okFlag) AndAlso okFlag.Rows.Count > 0
+        mnuXoaCaiDatMay.Enabled = Not IsNothing(tblDaCaiDat) AndAlso tblDaCaiDat.Rows.Count > 0
+        mnuApMayChoCacMay.Enabled = Not IsNothing(tblDaCaiDat) AndAlso tblDaCaiDat.Rows.Count > 0
     End Sub
 
     Private Sub mnuApMayChoCacMay_Click(sender As System.Object, e As System.EventArgs) Handles mnuApMayChoCacMay.Click
@@ -733,11 +733,11 @@ Partial Public Class frmMayPTTT
                             patientid = drK("makk").ToString
                         End If
                     End If
-                    Dim okFlag As DataTable = duLieuLamViec_.LayBangDL("" & _
+                    Dim tblDaCaiDat As DataTable = duLieuLamViec_.LayBangDL("" & _
                         "Set Dateformat dmy" & vbLf & _
                         "Select Top 1 1 From dmkhoaphongmaydichvupttt b1(Nolock)" & _
                         " Where b1.ma=" & patientid & " And b1.phong=" & CShort(isPrimary And 1).ToString & " And b1.instrumentid In(" & pelrimex & ")", "", False)
-                    If Not IsNothing(okFlag) AndAlso okFlag.Rows.Count > 0 Then
+                    If Not IsNothing(tblDaCaiDat) AndAlso tblDaCaiDat.Rows.Count > 0 Then
                         If MsgBox("Các máy có mã <" & .MultiSelect.SelectedString & "> đã có máy được cài đặt. Bạn chắc chắn muốn xóa hết cài đặt cũ đi để áp mới cài đặt của máy có mã <" & dr("instrumentid").ToString & "> sang không?", MsgBoxStyle.Question Or MsgBoxStyle.DefaultButton2 Or MsgBoxStyle.YesNo, "Áp cấu hình máy cho máy", Nothing, 0) = MsgBoxResult.No Then
                             Exit Sub
                         End If

@@ -302,8 +302,7 @@ Partial Public Class frmThuThuatLam
                 ElseIf values(0) <> 0 Then
                     ThongBao.Hien(values(0), values(1))
                 Else
-                    Dim iKey As DuLieuLV = 2
-                    ModQuavoVia.LuuVetNguoiDung(iKey, sStrKey, Me.Name, 0, "")
+                    ModQuavoVia.LuuVetNguoiDung(DuLieuLV.NoiTru, sStrKey, Me.Name, 0, "")
 
                     bDangNap_ = True
 

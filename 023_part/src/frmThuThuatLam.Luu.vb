@@ -480,7 +480,7 @@ Partial Public Class frmThuThuatLam
                 End If
                 lXoaAnhLD.ForEach(Sub(m) duLieuLamViec_.ThucThiSQL("Delete b1 From duongdanluocdo b1 Where b1.maphauthuat=" & m))
                 Dim drs_() As DataRow = Nothing
-                Dim slDotDieuTri As String() = o(2).ToString().Split(CType(",", Char))
+                Dim aMaPhauThuatMoi As String() = o(2).ToString().Split(CType(",", Char))
                 Dim drs__() As DataRow = tblAnhLD.DefaultView.ToTable(True, "maphauthuat").Select("", "maphauthuat")
                 ' The rows of every service are picked before any is given its new id, so a new id
                 ' equal to another service's old key picks no rows twice.
@@ -488,7 +488,7 @@ Partial Public Class frmThuThuatLam
                 For i As Integer = 0 To drs__.Length - 1
                     drs_ = lDrs(i)
                     For j As Integer = 0 To drs_.Length - 1
-                        drs_(j)("maphauthuat") = slDotDieuTri(i)
+                        drs_(j)("maphauthuat") = aMaPhauThuatMoi(i)
                     Next
                 Next
                 duLieuLamViec_.CNDatatable(tblAnhLD, "duongdanluocdo")

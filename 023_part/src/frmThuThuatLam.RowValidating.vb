@@ -274,13 +274,13 @@ ThoatDau:
         Dim r As DataRow = CType(dgvThucHien.CurrentRow.DataBoundItem, DataRowView).Row
 
         ' The row's owner id decides whether this user may delete it.
-        Dim maa As Integer = ModHieuSys.ValNothing(r("maailam"))
+        Dim iMaAiLam As Integer = ModHieuSys.ValNothing(r("maailam"))
 
         Dim ss As String = ""
 
         ' Order matters: ownership, then role permission, then the repeated confirmation. Any
         ' refusal leaves the row untouched.
-        If Not ModWKySo.DuocPhepLam(maa, ss, True, ss) Then GoTo ThoatDau
+        If Not ModWKySo.DuocPhepLam(iMaAiLam, ss, True, ss) Then GoTo ThoatDau
 
         If Not Linh_ModPhanQuyen.CheckQuyen(LoaiQuyen.BacSi, "PhauThuatToTrinh", ChucNang.Xoa, "", True, "", "", True) Then GoTo ThoatDau
 
@@ -297,11 +297,11 @@ ThoatDau:
 
             ' The status string sent to PTTrangThai becomes "100" when the row has khongcanhtmo
             ' set.
-            Dim smd As String = "110"
+            Dim sTrangThai As String = "110"
             If dr.Table.Columns.Contains("khongcanhtmo") AndAlso ModHieuSys.ValBoolean(dr("khongcanhtmo")) Then _
-                smd = "100"
+                sTrangThai = "100"
 
-            If Not ModPTHel.PTTrangThai(dr("makcb").ToString, CStr(ModHieuSys.ValNothing(dr("maphauthuat"))), smd) Then GoTo ThoatDau
+            If Not ModPTHel.PTTrangThai(dr("makcb").ToString, CStr(ModHieuSys.ValNothing(dr("maphauthuat"))), sTrangThai) Then GoTo ThoatDau
 
             Dim sLoi As String = ""
             ' The server delete comes first. The local row is removed only if it succeeds.

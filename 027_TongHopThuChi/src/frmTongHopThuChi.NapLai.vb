@@ -303,15 +303,15 @@ Where Object_name(object_id) Like 'spgetdsphieuthuchi%'
             Else
 
                 ' The registry key and its default value are both the standard procedure name.
-                Dim GioiTinh_key As String = ProcNames.spgetdsphieuthuchi
-                Dim GioiTinh_val As String = ProcNames.spgetdsphieuthuchi
+                Dim sKeyProc As String = ProcNames.spgetdsphieuthuchi
+                Dim sProcMacDinh As String = ProcNames.spgetdsphieuthuchi
 
-                Dim GioiTinh_Reg As String = CStr(InputBox("Chọn Proc nạp danh sách phiếu thu chi.", "Thiết lập Proc", GetRegedit(CfgSection, GioiTinh_key, GioiTinh_val), -1, -1, Nothing, True, lstProc, "ten", "ten", "Đồng ý", "Bỏ qua", Nothing, Nothing, False, "", False, True, 340, False))
+                Dim sProcChon As String = CStr(InputBox("Chọn Proc nạp danh sách phiếu thu chi.", "Thiết lập Proc", GetRegedit(CfgSection, sKeyProc, sProcMacDinh), -1, -1, Nothing, True, lstProc, "ten", "ten", "Đồng ý", "Bỏ qua", Nothing, Nothing, False, "", False, True, 340, False))
 
                 ' An empty answer (cancel) leaves the stored setting and the list unchanged.
-                If IsNullOrEmpty(GioiTinh_Reg) Then
+                If IsNullOrEmpty(sProcChon) Then
                 Else
-                    SetRegedit(CfgSection, GioiTinh_key, GioiTinh_Reg)
+                    SetRegedit(CfgSection, sKeyProc, sProcChon)
                     ReLoad(Datas.DanhSachPhieu)
                 End If
             End If
