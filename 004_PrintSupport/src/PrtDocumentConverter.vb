@@ -247,7 +247,7 @@ Partial Public Class PrtDocumentConverter
     ' A load error is shown, but conversion still continues.
     If Not IsNullOrEmpty(errorText) Then MessageBox.Show(errorText, "PrintDocumentToClsPrint", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
-    '20887 - 5.2.0.47 - Tham số không xác định. Đáp án: Xác định lại giá trị tham số từ mẫu in
+    ' Tham số không xác định. Đáp án: Xác định lại giá trị tham số từ mẫu in
     If (settings.MacDinhTenDonVi = MacDinhTenDonViOptions.Default AndAlso doc.Name.IndexOf("Prt_") = 0) Then
       Dim idmauin = doc.Name.Substring(4)
 

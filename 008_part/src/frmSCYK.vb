@@ -74,7 +74,6 @@ Partial Public Class frmSCYK
     End Property
 #Region "Truyền tham số"
 
-    'only for fix issued 180488
     Public ReadOnly Property IsViewMode() As Boolean
         Get
             ' Only the ViewOnly flag counts as view mode. Add and edit access both return False.
