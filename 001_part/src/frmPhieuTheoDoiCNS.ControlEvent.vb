@@ -67,7 +67,7 @@ Partial Public Class frmPhieuTheoDoiCNS
         If dgvDS.CurrentRow Is Nothing OrElse dgvDS.CurrentRow.DataBoundItem Is Nothing Then Exit Sub
 
         Dim sSpKy As String = ""
-        Dim drDS As DataRow = CType(CType(dgvDS.CurrentRow.DataBoundItem, DataRowView).Row, DataRow)
+        Dim drDS As DataRow = CType(dgvDS.CurrentRow.DataBoundItem, DataRowView).Row
         Dim drMauKySo As DataRow = KySoMauPhieuTL(KySoPhieu.PhieuTheoDoiChamSocChiSoSong)
         If drDS Is Nothing Then Exit Sub
 
@@ -211,7 +211,7 @@ Partial Public Class frmPhieuTheoDoiCNS
     Private Sub dgvGC_RowValidated(sender As Object, e As DataGridViewCellEventArgs) Handles dgvGC.RowValidated
         If Not (CheDoThietKe() OrElse bDangNap_ OrElse dgvGC.ReadOnly) Then
             If bThemCT_ OrElse bSuaCT_ Then
-                Dim drGC As DataRow = CType(CType(dgvGC.CurrentRow.DataBoundItem, DataRowView).Row, DataRow)
+                Dim drGC As DataRow = CType(dgvGC.CurrentRow.DataBoundItem, DataRowView).Row
 
                 If bThemCT_ Then
                     ' A new row gets its key before the insert procedure is called.
@@ -249,7 +249,7 @@ Partial Public Class frmPhieuTheoDoiCNS
 
         If dgvGC.CurrentRow Is Nothing OrElse dgvGC.CurrentRow.DataBoundItem Is Nothing Then Exit Sub
 
-        Dim drGC As DataRow = CType(CType(dgvGC.CurrentRow.DataBoundItem, DataRowView).Row, DataRow)
+        Dim drGC As DataRow = CType(dgvGC.CurrentRow.DataBoundItem, DataRowView).Row
 
         Cursor = Cursors.WaitCursor
 
@@ -299,7 +299,7 @@ Partial Public Class frmPhieuTheoDoiCNS
             Dim sTen As String = oCell.OwningColumn.Name
             Select Case sTen
                 Case "dgvctenghichu"
-                    If CType(dgvTD.CurrentRow, DataGridViewRow).DataBoundItem Is Nothing Then
+                    If dgvTD.CurrentRow.DataBoundItem Is Nothing Then
                         ' Quotes in the visit code are doubled before it goes into the lookup
                         ' parameters. An empty group is sent as 0. The extra key joins visit code
                         ' and group, so "A" with group 3 gives "A_3".
@@ -307,7 +307,7 @@ Partial Public Class frmPhieuTheoDoiCNS
                         oCell.LrKhoaBoSung = LrMaKcb
                     Else
 
-                        Dim drTD As DataRow = CType(CType(dgvTD.CurrentRow, DataGridViewRow).DataBoundItem, DataRowView).Row
+                        Dim drTD As DataRow = CType(dgvTD.CurrentRow.DataBoundItem, DataRowView).Row
                         oCell.LrCauLenhThamSo = "@makcb = '" & LrMaKcb.Replace("'", "''") & "' , @manhomtheodoi = " & If(IsNullOrEmpty(drTD.Item("manhomtheodoi")), 0, drTD.Item("manhomtheodoi"))
                         oCell.LrKhoaBoSung = LrMaKcb & "_" & drTD.Item("manhomtheodoi")
                     End If
@@ -341,7 +341,7 @@ Partial Public Class frmPhieuTheoDoiCNS
         If ChuaNhapOLuoi(dgvTD, e.RowIndex, "ghichu", 51040, , "dgvc") Then Exit Sub
 
         Dim oDtDSTD As DataTable = oDtTD_.DefaultView.ToTable
-        Dim oDrTD As DataRow = CType(CType(dgvTD.CurrentRow.DataBoundItem, DataRowView).Row, DataRow)
+        Dim oDrTD As DataRow = CType(dgvTD.CurrentRow.DataBoundItem, DataRowView).Row
         ' The copied table still holds the current row, so one match is itself and more than one
         ' is a duplicate. For code 5 with an empty group the filter becomes "maghichu = 5 AND
         ' ISNULL(manhomtheodoi,0) = 0", so an empty group and group 0 count as the same.
@@ -385,7 +385,7 @@ Partial Public Class frmPhieuTheoDoiCNS
         If Not (CheDoThietKe() OrElse bDangNap_ OrElse dgvTD.ReadOnly OrElse bThem_) Then
             If bThemCT_ OrElse bSuaCT_ Then
 
-                Dim dtrCT As DataRow = CType(CType(dgvTD.CurrentRow.DataBoundItem, DataRowView).Row, DataRow)
+                Dim dtrCT As DataRow = CType(dgvTD.CurrentRow.DataBoundItem, DataRowView).Row
                 dtrCT.Item("matheodoi") = iMaTheoDoi_
 
                 Cursor = Cursors.WaitCursor

@@ -72,10 +72,10 @@ Partial Public Class frmPhieuTheoDoiCNS
         ' These follow the data row order, not their names: consciousness, mucosa, pulse,
         ' temperature, blood pressure, then breathing rate in strTen1. Each label has its colon
         ' removed and the unit appended in parentheses.
-        Dim strDaKB As String = lblTLYThuc.Text.ToString + " (" + lblYThucDV.Text + ")"
+        Dim strYThuc As String = lblTLYThuc.Text.ToString + " (" + lblYThucDV.Text + ")"
         Dim strKetRalvedex As String = lblNiemMac.Text.Replace(":", "")
         Dim strQuariMex As String = lblMach.Text.Replace(":", "") + " (" + lblMachDV.Text + ")"
-        Dim strMach As String = lblNhietDo.Text.Replace(":", "") + " (" + lblNhietDoDV.Text + ")"
+        Dim strNhietDo As String = lblNhietDo.Text.Replace(":", "") + " (" + lblNhietDoDV.Text + ")"
         Dim strLinhChinh As String = lblHuyetAp.Text.Replace(":", "") + " (" + lblHuyetApDV.Text + ")"
 
         Dim strTen1 As String = lblNhipTho.Text.Replace(":", "") + " (" + lblNhipThoDV.Text + ")"
@@ -324,7 +324,7 @@ Partial Public Class frmPhieuTheoDoiCNS
         stringFormat1.Alignment = StringAlignment.Near
 
         stringFormat1.Alignment = StringAlignment.Near
-        grf.DrawString(strKhoangTrangDauDong & strDaKB, drfont10, Brushes.Black, New Rectangle(proWidthCotData, proplefttrai + iHang * propleft, propwidthcot, propleft), stringFormat1)
+        grf.DrawString(strKhoangTrangDauDong & strYThuc, drfont10, Brushes.Black, New Rectangle(proWidthCotData, proplefttrai + iHang * propleft, propwidthcot, propleft), stringFormat1)
         iHang += 1
         grf.DrawLine(New Pen(Brushes.Black, 0), proWidthCotData, iHang * propleft, mpic.Width, iHang * propleft)
 
@@ -339,7 +339,7 @@ Partial Public Class frmPhieuTheoDoiCNS
         iHang += 1
         grf.DrawLine(New Pen(Brushes.Black, 0), proWidthCotData, iHang * propleft, mpic.Width, iHang * propleft)
 
-        grf.DrawString(strKhoangTrangDauDong & strMach, drfont10, Brushes.Black, New Rectangle(proWidthCotData, proplefttrai + iHang * propleft, wWidthCotThongQuyBoSung, propleft), stringFormat1)
+        grf.DrawString(strKhoangTrangDauDong & strNhietDo, drfont10, Brushes.Black, New Rectangle(proWidthCotData, proplefttrai + iHang * propleft, wWidthCotThongQuyBoSung, propleft), stringFormat1)
 
         iHang += 1
         grf.DrawLine(New Pen(Brushes.Black, 0), proWidthCotData, iHang * propleft, mpic.Width, iHang * propleft)

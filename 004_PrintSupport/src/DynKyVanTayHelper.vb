@@ -77,8 +77,7 @@ Public Class DynKyVanTayHelper
         Dim args() As Object = {maKCB, maPhieu, keyPhieu}
         ' Nothing is passed as the target, so the library method must be Shared. Its exceptions
         ' arrive wrapped in TargetInvocationException.
-        Dim lRet As Boolean = _mInfoDaKyVanTay.Invoke(Nothing, args)
-        Return lRet
+        Return _mInfoDaKyVanTay.Invoke(Nothing, args)
     End Function
 
     Public Shared Function KyVanTay(ByVal makcb As String, ByVal maPhieu As String, ByVal keyPhieu As String) As Boolean
@@ -88,8 +87,7 @@ Public Class DynKyVanTayHelper
         If _mInfoKyVanTay Is Nothing Then Throw New Exception("Không tìm thấy Method " & GetCurrentMethodName() & " thuộc Type " & _typeVanTayHelper.Name)
 
         Dim args() As Object = {makcb, maPhieu, keyPhieu}
-        Dim lRet As Boolean = _mInfoKyVanTay.Invoke(Nothing, args)
-        Return lRet
+        Return _mInfoKyVanTay.Invoke(Nothing, args)
     End Function
 
     Public Shared Function HuyKyVanTay(ByVal makcb As String, ByVal maPhieu As String, ByVal keyPhieu As String) As Boolean
@@ -99,8 +97,7 @@ Public Class DynKyVanTayHelper
         If _mInfoHuyKyVanTay Is Nothing Then Throw New Exception("Không tìm thấy Method " & GetCurrentMethodName() & " thuộc Type " & _typeVanTayHelper.Name)
 
         Dim args() As Object = {makcb, maPhieu, keyPhieu}
-        Dim lRet As Boolean = _mInfoHuyKyVanTay.Invoke(Nothing, args)
-        Return lRet
+        Return _mInfoHuyKyVanTay.Invoke(Nothing, args)
     End Function
 
     Private Sub InitAssemblyInternal()

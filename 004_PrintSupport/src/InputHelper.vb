@@ -48,8 +48,7 @@ Public Class DynVelvaZaHelper
         InitAssembly()
         If _mInfoShowInputDesigner2p Is Nothing Then Throw New Exception("Không tìm thấy Method " & GetCurrentMethodName() & " thuộc Type " & _typeInputHelper.Name)
         Dim params() As Object = New Object() {info, owner}
-        Dim ret As DialogResult = _mInfoShowInputDesigner2p.Invoke(Nothing, params)
-        Return ret
+        Return _mInfoShowInputDesigner2p.Invoke(Nothing, params)
     End Function
     Public Shared Function ShowInputDesigner _
     (ByVal keyInput As String, ByVal idForm As Integer, ByVal idMauIn As Integer, ByVal idLoaiMauIn As Integer, ByVal params As Dictionary(Of String, Object), ByVal images As Dictionary(Of String, Image), _
@@ -57,15 +56,13 @@ Public Class DynVelvaZaHelper
         InitAssembly()
         If _mInfoShowInputDesigner10p Is Nothing Then Throw New Exception("Không tìm thấy Method " & GetCurrentMethodName() & " thuộc Type " & _typeInputHelper.Name)
         Dim Args() As Object = New Object() {keyInput, idForm, idMauIn, idLoaiMauIn, params, images, smartObjectNames, keyData, subKeyData, owner}
-        Dim ret As DialogResult = _mInfoShowInputDesigner10p.Invoke(Nothing, Args)
-        Return ret
+        Return _mInfoShowInputDesigner10p.Invoke(Nothing, Args)
     End Function
     Public Shared Function ShowInputManager(ByVal info As ShowInputManagerInfo, ByVal owner As IWin32Window) As DialogResult
         InitAssembly()
         If _mInfoShowInputManager2p Is Nothing Then Throw New Exception("Không tìm thấy Method " & GetCurrentMethodName() & " thuộc Type " & _typeInputHelper.Name)
         Dim params() As Object = New Object() {info, owner}
-        Dim ret As DialogResult = _mInfoShowInputManager2p.Invoke(Nothing, params)
-        Return ret
+        Return _mInfoShowInputManager2p.Invoke(Nothing, params)
     End Function
     Public Shared Function ShowInputManager _
     (ByVal keyInput As String, ByVal idForm As Integer, ByVal idMauIn As Integer, ByVal idLoaiMauIn As Integer, ByVal params As Dictionary(Of String, Object), ByVal images As Dictionary(Of String, Image), _
@@ -73,8 +70,7 @@ Public Class DynVelvaZaHelper
         InitAssembly()
         If _mInfoShowInputManager10p Is Nothing Then Throw New Exception("Không tìm thấy Method " & GetCurrentMethodName() & " thuộc Type " & _typeInputHelper.Name)
         Dim Args() As Object = New Object() {keyInput, idForm, idMauIn, idLoaiMauIn, params, images, smartObjectNames, keyData, subKeyData, owner}
-        Dim ret As DialogResult = _mInfoShowInputManager10p.Invoke(Nothing, Args)
-        Return ret
+        Return _mInfoShowInputManager10p.Invoke(Nothing, Args)
     End Function
     Public Shared Function CheckCoTlFormInput(ByVal idMauIn As Integer, ByVal idLoaiMauIn As Integer, ByRef msg As String) As Boolean
         InitAssembly()

@@ -17,8 +17,7 @@ Public Class PrtReportHelper
                                       dicParams As Dictionary(Of String, Object), dicImages As Dictionary(Of String, Image), ByRef msg As String) As PrtDocument
         LoadTlMacDinhPrt()
 
-        Dim rs = PrintHelper.PrintDb(db, idMauIn, paperOutInfo, dsTieuDeTren, dsTieuDeBang, dsNoiDung, dsTieuDeDuoi, dicParams, dicImages, Nothing, msg)
-        Return rs
+        Return PrintHelper.PrintDb(db, idMauIn, paperOutInfo, dsTieuDeTren, dsTieuDeBang, dsNoiDung, dsTieuDeDuoi, dicParams, dicImages, Nothing, msg)
     End Function
 
     ''' <summary>
@@ -28,8 +27,7 @@ Public Class PrtReportHelper
                                       dsTieuDeTren As DataSet, dsTieuDeBang As DataSet, dsNoiDung As DataSet, dsTieuDeDuoi As DataSet,
                                       dicParams As Dictionary(Of String, Object), dicImages As Dictionary(Of String, Image), ByRef msg As String) As PrtDocument
         LoadTlMacDinhPrt()
-        Dim rs = PrintHelper.Print(idMauIn, paperOutInfo, dsTieuDeTren, dsTieuDeBang, dsNoiDung, dsTieuDeDuoi, dicParams, dicImages, msg)
-        Return rs
+        Return PrintHelper.Print(idMauIn, paperOutInfo, dsTieuDeTren, dsTieuDeBang, dsNoiDung, dsTieuDeDuoi, dicParams, dicImages, msg)
     End Function
 
     ''' <summary>
@@ -41,8 +39,7 @@ Public Class PrtReportHelper
                                       dicParams As Dictionary(Of String, Object), dicImages As Dictionary(Of String, Image), dicCharts As Dictionary(Of String, Image), ByRef msg As String) As PrtDocument
         LoadTlMacDinhPrt()
 
-        Dim rs = PrintHelper.PrintDb(db, idMauIn, paperOutInfo, dsTieuDeTren, dsTieuDeBang, dsNoiDung, dsTieuDeDuoi, dicParams, dicImages, dicCharts, msg)
-        Return rs
+        Return PrintHelper.PrintDb(db, idMauIn, paperOutInfo, dsTieuDeTren, dsTieuDeBang, dsNoiDung, dsTieuDeDuoi, dicParams, dicImages, dicCharts, msg)
     End Function
 
     ''' <summary>
@@ -53,8 +50,7 @@ Public Class PrtReportHelper
                                       dsTieuDeTren As DataSet, dsTieuDeBang As DataSet, dsNoiDung As DataSet, dsTieuDeDuoi As DataSet,
                                       dicParams As Dictionary(Of String, Object), dicImages As Dictionary(Of String, Image), dicCharts As Dictionary(Of String, Image), ByRef msg As String) As PrtDocument
         LoadTlMacDinhPrt()
-        Dim rs = PrintHelper.Print(idMauIn, paperOutInfo, dsTieuDeTren, dsTieuDeBang, dsNoiDung, dsTieuDeDuoi, dicParams, dicImages, dicCharts, msg)
-        Return rs
+        Return PrintHelper.Print(idMauIn, paperOutInfo, dsTieuDeTren, dsTieuDeBang, dsNoiDung, dsTieuDeDuoi, dicParams, dicImages, dicCharts, msg)
     End Function
 
     ''' <summary>
@@ -66,8 +62,7 @@ Public Class PrtReportHelper
                                       dicParams As Dictionary(Of String, Object), dicImages As Dictionary(Of String, Image), dicCharts As Dictionary(Of String, Image),
                                       ByRef msg As String) As PrtDocument
         LoadTlMacDinhPrt()
-        Dim rs = PrintHelper.PrintDb(db, idMauIn, dsTieuDeTren, dsTieuDeBang, dsNoiDung, dsTieuDeDuoi, dicParams, dicImages, dicCharts, msg)
-        Return rs
+        Return PrintHelper.PrintDb(db, idMauIn, dsTieuDeTren, dsTieuDeBang, dsNoiDung, dsTieuDeDuoi, dicParams, dicImages, dicCharts, msg)
     End Function
 
     ''' <summary>
@@ -78,8 +73,7 @@ Public Class PrtReportHelper
                                     dicParams As Dictionary(Of String, Object), dicImages As Dictionary(Of String, Image), dicCharts As Dictionary(Of String, Image),
                                     ByRef msg As String) As PrtDocument
         LoadTlMacDinhPrt()
-        Dim rs = PrintHelper.Print(idMauIn, dsTieuDeTren, dsTieuDeBang, dsNoiDung, dsTieuDeDuoi, dicParams, dicImages, dicCharts, msg)
-        Return rs
+        Return PrintHelper.Print(idMauIn, dsTieuDeTren, dsTieuDeBang, dsNoiDung, dsTieuDeDuoi, dicParams, dicImages, dicCharts, msg)
     End Function
 
     ''' <summary>

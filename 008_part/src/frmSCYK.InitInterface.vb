@@ -477,10 +477,10 @@ ErrorMessage:
         Dim res As MsgBoxResult = ThongBao.Hien(code, If(params Is Nothing, New Object() {}, params))
         If resetIgnoreFlag Then Me._bFlgIgnore = False
         ' GetMember looks up the enum member by name to read its attributes.
-        Dim info As MemberInfo = GetType(MessageCodeTts).GetMember(ModEnumUlt.Name(code)).FirstOrDefault(), iTemp As BieuTuong = CType(64, BieuTuong)
+        Dim info As MemberInfo = GetType(MessageCodeTts).GetMember(ModEnumUlt.Name(code)).FirstOrDefault(), iTemp As BieuTuong = BieuTuong.Asterisk
         Dim iType As Object = info.GetCustomAttributes(GetType(LangAttribute.MsgBoxIconAttribute), False).FirstOrDefault()
         If iType IsNot Nothing Then iTemp = DirectCast(iType, LangAttribute.MsgBoxIconAttribute).MsgBoxIcon
-        If CInt(res) <> 0 AndAlso iTemp = CType(32, BieuTuong) Then
+        If CInt(res) <> 0 AndAlso iTemp = BieuTuong.Question Then
             If res = MsgBoxResult.Ok Then
                 res = MsgBoxResult.Yes
             ElseIf res = MsgBoxResult.Cancel Then
@@ -569,7 +569,7 @@ ErrorMessage:
         If IsNullOrEmpty(Me.MaKCB) Then Return
         Dim msg As String = ""
         SetCursor(Cursors.WaitCursor)
-        If Not KiemTraTruocTT(Me.MaKCB, True, CType(2, KiemTraTruocTTOptions), msg) Then
+        If Not KiemTraTruocTT(Me.MaKCB, True, KiemTraTruocTTOptions.KiemTraKhiThanhToan, msg) Then
             SetCursor()
             Call Me.ShowMessage(MessageCodeTts._00006, New Object() {msg})
         Else
