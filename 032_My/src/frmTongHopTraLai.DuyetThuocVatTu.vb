@@ -94,10 +94,10 @@ Partial Public Class frmTongHopTraLai
         ' sort key all match. Example: quantities 2 and 3 at 10 each become one row with 5 and 50.
         ' A different price stays a separate row.
         Dim chitiet = From dr In dtChiTietTH_copy.Rows Group dr By dr!maview, dr!tenhh, dr!tendonvitinh, dr!dongia, dr!losx, dr!handung, dr!sapxep Into g = Group Order By tenhh
-                      Select maview, tenhh, tendonvitinh, dongia, losx, handung, sapxep, soluong = g.Sum(Function(xxx) xxx!soluong), thanhtien = g.Sum(Function(xxx1) xxx1!thanhtien)
+                      Select maview, tenhh, tendonvitinh, dongia, losx, handung, sapxep, soluong = g.Sum(Function(drCT) drCT!soluong), thanhtien = g.Sum(Function(drCT) drCT!thanhtien)
 
-        For Each xxx1 In chitiet.ToList
-            dtTongHop.Rows.Add(xxx1.maview, xxx1.tenhh, xxx1.tendonvitinh, xxx1.dongia, xxx1.soluong, xxx1.thanhtien, xxx1.losx, xxx1.handung, xxx1.sapxep)
+        For Each oDong In chitiet.ToList
+            dtTongHop.Rows.Add(oDong.maview, oDong.tenhh, oDong.tendonvitinh, oDong.dongia, oDong.soluong, oDong.thanhtien, oDong.losx, oDong.handung, oDong.sapxep)
         Next
         ' Sorting by sapxep, then tenhh replaces the query's name order; ToTable fixes that order
         ' in the table itself.
@@ -108,7 +108,7 @@ Partial Public Class frmTongHopTraLai
     End Sub
 
     Private Sub dtgTongPhieuTra_RowEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dtgDaTHDSPhieu.RowEnter
-        oDrPhieuTH = CType(CType(dtgDaTHDSPhieu.Rows(e.RowIndex).DataBoundItem, DataRowView).Row, DataRow)
+        oDrPhieuTH = CType(dtgDaTHDSPhieu.Rows(e.RowIndex).DataBoundItem, DataRowView).Row
         ' The creation date is copied only for pending slips, not when viewing approved ones.
         If chkngayduyetlangayth.Checked AndAlso chkDaDuyet.Checked = False Then
             txtNgayDuyet.Value = oDrPhieuTH("ngaylap")
@@ -204,7 +204,7 @@ Partial Public Class frmTongHopTraLai
             ThongBao.Hien(90818, CDate(oDrPhieuTH("ngaylap")).ToString("dd/MM/yyyy HH:mm"))
             Return
         End If
-        If ThongBao.HienLap(90318, 1, oDrPhieuTH("sophieu")) = MsgBoxResult.Cancel Then Return
+        If ThongBao.HienLap(90318, ThongBaoPhim.PhimTuChon, oDrPhieuTH("sophieu")) = MsgBoxResult.Cancel Then Return
 
 
         ' sout (up to 8000 chars) carries the procedure's refusal text; an empty value means the

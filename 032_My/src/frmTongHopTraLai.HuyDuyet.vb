@@ -83,14 +83,14 @@ Partial Public Class frmTongHopTraLai
 
         Dim noidung As String = ""
         ' The XML literal serves as a multi-line template, and .Value returns just its text.
-        Dim xunJournal As XElement = <pre>
+        Dim preNoiDung As XElement = <pre>
 Xóa phiếu tổng hợp trả lại:
 matralaith = {<%= oDrPhieuTH("matralaith") %>},
 sophieu = {<%= oDrPhieuTH("sophieu") %>},
 ngaylap = {<%= oDrPhieuTH("ngaylap") %>},
 chuoimakcb = {<%= chuoi %>}
 </pre>
-        noidung = xunJournal.Value
+        noidung = preNoiDung.Value
         LuuVetNguoiDung(DuLieuLV.Xoa, noidung, "Tổng hợp trả lại")
 
         ThongBao.Hien(90537, oDrPhieuTH("sophieu"))
@@ -369,12 +369,12 @@ chuoimakcb = {<%= chuoi %>}
             End If
         End If
         Dim noidung As String = ""
-        Dim xunJournal As XElement = <pre>
+        Dim preNoiDung As XElement = <pre>
 Hủy duyệt phiếu tổng hợp trả lại:
 matralaith = {<%= oDrPhieuTH("matralaith") %>},
 sophieu = {<%= oDrPhieuTH("sophieu") %>}
 </pre>
-        noidung = xunJournal.Value
+        noidung = preNoiDung.Value
         ' The revoke is logged as an edit, not a delete.
         LuuVetNguoiDung(DuLieuLV.Sua, noidung, "Duyệt phiếu trả lại tổng hợp")
 

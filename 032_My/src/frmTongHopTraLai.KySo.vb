@@ -61,7 +61,7 @@ Partial Public Class frmTongHopTraLai
                 If modWKySo.KySoXML(tbphieu, oKySo, CDate(oDrPhieuTH("ngayduyet")), oThamSoKY, sKySo) Then ' ky so
                     ' The picture depends on whether the returned signature text contains the
                     ' "|nguoinhan|" marker.
-                    picKySo.Image = If(CStr(sKySo.ToString).Contains("|nguoinhan|"), modWKySo.KySoBitmap("1"), modWKySo.KySoBitmap)
+                    picKySo.Image = If(sKySo.ToString.Contains("|nguoinhan|"), modWKySo.KySoBitmap("1"), modWKySo.KySoBitmap)
                     oDrPhieuTH("daky") = sKySo
                     oDrPhieuTH.AcceptChanges()
                 End If
@@ -106,7 +106,7 @@ Partial Public Class frmTongHopTraLai
                 oTablePhieu.Tables.Add(dtgDaTHDSPhieu.DataSource.Copy())
 
                 If modWKySo.KySoXML(tbphieu, oKySo, CDate(oDrPhieuTH("ngaylap")), oThamSoKY, sKySo) Then ' ky so
-                    picKySo.Image = If(CStr(sKySo.ToString).Contains("|nguoitonghop|"), modWKySo.KySoBitmap("1"), modWKySo.KySoBitmap)
+                    picKySo.Image = If(sKySo.ToString.Contains("|nguoitonghop|"), modWKySo.KySoBitmap("1"), modWKySo.KySoBitmap)
                     oDrPhieuTH("daky") = sKySo
                     oDrPhieuTH.AcceptChanges()
                 End If

@@ -99,8 +99,7 @@ Partial Public Class frmTongHopTraLai
             dsMAKCB = (From r As DataRow In Cnt.Rows Select r("makcb")).Cast(Of String).ToArray
             MsgBox("Bệnh nhân sau có số lượng trả > lượng kê!" & vbCrLf & "Mã KCB:" & Join(dsMAKCB, ","), MsgBoxStyle.Exclamation, "Thông báo")
         Else
-            Dim choose As DialogResult = MessageBox.Show(ThongBao.NoiDung(90528), "Yes/no", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
-            If choose = DialogResult.Yes Then
+            If MessageBox.Show(ThongBao.NoiDung(90528), "Yes/no", MessageBoxButtons.YesNo, MessageBoxIcon.Question) = DialogResult.Yes Then
                 If bTongHopTheoDieuKien > 0 Then
                 Else
                     'tổng hợp nhiều phiếu trả lại thành 1 phiếu

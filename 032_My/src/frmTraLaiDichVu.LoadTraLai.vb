@@ -269,7 +269,7 @@ Partial Public Class frmTraLaiDichVu
 
 #Region " NHOM XU LY: THEM,SUA,XOA "
     Private Sub btnThem_Click(sender As Object, e As EventArgs) Handles btnThem.Click
-        If CType(Uc_HanhChinh.txtMaKCB, TextBox).Text = "" Then
+        If Uc_HanhChinh.txtMaKCB.Text = "" Then
             ThongBao.Hien(90539, MsgBoxStyle.OkOnly, "", Nothing, 1, 0)
             Exit Sub
         End If

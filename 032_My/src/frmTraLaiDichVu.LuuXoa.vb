@@ -276,8 +276,7 @@ Partial Public Class frmTraLaiDichVu
                 Exit Sub
             End If
             ' Only Cancel aborts. Any other answer goes on to delete.
-            Dim kq = ThongBao.HienLap(90307, 1, txtSoPhieu.Text)
-            If kq = MsgBoxResult.Cancel Then
+            If ThongBao.HienLap(90307, 1, txtSoPhieu.Text) = MsgBoxResult.Cancel Then
                 Exit Sub
             End If
             If ModConnectData.duLieuLamViec_.StoredExec("deletephieutralai", msg, _

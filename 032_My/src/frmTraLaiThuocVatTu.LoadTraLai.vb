@@ -233,7 +233,7 @@ Partial Public Class frmTraLaiThuocVatTu
             Return True
         Else
             If TrangThaiThemSua > -1 Then
-                TrangThaiThemSua = -1
+                TrangThaiThemSua = enumTrangThai.eChuaCo
                 LuuHien()
                 Uc_HanhChinh.NapBenhNhan(smakcb_, 0, 0)
                 ' Emptied so the next add/edit starts with no groups carried over.

@@ -267,7 +267,7 @@ Partial Public Class frmTraLaiThuocVatTu
         dieuchinhtralai(maKCB_ID)
         LuuHien()
         ' Leaving add mode means a second click cannot insert the same slip again.
-        TrangThaiThemSua = -1
+        TrangThaiThemSua = enumTrangThai.eChuaCo
         loadTraLai(smakcb_)
 
         If bDuyetNgay AndAlso Not bLoiChiTiet Then

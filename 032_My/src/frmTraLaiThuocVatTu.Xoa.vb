@@ -134,7 +134,7 @@ Partial Public Class frmTraLaiThuocVatTu
                 ' Single quotes in smakcb_ are doubled inside the literal.
                 Dim dt1 As DataTable = duLieuLamViec_.LayBangDL("Select b2.mathanhtoanct From thuchi b1 (Nolock) Join thuchict b2 (Nolock) On b1.mathuchi=b2.mathuchi And b1.makcb ='" + Replace(smakcb_, "'", "''") + "' And b1.guilenthue =1")
 
-                Dim msg4222 As String() = New String() {}
+                Dim arrDaXuatHDDT As String() = New String() {}
                 ' Only rows with a non-empty tralai are checked. Any match blocks the delete, and
                 ' every match is listed.
                 For Each r1 As DataRow In dtTraLaiCT.Rows
@@ -143,13 +143,13 @@ Partial Public Class frmTraLaiThuocVatTu
                         If dt1.Select("mathanhtoanct=" & r1("mathanhtoanct")).Length > 0 Then
                             ' The array grows by one each time. Length 2 becomes indices 0..2, and
                             ' the new item goes at UBound.
-                            ReDim Preserve msg4222(msg4222.Length)
-                            msg4222(UBound(msg4222)) = "SP:" & r1("phieuthanhtoan") & " -HH:" & r1("maview") & "-" & r1("tenhh")
+                            ReDim Preserve arrDaXuatHDDT(arrDaXuatHDDT.Length)
+                            arrDaXuatHDDT(UBound(arrDaXuatHDDT)) = "SP:" & r1("phieuthanhtoan") & " -HH:" & r1("maview") & "-" & r1("tenhh")
                         End If
                     End If
                 Next
-                If msg4222.Length > 0 Then
-                    MsgBox("Có chi tiết đã xuất hóa đơn điện tử không thể lưu:" + vbCrLf + Join(msg4222, vbCrLf), MsgBoxStyle.Critical)
+                If arrDaXuatHDDT.Length > 0 Then
+                    MsgBox("Có chi tiết đã xuất hóa đơn điện tử không thể lưu:" + vbCrLf + Join(arrDaXuatHDDT, vbCrLf), MsgBoxStyle.Critical)
                     Exit Sub
                 End If
             End If

@@ -169,7 +169,7 @@ Partial Public Class frmXepPhongGiuong
             Return
         End If
 
-        Me.Icon = PhienBan.IcoLogo(CType(PhienBan.iDoiTac, Integer))
+        Me.Icon = PhienBan.IcoLogo(PhienBan.iDoiTac)
 
         pnTieuDe1.BackColor = cColorTitle_ : lblTieuDe1.ForeColor = cColorTextTitle_
         pnTieuDe2.BackColor = cColorTitle_ : lblTieuDe2.ForeColor = cColorTextTitle_

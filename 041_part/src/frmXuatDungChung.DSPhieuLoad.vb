@@ -115,9 +115,8 @@ Partial Public Class frmXuatDungChung
                 Return
             End If
         End If
-        '1008
 
-        Dim odr As DataRow = CType(CType(dgvchitiet.CurrentRow.DataBoundItem, DataRowView).Row, DataRow)
+        Dim odr As DataRow = CType(dgvchitiet.CurrentRow.DataBoundItem, DataRowView).Row
         If IsNothing(odr) Then
             Return
         End If
