@@ -278,11 +278,11 @@ Public Class frmKetThucTM
         ' sThietLap must be exactly two characters, each 0 to 4. The first goes to Save and the
         ' second to Cancel. With the default "13", Save gets 1 and Cancel gets 3.
         If sThietLap.Length <> 2 OrElse System.Text.RegularExpressions.Regex.Replace(sThietLap, "(0|1|2|3|4)", String.Empty) <> "" Then Exit Sub
-        Dim iTren As Int32 = 0
+        Dim iX As Int32 = 0
         Dim iY As Integer = btnHuy.Location.Y
-        Dim iXe As Integer = 3
-        DinhViNutBam(sThietLap(1), btnHuy, iTren, iY, iXe, True)
-        DinhViNutBam(sThietLap(0), btnLuu, iTren, iY, iXe, True)
+        Dim iCachNut As Integer = 3
+        DinhViNutBam(sThietLap(1), btnHuy, iX, iY, iCachNut, True)
+        DinhViNutBam(sThietLap(0), btnLuu, iX, iY, iCachNut, True)
     End Sub
 #End Region
     ''' <summary>Điều kiện lọc.</summary>

@@ -266,7 +266,7 @@ Public Class frmPhieuTheoDoiTM
             odr.AcceptChanges()
 
         Else
-            Dim dataTable_ As DataTable = CType(odr, DataRow).Table.Clone()
+            Dim dataTable_ As DataTable = odr.Table.Clone()
             dataTable_.Rows.Add(odr.ItemArray)
             dataTable_.AcceptChanges()
             If KySoXML(dataTable_, KySoPhieu.ThongTinChoMau, ucHC.LrMaKCB, doiTuongCanKySo, sTrangThai) Then
@@ -290,7 +290,7 @@ Public Class frmPhieuTheoDoiTM
             odr("daky") = sTrangThai
             odr.AcceptChanges()
         Else
-            Dim dataTable_ As DataTable = CType(odr, DataRow).Table.Clone()
+            Dim dataTable_ As DataTable = odr.Table.Clone()
             dataTable_.Rows.Add(odr.ItemArray)
             dataTable_.AcceptChanges()
             If KySoXML(dataTable_, KySoPhieu.TheoDoiTruyenMau, ucHC.LrMaKCB, doiTuongCanKySo, sTrangThai) Then
@@ -384,15 +384,14 @@ Public Class frmPhieuTheoDoiTM
                 ' rows are checked; edits to older rows are not time-limited.
                 Dim DateDel As Integer = DateDiff(DateInterval.Minute, DateAdd(DateInterval.Hour, iSoGioCamNhapToBenhAn, odrDangSua("ngay")), ModLinhHel.Now(Nothing))
                 If (DateDel > 0) Then
-                    Dim sms As String = "Ngày lập phiếu đã quá thời gian cho phép làm. Cấm làm sau " & iSoGioCamNhapToBenhAn & " giờ so với hiện tại"
-                    ModMsgBox.MsgBox(sms, _THONGBAO_, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, Nothing, 0)
+                    ModMsgBox.MsgBox("Ngày lập phiếu đã quá thời gian cho phép làm. Cấm làm sau " & iSoGioCamNhapToBenhAn & " giờ so với hiện tại", _THONGBAO_, MessageBoxButtons.OK, MessageBoxIcon.Exclamation, MessageBoxDefaultButton.Button1, Nothing, 0)
                     Exit Sub
                 End If
             End If
         End If
 
         ' Kiểm tra dữ liệu thêm hoặc chỉnh sửa có trùng với dữ liệu có trên lưới trừ chính bản thân nó.
-        Dim dataView As DataTable = oDtDB_.DefaultView.ToTable
+        Dim dtView As DataTable = oDtDB_.DefaultView.ToTable
         ' CStr of an XElement returns its concatenated text, so this builds the filter "ngay =
         ' 'dd/MM/yyyy HH:mm' AND maquarimex <> 'id'". The check runs on the current view, so with
         ' the unit filter on it compares only readings of the same unit.
@@ -402,8 +401,7 @@ Public Class frmPhieuTheoDoiTM
         xmlDoc.Add("' AND maquarimex <> '")
         xmlDoc.Add(odrDangSua("maquarimex").ToString)
         xmlDoc.Add("'")
-        Dim sFile As String = CStr(xmlDoc)
-        Dim selectingRows = dataView.Select(sFile)
+        Dim selectingRows = dtView.Select(CStr(xmlDoc))
 
         If selectingRows.Length Then
             ThongBao.Hien(52546, CDate(odrDangSua("ngay")).ToString("dd/MM/yyyy HH:mm"))
@@ -631,7 +629,7 @@ Ghim:
 
         ElseIf ucHC.DaChuyenKhoa(True, True, "", True) Then
         ElseIf TrangThai(LrMaKcb, 0, False, True, 0, Nothing) <> TrangThaiPhieu.Binh_Thuong Then
-        ElseIf ThongBao.HienLap(52544, iSoLanHoiKhiXoa_, CStr(odr("maquarimex").ToString & "-" & CDate(odr("ngay")).ToString("dd/MM/yyyy"))) = MsgBoxResult.Cancel Then
+        ElseIf ThongBao.HienLap(52544, iSoLanHoiKhiXoa_, odr("maquarimex").ToString & "-" & CDate(odr("ngay")).ToString("dd/MM/yyyy")) = MsgBoxResult.Cancel Then
             'Hỏi có thực sự muốn xóa?
         Else
             Dim sThongBao As String = ""
@@ -936,15 +934,14 @@ Ghim:
         End If
 
         ' Kiểm tra dữ liệu thêm hoặc chỉnh sửa có trùng với dữ liệu có trên lưới trừ chính bản thân nó.
-        Dim dataView As DataTable = oDtDB_.DefaultView.ToTable
+        Dim dtView As DataTable = oDtDB_.DefaultView.ToTable
         Dim xmlDoc As New XElement("f")
         xmlDoc.Add("ngay = '")
         xmlDoc.Add(CDate(odrThem("ngay")).ToString("dd/MM/yyyy HH:mm"))
         xmlDoc.Add("' AND maquarimex <> '")
         xmlDoc.Add(odrThem("maquarimex").ToString)
         xmlDoc.Add("'")
-        Dim sFile As String = CStr(xmlDoc)
-        Dim selectingRows = dataView.Select(sFile)
+        Dim selectingRows = dtView.Select(CStr(xmlDoc))
         If selectingRows.Length Then
             ThongBao.Hien(52546, CDate(odrThem("ngay")).ToString("dd/MM/yyyy HH:mm"))
             GoTo Boraw

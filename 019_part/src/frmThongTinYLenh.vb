@@ -506,12 +506,12 @@ Public Class frmThongTinYLenh
 
   Private Sub mnuChuyenPhieuQuariMex_Click(sender As System.Object, e As System.EventArgs) Handles mnuChuyenPhieuQuariMex.Click
     If TrangThai(sMaKcb_, 0, False, True, 0, Nothing) <> 0 Then Exit Sub
-    Dim iMaThanhToan As String = ModDorrolioHel.GetSelectRow(dgvDS, "mathanhtoan")
-    If Not String.IsNullOrEmpty(iMaThanhToan) Then
+    Dim sMaThanhToan As String = ModDorrolioHel.GetSelectRow(dgvDS, "mathanhtoan")
+    If Not String.IsNullOrEmpty(sMaThanhToan) Then
       Dim sCauTruyVan As String = ""
       Me.Cursor = Cursors.WaitCursor
       Dim dtQuariMexYL As DataTable = oDb_.Copy
-      Dim drQuariMexYL As DataRow() = dtQuariMexYL.Select("mathanhtoan=" & iMaThanhToan)
+      Dim drQuariMexYL As DataRow() = dtQuariMexYL.Select("mathanhtoan=" & sMaThanhToan)
       If drQuariMexYL.Length > 0 Then
         ' Works on a copy so that filtering here leaves oDb_.DefaultView untouched. The list hides
         ' -2 and the note the item is already on, but keeps -1 as a choice.
@@ -530,11 +530,11 @@ Public Class frmThongTinYLenh
         ' another note is chosen: update. Choosing -1 for an item with no link is reported and
         ' nothing is written.
         If frm.GiaTri("maquarimex") <> -1 AndAlso drQuariMexYL.Length = 0 Then
-          sCauTruyVan = "Insert Into quarimexylenh(maquarimex,mathanhtoan)Values(" & CLng(frm.GiaTri("maquarimex")) & "," & CLng(iMaThanhToan) & ")"
+          sCauTruyVan = "Insert Into quarimexylenh(maquarimex,mathanhtoan)Values(" & CLng(frm.GiaTri("maquarimex")) & "," & CLng(sMaThanhToan) & ")"
         ElseIf frm.GiaTri("maquarimex") = -1 AndAlso drQuariMexYL.Length > 0 Then
-          sCauTruyVan = "Delete b1 From quarimexylenh b1 Where b1.maquarimex=" & CLng(drQuariMexYL(0).Item("maquarimex")) & " And b1.mathanhtoan=" & CLng(iMaThanhToan)
+          sCauTruyVan = "Delete b1 From quarimexylenh b1 Where b1.maquarimex=" & CLng(drQuariMexYL(0).Item("maquarimex")) & " And b1.mathanhtoan=" & CLng(sMaThanhToan)
         ElseIf frm.GiaTri("maquarimex") <> -1 AndAlso drQuariMexYL.Length > 0 Then
-          sCauTruyVan = "Update b1 Set maquarimex=" & CLng(frm.GiaTri("maquarimex")) & " From quarimexylenh b1 Where b1.maquarimex=" & CLng(drQuariMexYL(0).Item("maquarimex")) & " And b1.mathanhtoan=" & CLng(iMaThanhToan)
+          sCauTruyVan = "Update b1 Set maquarimex=" & CLng(frm.GiaTri("maquarimex")) & " From quarimexylenh b1 Where b1.maquarimex=" & CLng(drQuariMexYL(0).Item("maquarimex")) & " And b1.mathanhtoan=" & CLng(sMaThanhToan)
         Else
           ThongBao.Hien("Chuyển diễn biến chưa được xác định trường hợp.")
           Me.Cursor = Cursors.Default
@@ -557,12 +557,12 @@ Public Class frmThongTinYLenh
 
   Private Sub mnuChuyenKhoanThanhToan_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuChuyenKhoanThanhToan.Click
     If TrangThai(sMaKcb_, 0, False, True, 0, Nothing) <> 0 Then Exit Sub
-    Dim iMaThanhToan As String = ModDorrolioHel.GetSelectRow(dgvDS, "mathanhtoanct")
-    If Not String.IsNullOrEmpty(iMaThanhToan) Then
+    Dim sMaThanhToanCT As String = ModDorrolioHel.GetSelectRow(dgvDS, "mathanhtoanct")
+    If Not String.IsNullOrEmpty(sMaThanhToanCT) Then
       Dim sCauTruyVan As String = ""
       Me.Cursor = Cursors.WaitCursor
       ' A non-empty sCauTruyVan after the call is treated as the error text.
-      Dim dtKhoan As DataTable = duLieuLamViec_.StoredToDatatable("getkhoantheohh", sCauTruyVan, "mathanhtoanct", SqlDbType.NVarChar, iMaThanhToan, "LayCa", SqlDbType.Bit, 1)
+      Dim dtKhoan As DataTable = duLieuLamViec_.StoredToDatatable("getkhoantheohh", sCauTruyVan, "mathanhtoanct", SqlDbType.NVarChar, sMaThanhToanCT, "LayCa", SqlDbType.Bit, 1)
       If dtKhoan Is Nothing OrElse sCauTruyVan <> "" Then
         ThongBao.Hien(51002, sCauTruyVan)
       Else
@@ -571,7 +571,7 @@ Public Class frmThongTinYLenh
                                      "makhoan|H=Mã|W=80|A=32;tenkhoan|H=Tên|W=FILL;",
                                      New Size(400, 250), False, True, Me.Name & "ChuyenKhoanThanhToan")
         If frm.ShowDialog(Me) = Windows.Forms.DialogResult.OK Then
-          If ClsThanhToan.ChuyenKhoanTT(sMaKcb_, iMaThanhToan, frm.GiaTri("makhoan").ToString, ChuyenKhoanOptions.None, sCauTruyVan, 0) Then
+          If ClsThanhToan.ChuyenKhoanTT(sMaKcb_, sMaThanhToanCT, frm.GiaTri("makhoan").ToString, ChuyenKhoanOptions.None, sCauTruyVan, 0) Then
             ThongBao.Hien(51003)
             NapThanhToan(True)
             NapDuLieu(True)
@@ -599,11 +599,11 @@ Public Class frmThongTinYLenh
     End If
     Dim x As Integer = 0
     Dim y As Integer = btnThoat.Location.Y
-    Dim yDoan As Integer = 3
-    DinhViNutBam(sThietLap(3), btnThoat, x, y, yDoan)
-    DinhViNutBam(sThietLap(2), btnMo, x, y, yDoan)
-    DinhViNutBam(sThietLap(1), btnKhoa, x, y, yDoan)
-    DinhViNutBam(sThietLap(0), btnTaiLai, x, y, yDoan)
+    Dim iCachNut As Integer = 3
+    DinhViNutBam(sThietLap(3), btnThoat, x, y, iCachNut)
+    DinhViNutBam(sThietLap(2), btnMo, x, y, iCachNut)
+    DinhViNutBam(sThietLap(1), btnKhoa, x, y, iCachNut)
+    DinhViNutBam(sThietLap(0), btnTaiLai, x, y, iCachNut)
   End Sub
 
   Private Sub ThietLapDieuKhien()

@@ -217,7 +217,7 @@ PROPER_EXIT:
     Private Sub InitInterface()
         ' With the flag on, a value of 2 for iDinhDangSoLuong_ gives "###,###,##0.##", which hides
         ' trailing zeros. Otherwise it gives "N2".
-        SetPropertySameValue("Format", If(iAnSo0VoNghiaTienTrenCacCs, "###,###,##0." & "".PadLeft(CType(iDinhDangSoLuong_, Integer), "#"c), "N" & iDinhDangSoLuong_), dtcDonGia)
+        SetPropertySameValue("Format", If(iAnSo0VoNghiaTienTrenCacCs, "###,###,##0." & "".PadLeft(iDinhDangSoLuong_, "#"c), "N" & iDinhDangSoLuong_), dtcDonGia)
     End Sub
     Private Sub InitFilter()
         If Not SrcChiTiet Is Nothing Then
