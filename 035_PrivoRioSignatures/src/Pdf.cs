@@ -117,12 +117,10 @@ namespace PrivoRio.Signatures
                 if (signer != null && reader != null && signer.page > reader.NumberOfPages)
                 {
                     Utils.LOG("Sign", "So trang ky khong hop le");
-                    return 7;
+                    return (int)SIGNING_RESULT.sigPDFPageNumberNotAllow;
                 }
 
-                int rs_sign = Sign(reader, signer, chain, certificate, out output);
-
-                return rs_sign;
+                return Sign(reader, signer, chain, certificate, out output);
             }
             catch (Exception e)
             {
@@ -152,9 +150,7 @@ namespace PrivoRio.Signatures
 
                     stream = new MemoryStream(data);
                     reader = new PdfReader(stream);
-                    int rs_sign = Sign(reader, signer, chain, certificate, out output);
-
-                    return rs_sign;
+                    return Sign(reader, signer, chain, certificate, out output);
                 }
 
                 return 3;
@@ -235,7 +231,7 @@ namespace PrivoRio.Signatures
 
             if (signer.PagesArray == null || signer.PagesArray.Length == 0)
             {
-                rs_sign = 6;
+                rs_sign = (int)SIGNING_RESULT.sigMultiplePagesNotfound;
                 return rs_sign;
             }
 
@@ -249,7 +245,7 @@ namespace PrivoRio.Signatures
                     int rs = Sign(out outpdf, certificate, signer);
                     if (rs != 0)
                     {
-                        if (rs == 7 && num_sign > 0)
+                        if (rs == (int)SIGNING_RESULT.sigPDFPageNumberNotAllow && num_sign > 0)
                         {
                             rs = 0;
                         }
@@ -521,8 +517,7 @@ namespace PrivoRio.Signatures
                 }
                 cb.ShowTextAligned(Element.ALIGN_LEFT, "Signed by: " + mySigner, 5, (signer.ury - signer.lly) * 2 / 3, 0);
 
-                string dat = string.Format("Date: {0}", timeSign);
-                cb.ShowTextAligned(Element.ALIGN_LEFT, dat, 5, (signer.ury - signer.lly) * 2 / 3 - 20, 0);
+                cb.ShowTextAligned(Element.ALIGN_LEFT, string.Format("Date: {0}", timeSign), 5, (signer.ury - signer.lly) * 2 / 3 - 20, 0);
                 cb.EndText();
             }
         }
@@ -601,8 +596,7 @@ namespace PrivoRio.Signatures
                             int d = int.Parse(d1[0]);
                             int mo = int.Parse(d1[1]);
                             int y = int.Parse(d1[2]);
-                            DateTime dt1 = new DateTime(y, mo, d, h, m, s);
-                            return dt1;
+                            return new DateTime(y, mo, d, h, m, s);
                         }
                     }
                 }

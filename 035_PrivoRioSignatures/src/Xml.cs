@@ -120,9 +120,8 @@ namespace PrivoRio.Signatures {
             }
             if ((xmlSigner != null) && (xmlSigner.ValidateBefore))
             {
-                int verifyStt = VerifySignature(this.data);
-                if (verifyStt == 1) {
-                    return 10;
+                if (VerifySignature(this.data) == (int)VALIDATE_RESULT.verifyFailed) {
+                    return (int)SIGNING_RESULT.sigDataIncludeSigInvalid;
                 }
             }
 
@@ -186,7 +185,7 @@ namespace PrivoRio.Signatures {
                 XmlNodeList listSignedNodes = doc.GetElementsByTagName(xmlSigner.TagSigning);
                 if (listSignedNodes == null || listSignedNodes.Count == 0)
                 {
-                    return 8;
+                    return (int)SIGNING_RESULT.sigXmlNotFoundTagName;
                 }
                 XmlNode signedElement=null;
                 if (!string.IsNullOrEmpty(xmlSigner.ParrentTagSigning))
@@ -235,7 +234,7 @@ namespace PrivoRio.Signatures {
                 }
                 if (string.IsNullOrEmpty(idRef))
                 {
-                    return 9;
+                    return (int)SIGNING_RESULT.sigXmlCantRefID;
                 }
                 System.Security.Cryptography.Xml.Reference xmlReference = new System.Security.Cryptography.Xml.Reference("#" + idRef);
                 XmlDsigEnvelopedSignatureTransform env = new XmlDsigEnvelopedSignatureTransform();
@@ -358,7 +357,7 @@ namespace PrivoRio.Signatures {
      */
     public static int VerifySignature(byte[] signedData) {
         if (signedData == null) {
-            return 3;
+            return (int)VALIDATE_RESULT.verifyBadInput;
         }
         XmlDocument doc = new XmlDocument();
         doc.XmlResolver = null;
@@ -366,14 +365,13 @@ namespace PrivoRio.Signatures {
         SignedXml signedXml = new SignedXml(doc);
         XmlNodeList signNode = doc.GetElementsByTagName("Signature");
         if (signNode == null || signNode.Count == 0) {
-            return 2;
+            return (int)VALIDATE_RESULT.verifyNotFoundSig;
         }
         signedXml.LoadXml((XmlElement)signNode[0]);
-        bool checkSign = signedXml.CheckSignature();
-        if (checkSign) {
-            return 0;
+        if (signedXml.CheckSignature()) {
+            return (int)VALIDATE_RESULT.verifySuccess;
         }
-        return 1;
+        return (int)VALIDATE_RESULT.verifyFailed;
     }
 
     public static X509Certificate2 GetCertificate(byte[] data)
@@ -426,8 +424,7 @@ namespace PrivoRio.Signatures {
                     int second = int.Parse(sTime[2]);
                     DateTime dt = new DateTime(year, month, day, hour, minute, second, DateTimeKind.Local);                    
                     DateTime dtUTC = dt.ToUniversalTime();
-                    string strDateUTC =  dtUTC.ToString("yyyy-MM-ddTHH:mm:ss.fffZ", System.Globalization.CultureInfo.InvariantCulture);
-                    return strDateUTC;
+                    return dtUTC.ToString("yyyy-MM-ddTHH:mm:ss.fffZ", System.Globalization.CultureInfo.InvariantCulture);
                 }
             }
         }
@@ -441,8 +438,7 @@ namespace PrivoRio.Signatures {
         try
         {
             DateTime dtUTC = dt.ToUniversalTime();
-            string strDateUTC =  dtUTC.ToString("yyyy-MM-ddTHH:mm:ss.fffZ", System.Globalization.CultureInfo.InvariantCulture);
-            return strDateUTC;
+            return dtUTC.ToString("yyyy-MM-ddTHH:mm:ss.fffZ", System.Globalization.CultureInfo.InvariantCulture);
         }
         catch (Exception ex) {
             Common.Utils.LOG("ParseSigningTime", ex.Message);
