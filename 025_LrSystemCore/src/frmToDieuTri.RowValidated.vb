@@ -19,7 +19,7 @@ Partial Public Class frmToDieuTri
 
         ' Quotes are doubled because this value is pasted into SQL string literals below.
         Dim sMaKcbSql As String = If(LrMaKcb, "").Replace("'", "''")
-        oDriChiTiet = CType(CType(dgvYLenh.CurrentRow.DataBoundItem, DataRowView).Row, DataRow)
+        oDriChiTiet = CType(dgvYLenh.CurrentRow.DataBoundItem, DataRowView).Row
         sTen = If(bKeNhanh_, " siêu nhanh", "")
 
         If bThemCT_ Then
@@ -130,14 +130,14 @@ Partial Public Class frmToDieuTri
             End If
 
             If chkKeDichVu.Checked Then
-                '670871 - khi thêm mới thì mới gửi, sửa, xóa thì tạm ngưng (bỏ qua)
+                'khi thêm mới thì mới gửi, sửa, xóa thì tạm ngưng (bỏ qua)
                 If bThemCT_ Then
                     If iKieuKetNoiPacs_ = PacsConfigKey.CareSchema Then
                         Order(oDriChiTiet("mathanhtoanct"))
                     End If
                 End If
 
-                '682909 - Phương án 1: Kết nối Inext
+                'Kết nối Inext
                 If LrSystemCore.ModThietLap.sUrlInext.Trim.Length > 0 Then
                     ' This is outside the add-only check, so an order is posted here on edits as
                     ' well as adds.
@@ -151,7 +151,7 @@ Partial Public Class frmToDieuTri
             ' The surgery transfer happens only on add, for a surgery service, in an operating
             ' room or surgery department, with the setting enabled.
             If (bPhongMo_ OrElse bKhoaPT_) AndAlso ValBoolean(oDriChiTiet("ladichvu")) AndAlso ValBoolean(oDriChiTiet("phauthuat")) AndAlso bThemCT_ AndAlso iChuyenMoKhiChiDinh_ <> 0 Then
-                ' Kiểm tra quyền "Chuyển phòng mổ" khi thêm # 529985
+                ' Kiểm tra quyền "Chuyển phòng mổ" khi thêm
                 If CheckQuyen(LoaiQuyen.CNangConTrong_, "ChuyenPhongMo", ChucNang.DoiVoi_) = False Then
                     GoTo KetThucSuKien
                 End If
@@ -215,7 +215,7 @@ Partial Public Class frmToDieuTri
         ' dtLoHan is reused from here on as a scratch table for lookups.
         dtLoHan = Nothing
         If chkKeThuoc.Checked Then
-            ' Add the phiếu theo không yêu cầu trong toa thuốc #163830 
+            ' Add the phiếu theo không yêu cầu trong toa thuốc
             sSQL = "Select b1.mahoatchat,b1.mauphieu,(Select tenmauphieu From dmmaugiaytokemtheo s1(Nolock) Where s1.mauphieu=b1.mauphieu)tenmauphieu " _
                 & $"From dmhoatchat b1(Nolock) Where b1.mauphieu Is Not Null And b1.mauphieu<>N'' And mahoatchat=Any(Select s1.mahoatchat From dmthuocvattu s1(Nolock) Where s1.mahh={oDriChiTiet("mahh").ToString} Union All " _
                 & $"Select s1.mahoatchat From thuochoatchat s1(Nolock) Where s1.mahh={oDriChiTiet("mahh").ToString})"
@@ -269,8 +269,8 @@ Partial Public Class frmToDieuTri
             sSQLkiemtracokeothuoc = sSQL
         End If
 
-        ' Tự sinh hội chẩn #111023 
-        ' Dán theo mẫu [Tự động sinh biên bản hội chẩn] tại [Khám chữa bệnh] #107789 
+        ' Tự sinh hội chẩn
+        ' Dán theo mẫu [Tự động sinh biên bản hội chẩn] tại [Khám chữa bệnh]
         Dim bCheckHoiChanTuDong As Boolean = False
         ' The automatic consultation runs only on add and only for the listed facilities. The drug
         ' query runs only when the service check did not already match.
@@ -405,7 +405,7 @@ Partial Public Class frmToDieuTri
                         ThongBao.Hien(52223, sError)
                         GoTo KetThucSuKien
                     ElseIf objRets(0) <> 0 Then
-                        ' 05/02/2018 - 581265 - Hiển thị thông báo cho người dùng biết
+                        ' 05/02/2018 - Hiển thị thông báo cho người dùng biết
                         ThongBao.Hien(objRets(0), objRets(1))
                         GoTo KetThucSuKien
                     Else
@@ -416,7 +416,7 @@ Partial Public Class frmToDieuTri
                                 MsgBox("Chương trình gặp lỗi trong lúc thực hiện điều chỉnh bệnh nhân theo gói." & vbCrLf & "Lỗi: " & sError, MsgBoxStyle.Critical, "Thông báo")
                             End If
                         End If
-                        '682909 - Phương án 1: Kết nối Inext
+                        'Kết nối Inext
                         If LrSystemCore.ModThietLap.sUrlInext.Trim.Length > 0 Then
                             Dim pacsInext As New LrHelperCore.PacsInext(LrSystemCore.ModThietLap.sUrlInext & "/baseR4/Bundle/{0}", "DELETE")
                             pacsInext.XoaChiDinhPacs(oDriChiTiet("mathanhtoanct"))
@@ -440,7 +440,7 @@ Partial Public Class frmToDieuTri
         ' dTienDVTVTGoc = -1 means the parent line's amount has not been loaded yet. It is read
         ' once, using thanhtienst when not null, and then reused.
         If chkKeThuoc.Checked AndAlso ",01939,".Contains($",{sMaCoSoKCB},") AndAlso LrMaCTPT Then
-            ' #103928 - [Kê thuốc] Kiểm tra thêm tiền phiếu kê theo và tiền ở chi tiết đứng
+            ' [Kê thuốc] Kiểm tra thêm tiền phiếu kê theo và tiền ở chi tiết đứng
             If dTienDVTVTGoc = -1 Then
                 sSQL = $"Select IsNull(b1.thanhtienst,b1.thanhtien)thanhtien From thanhtoanct b1 Where b1.mathanhtoanct={LrMaCTPT}"
                 dtLoHan = LayBangDL(sSQL)
