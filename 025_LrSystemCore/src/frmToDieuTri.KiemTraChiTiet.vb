@@ -210,13 +210,13 @@ Partial Public Class frmToDieuTri
 #Region "Lấy chi tiết sao chép"
     Private Sub LayChiTietSaoChep()
         oDtSCChiTiet_ = Nothing
-        Dim iR = oGridGrouper.GroupingSource.Select(ColGrNames.GroupType & " = " & 2 & " AND bold = 0")
+        Dim drChiTiet = oGridGrouper.GroupingSource.Select(ColGrNames.GroupType & " = " & 2 & " AND bold = 0")
         ' CopyToDataTable throws on an empty set, so Clone supplies an empty table with the same
         ' columns.
-        If iR.Length = 0 Then
+        If drChiTiet.Length = 0 Then
             oDtSCChiTiet_ = oGridGrouper.GroupingSource.Clone
         Else
-            oDtSCChiTiet_ = iR.CopyToDataTable
+            oDtSCChiTiet_ = drChiTiet.CopyToDataTable
         End If
 
         Dim sArr = {"mienphi", "boquatamung", "maloaik", "makk", "tenkk", "mathanhtoanct", "mathanhtoan", "stt", "mahh", "maview", "tenhh", "tendonvitinh", "dongia", "soluong", "tyle", "thanhtien", "tienchenhdm",

@@ -154,7 +154,7 @@ tieptucCheck:
             If dgvYLenh.CurrentRow.DataBoundItem Is Nothing Then
                 KeNhanhHienThongTin(Nothing)
             Else
-                Dim oDr As DataRow = CType(CType(dgvYLenh.Rows(e.RowIndex).DataBoundItem, DataRowView).Row, DataRow)
+                Dim oDr As DataRow = CType(dgvYLenh.Rows(e.RowIndex).DataBoundItem, DataRowView).Row
                 KeNhanhHienThongTin(oDr)
             End If
         Else

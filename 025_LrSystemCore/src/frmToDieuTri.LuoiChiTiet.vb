@@ -269,7 +269,7 @@ Thoat:
     Private Sub dgvYLenh_CellToolTipTextNeeded(sender As Object, e As System.Windows.Forms.DataGridViewCellToolTipTextNeededEventArgs) Handles dgvYLenh.CellToolTipTextNeeded
         ' Headers, the grouper's new row and empty cells get no tooltip.
         If e.ColumnIndex < 0 OrElse e.RowIndex < 0 OrElse oGridGrouper.IsNewRow(e.RowIndex) OrElse IsDBNull(dgvYLenh(e.ColumnIndex, e.RowIndex).Value) OrElse dgvYLenh(e.ColumnIndex, e.RowIndex).Value = Nothing Then Exit Sub
-        Dim oDr As DataRow = CType(CType(dgvYLenh.Rows(e.RowIndex).DataBoundItem, DataRowView).Row, DataRow)
+        Dim oDr As DataRow = CType(dgvYLenh.Rows(e.RowIndex).DataBoundItem, DataRowView).Row
         Dim oCol As DataGridViewColumn = dgvYLenh(e.ColumnIndex, e.RowIndex).OwningColumn
         Select Case oCol.DataPropertyName
             Case "makk"

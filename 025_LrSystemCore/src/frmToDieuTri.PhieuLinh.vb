@@ -285,7 +285,7 @@ Partial Public Class frmToDieuTri
                             End If
                             ' One slip per non-empty group, e.g. drugs and supplies but no
                             ' chemicals or controlled drugs gives 2.
-                            iSoLuong = CInt(If(sMa4 = "", 0, 1)) + If(sMa2 = "", 0, 1) + If(sMa3 = "", 0, 1) + If(sMa5 = "", 0, 1)
+                            iSoLuong = If(sMa4 = "", 0, 1) + If(sMa2 = "", 0, 1) + If(sMa3 = "", 0, 1) + If(sMa5 = "", 0, 1)
                             Dim sAiLam As String = AiLam()
                             sDauPhieu = LayDienGiaiEnum(LrSystemCore.DauPhieu.PhieuLinh, True)
                             ' The supplement header is used only when supplements are split and

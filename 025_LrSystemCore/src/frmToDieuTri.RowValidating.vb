@@ -14,7 +14,7 @@ Partial Public Class frmToDieuTri
         ' The empty new row and rows already marked as passed are not checked again.
         If oGridGrouper.IsNewRow(e.RowIndex) Then Exit Sub
         If dgvYLenh.LrRoiDongHopLe Then Exit Sub
-        Dim oDr As DataRow = CType(CType(dgvYLenh.CurrentRow.DataBoundItem, DataRowView).Row, DataRow)
+        Dim oDr As DataRow = CType(dgvYLenh.CurrentRow.DataBoundItem, DataRowView).Row
         e.Cancel = True
         Dim sTenO As String = ""
         ' A signed sheet (daky set) rejects any new or edited row.

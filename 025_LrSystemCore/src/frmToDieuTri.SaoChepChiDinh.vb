@@ -110,11 +110,11 @@ Partial Public Class frmToDieuTri
                     ''kiem tra y lenh trung gio
                     If (ModThietLap.iKiemSoatKeYLenhTrungGio = 1 OrElse ModThietLap.iKiemSoatKeYLenhTrungGio = 3) AndAlso chkKeThuoc.Checked Then
                         With ModConnectData.duLieuLamViec_
-                            Dim iSql As String = "Set Dateformat dmy " _
+                            Dim sSql As String = "Set Dateformat dmy " _
                                       & "Exec spchkkethuoctrunggio @makcb=N'" & ucHC.LrMaKCB.Replace("'", "''") & "'" _
                                       & ",@ngay=N'" & (CDate(drNgay("ngayyl") & " " & sGio)) & "'" _
                                       & ",@manv=" & iMaNV
-                            Dim dt As DataTable = .LayBangDL(iSql)
+                            Dim dt As DataTable = .LayBangDL(sSql)
                             If Not IsNothing(dt) AndAlso dt.Rows.Count > 0 Then
                                 If dt.Rows(0)("msg").ToString.Length > 0 Then MsgBox(dt.Rows(0)("msg").ToString, MsgBoxStyle.Exclamation, "Thông báo") : If (ModThietLap.iCamKeYLenhTrungGio = 1 OrElse ModThietLap.iCamKeYLenhTrungGio = 3) Then Exit Select
                             End If
@@ -124,11 +124,11 @@ Partial Public Class frmToDieuTri
                     ''kiem tra y lenh trung gio
                     If (ModThietLap.iKiemSoatKeYLenhTrungGio = 2 OrElse ModThietLap.iKiemSoatKeYLenhTrungGio = 3) AndAlso chkKeDichVu.Checked Then
                         With ModConnectData.duLieuLamViec_
-                            Dim iSql As String = "Set Dateformat dmy " _
+                            Dim sSql As String = "Set Dateformat dmy " _
                                       & "Exec spchkkedichvutrunggio @makcb=N'" & ucHC.LrMaKCB.Replace("'", "''") & "'" _
                                       & ",@ngay=N'" & (CDate(drNgay("ngayyl") & " " & sGio)) & "'" _
                                       & ",@manv=" & iMaNV
-                            Dim dt As DataTable = .LayBangDL(iSql)
+                            Dim dt As DataTable = .LayBangDL(sSql)
                             If Not IsNothing(dt) AndAlso dt.Rows.Count > 0 Then
                                 If dt.Rows(0)("msg").ToString.Length > 0 Then MsgBox(dt.Rows(0)("msg").ToString, MsgBoxStyle.Exclamation, "Thông báo") : If (ModThietLap.iCamKeYLenhTrungGio = 2 OrElse ModThietLap.iCamKeYLenhTrungGio = 3) Then Exit Select
                             End If
@@ -249,8 +249,8 @@ Partial Public Class frmToDieuTri
                         Dim sGioMo As String = txtSCGioTHYL.Text
                         If Not IsDate(sGioMo) Then ThongBao.Hien("Giờ CĐTH không đúng kiểu dữ liệu giờ") : FocusAndSelectAll(txtSCGioTHYL) : Exit Select
                         sGioMo = CDate(sGioMo).ToString("HH:mm")
-                        Dim iSql As String = String.Format(xSql.Value, drSC!mathanhtoan.ToString, If(stcts.Length > 0, " And b1.mathanhtoanct In(" & stcts & ")", ""), sGioMo)
-                        Dim dt2 As DataTable = .LayBangDL(iSql)
+                        Dim sSql As String = String.Format(xSql.Value, drSC!mathanhtoan.ToString, If(stcts.Length > 0, " And b1.mathanhtoanct In(" & stcts & ")", ""), sGioMo)
+                        Dim dt2 As DataTable = .LayBangDL(sSql)
                         If dt2.Rows.Count > 0 Then MsgBox("Ngày giờ chỉ định đang lớn hơn ngày giờ kết thúc mổ. Bạn không thể thực hiện sao chép!", MsgBoxStyle.Exclamation, "Thông báo") : Exit Select
                     End With
                 End If
@@ -270,8 +270,8 @@ Partial Public Class frmToDieuTri
                 'kiem tra so ngay dung toi da
                 If IsBHYT(LrMaKcb) AndAlso sMaHH.Length > 0 Then
                     With ModConnectData.duLieuLamViec_
-                        Dim iSql As String = "Select mahh,songaydungtoida,khongcamsongaydungtoida From dmthuocvattu Where mahh In (" & sMaHH & ")"
-                        Dim dtThuoc As DataTable = .LayBangDL(iSql)
+                        Dim sSql As String = "Select mahh,songaydungtoida,khongcamsongaydungtoida From dmthuocvattu Where mahh In (" & sMaHH & ")"
+                        Dim dtThuoc As DataTable = .LayBangDL(sSql)
                         If Not IsNothing(dtThuoc) AndAlso dtThuoc.Rows.Count > 0 Then
                             Dim iSoNgayCongDonThuoc As Integer
                             Dim dtSoNgay As DataTable = Nothing
@@ -280,14 +280,14 @@ Partial Public Class frmToDieuTri
                                 If Not ModGiapSys.IsDBNull(drThuoc("songaydungtoida")) AndAlso drThuoc("songaydungtoida") > 0 Then
                                     iSoNgayCongDonThuoc = drThuoc("songaydungtoida")
                                     With ModConnectData.duLieuLamViec_
-                                        iSql = "Set Dateformat dmy" & vbLf _
+                                        sSql = "Set Dateformat dmy" & vbLf _
                                             & "Select Count(Distinct Format(b1.ngaythyl, N'dd/MM/yyyy'))" & vbLf _
                                             & "From thanhtoan b1(Nolock)" & vbLf _
                                             & "Inner Join thanhtoanct b2(Nolock) On b1.mathanhtoan=b2.mathanhtoan And b2.ladichvu=0" & vbLf _
                                             & "Inner Join dmkhoan b3(Nolock) On b2.makhoan=b3.makhoan" & vbLf _
                                             & "Where b1.makcb = N'{0}' And b2.mahh={1} And b3.maloaik=3"
-                                        iSql = String.Format(iSql, CStr(LrMaKcb).Replace("'", "''"), drThuoc("mahh"))
-                                        dtSoNgay = .LayBangDL(iSql)
+                                        sSql = String.Format(sSql, LrMaKcb.Replace("'", "''"), drThuoc("mahh"))
+                                        dtSoNgay = .LayBangDL(sSql)
                                         If dtSoNgay.Rows(0)(0) + drChon.Length > iSoNgayCongDonThuoc Then
                                             drChiDinh = oDtSCChiTiet_.Select("mahh=" & drThuoc("mahh").ToString)
                                             ThongBao.Hien("Thuốc <" & drChiDinh(0)("maview") & " - " & drChiDinh(0)("tenhh") & " - " & drChiDinh(0)("mahh") & "> bệnh nhân đã dùng " & dtSoNgay.Rows(0)(0) & " ngày, theo khai báo trong danh mục thì chỉ được dùng " & iSoNgayCongDonThuoc & " ngày cho bệnh nhân. Bạn không thể sao chép thuốc này cho bệnh nhân dùng thêm " & drChon.Length & " ngày nữa")

@@ -270,8 +270,8 @@ Partial Public Class frmToDieuTri
             ' Single quotes in the patient code are doubled to keep the literal closed. Set
             ' Dateformat dmy makes the server read @ngay as day/month/year. @manv falls back to 0
             ' when the staff tag is not numeric.
-            Dim mngay As String = String.Format("Set Dateformat dmy Exec spchkkethuoctrunggio @makcb=N'{0}',@ngay=N'{1}',@manv={2}", Replace(ucHC.LrMaKCB, "'", "''"), txtNgay.Value, If(IsNumeric(txtMaNV.Tag), txtMaNV.Tag, 0))
-            Dim dt As DataTable = duLieuLamViec_.LayBangDL(mngay)
+            Dim sSql As String = String.Format("Set Dateformat dmy Exec spchkkethuoctrunggio @makcb=N'{0}',@ngay=N'{1}',@manv={2}", Replace(ucHC.LrMaKCB, "'", "''"), txtNgay.Value, If(IsNumeric(txtMaNV.Tag), txtMaNV.Tag, 0))
+            Dim dt As DataTable = duLieuLamViec_.LayBangDL(sSql)
             ' A non-empty msg in the first row means a clash was found. The warning is always
             ' shown. No row or an empty msg lets dispensing continue.
             If Not IsNothing(dt) AndAlso dt.Rows.Count > 0 AndAlso dt.Rows(0)("msg").ToString.Length > 0 Then
@@ -283,8 +283,8 @@ Partial Public Class frmToDieuTri
         End If
 
         If (iKiemSoatKeYLenhTrungGio = 2 OrElse iKiemSoatKeYLenhTrungGio = 3) AndAlso chkKeDichVu.Checked Then
-            Dim mngay As String = String.Format("Set Dateformat dmy Exec spchkkedichvutrunggio @makcb=N'{0}',@ngay=N'{1}',@manv={2}", Replace(ucHC.LrMaKCB, "'", "''"), txtNgay.Value, If(IsNumeric(txtMaNV.Tag), txtMaNV.Tag, 0))
-            Dim dt As DataTable = duLieuLamViec_.LayBangDL(mngay)
+            Dim sSql As String = String.Format("Set Dateformat dmy Exec spchkkedichvutrunggio @makcb=N'{0}',@ngay=N'{1}',@manv={2}", Replace(ucHC.LrMaKCB, "'", "''"), txtNgay.Value, If(IsNumeric(txtMaNV.Tag), txtMaNV.Tag, 0))
+            Dim dt As DataTable = duLieuLamViec_.LayBangDL(sSql)
             If Not IsNothing(dt) AndAlso dt.Rows.Count > 0 AndAlso dt.Rows(0)("msg").ToString.Length > 0 Then
                 MsgBox(dt.Rows(0)("msg").ToString(), vbExclamation, "Thông báo")
                 If iCamKeYLenhTrungGio = 2 OrElse iCamKeYLenhTrungGio = 3 Then
@@ -356,8 +356,8 @@ Partial Public Class frmToDieuTri
         End If
 
         If (iKiemSoatKeYLenhTrungGio = 1 OrElse iKiemSoatKeYLenhTrungGio = 3) AndAlso chkKeThuoc.Checked Then
-            Dim mngay As String = String.Format("Set Dateformat dmy Exec spchkkethuoctrunggio @makcb=N'{0}',@ngay=N'{1}',@manv={2}", Replace(ucHC.LrMaKCB, "'", "''"), txtNgay.Value, If(IsNumeric(txtMaNV.Tag), txtMaNV.Tag, 0))
-            Dim dt As DataTable = duLieuLamViec_.LayBangDL(mngay)
+            Dim sSql As String = String.Format("Set Dateformat dmy Exec spchkkethuoctrunggio @makcb=N'{0}',@ngay=N'{1}',@manv={2}", Replace(ucHC.LrMaKCB, "'", "''"), txtNgay.Value, If(IsNumeric(txtMaNV.Tag), txtMaNV.Tag, 0))
+            Dim dt As DataTable = duLieuLamViec_.LayBangDL(sSql)
             If Not IsNothing(dt) AndAlso dt.Rows.Count > 0 AndAlso dt.Rows(0)("msg").ToString.Length > 0 Then
                 MsgBox(dt.Rows(0)("msg").ToString(), vbExclamation, "Thông báo")
                 If iCamKeYLenhTrungGio = 1 OrElse iCamKeYLenhTrungGio = 3 Then
@@ -367,8 +367,8 @@ Partial Public Class frmToDieuTri
         End If
 
         If (iKiemSoatKeYLenhTrungGio = 2 OrElse iKiemSoatKeYLenhTrungGio = 3) AndAlso chkKeDichVu.Checked Then
-            Dim mngay As String = String.Format("Set Dateformat dmy Exec spchkkedichvutrunggio @makcb=N'{0}',@ngay=N'{1}',@manv={2}", Replace(ucHC.LrMaKCB, "'", "''"), txtNgay.Value, If(IsNumeric(txtMaNV.Tag), txtMaNV.Tag, 0))
-            Dim dt As DataTable = duLieuLamViec_.LayBangDL(mngay)
+            Dim sSql As String = String.Format("Set Dateformat dmy Exec spchkkedichvutrunggio @makcb=N'{0}',@ngay=N'{1}',@manv={2}", Replace(ucHC.LrMaKCB, "'", "''"), txtNgay.Value, If(IsNumeric(txtMaNV.Tag), txtMaNV.Tag, 0))
+            Dim dt As DataTable = duLieuLamViec_.LayBangDL(sSql)
             If Not IsNothing(dt) AndAlso dt.Rows.Count > 0 AndAlso dt.Rows(0)("msg").ToString.Length > 0 Then
                 MsgBox(dt.Rows(0)("msg").ToString(), vbExclamation, "Thông báo")
                 If iCamKeYLenhTrungGio = 2 OrElse iCamKeYLenhTrungGio = 3 Then
@@ -393,12 +393,12 @@ Partial Public Class frmToDieuTri
         ' example, 360440 does not match 36044.
         If ",36044,".Contains(String.Format(",{0},", sMaCoSoKCB)) AndAlso LrMaCTPT <> 0 Then
             ' This fetches the order date of the payment that owns the current surgery detail.
-            Dim mngay As XElement = <Sql>Set Dateformat dmy
+            Dim xSql As XElement = <Sql>Set Dateformat dmy
 Select b1.ngaythyl
 From thanhtoan b1(Nolock)
 Inner Join thanhtoanct b2(Nolock) On b1.mathanhtoan=b2.mathanhtoan
 Where b2.mathanhtoanct={0}</Sql>
-            Dim dt As DataTable = duLieuLamViec_.LayBangDL(String.Format(mngay.Value, LrMaCTPT))
+            Dim dt As DataTable = duLieuLamViec_.LayBangDL(String.Format(xSql.Value, LrMaCTPT))
             If Not IsNothing(dt) AndAlso dt.Rows.Count > 0 Then
                 Dim oW1 As Object = Nothing
                 ' A late-bound object is used so NgayYL and NgayTHYL can be set before the dialog

@@ -56,15 +56,15 @@ Partial Public Class frmTraTonVeKho
             .Text = "Hủy  duyệt"
             .Image = My.Resources.Huyduyet
         End With
-        Dim iTongLuong_ As Decimal = 0
-        Dim iTongTien_ As Decimal = 0
+        Dim dTongLuong As Decimal = 0
+        Dim dTongTien As Decimal = 0
         For Each r In lst
-            iTongLuong_ += If(IsNumeric(r.soluong), r.soluong, 0)
-            iTongTien_ += If(IsNumeric(r.thanhtien), r.thanhtien, 0)
+            dTongLuong += If(IsNumeric(r.soluong), r.soluong, 0)
+            dTongTien += If(IsNumeric(r.thanhtien), r.thanhtien, 0)
         Next
 
-        labTongLuongct.Text = FormatNumber(iTongLuong_, iDinhDangSoLuong_, 0, False)
-        labTongTienct.Text = FormatNumber(iTongTien_, iDinhDangSoLuong_, 0, False)
+        labTongLuongct.Text = FormatNumber(dTongLuong, iDinhDangSoLuong_, 0, False)
+        labTongTienct.Text = FormatNumber(dTongTien, iDinhDangSoLuong_, 0, False)
     End Sub
 
     Private Sub frmTraTonVeKho_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Load

@@ -109,7 +109,6 @@ Partial Public Class frmTraVoPhieuDuTru
 #End Region
 
     Public Function dmLoad() As Boolean
-        Dim _sloaidichvu As String
         Dim _sCmd As XElement = <pre>
 SET DATEFORMAT dmy
 --Danh mục loại dịch vụ (Chỉ lấy danh mục nhập xuất)
@@ -123,8 +122,7 @@ EXEC spgetdmkktheoquyen</pre>
         ' Non-administrators get their user id appended to the last EXEC, so table 3 holds only
         ' the stores they may use. Administrators get all stores.
         _sCmd.Add(If(ModSystem.IsAdmin(), "", " @inguoidungid = " & ModSystem.iMaNguoiDung_))
-        _sloaidichvu = _sCmd.Value
-        Dim oDs As DataSet = duLieuLamViec_.LayDataset(_sloaidichvu, sErrMsg_)
+        Dim oDs As DataSet = duLieuLamViec_.LayDataset(_sCmd.Value, sErrMsg_)
 
         If IsNothing(oDs) Then
             ThongBao.Hien(70000, sErrMsg_)

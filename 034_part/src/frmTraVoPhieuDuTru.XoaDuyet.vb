@@ -26,17 +26,17 @@ Partial Public Class frmTraVoPhieuDuTru
         End If
 
         Dim sOut
-        Dim makk As Object = i(0).Item("maloaikk")
+        Dim maloaikk As Object = i(0).Item("maloaikk")
         Dim bKiemTraQuyen As Boolean
         ' A maloaikk of 1, 3 or 4 checks the right by store type, and 2 or 5 checks it by store.
         ' Any other value skips this second check and leaves only the function right above.
-        bKiemTraQuyen = (makk = 1 OrElse makk = 3 OrElse makk = 4)
+        bKiemTraQuyen = (maloaikk = 1 OrElse maloaikk = 3 OrElse maloaikk = 4)
         If bKiemTraQuyen = True Then
             If CheckQuyen(LoaiQuyen.KieuKho, oDrDortalorPhieu_.Item("makk"), ChucNang.Xoa) = False Then
                 Exit Sub
             End If
         Else
-            bKiemTraQuyen = (makk = 2 OrElse makk = 5)
+            bKiemTraQuyen = (maloaikk = 2 OrElse maloaikk = 5)
             If bKiemTraQuyen = True Then
                 If CheckQuyen(LoaiQuyen.Kho, oDrDortalorPhieu_.Item("makk"), ChucNang.Xoa) = False Then
                     Exit Sub
@@ -167,16 +167,16 @@ sophieu: {<%= oDrDortalorPhieu_.Item("sophieu") %>}
             e.CancelAll = True
             Exit Sub
         End If
-        Dim makk As Object = i(0).Item("maloaikk")
+        Dim maloaikk As Object = i(0).Item("maloaikk")
         Dim bKiemTraQuyen As Boolean
-        bKiemTraQuyen = (makk = 1 OrElse makk = 3 OrElse makk = 4)
+        bKiemTraQuyen = (maloaikk = 1 OrElse maloaikk = 3 OrElse maloaikk = 4)
         If bKiemTraQuyen = True Then
             If CheckQuyen(LoaiQuyen.KieuKho, oDrDortalorPhieu_.Item("makk"), ChucNang.In) = False Then
                 e.CancelAll = True
                 Exit Sub
             End If
         Else
-            bKiemTraQuyen = (makk = 2 OrElse makk = 5)
+            bKiemTraQuyen = (maloaikk = 2 OrElse maloaikk = 5)
             If bKiemTraQuyen = True Then
                 If CheckQuyen(LoaiQuyen.Kho, oDrDortalorPhieu_.Item("makk"), ChucNang.In) = False Then
                     e.CancelAll = True
@@ -233,15 +233,15 @@ sophieu: {<%= oDrDortalorPhieu_.Item("sophieu") %>}
         If i.Length <= 0 Then
             Exit Sub
         End If
-        Dim makk As Object = i(0).Item("maloaikk")
+        Dim maloaikk As Object = i(0).Item("maloaikk")
         Dim bKiemTraQuyen As Boolean
-        bKiemTraQuyen = (makk = 1 OrElse makk = 3 OrElse makk = 4)
+        bKiemTraQuyen = (maloaikk = 1 OrElse maloaikk = 3 OrElse maloaikk = 4)
         If bKiemTraQuyen = True Then
             If CheckQuyen(LoaiQuyen.KieuKho, oDrDortalorPhieu_.Item("makk"), ChucNang.Sua) = False Then
                 Exit Sub
             End If
         Else
-            bKiemTraQuyen = (makk = 2 OrElse makk = 5)
+            bKiemTraQuyen = (maloaikk = 2 OrElse maloaikk = 5)
             If bKiemTraQuyen = True Then
                 If CheckQuyen(LoaiQuyen.Kho, oDrDortalorPhieu_.Item("makk"), ChucNang.Sua) = False Then
                     Exit Sub
