@@ -126,8 +126,7 @@ Public Class DynGoiBenhNhanHelper
         Dim tyFields() As FieldInfo = Me.GetType().GetFields(BindingFlags.Instance Or BindingFlags.Static Or BindingFlags.NonPublic)
         Dim infos() As FieldInfo = tyFields.Where(Function(info As FieldInfo) Not info.IsLiteral AndAlso Not info.IsInitOnly).ToArray()
 
-        Dim listInfo As List(Of FieldInfo) = infos.ToList()
-        listInfo.ForEach(Sub(info) info.SetValue(Nothing, Nothing))
+        infos.ToList().ForEach(Sub(info) info.SetValue(Nothing, Nothing))
     End Sub
 #End Region
 
@@ -136,19 +135,19 @@ Public Class DynGoiBenhNhanHelper
         Dim isWait = CommonComponents.ModSystem.IsWaitCursor()
         ' Only restores the cursor if this call set it, so an outer wait cursor is left alone.
         If Not isWait Then SetCursor(System.Windows.Forms.Cursors.WaitCursor)
-        Dim errDlce As String = ""
+        Dim errMsg As String = ""
         Try
         InitAssembly()
         If _mInfoGoiVaHienThiSoRieng Is Nothing Then Throw New Exception("Không tìm thấy Method " & CommonComponents.ModSystem.GetCurrentMethodName() & " thuộc Type " & _typeModDorrolioHel.Name)
         ' Single quotes are doubled and a null code becomes an empty string before it is
         ' embedded in the filter.
-        Dim tbView As DataTable = DB.LayBangTheoTen("dangky", errDlce, "makcb = '" & If(makcb, "").Replace("'", "''") & "'", False, True, "makcb, hoten, tuoi")
+        Dim tbView As DataTable = DB.LayBangTheoTen("dangky", errMsg, "makcb = '" & If(makcb, "").Replace("'", "''") & "'", False, True, "makcb, hoten, tuoi")
 
-        If Not CommonComponents.ModSystem.IsNullOrEmpty(errDlce) Then
+        If Not CommonComponents.ModSystem.IsNullOrEmpty(errMsg) Then
             ' The detailed load error is replaced by a generic message before it is shown.
-            errDlce = "Lỗi khi nạp thông tin của bệnh nhân"
+            errMsg = "Lỗi khi nạp thông tin của bệnh nhân"
         ElseIf tbView.Rows.Count = 0 Then
-            errDlce = "Bệnh nhân không tồn tại hoặc đã bị xóa."
+            errMsg = "Bệnh nhân không tồn tại hoặc đã bị xóa."
         Else
             Dim drv = tbView.Rows(0)
             ' Invoked with no target, so the method must be Shared. Only the first matching
@@ -158,7 +157,7 @@ Public Class DynGoiBenhNhanHelper
         Finally
         If Not isWait Then SetCursor(System.Windows.Forms.Cursors.Default)
         End Try
-        If Not CommonComponents.ModSystem.IsNullOrEmpty(errDlce) Then System.Windows.Forms.MessageBox.Show(errDlce, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        If Not CommonComponents.ModSystem.IsNullOrEmpty(errMsg) Then System.Windows.Forms.MessageBox.Show(errMsg, "", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
     End Sub
 #End Region

@@ -160,13 +160,13 @@ Partial Public Class frmThanhToan
                     btnKySoNV.BackColor = SystemColors.Control
                 Else
                     ' Zero rows count as unsigned, and KySoBitmap receives empty text.
-                    Dim tbkysusc = DB.StoredToDatatable(ProcNames.spchkdakysothanhtoanrv, msg, New Object() {"makcb", SqlDbType.NVarChar, maKCBNap})
+                    Dim tbDaKySo = DB.StoredToDatatable(ProcNames.spchkdakysothanhtoanrv, msg, New Object() {"makcb", SqlDbType.NVarChar, maKCBNap})
                     If Not IsNullOrEmpty(msg) Then
                         msg = "Lỗi khi kiểm tra trạng thái kí số bảng kê: " & msg
                         GoTo KetThuc
                     End If
-                    btnKySoNV.Image = KySoBitmap(If(tbkysusc.Rows.Count > 0, tbkysusc.Rows(0)("txtdaky").ToString(), ""))
-                    If tbkysusc.Rows.Count > 0 AndAlso Not IsNullOrEmpty(tbkysusc.Rows(0)("txtdaky").ToString()) Then
+                    btnKySoNV.Image = KySoBitmap(If(tbDaKySo.Rows.Count > 0, tbDaKySo.Rows(0)("txtdaky").ToString(), ""))
+                    If tbDaKySo.Rows.Count > 0 AndAlso Not IsNullOrEmpty(tbDaKySo.Rows(0)("txtdaky").ToString()) Then
                         btnKySoNV.BackColor = _ColorActived
                     Else
                         btnKySoNV.BackColor = SystemColors.Control
@@ -192,13 +192,13 @@ Partial Public Class frmThanhToan
                     btnKySoKhoaRV.Image = KySoBitmap()
                     btnKySoKhoaRV.BackColor = SystemColors.Control
                 Else
-                    Dim tbkysusc = DB.StoredToDatatable(ProcNames.spchkdakysokhoaravien, msg, New Object() {"makcb", SqlDbType.NVarChar, maKCBNap})
+                    Dim tbDaKySo = DB.StoredToDatatable(ProcNames.spchkdakysokhoaravien, msg, New Object() {"makcb", SqlDbType.NVarChar, maKCBNap})
                     If Not IsNullOrEmpty(msg) Then
                         msg = "Lỗi khi kiểm tra trạng thái kí số khóa ra viện: " & msg
                         GoTo KetThuc
                     End If
-                    btnKySoKhoaRV.Image = KySoBitmap(If(tbkysusc.Rows.Count > 0, tbkysusc.Rows(0)("txtdaky").ToString(), ""))
-                    If tbkysusc.Rows.Count > 0 AndAlso Not IsNullOrEmpty(tbkysusc.Rows(0)("txtdaky").ToString()) Then
+                    btnKySoKhoaRV.Image = KySoBitmap(If(tbDaKySo.Rows.Count > 0, tbDaKySo.Rows(0)("txtdaky").ToString(), ""))
+                    If tbDaKySo.Rows.Count > 0 AndAlso Not IsNullOrEmpty(tbDaKySo.Rows(0)("txtdaky").ToString()) Then
                         btnKySoKhoaRV.BackColor = _ColorActived
                     Else
                         btnKySoKhoaRV.BackColor = SystemColors.Control
@@ -567,7 +567,7 @@ Partial Public Class frmThanhToan
         If (data And Datas.TienBN) <> 0 Then
             ' Every text box in the money panel gets DocSo of its text as a tooltip. This runs
             ' after all amounts are written.
-            Dim rCts = CType(GetAllChild(fpnTienBN, GetType(TextBox)), Control())
+            Dim rCts = GetAllChild(fpnTienBN, GetType(TextBox))
             rCts.Cast(Of TextBox).ToList.ForEach(Sub(c)
                                                      ToolTip.SetToolTip(c, DocSo(c.Text))
                                                  End Sub)

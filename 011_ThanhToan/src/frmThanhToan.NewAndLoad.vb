@@ -177,7 +177,7 @@ Partial Public Class frmThanhToan
         If IsNullOrEmpty(makcb) Then Return
         Dim flgInit As Boolean = IsWaitCursor()
         If Not flgInit Then SetCursor(Cursors.WaitCursor)
-        frm = TryCast(Application.OpenForms.OfType(Of frmThanhToan)().FirstOrDefault(), frmThanhToan)
+        frm = Application.OpenForms.OfType(Of frmThanhToan)().FirstOrDefault()
         If frm IsNot Nothing Then
             ' _flgIgnoreActive is raised only around Activate, so activation handling can tell
             ' this activation was started from code.
@@ -192,7 +192,7 @@ Partial Public Class frmThanhToan
             Dim frm_ As New frmThanhToan
             ModOpenForm.OpenNewForm(frm_, Nothing, False, Nothing, Windows.Forms.DialogResult.Cancel, False, False)
             ' frm is fetched again after opening so the ByRef caller gets the open instance.
-            frm = TryCast(Application.OpenForms.OfType(Of frmThanhToan)().FirstOrDefault(), frmThanhToan)
+            frm = Application.OpenForms.OfType(Of frmThanhToan)().FirstOrDefault()
         End If
         If Not flgInit Then SetCursor(Nothing)
     End Sub
@@ -201,7 +201,7 @@ Partial Public Class frmThanhToan
     Public Shared Sub KeDichVuYeuCau(ByVal makcb As String)
         Dim flgInit As Boolean = IsWaitCursor()
         If Not flgInit Then SetCursor(Cursors.WaitCursor)
-        Dim frm As frmThanhToan = TryCast((From frm_ In Application.OpenForms.OfType(Of frmThanhToan)() Select frm_).FirstOrDefault(), frmThanhToan)
+        Dim frm As frmThanhToan = (From frm_ In Application.OpenForms.OfType(Of frmThanhToan)() Select frm_).FirstOrDefault()
         If frm IsNot Nothing Then
             frm._flgIgnoreActive = True
             frm.Activate()
@@ -211,7 +211,7 @@ Partial Public Class frmThanhToan
             ModSystem.sMakcbLink = Nothing
             Dim frm_ As New frmThanhToan
             ModOpenForm.OpenNewForm(frm_, Nothing, False, Nothing, Windows.Forms.DialogResult.Cancel, False, False)
-            frm = TryCast(Application.OpenForms.OfType(Of frmThanhToan)().FirstOrDefault(), frmThanhToan)
+            frm = Application.OpenForms.OfType(Of frmThanhToan)().FirstOrDefault()
             frm._MaKCB = ModSystem.sMakcbLink
         End If
         If Not IsNullOrEmpty(makcb) Then
@@ -357,9 +357,9 @@ Partial Public Class frmThanhToan
 
         ' The phone display is switched on only when the facility setting equals this code.
         If ModThietLap.sMaCoSoKCB = "30003" Then
-            Dim prInfo3 As PropertyInfo = GetType(uc_HanhChinh).GetProperty("LrHienDienThoai", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
-            If prInfo3 IsNot Nothing Then
-                prInfo3.SetValue(uctHanhChinhkp, True, Nothing)
+            Dim prInfoHienDienThoai As PropertyInfo = GetType(uc_HanhChinh).GetProperty("LrHienDienThoai", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+            If prInfoHienDienThoai IsNot Nothing Then
+                prInfoHienDienThoai.SetValue(uctHanhChinhkp, True, Nothing)
             End If
         End If
 
@@ -373,11 +373,11 @@ Partial Public Class frmThanhToan
         btnThanhToan.TuNapTrangThaiBN = False
         btnInPhoi.StInfo = StInfo
 
-        Dim prInfo7 As PropertyInfo = uctNgayTt.GetType().GetProperty("txtNgay", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
-        Dim prInfo8 As PropertyInfo = uctNgayTt.GetType().GetProperty("txtGio", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
-        If prInfo7 IsNot Nothing AndAlso prInfo8 IsNot Nothing Then
-            Dim txtNgay As TextBox = DirectCast(prInfo7.GetValue(uctNgayTt, Nothing), TextBox)
-            Dim txtGio As TextBox = DirectCast(prInfo8.GetValue(uctNgayTt, Nothing), TextBox)
+        Dim prInfoNgay As PropertyInfo = uctNgayTt.GetType().GetProperty("txtNgay", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        Dim prInfoGio As PropertyInfo = uctNgayTt.GetType().GetProperty("txtGio", BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public)
+        If prInfoNgay IsNot Nothing AndAlso prInfoGio IsNot Nothing Then
+            Dim txtNgay As TextBox = DirectCast(prInfoNgay.GetValue(uctNgayTt, Nothing), TextBox)
+            Dim txtGio As TextBox = DirectCast(prInfoGio.GetValue(uctNgayTt, Nothing), TextBox)
             If txtNgay IsNot Nothing AndAlso txtGio IsNot Nothing Then
                 If txtNgay IsNot Nothing Then
                     AddHandler txtNgay.Validating, Sub(sender As Object, e As CancelEventArgs)

@@ -23,82 +23,82 @@ Partial Public Class frmThanhToanBHYTTuNhan
                                Optional ByRef msg As String = "") As Boolean
         ' Records whether a wait cursor was already showing, so that only the call that set it
         ' resets it at ExitSub.
-        Dim traType As Boolean = IsWaitCursor()
-        Dim traValue As String
-        Dim tableName As DataTable
-        If Not traType Then SetCursor(Cursors.WaitCursor)
+        Dim bWaitCursor As Boolean = IsWaitCursor()
+        Dim sDaChon As String
+        Dim tbDanhMuc As DataTable
+        If Not bWaitCursor Then SetCursor(Cursors.WaitCursor)
         msg = ""
         'Load thông tin danh mục
         If (data And Datas.DanhMuc) Then
             'Lý do thay đổi chi phí
-            tableName = DB.LayBangTheoTen(TbNames.dmlydodc, msg, "malydodc <> -1")
+            tbDanhMuc = DB.LayBangTheoTen(TbNames.dmlydodc, msg, "malydodc <> -1")
             If Not IsNullOrEmpty(msg) Then
                 msg = "Lỗi khi nạp danh mục lý do điều chỉnh: " & msg
                 GoTo ExitSub
             End If
             ' The grid gets its own copy of the table, not the returned one.
-            _tbDmLyDoDc = tableName.Copy()
+            _tbDmLyDoDc = tbDanhMuc.Copy()
             dtcLyDoDc.DataSource = _tbDmLyDoDc
             'Khoa
-            tableName = DB.LayBangTheoTen(TbNames.dmkk, msg, "maloaikk = " & ModEnumUlt.IntVal(LrHelperCore.MaLoaiKKs.Khoa))?.DefaultView.ToTable().Copy()
+            tbDanhMuc = DB.LayBangTheoTen(TbNames.dmkk, msg, "maloaikk = " & ModEnumUlt.IntVal(LrHelperCore.MaLoaiKKs.Khoa))?.DefaultView.ToTable().Copy()
             If Not IsNullOrEmpty(msg) Then
                 msg = "Lỗi khi nạp danh muc khoa: " & msg
                 GoTo ExitSub
             End If
             'mnu khoa
-            traValue = mtsKhoa.SelectedString
-            mtsKhoa.DataSource = tableName
-            mtsKhoa.SelectedString = traValue
+            sDaChon = mtsKhoa.SelectedString
+            mtsKhoa.DataSource = tbDanhMuc
+            mtsKhoa.SelectedString = sDaChon
             If mtsKhoa.IsUnSelectedAll Then mtsKhoa.SelectAll()
 
             'Phòng
-            tableName = DB.StoredToDatatable("spgetdmphong", msg)?.DefaultView.ToTable.Copy()
+            tbDanhMuc = DB.StoredToDatatable("spgetdmphong", msg)?.DefaultView.ToTable.Copy()
             If Not IsNullOrEmpty(msg) Then
                 msg = "Lỗi khi nạp danh mục phòng: " & msg
                 GoTo ExitSub
             End If
             'mnu phòng
-            traValue = mtsPhong.SelectedString
-            mtsPhong.DataSource = tableName
-            mtsPhong.SelectedString = traValue
+            sDaChon = mtsPhong.SelectedString
+            mtsPhong.DataSource = tbDanhMuc
+            mtsPhong.SelectedString = sDaChon
             If mtsPhong.IsUnSelectedAll Then mtsPhong.SelectAll()
 
             'Đơn nguyên
-            tableName = DB.StoredToDatatable("spgetdmdonnguyen", msg)?.DefaultView.ToTable.Copy()
+            tbDanhMuc = DB.StoredToDatatable("spgetdmdonnguyen", msg)?.DefaultView.ToTable.Copy()
             ' Set before the error check, so a failed or empty load leaves the flag False.
-            _flgSdDonEvrofen = IsNullOrEmpty(msg) AndAlso tableName IsNot Nothing AndAlso tableName.Rows.Count > 0
+            _flgSdDonEvrofen = IsNullOrEmpty(msg) AndAlso tbDanhMuc IsNot Nothing AndAlso tbDanhMuc.Rows.Count > 0
             If Not IsNullOrEmpty(msg) Then
                 msg = "Lỗi khi nạp danh mục đơn nguyên: " & msg
                 GoTo ExitSub
             End If
             'mnu đơn nguyên
-            traValue = mtsDonEvrofen.SelectedString
-            mtsDonEvrofen.DataSource = tableName
-            mtsDonEvrofen.SelectedString = traValue
+            sDaChon = mtsDonEvrofen.SelectedString
+            mtsDonEvrofen.DataSource = tbDanhMuc
+            mtsDonEvrofen.SelectedString = sDaChon
             If mtsDonEvrofen.IsUnSelectedAll Then mtsDonEvrofen.SelectAll()
 
             'khoản
-            tableName = DB.LayBangTheoTen(TbNames.dmkhoan, msg)?.DefaultView.ToTable.Copy()
+            tbDanhMuc = DB.LayBangTheoTen(TbNames.dmkhoan, msg)?.DefaultView.ToTable.Copy()
             If Not IsNullOrEmpty(msg) Then
                 msg = "Lỗi khi nạp danh mục khoản: " & msg
                 GoTo ExitSub
             End If
             'mnu Khoản
-            traValue = mtsKhoan.SelectedString
-            mtsKhoan.DataSource = tableName
-            mtsKhoan.SelectedString = traValue
+            sDaChon = mtsKhoan.SelectedString
+            mtsKhoan.DataSource = tbDanhMuc
+            mtsKhoan.SelectedString = sDaChon
             If mtsKhoan.IsUnSelectedAll Then mtsKhoan.SelectAll()
 
             'Loại dịch vụ
-            tableName = DB.LayBangTheoTen(TbNames.dmloaidichvu, msg)?.DefaultView.ToTable.Copy()
+            tbDanhMuc = DB.LayBangTheoTen(TbNames.dmloaidichvu, msg)?.DefaultView.ToTable.Copy()
             If Not IsNullOrEmpty(msg) Then
                 msg = "Lỗi khi nạp danh mục loại dịch vụ: " & msg
                 GoTo ExitSub
             End If
             'mnu Loại dịch vụ
-            traValue = mtsLoaiDichVu.SelectedString
-            mtsLoaiDichVu.DataSource = tableName
-            mtsLoaiDichVu.SelectedString = traValue
+            sDaChon = mtsLoaiDichVu.SelectedString
+            mtsLoaiDichVu.DataSource = tbDanhMuc
+            mtsLoaiDichVu.SelectedString = sDaChon
             If mtsLoaiDichVu.IsUnSelectedAll Then mtsLoaiDichVu.SelectAll()
         End If
 
@@ -161,7 +161,7 @@ Partial Public Class frmThanhToanBHYTTuNhan
             Else
                 chkThanhToanTong.Checked = False
             End If
-            txtTienCoDinh.Text = CStr(LrSystemCore.ModHieuSys.FormatNumber(phanTram, iDinhDangThanhTien_))
+            txtTienCoDinh.Text = LrSystemCore.ModHieuSys.FormatNumber(phanTram, iDinhDangThanhTien_)
             ToolTip.SetToolTip(txtTienCoDinh, DocSo(CStr(phanTram)))
         End If
         'Load thông tin tiền của bệnh nhân
@@ -273,7 +273,7 @@ Partial Public Class frmThanhToanBHYTTuNhan
         btnInPhoi.MaKCB = sMaKCB
 
 ExitSub:
-        If Not traType Then SetCursor(Cursors.Default)
+        If Not bWaitCursor Then SetCursor(Cursors.Default)
 
         ' Success means no message was set.
         Return IsNullOrEmpty(msg)
@@ -354,12 +354,12 @@ ExitSub:
             If(IsNullOrEmpty(msg), "thành công", "thất bại. Lỗi: " & msg)
         LuuVetNguoiDung(LrSystemCore.DuLieuLV.BenhNhan, s, KeyLuuVet)
 
-        Dim ex As String = ""
+        Dim sLoi As String = ""
         ' The balance is recalculated even after a failed save. Its error is only displayed and
         ' does not reach msg, so the return value reflects the save alone.
-        ClsThanhToan.CapNhatDuLieuTienBN(MaKCB, ex)
-        If Not IsNullOrEmpty(ex) Then
-            ErrorMessage("Lỗi khi cập nhật dữ liệu tiền của bệnh nhân: " & ex)
+        ClsThanhToan.CapNhatDuLieuTienBN(MaKCB, sLoi)
+        If Not IsNullOrEmpty(sLoi) Then
+            ErrorMessage("Lỗi khi cập nhật dữ liệu tiền của bệnh nhân: " & sLoi)
         End If
         ' Set on every path that reaches here, including a failed save.
         _oDialogResult = DialogResult.Yes

@@ -74,13 +74,13 @@ Partial Public Class frmThanhToanBHYTTuNhan
             _tbTrThaiDaThu = DB.StoredToDatatable("spgettrangthaict", msg,
                                       "mathanhtoancts", SqlDbType.NVarChar, s)
 
-            Dim aryMatv As DataRow()
-            aryMatv = (From r As DataRow In _tbChange.Rows
+            Dim aryDaThu As DataRow()
+            aryDaThu = (From r As DataRow In _tbChange.Rows
                       Where _tbTrThaiDaThu IsNot Nothing AndAlso _tbTrThaiDaThu.AsEnumerable().Any(
                           Function(t As DataRow) t("mathanhtoanct").Equals(r("mathanhtoanct")) AndAlso IsDBNull(t("dathu"), False))).ToArray
-            If aryMatv.Count > 0 Then
+            If aryDaThu.Count > 0 Then
                 msg = "Các chi phí sau đã phát sinh tiền thu: "
-                msg &= StrJoin((From r As DataRow In aryMatv
+                msg &= StrJoin((From r As DataRow In aryDaThu
                                 Select r("tenhh")).ToArray(), vbNewLine, "- ", "")
             End If
         End If

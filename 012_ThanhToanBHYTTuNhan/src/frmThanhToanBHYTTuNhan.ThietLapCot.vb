@@ -103,31 +103,31 @@ Partial Public Class frmThanhToanBHYTTuNhan
                     dtbChiTiet.Rows(0)("tlcophuthu") = System.DBNull.Value
                 End If
 
-                Dim strSQL As String = ""
+                Dim strErrLuu As String = ""
                 Dim strContent As String = "{" & MaKCB & "} Sửa thiết lập tiền phụ thu trên chi phí [" & drData("tenhh") & "] (mahh: " & drData("mahh") & "; maview: " & drData("maview") & "; mathanhtoan: " & drData("mathanhtoan") & "; mathanhtoanct: " & drData("mathanhtoanct") & ") thành [" & sender.Text & "]"
-                ' strSQL is the error output of the save here, not a query.
-                DB.CNDatatable(dtbChiTiet, TbNames.thanhtoanct, strSQL, True)
+                ' strErrLuu is the error output of the save here.
+                DB.CNDatatable(dtbChiTiet, TbNames.thanhtoanct, strErrLuu, True)
 
-                If Not strSQL.IsNullOrEmpty() Then
-                    strSQL = "Lỗi khi lưu dữ liệu: " & strSQL
+                If Not strErrLuu.IsNullOrEmpty() Then
+                    strErrLuu = "Lỗi khi lưu dữ liệu: " & strErrLuu
                 End If
 
                 ' The surcharge is recalculated only when the save succeeded.
-                If strSQL.IsNullOrEmpty() Then
-                    Dim dtbTienPhuThu As DataTable = DB.StoredToDatatable("sptamtinhtiendc", strSQL, "mathanhtoanct", SqlDbType.BigInt, drData("mathanhtoanct"), "loaitien", SqlDbType.Int, MaLoaiDcs.BHYTTuNhanTra.IntVal)
-                    If Not strSQL.IsNullOrEmpty() Then
-                        strSQL = "Lỗi khi tính lại tiền phụ thu: " & strSQL
+                If strErrLuu.IsNullOrEmpty() Then
+                    Dim dtbTienPhuThu As DataTable = DB.StoredToDatatable("sptamtinhtiendc", strErrLuu, "mathanhtoanct", SqlDbType.BigInt, drData("mathanhtoanct"), "loaitien", SqlDbType.Int, MaLoaiDcs.BHYTTuNhanTra.IntVal)
+                    If Not strErrLuu.IsNullOrEmpty() Then
+                        strErrLuu = "Lỗi khi tính lại tiền phụ thu: " & strErrLuu
                     End If
 
                 End If
 
-                strContent = strContent & If(strSQL.IsNullOrEmpty, " thành công.", " thất bại. Lỗi: " & strSQL)
+                strContent = strContent & If(strErrLuu.IsNullOrEmpty, " thành công.", " thất bại. Lỗi: " & strErrLuu)
                 ' The log entry is written whether the save succeeded or failed, with the outcome
                 ' appended.
                 LuuVetNguoiDung(DuLieuLV.ChinhSua, strContent, "", 0, "")
 
-                If Not strSQL.IsNullOrEmpty() Then
-                    strErr = strSQL
+                If Not strErrLuu.IsNullOrEmpty() Then
+                    strErr = strErrLuu
                 Else
                     sender.Checked = True
                     ReLoad(Datas.ChiPhi)
@@ -418,13 +418,13 @@ Partial Public Class frmThanhToanBHYTTuNhan
                                     If Not strErr.IsNullOrEmpty Then
                                         strErr = "Lỗi khi thiết lập tiền BHYT tư nhân thanh toán theo tổng tiền: " & strErr
                                     Else
-                                        Dim strSQL As String = ""
+                                        Dim strErrTinhTien As String = ""
                                         ' The adjustment is already saved at this point, so a
                                         ' recalculation error is only reported and the success
                                         ' path continues.
-                                        ClsThanhToan.TinhTienBN(MaKCB, TinhTienBNOptions.Tt, strSQL, Nothing)
-                                        If Not strSQL.IsNullOrEmpty Then
-                                            ErrorMessage(strSQL, "", True, True)
+                                        ClsThanhToan.TinhTienBN(MaKCB, TinhTienBNOptions.Tt, strErrTinhTien, Nothing)
+                                        If Not strErrTinhTien.IsNullOrEmpty Then
+                                            ErrorMessage(strErrTinhTien, "", True, True)
                                         End If
                                         MsgBox("Thực hiện thành công!", "", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, Nothing, 0)
                                         ReLoad(Datas.ThanhToanTongBHYTTuNhan)
@@ -457,10 +457,10 @@ Partial Public Class frmThanhToanBHYTTuNhan
                             If Not strErr.IsNullOrEmpty Then
                                 strErr = "Lỗi khi thiết lập tiền BHYT tư nhân thanh toán theo tổng tiền: " & strErr
                             Else
-                                Dim strSQL As String = ""
-                                ClsThanhToan.TinhTienBN(MaKCB, TinhTienBNOptions.Tt, strSQL, Nothing)
-                                If Not strSQL.IsNullOrEmpty Then
-                                    ErrorMessage(strSQL, "", True, True)
+                                Dim strErrTinhTien As String = ""
+                                ClsThanhToan.TinhTienBN(MaKCB, TinhTienBNOptions.Tt, strErrTinhTien, Nothing)
+                                If Not strErrTinhTien.IsNullOrEmpty Then
+                                    ErrorMessage(strErrTinhTien, "", True, True)
                                 End If
                                 MsgBox("Thực hiện thành công!", "", MessageBoxButtons.OK, MessageBoxIcon.Information, MessageBoxDefaultButton.Button1, Nothing, 0)
                                 ReLoad(Datas.ThanhToanTongBHYTTuNhan)

@@ -54,7 +54,7 @@ Partial Public Class frmThanhToanVpNgoaiTru
                 If e.ColumnIndex = dtcDaRaVien.Index Then
                     ' A null ngayrv means the visit is not finished, otherwise the finishing time
                     ' is shown.
-                    e.ToolTipText = If(Not CBool(IsDBNull(r("ngayrv"))), "Bệnh nhân đã kết thúc khám bệnh vào " & CDate(r("ngayrv")).ToString("dd/MM/yyyy HH:mm:ss"), "Bênh nhân chưa kết thúc khám bệnh")
+                    e.ToolTipText = If(Not IsDBNull(r("ngayrv")), "Bệnh nhân đã kết thúc khám bệnh vào " & CDate(r("ngayrv")).ToString("dd/MM/yyyy HH:mm:ss"), "Bênh nhân chưa kết thúc khám bệnh")
                 ElseIf e.ColumnIndex = dtcDaThuHet.Index Then
                     e.ToolTipText = If(IsDBNull(r("dathuhet"), False), "Bênh nhân đã thu hết chi phí", "Bênh nhân chưa thu hết chi phí")
                 ElseIf e.ColumnIndex = dtcDaXongCLS.Index Then

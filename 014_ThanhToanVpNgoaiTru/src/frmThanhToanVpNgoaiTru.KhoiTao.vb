@@ -76,8 +76,7 @@ Partial Public Class frmThanhToanVpNgoaiTru
                 End If
             End If
             ' Assigning Nothing clears the grid and shows a count of 0.
-            Dim iCount As Integer = If(value Is Nothing, 0, value.Rows.Count)
-            lblSoLuong.Text = "Tổng số: " & iCount
+            lblSoLuong.Text = "Tổng số: " & If(value Is Nothing, 0, value.Rows.Count)
             ' The grid is bound only after the extra columns exist, so it sees them at binding
             ' time.
             dtgDanhSachBN.DataSource = value

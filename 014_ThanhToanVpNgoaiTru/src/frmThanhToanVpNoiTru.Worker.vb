@@ -206,9 +206,9 @@ Partial Public Class frmThanhToanVpNoiTru
 
                             'Hậu kiểm: Nếu kiểm tra và có lỗi thì ko chạy nữa
                             If IsNullOrEmpty(ThongBaoLoi) Then
-                                Dim thanhTocThanhToan As ThanhToanOptions = ThanhToanOptions.Mac_ReadOnlyThanhToanVpngt
+                                Dim tuyChonThanhToan As ThanhToanOptions = ThanhToanOptions.Mac_ReadOnlyThanhToanVpngt
 
-                                LrHelperCore.LrHelpersThanhToan.ClsThanhToanBase.ThanhToanBNdb(db, DongHienTai.Item("makcb"), _ngayRv, Nothing, thanhTocThanhToan, ThongBaoLoi, dtTemp)
+                                LrHelperCore.LrHelpersThanhToan.ClsThanhToanBase.ThanhToanBNdb(db, DongHienTai.Item("makcb"), _ngayRv, Nothing, tuyChonThanhToan, ThongBaoLoi, dtTemp)
 
                                 ' {{makcb}} yields a literal "{makcb}" that the next line replaces
                                 ' with the code in braces. For code KCB01 the text starts "{KCB01}
@@ -401,7 +401,7 @@ Partial Public Class frmThanhToanVpNoiTru
         Public Sub _bgProgressChanged(ByVal obj As Object, ByVal ee As System.ComponentModel.DoWorkEventArgs)
             ' Cross-thread checks are switched off while this loop runs and restored on exit; the
             ' labels are written on the UI thread.
-            Dim _stopThread = Control.CheckForIllegalCrossThreadCalls
+            Dim _checkCrossThread = Control.CheckForIllegalCrossThreadCalls
             Control.CheckForIllegalCrossThreadCalls = False
 
             Thread.CurrentThread.CurrentCulture = VanHoa
@@ -413,29 +413,29 @@ Partial Public Class frmThanhToanVpNoiTru
             Do While frm._bgDoWork IsNot Nothing AndAlso frm._bgDoWork.IsBusy
                 If frm.AccessFlag = AccessFlags.Flag1 Then Exit Do
 
-                Dim _duKien = DateTime.Now - ThoiGianBatDau
-                Dim _duKienMs As Integer = CInt(_duKien.TotalMilliseconds)
+                Dim _daQua = DateTime.Now - ThoiGianBatDau
+                Dim _daQuaMs As Integer = CInt(_daQua.TotalMilliseconds)
 
                 'Cập nhật mỗi giây
                 frm.Invoke(New MethodInvoker(Sub()
-                    frm.lblHoanThanh.Text = (ChiSo + 1) & "/" & DanhSachDong.Count & " - " & SoThanhCong & "/" & SoLoi & " - " & Round(CDec(_duKienMs / (ChiSo + 1)), 1) & "ms/bn"
-                    frm.ToolTip.SetToolTip(frm.lblHoanThanh, "Đã xong: " & ChiSo & "/Tổng số: " & DanhSachDong.Count & " - Thành công: " & SoThanhCong & "/Thất bại: " & SoLoi & " - Tốc độ trung bình: " & Round(CDec(_duKienMs / (ChiSo + 1)), 1) & "ms/bn")
+                    frm.lblHoanThanh.Text = (ChiSo + 1) & "/" & DanhSachDong.Count & " - " & SoThanhCong & "/" & SoLoi & " - " & Round(CDec(_daQuaMs / (ChiSo + 1)), 1) & "ms/bn"
+                    frm.ToolTip.SetToolTip(frm.lblHoanThanh, "Đã xong: " & ChiSo & "/Tổng số: " & DanhSachDong.Count & " - Thành công: " & SoThanhCong & "/Thất bại: " & SoLoi & " - Tốc độ trung bình: " & Round(CDec(_daQuaMs / (ChiSo + 1)), 1) & "ms/bn")
                     ' Elapsed time is split into hours, minutes and seconds. For example, 3,723,000 ms
                     ' shows as "→ 01:02:03 ←".
-                    frm.lblDaQua.Text = String.Format("→ {0} ←", (_duKienMs \ 3600000).ToString.PadLeft(2, "0"c) & ":" &
-                                                                  ((_duKienMs Mod 3600000) \ 60000).ToString.PadLeft(2, "0"c) & ":" &
-                                                                  ((_duKienMs Mod 60000) \ 1000).ToString.PadLeft(2, "0"c))
+                    frm.lblDaQua.Text = String.Format("→ {0} ←", (_daQuaMs \ 3600000).ToString.PadLeft(2, "0"c) & ":" &
+                                                                  ((_daQuaMs Mod 3600000) \ 60000).ToString.PadLeft(2, "0"c) & ":" &
+                                                                  ((_daQuaMs Mod 60000) \ 1000).ToString.PadLeft(2, "0"c))
                     ' Finish time is the average per row times the rows left, counting the current row
                     ' as done. For example, 20,000 ms at ChiSo 3 of 10 rows gives 5,000 ms × 6, so now
                     ' + 30 s.
-                    frm.lblDuKien.Text = "Dự kiến: " & DateTime.Now.AddMilliseconds(_duKienMs / (ChiSo + 1) * (DanhSachDong.Count - ChiSo - 1)).ToString("HH:mm:ss")
+                    frm.lblDuKien.Text = "Dự kiến: " & DateTime.Now.AddMilliseconds(_daQuaMs / (ChiSo + 1) * (DanhSachDong.Count - ChiSo - 1)).ToString("HH:mm:ss")
 
                     System.Windows.Forms.Application.DoEvents()
                 End Sub))
                 System.Threading.Thread.Sleep(1000)
             Loop
 
-            Control.CheckForIllegalCrossThreadCalls = _stopThread
+            Control.CheckForIllegalCrossThreadCalls = _checkCrossThread
         End Sub
     End Class
 #End Region

@@ -60,22 +60,21 @@ Partial Public Class frmThanhToanVpNoiTru
             ' assignment of the same table from adding a duplicate column, which
             ' DataColumnCollection would reject.
             If Not value Is Nothing Then
-                Dim dtcNTD As DataColumn = Nothing
+                Dim oCol As DataColumn = Nothing
                 If Not value.Columns.Contains("chon") Then
-                    dtcNTD = New DataColumn("chon", GetType(Boolean))
-                    dtcNTD.DefaultValue = False
-                    value.Columns.Add(dtcNTD)
+                    oCol = New DataColumn("chon", GetType(Boolean))
+                    oCol.DefaultValue = False
+                    value.Columns.Add(oCol)
                 End If
                 If Not value.Columns.Contains("loi") Then
-                    dtcNTD = New DataColumn("loi", GetType(Boolean))
-                    dtcNTD.DefaultValue = False
-                    value.Columns.Add(dtcNTD)
+                    oCol = New DataColumn("loi", GetType(Boolean))
+                    oCol.DefaultValue = False
+                    value.Columns.Add(oCol)
                 End If
             End If
 
             ' A Nothing table counts as 0 rows, so clearing the grid shows "Tổng số: 0".
-            Dim cnt As Integer = If(value Is Nothing, 0, value.Rows.Count)
-            lblSoLuong.Text = "Tổng số: " & cnt
+            lblSoLuong.Text = "Tổng số: " & If(value Is Nothing, 0, value.Rows.Count)
             dtgDanhSachBN.DataSource = value
             ' Grid columns whose DataPropertyName is missing from the new table are hidden, and
             ' those present are shown again. The tick and view-tests button columns are skipped,

@@ -36,12 +36,12 @@ Partial Public Class frmThanhToanXa
 
         ' Only the item code and item name columns drive the picker.
         If _bFlgIgnore OrElse
-           Not {CInt(dtcMaHH.Index), CInt(dtcTenHH.Index)}.Contains(dtgChiTiet.CurrentCell.ColumnIndex) Then Exit Sub
+           Not {dtcMaHH.Index, dtcTenHH.Index}.Contains(dtgChiTiet.CurrentCell.ColumnIndex) Then Exit Sub
 
         ' Remembers which column started the entry.
         _colKeChiPhi = dtgChiTiet.Columns(dtgChiTiet.CurrentCell.ColumnIndex)
 
-        Dim cNHANH As String = ""
+        Dim sLoi As String = ""
         Dim dtBg As Date = DateTime.Now
         Dim dtNow As Date = dtBg
         WriteLineConsole(dtNow.ToString("dd/MM/yyyy HH:mm") & " - dtgChiTiet_CurrentCellDirtyStateChanged >>>", True)
@@ -49,9 +49,9 @@ Partial Public Class frmThanhToanXa
         ' Integer.MinValue means the slip is not saved yet. The header is saved before the first
         ' item is keyed in, and on error we leave so no line is entered against an unsaved header.
         If MaThanhToanXa = Integer.MinValue Then
-            LuuDortalorPhieu(False, False, cNHANH)
-            If Not IsNullOrEmpty(cNHANH) Then
-                ErrorMessage(cNHANH, "", True, True)
+            LuuDortalorPhieu(False, False, sLoi)
+            If Not IsNullOrEmpty(sLoi) Then
+                ErrorMessage(sLoi, "", True, True)
                 Exit Sub
             End If
 
@@ -71,8 +71,8 @@ Partial Public Class frmThanhToanXa
         WriteLineConsole(dtNow.ToString("dd/MM/yyyy HH:mm") & " - dtgChiTiet_CurrentCellDirtyStateChanged <<< - " & (dtNow - dtBg).TotalMilliseconds, True)
 
         NapDuLieuTienIch()
-        If Not IsNullOrEmpty(cNHANH) Then
-            ErrorMessage(cNHANH, "", True, True)
+        If Not IsNullOrEmpty(sLoi) Then
+            ErrorMessage(sLoi, "", True, True)
         End If
     End Sub
 
@@ -85,9 +85,9 @@ Partial Public Class frmThanhToanXa
         ' current number does nothing.
         If e.KeyCode = Keys.Enter OrElse e.KeyCode = (Keys.Shift Or Keys.Enter) Then
             If txtSoPhieu.Text <> SoPhieu Then
-                Dim cNHANH As String = ""
-                TryParseSoPhieu(txtSoPhieu.Text, cNHANH)
-                If Not IsNullOrEmpty(cNHANH) Then ErrorMessage(cNHANH, "", True, True)
+                Dim sLoi As String = ""
+                TryParseSoPhieu(txtSoPhieu.Text, sLoi)
+                If Not IsNullOrEmpty(sLoi) Then ErrorMessage(sLoi, "", True, True)
 
                 e.Handled = True
             End If
@@ -103,10 +103,10 @@ Partial Public Class frmThanhToanXa
         Handles txtSoPhieu.Validating
 
         If _bFlgIgnore Then Exit Sub
-        Dim cNHANH As String = ""
+        Dim sLoi As String = ""
         ' Unparsable text is reverted instead of cancelling, so focus can still leave. The error
         ' text is not shown here.
-        If Not TryParseSoPhieu(txtSoPhieu.Text, cNHANH) Then
+        If Not TryParseSoPhieu(txtSoPhieu.Text, sLoi) Then
             txtSoPhieu.Text = SoPhieu
         End If
     End Sub
@@ -138,7 +138,7 @@ Partial Public Class frmThanhToanXa
         Handles dtgLuoiTienIch.SelectionChanged
 
         If _bFlgIgnore Then Exit Sub
-        Dim cNHANH As String = ""
+        Dim sLoi As String = ""
 
         If dtgLuoiTienIch.CurrentRow IsNot Nothing Then
             Dim rRow As DataRow = DefaultViewTi(dtgLuoiTienIch.CurrentRow.Index).Row
@@ -147,7 +147,7 @@ Partial Public Class frmThanhToanXa
                 ' khongtinhton. It is read for the item, batch, expiry and unit price, at the slip
                 ' date and for the slip's station.
                 Dim aTon() As Object = duLieuLamViec_.StoredExecReturn("spgetsltonthuc", _
-                                                                    cNHANH, _
+                                                                    sLoi, _
                                                                     New String() {"tonkho", "-1"}, _
                                                                     "mahh", SqlDbType.Int, rRow("mahh"), _
                                                                     "ngay", SqlDbType.DateTime, _rDortalorPhieu("ngay"), _
@@ -157,7 +157,7 @@ Partial Public Class frmThanhToanXa
                                                                     "makk", SqlDbType.Int, _rDortalorPhieu("matuyenduoi"), _
                                                                     "tonkho", SqlDbType.Decimal, DBNull.Value)
 
-                If IsNullOrEmpty(cNHANH) AndAlso aTon IsNot Nothing Then
+                If IsNullOrEmpty(sLoi) AndAlso aTon IsNot Nothing Then
                     ' Write only when the value differs, so an unchanged row is not edited.
                     If aTon.Count >= 1 AndAlso Not rRow("tonkho").Equals(aTon(0)) Then
                         Const cCOL As String = "tonkho"
@@ -174,12 +174,12 @@ Partial Public Class frmThanhToanXa
                 Else
                     ' A Nothing result with no error text still gets a message, so the user is
                     ' always told.
-                    cNHANH = "Lỗi khi nạp lại tồi kho: " & IsNullOrEmpty(cNHANH, "Dữ liệu Nothing.")
+                    sLoi = "Lỗi khi nạp lại tồi kho: " & IsNullOrEmpty(sLoi, "Dữ liệu Nothing.")
                 End If
             End If
         End If
-        If Not IsNullOrEmpty(cNHANH) Then
-            ErrorMessage(cNHANH, "", True, True)
+        If Not IsNullOrEmpty(sLoi) Then
+            ErrorMessage(sLoi, "", True, True)
         End If
 
     End Sub
@@ -310,10 +310,10 @@ Partial Public Class frmThanhToanXa
 
             InitInterface()
 
-            Dim cNHANH As String = ""
+            Dim sLoi As String = ""
             ' Catalogs for the summary view are loaded only the first time, while mtsTuyenDuoi has
             ' no data source.
-            If mtsTuyenDuoi.DataSource Is Nothing Then KhoiTaoDanhMuc(cNHANH)
+            If mtsTuyenDuoi.DataSource Is Nothing Then KhoiTaoDanhMuc(sLoi)
 
             ReLoad(Datas.ChiPhiTongHop, True)
         End If
@@ -370,7 +370,7 @@ Partial Public Class frmThanhToanXa
         Handles grsTimPhieu.SearchingEnd
 
         ' Match on the exact slip number text.
-        Dim rChiPhi As DataRow =
+        Dim rPhieu As DataRow =
                 SrcDsPhieu?.Rows.Cast(Of DataRow)().
                            Where(Function(r As DataRow) r.Item("sophieu").ToString = grsTimPhieu.Text).
                            FirstOrDefault()
@@ -382,10 +382,10 @@ Partial Public Class frmThanhToanXa
                                            dtgDsPhieu.FirstDisplayedCell.ColumnIndex))
 
         ' Group header rows are skipped. With no exact number match, the current cell is cleared.
-        Dim dr As DataGridViewRow = If(rChiPhi Is Nothing, Nothing,
+        Dim dr As DataGridViewRow = If(rPhieu Is Nothing, Nothing,
                                        dtgDsPhieu.Rows.Cast(Of DataGridViewRow)().
                                                   Where(Function(row As DataGridViewRow) Not grgDsPhieu.IsGroupHeader(row) AndAlso
-                                                                                         row.Cells(dtcSoPhieu.Index).Value = rChiPhi.Item("sophieu").ToString).
+                                                                                         row.Cells(dtcSoPhieu.Index).Value = rPhieu.Item("sophieu").ToString).
                                                   FirstOrDefault())
 
 
@@ -438,8 +438,8 @@ Partial Public Class frmThanhToanXa
             ' rbbXemPhieu_CheckedChanged. NapPhieu then loads the chosen slip.
             rbbXemPhieu.Checked = True
 
-            Dim cNHANH As String = ""
-            NapPhieu(iPhieu, cNHANH)
+            Dim sLoi As String = ""
+            NapPhieu(iPhieu, sLoi)
         End If
     End Sub
 

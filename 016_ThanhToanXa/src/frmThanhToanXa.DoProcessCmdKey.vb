@@ -16,7 +16,7 @@ Partial Public Class frmThanhToanXa
         ' Walks down nested ActiveControl properties (containers, user controls) through late
         ' binding to reach the innermost focused control.
         While cntrl IsNot Nothing AndAlso cntrl.GetType().GetProperty("ActiveControl") IsNot Nothing
-            cntrl = CType(cntrl, Object).ActiveControl
+            cntrl = cntrl.ActiveControl
         End While
 
         '-------------------------------
@@ -68,8 +68,7 @@ Partial Public Class frmThanhToanXa
             Else
                 '--- Ngay 18/04/2016 --- Xac nhan neu dang THEM
                 If AccessFlag = LrHelperCore.AccessFlags.Them AndAlso MaThanhToanXa <> Integer.MinValue Then
-                    Dim bln = ModMsgBox.MsgBox("Bạn có chắc chắn muốn hủy bỏ phiếu đang thêm?", "Thanh toán xã", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, Nothing, 0) = Windows.Forms.DialogResult.Yes
-                    If bln Then btnThoat.PerformClick()
+                    If ModMsgBox.MsgBox("Bạn có chắc chắn muốn hủy bỏ phiếu đang thêm?", "Thanh toán xã", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, Nothing, 0) = Windows.Forms.DialogResult.Yes Then btnThoat.PerformClick()
                 Else
                     btnThoat.PerformClick()
                 End If
@@ -119,18 +118,18 @@ Partial Public Class frmThanhToanXa
 
         ' _bFlgCmdKey is held during cursor movement and cleared on both exits only if it was
         ' clear on entry.
-        Dim flatTmp = _bFlgCmdKey
-        If Not flatTmp Then _bFlgCmdKey = True
+        Dim bFlgCmdKey = _bFlgCmdKey
+        If Not bFlgCmdKey Then _bFlgCmdKey = True
 
         If (cntrl IsNot dtgDsPhieu AndAlso ModDiChuyenConTro.DiChuyenConTro(keyData, cntrl, False, If(_colKeChiPhi Is Nothing, Nothing, _colKeChiPhi.Name), dtcTyLe.Name, Nothing, False, True)) Then
             ' After a move, a pending _cellRestore puts the grid back on that cell and is used
             ' only once.
             If _cellRestore IsNot Nothing Then dtgChiTiet.CurrentCell = dtgChiTiet.Rows(_cellRestore.RowIndex).Cells(_cellRestore.ColumnIndex) : _cellRestore = Nothing
-            If Not flatTmp Then _bFlgCmdKey = False
+            If Not bFlgCmdKey Then _bFlgCmdKey = False
             Return True
         End If
 
-        If Not flatTmp Then _bFlgCmdKey = False
+        If Not bFlgCmdKey Then _bFlgCmdKey = False
 
         Return MyBase.ProcessCmdKey(msg, keyData)
     End Function

@@ -160,9 +160,9 @@ Partial Public Class frmThanhToanXa
             rChiPhi("tienbn") = 0
         End If
         If refresh Then
-            Dim iRow = dtgChiTiet.Rows.Cast(Of DataGridViewRow) _
+            Dim dgvRow = dtgChiTiet.Rows.Cast(Of DataGridViewRow) _
                 .Where(Function(row) TryCast(row.DataBoundItem, DataRowView) IsNot Nothing AndAlso TryCast(row.DataBoundItem, DataRowView).Row Is rChiPhi).FirstOrDefault()
-            If (iRow IsNot Nothing) Then dtgChiTiet.InvalidateRow(iRow.Index)
+            If (dgvRow IsNot Nothing) Then dtgChiTiet.InvalidateRow(dgvRow.Index)
         End If
     End Sub
     Protected Friend Sub CapNhatTienPh(Optional ByVal refresh As Boolean = True)

@@ -67,10 +67,10 @@ Partial Public Class frmThanhToanXa
         Dim dNow As Date = LrHelperCore.ModSoldarenHel.Now
         ' Only the caller that first sets the ignore flag clears it again, so an outer caller that
         ' already holds the flag keeps it after this step.
-        Dim _B As Boolean = _bFlgIgnore
-        If Not _B Then _bFlgIgnore = True
+        Dim bFlgIgnore As Boolean = _bFlgIgnore
+        If Not bFlgIgnore Then _bFlgIgnore = True
         DoGetData(, frmThanhToanXa.Datas.CauHinhTienIch, True, msg)
-        If Not _B Then _bFlgIgnore = False
+        If Not bFlgIgnore Then _bFlgIgnore = False
         If Not LrSystemCore.ModPrirenorSys.IsNullOrEmpty(msg) Then GoTo _Exit
 
         Me.Refresh()
@@ -133,10 +133,10 @@ Partial Public Class frmThanhToanXa
         Dim bWait As Boolean = IsWaitCursor()
         If Not bWait Then SetCursor(Cursors.WaitCursor)
 
-        Dim newVal As Integer, maDonVi As String
+        Dim newVal As Integer, sMaThe As String
         Dim dtmp, dortalorPhieu As DataTable, s As String
 
-        newVal = 0 : maDonVi = ""
+        newVal = 0 : sMaThe = ""
         dtmp = Nothing
 
         ' The last header defaults come from the ini key "_DortalorPhieu". A table with no rows
@@ -311,7 +311,7 @@ Partial Public Class frmThanhToanXa
             mtsMaThe.DataSource = dtmp
         Else
             ' Card codes are held in the String variable rather than in the Integer newVal.
-            maDonVi = If(AccessFlag = LrHelperCore.AccessFlags.Add, Nothing, LrSystemCore.ModPrirenorSys.IsDBNull(_rDortalorPhieu("mathe")))
+            sMaThe = If(AccessFlag = LrHelperCore.AccessFlags.Add, Nothing, LrSystemCore.ModPrirenorSys.IsDBNull(_rDortalorPhieu("mathe")))
             txtMaThe.DataSource = dtmp
             If dtmp.Rows.Count > 0 Then
                 If AccessFlag = LrHelperCore.AccessFlags.Add Then
@@ -319,7 +319,7 @@ Partial Public Class frmThanhToanXa
                         txtMaThe.SelectedValue = dortalorPhieu.Rows(0)("mathe")
                     End If
                 Else
-                    txtMaThe.SelectedValue = maDonVi
+                    txtMaThe.SelectedValue = sMaThe
                 End If
             End If
         End If
@@ -389,18 +389,18 @@ _GoToExitFunction:
 
         Dim msg As String = ""
         ' With no current cell, the key becomes Integer.MinValue.
-        Dim _r As DataRow = If(dtgChiTiet.CurrentCell Is Nothing, Nothing, DefaultViewCt(dtgChiTiet.CurrentCell.RowIndex).Row)
-        Dim maKhoanR As Integer = If(_r Is Nothing, Integer.MinValue, _r("makhoangr"))
+        Dim rCT As DataRow = If(dtgChiTiet.CurrentCell Is Nothing, Nothing, DefaultViewCt(dtgChiTiet.CurrentCell.RowIndex).Row)
+        Dim maKhoanR As Integer = If(rCT Is Nothing, Integer.MinValue, rCT("makhoangr"))
         If _bFlgReloadTienIch OrElse maKhoanR <> _maKhoanHT Then
 
             ' The previous key is kept so a failed load can restore it, and the next call then
             ' tries again instead of treating the line as already loaded.
             Dim maKhoanHT As Integer = Me._maKhoanHT
             Me._maKhoanHT = maKhoanR
-            Dim _B = Me._bFlgIgnore
-            If Not _B Then _bFlgIgnore = True
+            Dim bFlgIgnore = Me._bFlgIgnore
+            If Not bFlgIgnore Then _bFlgIgnore = True
             DoGetData(MaThanhToanXa, frmThanhToanXa.Datas.DuLieuTienIch, True, msg)
-            If Not _B Then _bFlgIgnore = False
+            If Not bFlgIgnore Then _bFlgIgnore = False
             If Not LrSystemCore.ModPrirenorSys.IsNullOrEmpty(msg) Then
                 Me._maKhoanHT = maKhoanHT
             Else ' Neu thanh cong thi luu lai ...

@@ -25,7 +25,7 @@ Partial Public Class frmThanhToanXa
       End If
 
       Dim dtChiTiet As DataTable = Nothing, rChiTiet As DataRow = Nothing
-      Dim sKeyLuuVet As String = ""
+      Dim sNoiDungLuuVet As String = ""
 
       If rChiPhi("ladichvu") Then
          ' With no detail key yet, the filter uses Long.MinValue, so the table comes back empty
@@ -117,14 +117,14 @@ Partial Public Class frmThanhToanXa
       ' The audit text reads RowState and the Original versions, so it must be built before
       ' AcceptChanges below. Built afterwards, every line would log as an edit with identical
       ' old and new values.
-      sKeyLuuVet = (If(rChiPhi.RowState = DataRowState.Added, "Thêm", "Sửa") & " chi phí [" & rChiPhi("tenhh").ToString &
+      sNoiDungLuuVet = (If(rChiPhi.RowState = DataRowState.Added, "Thêm", "Sửa") & " chi phí [" & rChiPhi("tenhh").ToString &
                     "] (MaThanhToanXa: " & rChiPhi("mathanhtoanxa").ToString &
                     "; MaThanhToanXaCt = " & rChiPhi("mathanhtoanxact").ToString &
                     "; MaView: " & rChiPhi("maview").ToString &
                     "; MaHH: " & rChiPhi("mahh").ToString &
                     ") trên phiếu thanh toán xã {" & SoPhieu & "}.")
       ' The old item is listed only when mahh changed on an edited line.
-      sKeyLuuVet &= vbCrLf & If(rChiPhi.RowState = DataRowState.Added OrElse rChiPhi("mahh", DataRowVersion.Original).Equals(rChiPhi("mahh")), "", "Chi phí cũ: [" & rChiPhi("tenhh", DataRowVersion.Original).ToString & "] (" & "MaView: " & rChiPhi("maview", DataRowVersion.Original) & "; MaHH: " & rChiPhi("mahh", DataRowVersion.Original) & "); ") &
+      sNoiDungLuuVet &= vbCrLf & If(rChiPhi.RowState = DataRowState.Added OrElse rChiPhi("mahh", DataRowVersion.Original).Equals(rChiPhi("mahh")), "", "Chi phí cũ: [" & rChiPhi("tenhh", DataRowVersion.Original).ToString & "] (" & "MaView: " & rChiPhi("maview", DataRowVersion.Original) & "; MaHH: " & rChiPhi("mahh", DataRowVersion.Original) & "); ") &
 If(rChiPhi.RowState = DataRowState.Added, "", "Số lượng cũ: " & FormatNumber(rChiPhi("soluong", DataRowVersion.Original), iDinhDangSoLuong_, 0, True) & " - ") & "Số lượng mới: " & FormatNumber(rChiPhi("soluong"), iDinhDangSoLuong_, 0, True) & "; " &
 If(rChiPhi.RowState = DataRowState.Added, "", "Đơn giá cũ: " & FormatNumber(rChiPhi("dongia", DataRowVersion.Original), iDinhDangGia_, 0, True) & " - ") & "Đơn giá mới: " & FormatNumber(rChiPhi("dongia"), iDinhDangGia_, 0, False) & "; " &
 If(rChiPhi.RowState = DataRowState.Added, "", "Tỷ lệ cũ: " & FormatNumber(rChiPhi("tyle", DataRowVersion.Original), iDinhDangGia_, 0, True) & " - ") & "Tỷ lệ mới: " & FormatNumber(rChiPhi("tyle"), iDinhDangGia_, 0, False) & "; " &
@@ -133,9 +133,9 @@ If(rChiPhi.RowState = DataRowState.Added, "", "Thành tiền cũ: " & FormatNumb
       ' dtChiTiet is loaded only for service lines, so the same flag guards this write.
       If rChiPhi("ladichvu") Then duLieuLamViec_.CNDatatable(dtChiTiet, TbNames.ThanhToanXaCt, msg, True)
 
-      sKeyLuuVet &= vbCrLf & If(IsNullOrEmpty(msg), "thành công.", "thất bại. Lỗi: " & msg)
+      sNoiDungLuuVet &= vbCrLf & If(IsNullOrEmpty(msg), "thành công.", "thất bại. Lỗi: " & msg)
       ' The entry is logged whether the save succeeded or not.
-      ModQuavoVia.LuuVetNguoiDung(DuLieuLV.NghiepVuGhi, sKeyLuuVet, KeyLuuVet, 0L, "")
+      ModQuavoVia.LuuVetNguoiDung(DuLieuLV.NghiepVuGhi, sNoiDungLuuVet, KeyLuuVet, 0L, "")
 
       ' AcceptChanges runs only on success. For medicine lines this matters: the row then reads
       ' Unchanged, so the early return skips it and the procedure is not called a second time.

@@ -43,7 +43,7 @@ Partial Public Class frmThietLapChenh
             ' key to be mathanhtoan.
             Dim rowDaThu = (From r As DataRow In rows Where
                             r.RowState <> DataRowState.Deleted AndAlso (
-                                   r.Item("loai", DataRowVersion.Original) = CType(XConst.LoaiThanhToan, Integer) AndAlso
+                                   r.Item("loai", DataRowVersion.Original) = XConst.LoaiThanhToan AndAlso
                                    (Not IsDBNull(r.Item("mathanhtoan", DataRowVersion.Original)) AndAlso
                                     Not IsDBNull(_tbChiPhiBNTt.Rows.Find(New Object() {r.Item("mathanhtoan", DataRowVersion.Original)}).Item("mathanhtoan")) AndAlso
                                     Not IsDBNull(_tbChiPhiBNTt.Rows.Find(New Object() {r.Item("mathanhtoan", DataRowVersion.Original)}).Item("sutk")))
@@ -79,13 +79,13 @@ Partial Public Class frmThietLapChenh
                 GoTo OutFunc
             End If
 
-            Dim sIcd10 = ""
-            ' sIcd10 receives any error text from the fee recalculation. It is shown to the user
+            Dim msgTt = ""
+            ' msgTt receives any error text from the fee recalculation. It is shown to the user
             ' but does not make the save fail, because msg is left unchanged.
-            ClsThanhToan.TinhTienBN(MaKCB, TinhTienBNOptions.KhongChay_LayDsChiPhiThayDoi, sIcd10, Nothing)
+            ClsThanhToan.TinhTienBN(MaKCB, TinhTienBNOptions.KhongChay_LayDsChiPhiThayDoi, msgTt, Nothing)
 
-            If Not IsNullOrEmpty(sIcd10) Then
-                ErrorMessage(sIcd10)
+            If Not IsNullOrEmpty(msgTt) Then
+                ErrorMessage(msgTt)
             End If
         End If
 
@@ -357,7 +357,7 @@ OutFunc:
     Private Sub btnXoa_Click(sender As Object, e As EventArgs) Handles btnXoa.Click
         ' Both view and delete rights are required.
         If Not (CheckQuyen(LoaiQuyen.VienPhi, QuyenCS, ChucNang.Xem, "", True, "", "", True) AndAlso CheckQuyen(LoaiQuyen.VienPhi, QuyenCS, ChucNang.Xoa, "", True, "", "", True)) Then Exit Sub
-        Dim sIcd10 = ""
+        Dim msgTt = ""
         ' Patient status is reloaded before the paid check so the check uses current data.
         If Not ReLoad(Datas.TrangThaiBN) Then GoTo Finish
 
@@ -370,15 +370,15 @@ OutFunc:
         If ModMsgBox.MsgBox("Bạn có chắc chắn muốn xóa thiết lập có tiền chênh trên tất cả các chi phí (chưa phát sinh tiền thu) và tính lại tiền cho bệnh nhân?", "",
                   MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button1, Nothing, 0) <> Windows.Forms.DialogResult.Yes Then GoTo Finish
 
-        ClsThanhToan.TinhTienBN(MaKCB, TinhTienBNOptions.TinhLai_XoaThietLapChenh, sIcd10, Nothing)
-        Dim s = <s>{<%= MaKCB %>} Xóa tất thiết lập có tiền chênh trên tất cả chi phí (Trừ các chi phí đã thu) và tính lại tiền cho bệnh nhân {<%= MaKCB %>} <%= If(IsNullOrEmpty(sIcd10), "thành công", "lỗi: " & sIcd10) %>.</s>
+        ClsThanhToan.TinhTienBN(MaKCB, TinhTienBNOptions.TinhLai_XoaThietLapChenh, msgTt, Nothing)
+        Dim s = <s>{<%= MaKCB %>} Xóa tất thiết lập có tiền chênh trên tất cả chi phí (Trừ các chi phí đã thu) và tính lại tiền cho bệnh nhân {<%= MaKCB %>} <%= If(IsNullOrEmpty(msgTt), "thành công", "lỗi: " & msgTt) %>.</s>
         Dim sLV = CStr(s)
 
         ' Logged whether the recalculation succeeded or not.
         LuuVetNguoiDung(DuLieuLV.DuLieuCLS_CTmobs, sLV, KeyLuuVet, 0, "")
 
-        If Not IsNullOrEmpty(sIcd10) Then
-            ErrorMessage(sIcd10)
+        If Not IsNullOrEmpty(msgTt) Then
+            ErrorMessage(msgTt)
         Else
             ModMsgBox.MsgBox("Thực hiện thành công!!!", "", MessageBoxButtons.OK, MessageBoxIcon.Asterisk, MessageBoxDefaultButton.Button1, Nothing, 0)
         End If

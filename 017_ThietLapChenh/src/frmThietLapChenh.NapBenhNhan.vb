@@ -84,8 +84,8 @@ Partial Public Class frmThietLapChenh
     Public Function NapBenhNhan(ByVal maKCB As String) As Boolean
         Dim msg As String = ""
         ' The cursor is restored only if this call was the one that turned on the wait cursor.
-        Dim isWCurMoi As Boolean = IsWaitCursor()
-        If Not isWCurMoi Then SetCursor(Cursors.WaitCursor)
+        Dim bWait As Boolean = IsWaitCursor()
+        If Not bWait Then SetCursor(Cursors.WaitCursor)
 
         ' _bFlgIgnore is set for the whole load and cleared only by the call that set it, so
         ' nested calls leave it as they found it.
@@ -112,7 +112,7 @@ Partial Public Class frmThietLapChenh
         End If
         If Not isIgnore Then Me._bFlgIgnore = False
         Me.InitInterface()
-        If Not isWCurMoi Then SetCursor(Nothing)
+        If Not bWait Then SetCursor(Nothing)
         If Not IsNullOrEmpty(msg) Then Me.ErrorMessage(msg, "", True, True)
         Return IsNullOrEmpty(msg)
     End Function
@@ -170,14 +170,14 @@ Partial Public Class frmThietLapChenh
             Return True
 
         Else
-            Dim isPcmk As Boolean = Me._bFlgCmdKey
-            If Not isPcmk Then Me._bFlgCmdKey = True
+            Dim bFlgCmdKey As Boolean = Me._bFlgCmdKey
+            If Not bFlgCmdKey Then Me._bFlgCmdKey = True
             ' The administrative control gets the key before any of the form's shortcuts.
             If Me.uctHanhChinh.DoProcessCmdKey(msg, keyData) Then
-                If Not isPcmk Then Me._bFlgCmdKey = False
+                If Not bFlgCmdKey Then Me._bFlgCmdKey = False
                 Return True
             End If
-            If Not isPcmk Then Me._bFlgCmdKey = False
+            If Not bFlgCmdKey Then Me._bFlgCmdKey = False
 
             ' This only enables the print button. It does not return, so the key still goes on to
             ' cursor movement.
@@ -205,8 +205,8 @@ Partial Public Class frmThietLapChenh
     End Function
 
     Private Sub DoGetData(ByVal maKCB As String, Optional ByVal data As Datas = Datas.TatCa, Optional ByVal show As Boolean = True, Optional ByRef msg As String = "")
-        Dim isWCurMoi As Boolean = IsWaitCursor()
-        If Not isWCurMoi Then SetCursor(Cursors.WaitCursor)
+        Dim bWait As Boolean = IsWaitCursor()
+        If Not bWait Then SetCursor(Cursors.WaitCursor)
         msg = ""
 
         ' The filter catalogues are reloaded only when cost data is requested.
@@ -320,8 +320,7 @@ Partial Public Class frmThietLapChenh
             Me.SrcChiPhi = Me._tbChiPhiBN
             Dim sp As Integer = IsNullOrEmpty(Me.txtSoPhieu.SelectedValue, 0)
             If Me._tbDsPhieu IsNot Nothing Then
-                Dim dc As New DataColumn("txtsophieu", GetType(String))
-                Me._tbDsPhieu.Columns.Add(dc)
+                Me._tbDsPhieu.Columns.Add(New DataColumn("txtsophieu", GetType(String)))
                 For Each rw As DataRow In Me._tbDsPhieu.Rows
                     rw("txtsophieu") = rw("sophieu").ToString() & " (" & CDate(rw("ngay")).ToString("dd/MM/yyyy") & ")"
                 Next
@@ -346,7 +345,7 @@ Partial Public Class frmThietLapChenh
         Me._MaKCB = maKCB
         sMakcbLink = Me._MaKCB
 KetThuc:
-        If Not isWCurMoi Then SetCursor(Cursors.Default)
+        If Not bWait Then SetCursor(Cursors.Default)
     End Sub
 
 End Class

@@ -127,9 +127,9 @@ Partial Public Class frmThietLapPhuThu
         ' the status loaded just above. The full reload comes after it, so the grid shows the
         ' recalculated charges.
         If Not IsNullOrEmpty(sMaKCB) AndAlso Not StInfo.DaThanhToan Then
-            Dim errMulti As String = ""
-            ClsThanhToan.TinhTienBN(sMaKCB, LrHelperCore.TinhTienBNOptions.CapNhatChiPhiThayDoi, errMulti, Nothing)
-            If Not IsNullOrEmpty(errMulti) Then ErrorMessage(errMulti, "", False, True)
+            Dim msgTt As String = ""
+            ClsThanhToan.TinhTienBN(sMaKCB, LrHelperCore.TinhTienBNOptions.CapNhatChiPhiThayDoi, msgTt, Nothing)
+            If Not IsNullOrEmpty(msgTt) Then ErrorMessage(msgTt, "", False, True)
         End If
 
         DoGetData(sMaKCB, Datas.TatCa, True, msg)

@@ -45,8 +45,7 @@ Partial Public Class frmThietLapPhuThu
         End Function
 
         Public Function HasUnpaidCharge(rc As DataRow) As Boolean
-            Dim row As DataRow = Enumerable.FirstOrDefault(Enumerable.Where(Enumerable.Cast(Of DataRow)(Me.ParentForm._tbChiPhiBNTt.Rows()), Function(r) If(Not (r("mathanhtoanct") = rc("mathanhtoanct") AndAlso r("dathu")), False, True)))
-            Return row IsNot Nothing
+            Return Enumerable.FirstOrDefault(Enumerable.Where(Enumerable.Cast(Of DataRow)(Me.ParentForm._tbChiPhiBNTt.Rows()), Function(r) If(Not (r("mathanhtoanct") = rc("mathanhtoanct") AndAlso r("dathu")), False, True))) IsNot Nothing
         End Function
     End Class
 End Class
