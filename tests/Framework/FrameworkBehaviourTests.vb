@@ -5,7 +5,7 @@ Imports Xunit
 ''' <summary>The framework behaviour the parts rely on: settings kinds, the stock-closing check, the paired ignore
 ''' flag, the look-up box's empty value, the patient header's rows and the billing header's status object.</summary>
 <Collection("Controls")>
-Public Class FrameworkFixTests
+Public Class FrameworkBehaviourTests
     Shared Sub New()
         ModMsgBox.KhongHienHopThoai = True
     End Sub

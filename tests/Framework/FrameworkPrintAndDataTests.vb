@@ -2,16 +2,16 @@ Imports LrSystemCore
 Imports LrHelperCore
 Imports Xunit
 
-''' <summary>The second round of framework fixes: the department row of the patient header, ValNull of a zero, the
+''' <summary>The framework behaviour of the department row of the patient header, ValNull of a zero, the
 ''' number box's empty text, one print per click, alias.* in the stand-in and the shipped data file.</summary>
 <Collection("Controls")>
-Public Class FrameworkFix2Tests
+Public Class FrameworkPrintAndDataTests
     Shared Sub New()
         ModMsgBox.KhongHienHopThoai = True
     End Sub
 
     Private Shared Function KetNoi(ds As DataSet) As ConnectData
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "fix2_" & Guid.NewGuid().ToString("N") & ".xml")
+        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "framework_" & Guid.NewGuid().ToString("N") & ".xml")
         ds.WriteXml(tep, XmlWriteMode.WriteSchema)
         ModConnectData.duLieuLamViec_ = New ConnectData("SqlServerStandIn.StandInFactory, SqlServerStandIn", "Data Source=" & tep, "standin")
         Return ModConnectData.duLieuLamViec_
@@ -125,7 +125,7 @@ Public Class FrameworkFix2Tests
 
     <Fact>
     Public Sub TepDuLieu_SinhMaVaMauIn()
-        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "fix2_" & Guid.NewGuid().ToString("N") & ".xml")
+        Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "framework_" & Guid.NewGuid().ToString("N") & ".xml")
         IO.File.Copy(IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "LrSystem30.data.xml"), tep)
         Dim db As New ConnectData("SqlServerStandIn.StandInFactory, SqlServerStandIn", "Data Source=" & tep, "standin")
         Dim msg As String = ""
