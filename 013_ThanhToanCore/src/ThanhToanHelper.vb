@@ -250,9 +250,9 @@ Partial Public Class ThanhToanHelper
 
 #Region "Lay ten hh"
     Public Shared Function GetTenChiPhi(ByVal rChiPhi As DataRow, Optional ByVal full As Boolean = False, Optional ByVal original As Boolean = False) As String
-        ' Original is read only for rows that have changed. For Unchanged rows the Current version
-        ' is used.
-        Dim rv As DataRowVersion = If(original = True AndAlso (rChiPhi.RowState <> DataRowState.Unchanged), DataRowVersion.Original, DataRowVersion.Current)
+        ' Original is read only for rows that have one. A newly added row has none, so its Current
+        ' version is used.
+        Dim rv As DataRowVersion = If(original = True AndAlso rChiPhi.HasVersion(DataRowVersion.Original), DataRowVersion.Original, DataRowVersion.Current)
         Dim tenHH As String = rChiPhi("tenhh", rv).ToString
         ' Details are appended only when mahh is not DBNull, giving "tenhh (MaView: …; Số phiếu:
         ' …; Ngày: dd/MM/yyyy)". The internal pelrimex are added only when full is True and

@@ -276,12 +276,12 @@ Public Class TrangThaiBN
     ''' <summary>
     ''' [Thuộc tính] Tên dạng điều trị
     ''' </summary>
-    Public ReadOnly Property TenDangDieuTri As Integer
+    Public ReadOnly Property TenDangDieuTri As String
         Get
             If Not ChkColLoaded("tendangdieutri") Then
                 Throw New Exception("Tên dạng điều trị của bệnh nhân vẫn chưa được nạp.")
             End If
-            Return CType(_DataRow("tendangdieutri"), Integer)
+            Return CType(_DataRow("tendangdieutri"), String)
         End Get
     End Property
 
@@ -374,7 +374,8 @@ Public Class TrangThaiBN
     ''' </summary>
     Public ReadOnly Property NgayRaVien As Date
         Get
-            If Not ChkColLoaded("ngayrv") Then
+            ' DBNull is allowed, so a patient not yet discharged reads as the default Date.
+            If Not ChkColLoaded("ngayrv", True, False) Then
                 Throw New Exception("Trạng thái ngày ra viện của bệnh nhân vẫn chưa được nạp.")
             End If
             Return CType(IsDBNull(_DataRow("ngayrv"), Nothing), Date)
@@ -386,7 +387,7 @@ Public Class TrangThaiBN
     ''' </summary>
     Public ReadOnly Property NgayThanhToan As Date
         Get
-            If Not ChkColLoaded("ngaytt") Then
+            If Not ChkColLoaded("ngaytt", True, False) Then
                 Throw New Exception("Trạng thái ngày thanh toán của bệnh nhân vẫn chưa được nạp.")
             End If
             Return CType(IsDBNull(_DataRow("ngaytt"), Nothing), Date)
@@ -398,7 +399,7 @@ Public Class TrangThaiBN
     ''' </summary>
     Public ReadOnly Property NgayInPhoiCuoi As Date
         Get
-            If Not ChkColLoaded("ngayinphoicuoi") Then
+            If Not ChkColLoaded("ngayinphoicuoi", True, False) Then
                 Throw New Exception("Trạng thái ngày in phơi cuối của bệnh nhân vẫn chưa được nạp.")
             End If
             Return CType(IsDBNull(_DataRow("ngayinphoicuoi"), Nothing), Date)
@@ -410,7 +411,7 @@ Public Class TrangThaiBN
     ''' </summary>
     Public ReadOnly Property DaXuatXML As Boolean
         Get
-            If Not ChkColLoaded("daxuatxml") Then
+            If Not ChkColLoaded("daxuatxml", True, False) Then
                 Throw New Exception("Trạng thái đã xuất XML của bệnh nhân vẫn chưa được nạp.")
             End If
             Return CType(IsDBNull(_DataRow("daxuatxml"), Nothing), Boolean)
@@ -584,11 +585,14 @@ Public Class TrangThaiBN
     ''' <param name="msg">Chuỗi lổi nếu có</param>
     Public Function SetMaKCB(ByVal maKCB As String, Optional ByVal datas As LayTrangThaiBNOptions = LayTrangThaiBNOptions.MacDinh, Optional ByRef msg As String = "") As Boolean
         Dim old As String = Me.MaKCB
+        Dim oldRow As DataRow = _DataRow
         _MaKCB = maKCB
+        ' Another patient starts from a new row, so nothing of the previous patient is kept.
+        If maKCB <> old Then _DataRow = Nothing
         If Not RefreshData(datas, msg) Then
-            ' On failure the previous MaKCB is restored. _DataRow is left as it was, because
-            ' RefreshData changes nothing when the call fails.
+            ' On failure the previous MaKCB and row are restored.
             _MaKCB = old
+            _DataRow = oldRow
             ' The "$$$$" prefix marks the "patient not found" case. It is stripped only here, when
             ' the load fails, so callers of RefreshData and the constructor receive the message
             ' with the marker still in it.
@@ -627,14 +631,13 @@ Public Class TrangThaiBN
                 ElseIf output.Rows.Count > 0 Then
                     ' When a row is already held, the new result is merged into it rather than
                     ' replacing it. Missing columns are added to its table, so loads made with
-                    ' different option sets add up. Values are written into row 0 of that table,
-                    ' so the held row is expected to be the table's first row.
+                    ' different option sets add up.
                     For Each col As DataColumn In output.Columns
                         If Not _DataRow.Table.Columns.Contains(col.ColumnName) Then
                             Dim c As New DataColumn(col.ColumnName, col.DataType)
                             _DataRow.Table.Columns.Add(c)
                         End If
-                        _DataRow.Table.Rows(0)(col.ColumnName) = output.Rows(0)(col.ColumnName)
+                        _DataRow(col.ColumnName) = output.Rows(0)(col.ColumnName)
                     Next
                 End If
             Else

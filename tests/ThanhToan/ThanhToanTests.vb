@@ -345,6 +345,53 @@ Public Class ThanhToanTests
         Assert.Equal("", msg)
     End Sub
 
+    <Fact>
+    Public Sub GetTenChiPhi_TenGoc_DongMoiThemVaDongDaSua()
+        Dim cp = Bang("tenhh", "", "mahh", GetType(Integer))
+        Dim moi = Dong(cp, "tenhh", "Paracetamol")
+        Assert.Equal("Paracetamol", ThanhToanHelper.GetTenChiPhi(moi, False, True))
+        cp.AcceptChanges()
+        moi("tenhh") = "Aspirin"
+        Assert.Equal("Paracetamol", ThanhToanHelper.GetTenChiPhi(moi, False, True))
+    End Sub
+
+    <Fact>
+    Public Sub TrangThaiBN_ChuaRaVien_TenDangDieuTri_DocDuoc()
+        Dim db As New DbGia
+        Dim tt = Bang("makcb", "BN1", "ngayrv", GetType(Date), "ngaytt", GetType(Date), "ngayinphoicuoi", GetType(Date), "tendangdieutri", "")
+        Dong(tt, "tendangdieutri", "Ngoại trú")
+        db.Bang("spgettrangthaibn") = tt
+        Dim bn As New TrangThaiBN("BN1", LayTrangThaiBNOptions.TatCa, db)
+        Assert.Equal(Date.MinValue, bn.NgayRaVien)
+        Assert.Equal(Date.MinValue, bn.NgayThanhToan)
+        Assert.Equal(Date.MinValue, bn.NgayInPhoiCuoi)
+        Assert.Equal("Ngoại trú", bn.TenDangDieuTri)
+    End Sub
+
+    <Fact>
+    Public Sub TrangThaiBN_NapLai_KhongLanDuLieuBenhNhanKhac()
+        Dim db As New DbGia
+        Dim bn1 = Bang("makcb", "BN1", "mabn", "M1", "dathanhtoan", False)
+        Dong(bn1)
+        db.Bang("spgettrangthaibn") = bn1
+        Dim bn As New TrangThaiBN("BN1", LayTrangThaiBNOptions.TatCa, db)
+        ' The next patient's load carries no patient code column.
+        Dim bn2 = Bang("makcb", "BN2", "dathanhtoan", True)
+        Dong(bn2)
+        db.Bang("spgettrangthaibn") = bn2
+        Assert.True(bn.SetMaKCB("BN2", LayTrangThaiBNOptions.TatCa))
+        Assert.True(bn.DaThanhToan)
+        Assert.Equal("", bn.MaBN)
+        ' A state built on the second row of a list refreshes that row, not the first.
+        Dim ds = Bang("makcb", "", "dathanhtoan", False)
+        Dim dau = Dong(ds, "makcb", "BN1")
+        Dim hai = Dong(ds, "makcb", "BN2")
+        Dim tuDong As New TrangThaiBN(hai, db)
+        Assert.True(tuDong.RefreshData(LayTrangThaiBNOptions.DaThanhToan))
+        Assert.True(tuDong.DaThanhToan)
+        Assert.False(CBool(dau("dathanhtoan")))
+    End Sub
+
     ''' <summary>The program's data layer over the SQL Server stand-in, on an empty data file.</summary>
     Private Shared Function MayChu() As CommonComponents.IDatabaseAccess
         Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "thanhtoan_" & Guid.NewGuid().ToString("N") & ".xml")
