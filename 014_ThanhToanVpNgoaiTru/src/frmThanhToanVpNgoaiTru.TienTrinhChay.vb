@@ -90,11 +90,11 @@ Partial Public Class frmThanhToanVpNgoaiTru
                             End If
 
                             Dim ngayTt As Date = Nothing
-                            If Frm.rbbNgayTtTheoNgayRv.Checked Then
+                            If Frm.chkSuaNgayTt.Checked AndAlso Frm.rbbNgayTtTheoNgayRv.Checked Then
                                 ' A discharge date already stored on the row takes priority
                                 ' over the computed ngayRv.
                                 ngayTt = CDate(ModGiapSys.IsDBNull(DrBn("ngayrv"), ngayRv))
-                            ElseIf Frm.rbbNgayRvHienTai.Checked Then
+                            ElseIf Not Frm.chkSuaNgayTt.Checked Then
                                 ngayTt = TgBatDau
                             ElseIf Frm.rbbNgayTtNhap.Checked Then
                                 ngayTt = Frm.uctNgayTt.Value
@@ -149,10 +149,10 @@ Partial Public Class frmThanhToanVpNgoaiTru
                             End If
 
                             If dtDvCH.Rows.Count > 0 Then
-                                ' The date stays Nothing unless the date override and "by
-                                ' registration date" are both checked. Nothing then falls back
-                                ' to db.Now below.
-                                Dim ngayDuyet As Date = If(Not Frm.chkSuaNgayDuyetCLS.Checked, Nothing, If(Frm.rbbDuyetTheoNgayDk.Checked, DrBn("ngaydk"), Nothing))
+                                ' The date stays Nothing unless the date override is checked:
+                                ' then it is the registration date or the date entered. Nothing
+                                ' (also an empty entered date) falls back to db.Now below.
+                                Dim ngayDuyet As Date = If(Not Frm.chkSuaNgayDuyetCLS.Checked, Nothing, If(Frm.rbbDuyetTheoNgayDk.Checked, DrBn("ngaydk"), Frm.uctNgayDuyetCLS.Value))
                                 ' The current user approves unless the staff override is
                                 ' checked.
                                 Dim nvDuyet As Integer = If(Not Frm.chkSuaNvDuyetCLS.Checked, iNguoiDungID_, Frm.txtNhanVien.SelectedValue)

@@ -196,11 +196,11 @@ Partial Public Class frmThanhToanVpNoiTru
 
                             'Ngày rv
                             Dim _ngayRv As Date = Nothing
-                            ' If neither option is checked, _ngayRv stays Nothing and is passed to
-                            ' ThanhToanBNdb as it is.
-                            If frm.rbbNgayTtTheoNgayRv.Checked Then
+                            ' With chkSuaNgayTt unchecked, _ngayRv stays Nothing and ThanhToanBNdb
+                            ' takes the current time.
+                            If frm.chkSuaNgayTt.Checked AndAlso frm.rbbNgayTtTheoNgayRv.Checked Then
                                 _ngayRv = DongHienTai("ngayrv")
-                            ElseIf frm.rbbNgayTtNhap.Checked Then
+                            ElseIf frm.chkSuaNgayTt.Checked AndAlso frm.rbbNgayTtNhap.Checked Then
                                 _ngayRv = frm.uctNgayTt.Value
                             End If
 
@@ -259,7 +259,10 @@ Partial Public Class frmThanhToanVpNoiTru
                                 dNgayThucHienDv = Nothing
 
                                 If frm.chkSuaNgayDuyetCLS.Checked AndAlso frm.rbbDuyetTheoNgayDk.Checked Then
+                                    dNgayThucHienDv = CDate(DongHienTai("ngaydk"))
                                     dNgayThucHienDv = New Date(dNgayThucHienDv.Year, dNgayThucHienDv.Month, dNgayThucHienDv.Day, frm.uctGioDuyetCLS.Value.Hour, frm.uctGioDuyetCLS.Value.Minute, 0)
+                                ElseIf frm.chkSuaNgayDuyetCLS.Checked AndAlso frm.rbbNgayDuyetNhap.Checked Then
+                                    dNgayThucHienDv = frm.uctNgayDuyetCLS.Value
                                 End If
 
                                 'Do
