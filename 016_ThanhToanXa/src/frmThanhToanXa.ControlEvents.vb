@@ -163,11 +163,11 @@ Partial Public Class frmThanhToanXa
                         Const cCOL As String = "tonkho"
                         rRow(cCOL) = aTon(0)
 
-                        Dim rMax As DataRow = _SrcTienIch?.AsEnumerable().FirstOrDefault(Function(c As DataRow) c(cCOL) > rRow(cCOL))
-                        Dim dgr As DataGridViewRow = If(rMax Is Nothing, Nothing,
+                        ' The grid row bound to the refreshed item shows its new stock.
+                        Dim rTon As DataRow = rRow
+                        Dim dgr As DataGridViewRow = If(rTon Is Nothing, Nothing,
                                                         dtgLuoiTienIch.Rows.Cast(Of DataGridViewRow)().
-                                                                           Where(Function(row As DataGridViewRow) row.Cells(dtcMaViewTi.Index).Value = rMax(dtcMaViewTi.Index) AndAlso
-                                                                                                                 row.Cells(dtcLoSX.Index).Value = rMax(dtcLoSX.Index)).
+                                                                           Where(Function(row As DataGridViewRow) DefaultViewTi(row.Index).Row Is rTon).
                                                                            FirstOrDefault())
                         If dgr IsNot Nothing Then dgr.Cells(dtcTonKho.Index).Value = aTon(0)
                     End If
@@ -430,9 +430,9 @@ Partial Public Class frmThanhToanXa
     Private Sub dtgTongHop_CellMouseDoubleClick(ByVal sender As Object,
                                                 ByVal e As System.Windows.Forms.DataGridViewCellMouseEventArgs) _
         Handles dtgTongHop.CellMouseDoubleClick
-        ' Only a plain Ctrl suppresses opening, and group header rows are skipped. A DBNull id
-        ' becomes Integer.MinValue.
-        If ModifierKeys <> Keys.Control AndAlso Not grgTongHop.IsGroupHeader(e.RowIndex) Then
+        ' Only a plain Ctrl suppresses opening, and column and group header rows are skipped. A
+        ' DBNull id becomes Integer.MinValue.
+        If ModifierKeys <> Keys.Control AndAlso e.RowIndex >= 0 AndAlso Not grgTongHop.IsGroupHeader(e.RowIndex) Then
             Dim iPhieu As Integer = IsDBNull(DefaultViewTh(e.RowIndex).Row("mathanhtoanxa"), Integer.MinValue)
             ' Checking rbbXemPhieu first runs the XemPhieu setup and list reload through
             ' rbbXemPhieu_CheckedChanged. NapPhieu then loads the chosen slip.
@@ -475,7 +475,7 @@ Partial Public Class frmThanhToanXa
         Dim AiLapPhieu As String = LayAiLam((If(grgTongHop.IsGroupHeader(rData), grgTongHop.GetGroupByRow(rData, False).FirstContentRow, rData))("ailapphieu").ToString)
 
         Dim AiKeChiPhi As String = If(grgTongHop.IsContentRow(rData),
-                                      LayAiLam(DefaultViewCt(dtgChiTiet.CurrentCell.RowIndex).Row("ailam").ToString),
+                                      LayAiLam(rData("ailam").ToString),
                                       "$")
 
         MsgBox("*** Người lập phiếu: " & vbNewLine & _

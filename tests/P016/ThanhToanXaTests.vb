@@ -254,6 +254,26 @@ Public Class ThanhToanXaTests
         End Using
     End Sub
 
+    ''' <summary>The summary grid: a header double-click opens nothing, and "Ai làm" on a content row names that row's author.</summary>
+    <Fact>
+    Public Sub TongHop_NhapDupTieuDeCot_VaAiLamTheoDongTongHop()
+        KetNoi()
+        Using f As New Form016()
+            Dim th As New DataTable()
+            th.Columns.Add("mathanhtoanxa", GetType(Integer)) : th.Columns.Add("ailapphieu", GetType(String)) : th.Columns.Add("ailam", GetType(String))
+            th.Rows.Add(5, "1|Thu ngân|02/01/2024", "2|Điều dưỡng|03/01/2024")
+            Dim luoi = CType(f.O("dtgTongHop"), DataGridView)
+            luoi.DataSource = th
+            Dim goi = Sub(ten As String, e As EventArgs) f.GetType().BaseType.GetMethod(ten, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f, {luoi, e})
+            goi("dtgTongHop_CellMouseDoubleClick", New DataGridViewCellMouseEventArgs(0, -1, 0, 0, New MouseEventArgs(MouseButtons.Left, 2, 0, 0, 0)))
+            Assert.False(CType(f.O("rbbXemPhieu"), RadioButton).Checked)
+
+            luoi.CurrentCell = luoi.Rows(0).Cells.Cast(Of DataGridViewCell)().First(Function(c) c.Visible)
+            goi("lblAiLamTh_LinkClicked", New LinkLabelLinkClickedEventArgs(Nothing))
+            Assert.Equal("*** Người lập phiếu: " & vbNewLine & "Thu ngân - 02/01/2024" & vbNewLine & "*** Người kê chi phí: " & vbNewLine & "Điều dưỡng - 03/01/2024", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
     <Theory>
     <InlineData("123", "XA00000123")>
     <InlineData(" 12 3 ", "XA00000123")>
