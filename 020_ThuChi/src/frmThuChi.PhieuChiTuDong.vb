@@ -391,10 +391,10 @@ Partial Public Class frmThuChi
                                 RemoveHandler .Shown, fnShow
 
                                 ' The voucher amount is the slip's sotien, not the patient's
-                                ' remaining total.
-                                .LapPhieuTraLaiBaseDb(db,
+                                ' remaining total. A voucher not made or not saved is reported in msgShow.
+                                If .LapPhieuTraLaiBaseDb(db,
                                                       maKCB, ngay, ProcNames.spgetdstralaiph, tienTra,
-                                                      iNguoiDungID_, malydotc, lydo, False)
+                                                      iNguoiDungID_, malydotc, lydo, False) <> DialogResult.Yes Then msgShow = "Lập phiếu chi trả lại không thành công."
 
                             End With
                         End Sub
