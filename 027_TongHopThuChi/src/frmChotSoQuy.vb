@@ -196,7 +196,7 @@ Public Class frmChotSoQuy
         End If
     End Sub
     Protected Overridable Sub DoSaveData(ByVal row As DataRow, ByRef msg As String)
-        Dim tbChot = DB.LayBangTheoTen(TbNames.chottonquy, msg, "id = " & row("id").IsDBNull(Integer.MinValue))
+        Dim tbChot = DB.LayBangTheoTen(TbNames.chottonquy, msg, "id = " & IsDBNull(row("id"), Integer.MinValue))
         If Not msg.IsNullOrEmpty Then msg = "Lỗi khi nạp dữ liệu chốt tồn quỹ: " & msg : Exit Sub
 
         Dim rChot As DataRow = Nothing
@@ -392,6 +392,9 @@ Public Class frmChotSoQuy
                 CheckQuyen(LoaiQuyen.ChotSoQuy, QuyenCs, If(AccessFlag = AccessFlags.AddNew, ChucNang.ThemMoi, ChucNang.SuaDoi), "", True, "", "", True)) Then Exit Sub
 
         Dim err = ""
+        ' The cell still being typed in is committed first, so F2 saves what was typed.
+        dtgContent.EndEdit()
+        If dtgContent.CurrentRow Is Nothing Then ErrorMessage("Không có dòng chốt tồn nào được chọn để lưu.") : Exit Sub
         ' Only the current row is saved.
         DoSaveData(dtgContent.CurrentRow.DataBoundItem.Row, err)
         ' On failure the form stays in edit mode so the user can correct the data and save again.
@@ -414,7 +417,7 @@ Public Class frmChotSoQuy
         Dim row As DataRow = dtgContent.CurrentRow.DataBoundItem.Row
         ' The record is read again by id, so a row already deleted elsewhere is reported instead
         ' of being deleted twice.
-        Dim tbChot = DB.LayBangTheoTen(TbNames.chottonquy, err, "id = " & row("id").IsDBNull(Integer.MinValue), False, True, "", "")
+        Dim tbChot = DB.LayBangTheoTen(TbNames.chottonquy, err, "id = " & IsDBNull(row("id"), Integer.MinValue), False, True, "", "")
 
         If Not err.IsNullOrEmpty Then err = "Lỗi khi nạp dữ liệu chốt tồn quỹ: " & err : GoTo Err
 

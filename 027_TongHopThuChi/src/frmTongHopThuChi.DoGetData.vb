@@ -40,7 +40,7 @@ Partial Public Class frmTongHopThuChi
             ' The selection is read before the list is rebound, then set again afterwards. It is
             ' set again only when something was selected.
             viTri = mtsDangThuChi.SelectedString
-            dt = LrSystemCore.ExEnum(Of DangDieuTri).ToDataTable
+            dt = LrSystemCore.ExEnum(Of MaDangTCs).ToDataTable
             mtsDangThuChi.DataSource = dt
             If Not IsNullOrEmpty(viTri) Then mtsDangThuChi.SelectedString = viTri
 

@@ -54,10 +54,18 @@ Partial Public Class frmTongHopThuChi
         DanhSachDangTc = 32
     End Enum
 
-    ''' <summary>Treatment forms (dangdieutri) offered by the receipt-form and treatment-form filters.</summary>
+    ''' <summary>Treatment forms (dangdieutri) offered by the treatment-form filter.</summary>
     Protected Enum DangDieuTri
         <System.ComponentModel.Description("Ngoại trú")> NgoaiTru = 1
         <System.ComponentModel.Description("Nội trú")> NoiTru = 2
+    End Enum
+
+    ''' <summary>Voucher forms (madangtc) offered by the receipt-form filter, coded as the receipts screen codes them.</summary>
+    Protected Enum MaDangTCs
+        <System.ComponentModel.Description("Ngoại trú")> NgoaiTru = 0
+        <System.ComponentModel.Description("Nội trú")> NoiTru = 1
+        <System.ComponentModel.Description("Ngoại trú điều trị ngoại trú")> NgoaiTruDtNgoaiTru = 2
+        <System.ComponentModel.Description("Nội trú điều trị ngoại trú")> NoiTruDtNgoaiTru = 3
     End Enum
 
     ''' <summary>Column names of the voucher and locked-shift lists.</summary>

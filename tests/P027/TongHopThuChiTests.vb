@@ -66,6 +66,50 @@ Public Class TongHopThuChiTests
     End Sub
 
     <Fact>
+    Public Sub ChotSoQuy_LuuBangF2KhiDangGo_LuuSoVuaGo_XoaDuoc_LuoiTrongBaoKhongCoDong()
+        Dim ds As New DataSet("StandIn")
+        Dim tb = ds.Tables.Add("chottonquy")
+        tb.Columns.Add("id", GetType(Integer)) : tb.Columns.Add("tienmat", GetType(Decimal))
+        tb.PrimaryKey = {tb.Columns("id")}
+        tb.Rows.Add(5, 100D)
+        StandIn.MoDuLieu(ds, "p027")
+        Dim quanTri = ModSystem.bTaiKhoanQuanTri_
+        ModSystem.bTaiKhoanQuanTri_ = True
+        Try
+            Using frm As New TongHopThuChi.frmChotSoQuy()
+                frm.Show()
+                Application.DoEvents()
+                Dim t = GetType(TongHopThuChi.frmChotSoQuy), bf = Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance
+                Dim f2 = Sub() t.GetMethod("ProcessCmdKey", bf).Invoke(frm, {New Message(), Keys.F2})
+                ' Edit mode with no closing record listed.
+                DirectCast(frm.Controls.Find("btnSua", True)(0), IButtonControl).PerformClick()
+                ModMsgBox.ThongBaoCuoi = ""
+                f2()
+                Assert.Equal("Không có dòng chốt tồn nào được chọn để lưu.", ModMsgBox.ThongBaoCuoi)
+                ' One record and its balance column, as the column list would give; F2 while still typing.
+                Dim luoi = DirectCast(frm.Controls.Find("dtgContent", True)(0), DataGridView)
+                luoi.Columns.Add(New DataGridViewTextBoxColumn With {.Name = "tien_tienmat", .DataPropertyName = "tienmat"})
+                Dim src As New DataTable()
+                src.Columns.Add("id", GetType(Integer)) : src.Columns.Add("ngay", GetType(Date)) : src.Columns.Add("tienmat", GetType(Decimal))
+                src.Rows.Add(5, Today, 100D)
+                t.GetProperty("SrcContent", bf).SetValue(frm, src)
+                luoi.CurrentCell = luoi.Rows(0).Cells("tien_tienmat")
+                Assert.True(luoi.BeginEdit(True))
+                luoi.EditingControl.Text = "250"
+                f2()
+                Dim msg = ""
+                Dim luu = ModConnectData.duLieuLamViec_.LayBangTheoTen("chottonquy", msg, "id = 5")
+                Assert.Equal(250D, CDec(luu.Rows(0)("tienmat")))
+                ' Back in view mode the same record is deleted.
+                DirectCast(frm.Controls.Find("btnXoa", True)(0), IButtonControl).PerformClick()
+                Assert.Equal(0, ModConnectData.duLieuLamViec_.LayBangTheoTen("chottonquy", msg, "id = 5").Rows.Count)
+            End Using
+        Finally
+            ModSystem.bTaiKhoanQuanTri_ = quanTri
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub KhoaCa_HopThoaiHienTieuDeVaBanGhiKhoaCa()
         Dim tb As New DataTable()
         tb.Columns.Add("makhoaca", GetType(Integer)) : tb.Columns.Add("ghichu", GetType(String))
@@ -135,6 +179,19 @@ Public Class TongHopThuChiTests
             loai.SelectAll()
             napDanhMuc()
             Assert.Contains("spgetdmlydotc with @maloaitc (String) = NULL", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TongHop_ChonDangThuChiNoiTru_GuiMaDangThuChiNoiTru()
+        KetNoi()
+        Using frm As New TongHopThuChi.frmTongHopThuChi()
+            frm.Show()
+            Application.DoEvents()
+            Dim dang = DirectCast(frm.Controls.Find("mtsDangThuChi", True)(0), MultiSelect)
+            dang.SelectedString = CStr(dang.View.Cast(Of DataRowView).First(Function(v) CStr(v("description")) = "Nội trú")("intval"))
+            Assert.Contains("spgetdmnhanvienthuchi", ModMsgBox.ThongBaoCuoi)
+            Assert.Contains("@madangtc (String) = '1'", ModMsgBox.ThongBaoCuoi)
         End Using
     End Sub
 End Class
