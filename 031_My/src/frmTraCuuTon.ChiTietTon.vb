@@ -73,7 +73,7 @@ Partial Public Class frmTraCuuTon
         Next
         Dim grdKeyName As String = ""
         If cboLoaikk.SelectedValue = -1 Then grdKeyName = "tenkk"
-        If chknhomtheoloaidv.Checked Then grdKeyName &= "tenloaidichvu"
+        If chknhomtheoloaidv.Checked Then grdKeyName &= If(grdKeyName = "", "", ", ") & "tenloaidichvu"
         ' Row numbers are shown only when the list is not grouped.
         If grdKeyName = "" Then
             dgvchitietton.LrDanhSoDong = True
@@ -133,10 +133,11 @@ Partial Public Class frmTraCuuTon
             Next
             dtbangton_.AcceptChanges()
         End If
-        ' Keeps only items listed for the store as in use with a positive quantity.
+        ' Keeps only items listed for the store (any store when all stores are shown) as in use with
+        ' a positive quantity.
         If chkLayhangSuDung.Checked Then 'Lấy tồn Hàng sử dụng
-            Dim dthhkk As DataTable = duLieuLamViec_.LayBangDL("Select mahh From dmcosotutruc (Nolock) Where makk=" & IIf(cboLoaikk.SelectedValue = -1, DBNull.Value, Val(Convert.ToString(dgvDSKK.Rows(e.RowIndex).Cells(dgvcDSKKmakk.Name).Value))) _
-                     & " And khongsudung =0 And soluong >0")
+            Dim dthhkk As DataTable = duLieuLamViec_.LayBangDL("Select mahh From dmcosotutruc (Nolock) Where " & IIf(cboLoaikk.SelectedValue = -1, "", "makk=" & Val(Convert.ToString(dgvDSKK.Rows(e.RowIndex).Cells(dgvcDSKKmakk.Name).Value)) & " And ") _
+                     & "khongsudung =0 And soluong >0")
             For Each dtr As DataRow In dtbangton_.Rows
                 If dthhkk.Select("mahh=" & dtr("mahh")).Length = 0 Then dtr.Delete()
             Next
@@ -220,7 +221,7 @@ Partial Public Class frmTraCuuTon
     End Sub
 
     Private Sub btnCapNhatTon_Click(sender As Object, e As EventArgs) Handles btnCapNhatTon.Click
-        If IsNothing(dgvDSKK.CurrentRow) AndAlso Not chkAllKho.Checked Then Exit Sub
+        If IsNothing(dgvDSKK.CurrentRow) Then Exit Sub
         Dim sNgoaiGio As String = ""
         ' When NgoaiGio returns False, an admin must confirm three times and any Cancel aborts.
         ' Other users are blocked.

@@ -79,6 +79,38 @@ Public Class TraCuuTonTests
     End Sub
 
     <Fact>
+    Public Sub CapNhatTon_TatCaKhoKhiDanhSachKhoTrong_KhongLoi()
+        KetNoi()
+        Using f As New frmTraCuuTon()
+            Dim t = Kho() : t.Rows.Clear()
+            C(f, "dgvDSKK").BindingContext = New BindingContext() : C(f, "dgvDSKK").DataSource = t
+            C(f, "chkAllKho").Checked = True
+            Goi(f, "btnCapNhatTon_Click", Nothing, EventArgs.Empty)
+            Assert.Equal("", ModMsgBox.ThongBaoCuoi)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub TraCuuTonTatCaKho_NhomTheoLoaiDichVu_NhomTheoKhoRoiLoai()
+        KetNoi()
+        Using f As New frmTraCuuTon()
+            Dim loai As New DataTable()
+            loai.Columns.Add("maloaikk", GetType(Integer)) : loai.Columns.Add("tenloaikk") : loai.Rows.Add(-1, "Tất cả")
+            Dim cbo As ComboBox = C(f, "cboLoaikk")
+            cbo.BindingContext = New BindingContext() : cbo.DisplayMember = "tenloaikk" : cbo.ValueMember = "maloaikk" : cbo.DataSource = loai
+            NapLuoi(C(f, "dgvDSKK"), Kho())
+            Gan(f, "bLoaded_", True)
+            C(f, "chknhomtheoloaidv").Checked = True
+            Try
+                Goi(f, "dgvDSKK_RowEnter", Nothing, New DataGridViewCellEventArgs(0, 0))
+                Assert.Equal({"tenkk", "tenloaidichvu"}, CStr(C(f, "grdtgv").GroupOn).Split(","c).Select(Function(s) s.Trim()).ToArray())
+            Finally
+                C(f, "chknhomtheoloaidv").Checked = False
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub CamKhoXuat_DenMayChuTuChoiSpduoccamkhoxuat()
         KetNoi()
         Using f As New frmTraCuuTon()
