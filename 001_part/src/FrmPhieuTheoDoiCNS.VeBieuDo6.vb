@@ -88,6 +88,15 @@ Partial Public Class frmPhieuTheoDoiCNS
             If {0, 1, 12, 13}.Contains(odr("manhomtheodoi")) Then Continue For
             If IsNullOrEmpty(odr("maghichu")) Then
                 'Tớ note nhóm theo đôi
+                ' The item without maghichu is also listed only once per group, after any item
+                ' already seen.
+                If dic.ContainsKey(odr("manhomtheodoi")) Then
+                    ohg = dic(odr("manhomtheodoi"))
+                    If ohg.Select("maghichu is null").Length = 0 Then
+                        ohg.Rows.Add(ohg.Rows.Count, odr("maghichu"), odr("tenghichu"))
+                    End If
+                    Continue For
+                End If
                 ohg = odt.Clone()
                 ohg.Rows.Add(ohg.Rows.Count, odr("maghichu"), odr("tenghichu"))
                 dic.Add(odr("manhomtheodoi"), ohg)

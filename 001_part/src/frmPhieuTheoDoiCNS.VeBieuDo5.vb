@@ -299,10 +299,16 @@ Partial Public Class frmPhieuTheoDoiCNS
             End If
 
             If {0, 2, 3, 4, 12, 13}.Contains(r1("manhomtheodoi")) Then
-                ' A row without maghichu creates its group's list from scratch. Dictionary.Add
-                ' throws if the group is already listed, so such a row must be the first row of
-                ' its group and the only blank one.
+                ' A row without maghichu creates its group's list when the group is not listed
+                ' yet. Otherwise it adds the blank item, once per group, after those already seen.
                 If IsNullOrEmpty(r1("maghichu")) Then
+                    If dicDtTD.ContainsKey(CInt(r1("manhomtheodoi"))) Then
+                        Dim dtNhom = dicDtTD(CInt(r1("manhomtheodoi")))
+                        If dtNhom.Select("maghichu is null").Length = 0 Then
+                            dtNhom.Rows.Add(dtNhom.Rows.Count, r1("maghichu"), r1("tenghichu"))
+                        End If
+                        Continue For
+                    End If
                     Dim dt1 = dtSapXep.Clone()
                     dt1.Rows.Add(dt1.Rows.Count, r1("maghichu"), r1("tenghichu"))
                     dicDtTD.Add(r1("manhomtheodoi"), dt1)

@@ -143,10 +143,16 @@ Partial Public Class frmPhieuTheoDoiCNS
             ' Group 1 never enters oDicGhiChu, so it gets no note rows.
             If Not {1}.Contains(rthetodoi("manhomtheodoi")) Then
                 If IsNullOrEmpty(rthetodoi("maghichu")) Then
-                    ' Only groups 12 and 13 keep a row with an empty note code. Dictionary.Add
-                    ' throws on a repeated key, so this relies on the group not being in
-                    ' oDicGhiChu yet.
+                    ' Only groups 12 and 13 keep a row with an empty note code, listed once per
+                    ' group after the codes already seen.
                     If {12, 13}.Contains(rthetodoi("manhomtheodoi")) Then
+                        If oDicGhiChu.ContainsKey(rthetodoi("manhomtheodoi")) Then
+                            Dim ds_ = oDicGhiChu(rthetodoi("manhomtheodoi"))
+                            If ds_.Select("maghichu is null").Length = 0 Then
+                                ds_.Rows.Add(ds_.Rows.Count, rthetodoi("maghichu"), rthetodoi("tenghichu"))
+                            End If
+                            Continue For
+                        End If
                         Dim rowGhiChu_ = oDTGhiChuTV.Clone()
                         rowGhiChu_.Rows.Add(rowGhiChu_.Rows.Count, rthetodoi("maghichu"), rthetodoi("tenghichu"))
                         oDicGhiChu.Add(rthetodoi("manhomtheodoi"), rowGhiChu_)

@@ -42,6 +42,33 @@ Public Class ChucNangSongTests
         End Using
     End Sub
 
+    ''' <summary>Template 6 lists a group's note without a code once, at every time point that holds one and after a
+    ''' coded note of the group.</summary>
+    <Fact>
+    Public Sub VeBieuDo6_GhiChuKhongMa_MotDongMoiNhom()
+        Dim ds As New DataTable
+        For Each c In {"daky", "gio", "phancap", "nhandinh", "mach", "nhietdo", "huyetap", "nhiptho", "spo2", "cannang", "chieucao", "bmi",
+                       "thuchienthuoc", "thuchiencls", "chamsocdieuduong", "tuvangdsk", "bangiao", "tennv"} : ds.Columns.Add(c) : Next
+        ds.Columns.Add("matheodoi", GetType(Integer)) : ds.Columns.Add("ngay", GetType(Date))
+        For Each m In {1, 2}
+            Dim r = ds.NewRow() : r("matheodoi") = m : r("ngay") = #12/1/2026 8:00#.AddHours(6 * m) : ds.Rows.Add(r)
+        Next
+        Dim td As New DataTable
+        td.Columns.Add("matheodoi", GetType(Integer)) : td.Columns.Add("manhomtheodoi", GetType(Integer))
+        td.Columns.Add("maghichu", GetType(Integer)) : td.Columns.Add("tenghichu") : td.Columns.Add("ghichu")
+        td.Rows.Add(1, 2, DBNull.Value, "Toàn thân", "Tỉnh") : td.Rows.Add(2, 2, DBNull.Value, "Toàn thân", "Mệt")
+        td.Rows.Add(1, 3, 7, "Khó thở", "Có") : td.Rows.Add(2, 3, DBNull.Value, "Hô hấp", "Đều")
+        TruyenMauTests.KetNoi()
+        Using frm As New frmPhieuTheoDoiCNS("")
+            CType(TruyenMauTests.DieuKhien(frm, "chkTLHienGhiChu"), CheckBox).Checked = False
+            Dim m = GetType(frmPhieuTheoDoiCNS).GetMethod("VeBieuDo6", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+            Dim bmp1 = CType(m.Invoke(frm, {0, ds, td.Clone(), True}), Bitmap)
+            Dim bmp2 = CType(m.Invoke(frm, {0, ds, td, True}), Bitmap)
+            ' 20 fixed rows; group 2 gets one row, group 3 two (code 7 and the note without a code).
+            Assert.Equal(bmp1.Height + 3 * (bmp1.Height \ 20), bmp2.Height)
+        End Using
+    End Sub
+
     ''' <summary>Saving a sheet: the nurse and (when required) the readings are checked.</summary>
     <Fact>
     Public Sub LuuPhieu_KiemTraKhoaNhanVienChiSo()
