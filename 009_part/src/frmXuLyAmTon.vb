@@ -221,7 +221,9 @@ Public Class frmXuLyAmTon
         bDangNap_ = False : Cursor = System.Windows.Forms.Cursors.Default
     End Sub
     Private Sub TinhToan()
-        If bDangNap_ OrElse oDtAm_ Is Nothing Then Exit Sub
+        ' The calculation changes the loaded stock and orders, so it runs once per load: while
+        ' the transfer list still holds its rows, pressing it again does nothing.
+        If bDangNap_ OrElse oDtAm_ Is Nothing OrElse oDtChuyen_.Rows.Count <> 0 Then Exit Sub
         Cursor = Cursors.WaitCursor : bDangNap_ = True
         Dim id As Integer = 0
         For Each drAm As DataRow In oDtAm_.Rows

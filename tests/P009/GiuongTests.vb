@@ -104,6 +104,43 @@ Public Class GiuongTests
     End Sub
 
     <Fact>
+    Public Sub XuLyAmTon_TinhToanHaiLan_KhongChuyenThem()
+        SuaXepPhongGiuongTests.KetNoi()
+        Using frm As New frmXuLyAmTon()
+            frm.Show()
+            Application.DoEvents()
+            ' Batch 10 is 3 short; order 100 (10 units, drawn from batch 10) is the negative row's own order.
+            Dim am As New DataTable
+            am.Columns.Add("soluong", GetType(Decimal)) : am.Columns.Add("ngay", GetType(Date)) : am.Columns.Add("mathanhtoanct", GetType(Long))
+            am.Rows.Add(3D, New Date(2024, 3, 5), 100L)
+            Dim ton As New DataTable
+            ton.Columns.Add("ngay", GetType(Date)) : ton.Columns.Add("tonkho", GetType(Decimal)) : ton.Columns.Add("manxct", GetType(Long))
+            ton.Columns.Add("malohandung", GetType(Long)) : ton.Columns.Add("mattthau", GetType(Long))
+            ton.Rows.Add(New Date(2024, 3, 1), -3D, 10L, 1L, 1L)
+            ton.Rows.Add(New Date(2024, 3, 2), 5D, 11L, 1L, 1L)
+            ton.Rows.Add(New Date(2024, 3, 3), 3D, 12L, 1L, 1L)
+            Dim don As New DataTable
+            don.Columns.Add("ngay", GetType(Date)) : don.Columns.Add("ma", GetType(Long)) : don.Columns.Add("mact", GetType(Long))
+            don.Columns.Add("soluong", GetType(Decimal)) : don.Columns.Add("soluongc", GetType(Decimal)) : don.Columns.Add("manxctnhap", GetType(Long))
+            don.Columns.Add("ngayton", GetType(Date)) : don.Columns.Add("loai", GetType(Integer))
+            don.Rows.Add(New Date(2024, 3, 5), 1L, 100L, 10D, 0D, 10L, New Date(2024, 3, 1), 1)
+            Dim chuyen As New DataTable
+            For Each c In {"id", "ngay", "ma", "mact", "manxcttu", "ngayton", "manxctden", "soluongke", "soluongchuyen", "malohandungden", "mattthauden", "loai"}
+                chuyen.Columns.Add(c, If(c = "ngay" OrElse c = "ngayton", GetType(Date), GetType(Decimal)))
+            Next
+            TruyenMauTests.DatTruong(frm, "oDtAm_", am)
+            TruyenMauTests.DatTruong(frm, "oDtTon_", ton)
+            TruyenMauTests.DatTruong(frm, "oDtDon_", don)
+            TruyenMauTests.DatTruong(frm, "oDtChuyen_", chuyen)
+            TruyenMauTests.Nut(frm, "btnTinhToan").PerformClick()
+            TruyenMauTests.Nut(frm, "btnTinhToan").PerformClick()
+            ' Batch 12 covers the negative; the second press, with no reload between, moves nothing more.
+            Assert.Equal(1, chuyen.Rows.Count)
+            Assert.Equal(5D, ton.Rows(1)("tonkho"))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub TinhGiuongTuDong_HaiKhoangCungDieuTri_GiuongNguoiNhaMotLan()
         SuaXepPhongGiuongTests.KetNoi()
         Using frm As New frmTinhGiuongTuDong("2400000001")
