@@ -269,8 +269,8 @@ Partial Class frmSCYK
         Me.btnInPhieu.FlowPanelSettings.WrapContents = False
         Me.btnInPhieu.Image = Global.My.Resources.Resources.Print
         Me.btnInPhieu.ImageAlign = System.Drawing.ContentAlignment.MiddleLeft
-        Me.btnInPhieu.KeyMauIn = "InDSSC"
-        Me.btnInPhieu.KeyMIni = "BtnInDSSC"
+        Me.btnInPhieu.KeyMauIn = "InPhieuSC"
+        Me.btnInPhieu.KeyMIni = "BtnInPhieuSC"
         '
         'btnInPhieu.LinkLeGiay
         '

@@ -22,6 +22,10 @@ Public Class SCYKTests
         For Each b In {"dmvitrisuco", "dmloaisuco", "dmnhomsuco", "dmnguyennhansuco"}
             ds.Tables.Add(b).Columns.Add("ma", GetType(Integer))
         Next
+        Dim mauIn = ds.Tables.Add("prtdmmauin")
+        mauIn.Columns.Add("idmauin", GetType(Integer))
+        mauIn.Columns.Add("keymauin", GetType(String))
+        mauIn.Rows.Add(1, "InDSSC")
         ds.WriteXml(tep, XmlWriteMode.WriteSchema)
         ModConnectData.duLieuLamViec_ = New ConnectData("SqlServerStandIn.StandInFactory, SqlServerStandIn", "Data Source=" & tep, "standin")
         ThanhToanCore.ThanhToanConfigs.DbHelper = ModConnectData.duLieuLamViec_
@@ -73,6 +77,18 @@ Public Class SCYKTests
                 Nut(frm, ten).PerformClick()
                 Assert.Equal("Đã khóa thao tác SCYK của bệnh nhân!", ModMsgBox.ThongBaoCuoi)
             Next
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub InPhieu_KhongDungMauInCuaNutInDS()
+        KetNoi()
+        Using frm As New frmSCYK()
+            frm.Show()
+            Application.DoEvents()
+            ' The list template (keymauin InDSSC) is the list button's; the single-form button has its own key.
+            Assert.Equal(1, CType(Nut(frm, "btnInDSSC"), LrHelperCore.BtnPrint).GetDsMauIn().Rows.Count)
+            Assert.Equal(0, CType(Nut(frm, "btnInPhieu"), LrHelperCore.BtnPrint).GetDsMauIn().Rows.Count)
         End Using
     End Sub
 
