@@ -131,7 +131,7 @@ namespace PrivoRio.Signatures
                     reader = null;
 
                     stream = new MemoryStream(data);
-                    reader = new PdfReader(stream);
+                    reader = new PdfReader(stream, (signer != null && signer.IsEncyptFile) ? DocWriter.GetIsoBytes(signer.EncryptPassword) : null);
 
                     using (MemoryStream stream2 = new MemoryStream())
                     {
