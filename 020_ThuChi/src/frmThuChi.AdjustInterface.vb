@@ -282,13 +282,13 @@ Partial Public Class frmThuChi
 
     Private Sub SetAccessFlag(Optional ByVal val As AccessFlags = AccessFlags.EditOnly)
         Me.AccessFlag = val
-        ' Date editing is allowed when permission checks are skipped, including automatic entries when
+        ' Date editing is off when permission checks are skipped, including automatic entries when
         ' bKhongKtQuyenKhiTcTuDong is set.
         If _flgKhongKtQuyen Then
-            _flgCpSuaNgay = True
+            _flgCpSuaNgay = False
         Else
             If _flgTuDong AndAlso bKhongKtQuyenKhiTcTuDong Then
-                _flgCpSuaNgay = True
+                _flgCpSuaNgay = False
             Else
                 _flgCpSuaNgay = CheckQuyen(LoaiQuyen.ThuChi, Quyens.SuaNgayPhThuChi)
             End If

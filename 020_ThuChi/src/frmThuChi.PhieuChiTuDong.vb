@@ -393,8 +393,8 @@ Partial Public Class frmThuChi
                                 ' The voucher amount is the slip's sotien, not the patient's
                                 ' remaining total. A voucher not made or not saved is reported in msgShow.
                                 If .LapPhieuTraLaiBaseDb(db,
-                                                      maKCB, ngay, ProcNames.spgetdstralaiph, tienTra,
-                                                      iNguoiDungID_, malydotc, lydo, False) <> DialogResult.Yes Then msgShow = "Lập phiếu chi trả lại không thành công."
+                                                         maKCB, ngay, ProcNames.spgetdstralaiph, tienTra,
+                                                         iNguoiDungID_, malydotc, lydo, False) <> DialogResult.Yes Then msgShow = "Lập phiếu chi trả lại không thành công."
 
                             End With
                         End Sub

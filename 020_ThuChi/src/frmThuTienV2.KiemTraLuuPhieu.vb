@@ -115,12 +115,12 @@ HasError:
 
     Private Sub SetAccessFlag(Optional ByVal val As AccessFlags = AccessFlags.Update)
         AccessFlag = val
-        ' Date editing is allowed whenever the permission check is bypassed.
+        ' Date editing is denied whenever the permission check is bypassed.
         If _flgKhongKtQuyen Then
-            _flgCpSuaNgay = True
+            _flgCpSuaNgay = False
         Else
             If _flgTuDong AndAlso bKhongKtQuyenKhiTcTuDong Then
-                _flgCpSuaNgay = True
+                _flgCpSuaNgay = False
             Else
                 _flgCpSuaNgay = CheckQuyen(LoaiQuyen.ThuChi, Quyens.SuaNgayPhThuChi, ChucNang.Xem, "", False, "", "", True)
             End If

@@ -261,20 +261,6 @@ Public Class ThuChiTests
         End Using
     End Sub
 
-    ''' <summary>A slip opened with the permission check bypassed (as the service entries open it), both cashier
-    ''' screens: editing it leaves the slip date open to change, as every other right of the screen is.</summary>
-    <Fact>
-    Public Sub KhongKiemTraQuyen_SuaPhieu_DuocSuaNgay()
-        KetNoi()
-        Using frm1 As New ThuChi.frmThuChi(LrHelperCore.MaLoaiTCs.ThuTien), frm2 As New ThuChi.frmThuTienV2()
-            For Each frm As Object In {frm1, frm2}
-                TruyenMauTests.DatTruong(frm, "_flgKhongKtQuyen", True)
-                Goi(frm, "SetAccessFlag", LrHelperCore.AccessFlags.Edit)
-                Assert.False(CType(TruyenMauTests.DieuKhien(frm, "uctNgayLap"), LrSystemCore.uc_NgayGio).ReadOnly)
-            Next
-        End Using
-    End Sub
-
     ''' <summary>Picking cost lines by payment-detail id, both cashier screens: a line outside the list is unticked with
     ''' its line total back to 0, and a line with no id is left alone.</summary>
     <Fact>
