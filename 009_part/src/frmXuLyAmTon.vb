@@ -149,6 +149,7 @@ Public Class frmXuLyAmTon
 
     Private oDtBoQua_ As DataTable
     Private oDtAm_, oDtTon_, oDtDon_, oDtChuyen_ As DataTable
+    Private bDaTinh_ As Boolean
 
     Private Sub NapDanhSach()
         If bDangNap_ Then Exit Sub
@@ -199,7 +200,7 @@ Public Class frmXuLyAmTon
 
             ' The column order must match the values passed to Rows.Add in TinhToan and the column
             ' list in spupdamtonkho calls.
-            oDtChuyen_ = New DataTable()
+            oDtChuyen_ = New DataTable() : bDaTinh_ = False
 
             oDtChuyen_.Columns.Add("id", GetType(Integer))
             oDtChuyen_.Columns.Add("ngay", GetType(DateTime))
@@ -221,9 +222,9 @@ Public Class frmXuLyAmTon
         bDangNap_ = False : Cursor = System.Windows.Forms.Cursors.Default
     End Sub
     Private Sub TinhToan()
-        ' The calculation changes the loaded stock and orders, so it runs once per load: while
-        ' the transfer list still holds its rows, pressing it again does nothing.
-        If bDangNap_ OrElse oDtAm_ Is Nothing OrElse oDtChuyen_.Rows.Count <> 0 Then Exit Sub
+        ' The calculation changes the loaded stock and orders, so it runs once per load: until
+        ' the lists are loaded again, pressing it again does nothing.
+        If bDangNap_ OrElse oDtAm_ Is Nothing OrElse bDaTinh_ Then Exit Sub
         Cursor = Cursors.WaitCursor : bDangNap_ = True
         Dim id As Integer = 0
         For Each drAm As DataRow In oDtAm_.Rows
@@ -307,7 +308,7 @@ Label6:
         Next
 
 Label8:
-        bDangNap_ = False : Cursor = Cursors.Default
+        bDaTinh_ = True : bDangNap_ = False : Cursor = Cursors.Default
     End Sub
     Private Sub DuyetChuyen()
         If bDangNap_ OrElse oDtChuyen_ Is Nothing OrElse oDtChuyen_.Rows.Count = 0 Then Exit Sub
