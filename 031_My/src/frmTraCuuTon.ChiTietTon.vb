@@ -133,13 +133,12 @@ Partial Public Class frmTraCuuTon
             Next
             dtbangton_.AcceptChanges()
         End If
-        ' Keeps only items listed for the store (any store when all stores are shown) as in use with
-        ' a positive quantity.
+        ' Keeps only items listed for the row's store as in use with a positive quantity.
         If chkLayhangSuDung.Checked Then 'Lấy tồn Hàng sử dụng
-            Dim dthhkk As DataTable = duLieuLamViec_.LayBangDL("Select mahh From dmcosotutruc (Nolock) Where " & IIf(cboLoaikk.SelectedValue = -1, "", "makk=" & Val(Convert.ToString(dgvDSKK.Rows(e.RowIndex).Cells(dgvcDSKKmakk.Name).Value)) & " And ") _
+            Dim dthhkk As DataTable = duLieuLamViec_.LayBangDL("Select mahh, makk From dmcosotutruc (Nolock) Where " & IIf(cboLoaikk.SelectedValue = -1, "", "makk=" & Val(Convert.ToString(dgvDSKK.Rows(e.RowIndex).Cells(dgvcDSKKmakk.Name).Value)) & " And ") _
                      & "khongsudung =0 And soluong >0")
             For Each dtr As DataRow In dtbangton_.Rows
-                If dthhkk.Select("mahh=" & dtr("mahh")).Length = 0 Then dtr.Delete()
+                If dthhkk.Select("mahh=" & dtr("mahh") & IIf(cboLoaikk.SelectedValue = -1, " And makk=" & dtr("makk"), "")).Length = 0 Then dtr.Delete()
             Next
             dtbangton_.AcceptChanges()
         End If
