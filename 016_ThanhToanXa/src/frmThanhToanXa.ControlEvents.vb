@@ -164,11 +164,9 @@ Partial Public Class frmThanhToanXa
                         rRow(cCOL) = aTon(0)
 
                         ' The grid row bound to the refreshed item shows its new stock.
-                        Dim rTon As DataRow = rRow
-                        Dim dgr As DataGridViewRow = If(rTon Is Nothing, Nothing,
-                                                        dtgLuoiTienIch.Rows.Cast(Of DataGridViewRow)().
-                                                                           Where(Function(row As DataGridViewRow) DefaultViewTi(row.Index).Row Is rTon).
-                                                                           FirstOrDefault())
+                        Dim dgr As DataGridViewRow = dtgLuoiTienIch.Rows.Cast(Of DataGridViewRow)().
+                                                                           Where(Function(row As DataGridViewRow) DefaultViewTi(row.Index).Row Is rRow).
+                                                                           FirstOrDefault()
                         If dgr IsNot Nothing Then dgr.Cells(dtcTonKho.Index).Value = aTon(0)
                     End If
                 Else
