@@ -687,10 +687,10 @@ Public Class TrangThaiBN
 
 #Region "Clone"
     Public Function Clone() As Object Implements ICloneable.Clone
-        ' The clone shares this row but keeps an empty MaKCB. Getters that check MaKCB throw on
-        ' the clone until a code is set.
-        Dim output As New TrangThaiBN("", LayTrangThaiBNOptions.MacDinh, Nothing)
-        output._DataRow = _DataRow
+        ' The clone keeps the code, the accessor and the deleted-patient flag, and holds its own
+        ' copy of the row, so a later load into either object is not seen by the other.
+        Dim output As New TrangThaiBN(Me, _DB) With {._NapBenhNhanDaXoa = _NapBenhNhanDaXoa}
+        If _DataRow IsNot Nothing Then output._DataRow = _DataRow.Table.Clone().Rows.Add(_DataRow.ItemArray)
         Return output
     End Function
 #End Region

@@ -392,6 +392,21 @@ Public Class ThanhToanTests
         Assert.False(CBool(dau("dathanhtoan")))
     End Sub
 
+    <Fact>
+    Public Sub TrangThaiBN_Clone_DocDuoc_KhongChungDong()
+        Dim db As New DbGia
+        Dim tt = Bang("makcb", "BN1", "dathanhtoan", False)
+        Dong(tt)
+        db.Bang("spgettrangthaibn") = tt
+        Dim bn As New TrangThaiBN("BN1", LayTrangThaiBNOptions.TatCa, db) With {.NapBenhNhanDaXoa = True}
+        Dim ban = CType(bn.Clone(), TrangThaiBN)
+        Assert.False(ban.DaThanhToan)
+        Assert.Same(db, ban.DB)
+        Assert.True(ban.NapBenhNhanDaXoa)
+        bn.DataRow("dathanhtoan") = True
+        Assert.False(ban.DaThanhToan)
+    End Sub
+
     ''' <summary>The program's data layer over the SQL Server stand-in, on an empty data file.</summary>
     Private Shared Function MayChu() As CommonComponents.IDatabaseAccess
         Dim tep = IO.Path.Combine(IO.Path.GetTempPath(), "thanhtoan_" & Guid.NewGuid().ToString("N") & ".xml")
